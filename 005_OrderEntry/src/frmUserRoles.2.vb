@@ -1,0 +1,7 @@
+Option Explicit On
+Imports GUI
+
+Partial Public Class frmUserRoles
+    Inherits GUI.cmpForm
+
+End Class

@@ -1,0 +1,111 @@
+Imports Constants
+Public Class clsTickerData
+    Public LogTime As String = ""
+    Public Symbol As String = ""
+    Public Series As String = ""
+    Public InstName As String = ""
+    Public ExpDate As String = ""
+    Public StrickPrice As String = ""
+    Public OptionType As String = ""
+    Public LTQ As String = ""
+    Public LTP As String = ""
+    Public PlusMinus As String = ""
+    Private UpChar As Char = ChrW(UP_CHAR_INTERGER)
+    Private DownChar As Char = ChrW(DOWN_CHAR_INTEGER)
+    Private NoChangeChar As Char = ChrW(NOCHANGE_CHAR_INTEGER)
+    Public ReadOnly Property DisplayArrow() As String
+        Get
+            Select Case PlusMinus
+                Case "+"
+                    Return (UpChar & " ")
+                Case "-"
+                    Return (DownChar & " ")
+                Case Else
+                    Return (NoChangeChar & " ")
+
+            End Select
+        End Get
+    End Property
+    Public ReadOnly Property DisplayString() As String
+        Get
+            Dim strData As String
+            If InstName <> "" Then
+                strData = strData & InstName & " " & Symbol & " " & _
+                                                ExpDate & " " & StrickPrice & " " & OptionType
+            Else
+                strData = strData & Symbol & " " & Series
+            End If
+            strData = strData & " " & LTQ & " " & LTP
+            Return (strData)
+        End Get
+    End Property
+    Public ReadOnly Property DisplaySymbol() As String
+        Get
+            Dim strData As String
+            If InstName <> "" Then
+                strData = strData & InstName & " " & Symbol & " " & _
+                                                ExpDate & " " & StrickPrice & " " & OptionType
+            Else
+                strData = strData & Symbol & " " & Series
+            End If
+            Return (strData)
+        End Get
+    End Property
+    Public ReadOnly Property DisplayLTQ() As String
+        Get
+            Dim strData As String
+            strData = " " & LTQ
+            Return (strData)
+        End Get
+    End Property
+    Public ReadOnly Property DisplayLTP() As String
+        Get
+            Dim strData As String
+            strData = " " & LTP
+            Return (strData)
+        End Get
+    End Property
+    Public WriteOnly Property AssignData() As String()
+        Set(ByVal Value As String())
+            Dim i As Integer
+            If Not (Value Is Nothing) AndAlso Value.Length > 0 Then
+                For i = 0 To Value.Length - 1
+                    Select Case i
+                        Case DataPosition.LogTime
+                            LogTime = Value(0)
+                        Case DataPosition.Symbol
+                            Symbol = Value(1)
+                        Case DataPosition.Series
+                            Series = Value(2)
+                        Case DataPosition.InstName
+                            InstName = Value(3)
+                        Case DataPosition.StrickPrice
+                            StrickPrice = Value(4)
+                        Case DataPosition.ExpDate
+                            ExpDate = Value(5)
+                        Case DataPosition.OptionType
+                            OptionType = Value(6)
+                        Case DataPosition.LTQ
+                            LTQ = Value(7)
+                        Case DataPosition.LTP
+                            LTP = Value(8)
+                        Case DataPosition.PlusMinus
+                            PlusMinus = Value(9)
+                    End Select
+                Next
+            End If
+        End Set
+    End Property
+    Public Enum DataPosition
+        LogTime = 0
+        Symbol
+        Series
+        InstName
+        StrickPrice
+        ExpDate
+        OptionType
+        LTQ
+        LTP
+        PlusMinus
+    End Enum
+End Class

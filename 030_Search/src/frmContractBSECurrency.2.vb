@@ -1,0 +1,3 @@
+Partial Public Class frmContractBSECurrency
+    Inherits GUI.cmpForm
+End Class

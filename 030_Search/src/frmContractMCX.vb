@@ -1,0 +1,6 @@
+Imports GUI
+
+Partial Public Class frmContractMCX
+    Inherits cmpForm
+
+End Class

@@ -1,0 +1,6 @@
+Imports GUI
+Partial Public Class frmContractNCDEX
+    Inherits cmpForm
+
+
+End Class

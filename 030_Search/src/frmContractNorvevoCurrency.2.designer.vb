@@ -1,0 +1,4 @@
+Partial Class frmContractNorvevoCurrency
+    Inherits GUI.cmpForm
+
+End Class

@@ -1,0 +1,9 @@
+Partial Public Class frmContractNorvevoCurrency
+    Inherits GUI.cmpForm
+
+#Region " Windows Form Designer generated code "
+
+#End Region
+
+
+End Class

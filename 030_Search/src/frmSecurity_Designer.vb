@@ -1,0 +1,4 @@
+Partial Public Class frmSecurity
+    Inherits GUI.cmpForm
+
+End Class

@@ -1,0 +1,81 @@
+Public Class frmUpgardeVersion
+    Private mobjDownLoadVersion As clsDownLoadVersion
+    Private mobjDownloadThread As System.Threading.Thread
+    Private Const FILE_VERSION As String = "RenmeRio_Version.zip"
+
+    Private Sub frmUpgardeVersion_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
+        mobjDownLoadVersion = New clsDownLoadVersion
+        AddHandler mobjDownLoadVersion.EInitialize, AddressOf InitializeDownload
+        AddHandler mobjDownLoadVersion.EShowDownLoadRate, AddressOf ShowDownLoadRate
+        AddHandler mobjDownLoadVersion.EShowDownLoadStatus, AddressOf ShowDownLoadStatus
+        AddHandler mobjDownLoadVersion.EShowIndividualFileDownload, AddressOf ShowIndividualFileDownload
+        AddHandler mobjDownLoadVersion.EshowIndividualFileDownloadProgrs, AddressOf showIndividualFileDownloadProgrs
+
+        If System.IO.File.Exists(System.Windows.Forms.Application.StartupPath & "\Login.JPG") Then
+            pnlImage.BackgroundImage = New Bitmap(New Bitmap(System.Windows.Forms.Application.StartupPath & "\Login.JPG"), pnlImage.DisplayRectangle.Width, pnlImage.DisplayRectangle.Height)
+        End If
+
+    End Sub
+
+    Private Sub InitializeDownload()
+        lblDownLoadRate.Visible = True
+        lblDownLoadRate.Text = "Initializing...."
+        prgDownloadRate.Visible = True
+    End Sub
+
+    Private Sub ShowDownLoadRate(ByVal pstrDownloadRate As Integer, ByVal pstrBtyesRecvd As String)
+        lblDownLoadRate.Text = FILE_VERSION & " : " & CStr(pstrDownloadRate) & "% completed" & pstrBtyesRecvd
+        Me.prgDownloadRate.Value = CInt(pstrDownloadRate)
+    End Sub
+
+    Private Sub ShowDownLoadStatus(ByVal pblnStatus As Boolean, ByVal pstrMsg As String)
+        prgDownloadRate.Visible = False
+        btndownload.Enabled = True
+
+        If pblnStatus = False Then
+            lblDownLoadRate.ForeColor = Color.Red
+            lblDownLoadRate.Text = "Error Occured While Downloading"
+        Else
+            lblDownLoadRate.ForeColor = Color.Blue
+            lblDownLoadRate.Text = "Successfully Upgarded version"
+            Dim pintYesNo As Integer
+
+            pintYesNo = MessageBox.Show("Application is upgraded successfully." & vbCrLf & "Do you want to restart application ?", "Upgrade Version", MessageBoxButtons.OKCancel)
+            If pintYesNo = Windows.Forms.DialogResult.OK Then
+                Shell("RenmeRio.exe", AppWinStyle.NormalFocus)
+            End If
+            Me.Close()
+        End If
+    End Sub
+
+
+    Private Sub ShowIndividualFileDownload(ByVal pintFileCount As Short)
+        Try
+            lblDownLoadRate.Text = "Unable to UnZip.Downloading Individual files......"
+            prgDownloadRate.Minimum = 0
+            prgDownloadRate.Value = 0
+            prgDownloadRate.Maximum = pintFileCount
+        Catch ex As Exception
+        End Try
+    End Sub
+
+    Private Sub showIndividualFileDownloadProgrs(ByVal pintFileCount As Short)
+        Try
+            prgDownloadRate.Value = pintFileCount
+        Catch ex As Exception
+        End Try
+    End Sub
+
+    Private Sub frmUpgardeVersion_Closing(ByVal sender As Object, ByVal e As System.ComponentModel.CancelEventArgs) Handles MyBase.Closing
+        CloseThread()
+    End Sub
+
+    Private Sub CloseThread()
+        ' Exit the thread when this form closes.
+        If Not mobjDownloadThread Is Nothing Then
+            mobjDownloadThread.Abort()
+            mobjDownloadThread = Nothing
+        End If
+    End Sub
+
+End Class

@@ -1,0 +1,4 @@
+Partial Public Class RightsLimits
+    Inherits GUI.cmpUserControl
+
+End Class

@@ -1,0 +1,4 @@
+Partial Class RightsLimits
+    Inherits GUI.cmpUserControl
+
+End Class
