@@ -422,13 +422,13 @@ Public Class Database
 
                             ' DirectCast needs the cell to hold exactly that type. DBNull or a
                             ' differently typed value throws InvalidCastException.
-                            If Type.GetTypeCode(prp.PropertyType) = TypeCode.Int16 Then
+                            If System.Type.GetTypeCode(prp.PropertyType) = TypeCode.Int16 Then
                                 prp.SetValue(lobjOut, DirectCast(lobjSheetToProcess.Rows(liRowCount).Item(prp.Name), Short), Nothing)
-                            ElseIf Type.GetTypeCode(prp.PropertyType) = TypeCode.Int32 Then
+                            ElseIf System.Type.GetTypeCode(prp.PropertyType) = TypeCode.Int32 Then
                                 prp.SetValue(lobjOut, DirectCast(lobjSheetToProcess.Rows(liRowCount).Item(prp.Name), Integer), Nothing)
-                            ElseIf Type.GetTypeCode(prp.PropertyType) = TypeCode.Int64 Then
+                            ElseIf System.Type.GetTypeCode(prp.PropertyType) = TypeCode.Int64 Then
                                 prp.SetValue(lobjOut, DirectCast(lobjSheetToProcess.Rows(liRowCount).Item(prp.Name), Long), Nothing)
-                            ElseIf Type.GetTypeCode(prp.PropertyType) = TypeCode.String Then
+                            ElseIf System.Type.GetTypeCode(prp.PropertyType) = TypeCode.String Then
                                 prp.SetValue(lobjOut, DirectCast(lobjSheetToProcess.Rows(liRowCount).Item(prp.Name), String), Nothing)
 
                             End If
