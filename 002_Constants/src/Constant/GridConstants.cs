@@ -24,7 +24,37 @@ namespace Constant
             DATA_TYPE_PURE_DATE_TIME,
             DATA_TYPE_PURE_TIME,
             DATA_TYPE_EXPIRY_DATE,
-            DATA_TYPE_BOOLEAN
+            DATA_TYPE_BOOLEAN,
+            /// <summary>
+            /// The names the market watch controls use; each stands for the DATA_TYPE_ member it
+            /// is set to. The members after them have values of their own.
+            /// </summary>
+            STRING = DATA_TYPE_STRING,
+            IsString = DATA_TYPE_STRING,
+            TEXT_DATA_TYPE = DATA_TYPE_STRING,
+            GridTypeString = DATA_TYPE_STRING,
+            Text = DATA_TYPE_STRING,
+            INTEGER = DATA_TYPE_INTEGER,
+            IsNumber = DATA_TYPE_INTEGER,
+            NUMBERIC_DATA_TYPE = DATA_TYPE_INTEGER,
+            NUMBER = DATA_TYPE_INTEGER,
+            GridTypeNumber = DATA_TYPE_INTEGER,
+            DOUBLE = DATA_TYPE_DOUBLE,
+            IsDecimal = DATA_TYPE_DOUBLE,
+            INTEGERS_AND_FLOATS = DATA_TYPE_DOUBLE,
+            Float = DATA_TYPE_DOUBLE,
+            Date = DATA_TYPE_DATE,
+            DATE_DATA_TYPE = DATA_TYPE_DATE,
+            LAST_DATE = DATA_TYPE_DATE,
+            DateTime = DATA_TYPE_DATE_TIME,
+            IsDateTime = DATA_TYPE_DATE_TIME,
+            LONG = DATA_TYPE_BOOLEAN + 1,
+            AMOUNT,
+            StringColor,
+            DecimalColor,
+            String_Left_Aligned,
+            CustomBackColor,
+            CustomForeBackColor
         }
         /// <summary>
         /// Defines the CellState which represents the current state of the Cell based on the tick update received for the corresponding value
@@ -39,6 +69,22 @@ namespace Constant
             Up,
             DOWN,
             NOCHANGE,
+            /// <summary>
+            /// The names the market watch controls use for the four states above.
+            /// </summary>
+            FitCell = NONE,
+            CELL_DEFAULT_CELL = NONE,
+            TICKEND = NONE,
+            CellUp = Up,
+            CELL_UP = Up,
+            CellStateGoingUp = Up,
+            CellDown = DOWN,
+            CELL_DOWN = DOWN,
+            CellStateGoingDown = DOWN,
+            CellNochange = NOCHANGE,
+            CELL_NOCHANGE = NOCHANGE,
+            CellStateNoChange = NOCHANGE,
+            SAME = NOCHANGE,
         };
         /// <summary>
         /// Defines the Sort Direction for each column
@@ -47,7 +93,12 @@ namespace Constant
         {
             NONE,
             ASCENDING,
-            DESENDING
+            DESENDING,
+            SortNone = NONE,
+            NOSORT = NONE,
+            SortASC = ASCENDING,
+            SortDESC = DESENDING,
+            DESCENDING = DESENDING
         };
         /// <summary>
         /// Defines the Sort Type for each grid
@@ -60,7 +111,11 @@ namespace Constant
             /// </summary>
             NoSort = 1,
             FixedPeriodBased,
-            OnEveryTick
+            OnEveryTick,
+            NOAutosort = NoSort,
+            SortOnBoot = FixedPeriodBased,
+            sortOnContinues = OnEveryTick,
+            ByColumnValue = OnEveryTick
         };
         public enum FillStyleBorder
         {
@@ -69,13 +124,31 @@ namespace Constant
             /// </summary>
             ONLYFONTCOLOR=0,
             FILLBORDER,
-            FILLBACKGROUND
+            FILLBACKGROUND,
+            /// <summary>
+            /// The names the market watch controls use: the cell filled with the state colour,
+            /// or only the text in it.
+            /// </summary>
+            FillData = FILLBACKGROUND,
+            BorderStyleFill = FILLBACKGROUND,
+            Rectangle = FILLBACKGROUND,
+            flBoth = FILLBACKGROUND,
+            BorderData = ONLYFONTCOLOR,
+            FontStyleFill = ONLYFONTCOLOR,
+            Font = ONLYFONTCOLOR,
+            Inbound = ONLYFONTCOLOR
         };
         public enum TextAlignment
         {
             LEFT,
             RIGHT,
-            CENTER
+            CENTER,
+            AlignLeft = LEFT,
+            LeftAlign = LEFT,
+            AlignRight = RIGHT,
+            RightAlign = RIGHT,
+            AlignCenter = CENTER,
+            CenterAlign = CENTER
         };
         public const int KEYPRESS_DURATION = 1;
         /// <summary>
