@@ -17,18 +17,27 @@ Public Class frmUpgardeVersion
 
     End Sub
 
+    Private Sub btndownload_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btndownload.Click
+        btndownload.Enabled = False
+        mobjDownloadThread = New System.Threading.Thread(AddressOf mobjDownLoadVersion.StartDownload)
+        mobjDownloadThread.Start()
+    End Sub
+
     Private Sub InitializeDownload()
+        If InvokeRequired Then Invoke(New Action(AddressOf InitializeDownload)) : Return
         lblDownLoadRate.Visible = True
         lblDownLoadRate.Text = "Initializing...."
         prgDownloadRate.Visible = True
     End Sub
 
     Private Sub ShowDownLoadRate(ByVal pstrDownloadRate As Integer, ByVal pstrBtyesRecvd As String)
+        If InvokeRequired Then Invoke(New Action(Of Integer, String)(AddressOf ShowDownLoadRate), pstrDownloadRate, pstrBtyesRecvd) : Return
         lblDownLoadRate.Text = FILE_VERSION & " : " & CStr(pstrDownloadRate) & "% completed" & pstrBtyesRecvd
         Me.prgDownloadRate.Value = CInt(pstrDownloadRate)
     End Sub
 
     Private Sub ShowDownLoadStatus(ByVal pblnStatus As Boolean, ByVal pstrMsg As String)
+        If InvokeRequired Then Invoke(New Action(Of Boolean, String)(AddressOf ShowDownLoadStatus), pblnStatus, pstrMsg) : Return
         prgDownloadRate.Visible = False
         btndownload.Enabled = True
 
@@ -50,6 +59,7 @@ Public Class frmUpgardeVersion
 
 
     Private Sub ShowIndividualFileDownload(ByVal pintFileCount As Short)
+        If InvokeRequired Then Invoke(New Action(Of Short)(AddressOf ShowIndividualFileDownload), pintFileCount) : Return
         Try
             lblDownLoadRate.Text = "Unable to UnZip.Downloading Individual files......"
             prgDownloadRate.Minimum = 0
@@ -60,6 +70,7 @@ Public Class frmUpgardeVersion
     End Sub
 
     Private Sub showIndividualFileDownloadProgrs(ByVal pintFileCount As Short)
+        If InvokeRequired Then Invoke(New Action(Of Short)(AddressOf showIndividualFileDownloadProgrs), pintFileCount) : Return
         Try
             prgDownloadRate.Value = pintFileCount
         Catch ex As Exception
