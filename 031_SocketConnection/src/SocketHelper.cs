@@ -62,7 +62,7 @@ namespace SocketConnection
 		/// </summary>
 		public bool connect(string pstrServerAddress,string pstrReceiveAddress,string pstrSocketType)
 		{
-			stop();
+			Close();
 			mstrSocketType=(pstrSocketType==null || pstrSocketType.Trim().Length==0)?SOCKET_TYPE_TCP:pstrSocketType.Trim().ToUpper();
 			try
 			{
@@ -93,7 +93,7 @@ namespace SocketConnection
 			catch(Exception e)
 			{
 				Debug.WriteLine("Error in SocketHelper.connect to "+pstrServerAddress+" : "+e.Message);
-				stop();
+				Close();
 			}
 			return mblnConnectedToServer;
 		}
@@ -164,7 +164,7 @@ namespace SocketConnection
 			{
 				Debug.WriteLine("Error in SocketHelper.send : "+e.Message);
 				if(mobjStream!=null)
-					stop();
+					Close();
 				return false;
 			}
 		}
@@ -189,7 +189,7 @@ namespace SocketConnection
 						int intRead=mobjStream.Read(mbytBuffer,0,mbytBuffer.Length);
 						if(intRead==0)
 						{
-							stop();
+							Close();
 							return 0;
 						}
 						intMessages=RaiseMessages(mbytBuffer,intRead);
@@ -204,16 +204,23 @@ namespace SocketConnection
 				catch(Exception e)
 				{
 					Debug.WriteLine("Error in SocketHelper.receive : "+e.Message);
-					stop();
+					Close();
 				}
 			}
 			return intMessages;
 		}
 
 		/// <summary>
-		/// Closes the connection and stops the heartbeat; connect opens it again.
+		/// Set to true, closes the connection and stops the heartbeat; connect opens it again.
+		/// Reads true while the socket is not connected.
 		/// </summary>
-		public void stop()
+		public bool stop
+		{
+			get { return !mblnConnectedToServer; }
+			set { if(value) Close(); }
+		}
+
+		private void Close()
 		{
 			mblnConnectedToServer=false;
 			mblnMarketWatchSent=false;

@@ -76,9 +76,8 @@ namespace ApplicationFileCache
 
 			buffer = aReader.ReadLine();
 
-			// Skips lines holding '#' after the first character; a '#' in column 0 gives index 0
-			// and is not skipped.
-			while(buffer.IndexOf("#")> 0)
+			// Skips every line holding a '#', including a comment line starting with one.
+			while(buffer.IndexOf("#")>= 0)
 				buffer = aReader.ReadLine();
 	
 			buffer = removeComments(buffer);

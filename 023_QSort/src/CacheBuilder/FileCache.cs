@@ -162,10 +162,10 @@ namespace CacheBuilder
 				Console.WriteLine(e);
 			}
 
-			// The header is the first line that has no '#' after its first character. Whatever is
-			// left after stripping comments must read as updatetime|version|count.
+			// The header is the first line that has no '#'. It must read as
+			// updatetime|version|count.
 			lstrBuffer = lobjStream.ReadLine();
-			while (lstrBuffer.IndexOf("#") > 0)
+			while (lstrBuffer.IndexOf("#") >= 0)
 				lstrBuffer = lobjStream.ReadLine();
 			lstrBuffer = removeComments(lstrBuffer);
 			lstrSplit = lstrBuffer.Split(lCDArray);

@@ -97,8 +97,8 @@ namespace KeyMappings
 		/// <summary>
 		/// For example, "Order $0$ filled at $1$" with {"A1","100"} gives "Order A1 filled at 100".
 		/// An index beyond the values drops that placeholder. A lone '$' with no closing '$' is
-		/// kept along with the text after it. Empty or null values, or text without '$', return an
-		/// empty string.
+		/// kept along with the text after it, and text without '$' comes back whole. Empty or null
+		/// values return an empty string.
 		/// </summary>
 		public string GetCompleteMessage(string[] pValues)
 		{
@@ -130,7 +130,7 @@ namespace KeyMappings
 							i = -1;
 						}
 					}
-					if (j > 0)
+					if (j >= 0)
 						lstrMessage = lstrMessage + mMessageText.Substring(j);
 				}
 			}			

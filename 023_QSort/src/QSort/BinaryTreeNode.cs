@@ -132,7 +132,7 @@ namespace QSort
 
 			if(mLeafNodes[0] == null) // if Leaf is empty that next nodes is not empty
 			{
-				// Returns false once a leaf shows a non-matching key, so later children are not
+				// Returns false once a leaf shows a key past the matches, so later children are not
 				// searched.
 				for(i=0;i<NUMBER_OF_NODES && mNextNodes[i] != null && moveOn != false;i++)
 				{
@@ -151,7 +151,7 @@ namespace QSort
 					{
 						pArrayList.Add(mLeafNodes[i]);
 					}
-					else // if does not start with then no others can either.
+					else if (mLeafNodes[i] > pSortNode) // past the matches: no others can start with it.
 						moveOn = false;
 				}  
 			}
