@@ -10,7 +10,7 @@ namespace Constants
     {
         public static String f_Id = "NSCID";
         public static String f_Token = "NSCToken";
-        public static String f_BoardLotQuantity = "NSCBoardLot";
+        public static String f_BoardLotQuantity = "NSCBoardLotQuantity";
         public static String f_TickSize = "NSCTickSize";
     }
 }
