@@ -126,7 +126,7 @@ Public Class Contract
         End Set
     End Property
 
-    Public Property Name() As String
+    Public Property Name() As String Implements IScript.Name
         Get
             Return mstrName
         End Get

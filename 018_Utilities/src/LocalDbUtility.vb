@@ -46,6 +46,20 @@ Imports ScreensConstants
     End Function
 
     ''' <summary>
+    ''' GetSQLStringValue keeping the text's case: Nothing or blank gives Null, otherwise the
+    ''' trimmed text quoted with its single quotes doubled.
+    ''' </summary>
+    Public Shared Function GetSQLStringValue1(ByVal pstrValue As String) As String
+
+        If pstrValue Is Nothing OrElse pstrValue.Trim = "" Then
+            Return " Null "
+        End If
+
+        Return " '" & pstrValue.Trim.Replace("'", "''") & "' "
+
+    End Function
+
+    ''' <summary>
     ''' Blank or Nothing becomes NULL. Otherwise the text goes through FormatNumericLiteral
     ''' untrimmed.
     ''' </summary>
@@ -344,6 +358,19 @@ Imports ScreensConstants
         Catch ex As Exception
             Return ""
         End Try
+
+    End Function
+
+    ''' <summary>
+    ''' An expiry held as seconds since 1 January 1980, or since 1 January 1970 with
+    ''' pblnFrom1970 (the count BSE uses), as text in StockConstants.EXPIRY_DATE_FORMAT.
+    ''' </summary>
+    Public Shared Function ConvertLongToStringDate(ByVal pdblSeconds As Double, Optional ByVal pblnFrom1970 As Boolean = False) As String
+
+        Dim ldteBase As Date = New Date(1980, 1, 1)
+        If pblnFrom1970 Then ldteBase = New Date(1970, 1, 1)
+
+        Return Format(ldteBase.AddSeconds(pdblSeconds), Constants.StockConstants.EXPIRY_DATE_FORMAT)
 
     End Function
 

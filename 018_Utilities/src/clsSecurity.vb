@@ -46,7 +46,7 @@
         End Set
     End Property
 
-    Public Property Symbol() As String
+    Public Property Symbol() As String Implements IScript.Symbol
         Get
             Return mstrSymbol
         End Get
@@ -82,7 +82,7 @@
         End Set
     End Property
 
-    Public Property Token() As Long
+    Public Property Token() As Long Implements IScript.Token
         Get
             Return mlngCommonId
         End Get
@@ -240,7 +240,7 @@
         End Set
     End Property
 
-    Public Property Position() As Int32
+    Public Property Position() As Int32 Implements IScript.Position
         Get
             Return mintPosition
         End Get

@@ -37,7 +37,7 @@ Public Class GetDataForStocks
     Private mThickClientParameterValue As String
     Private mLoginKeyParameterName As String
     Private mobjSecureServletList As Hashtable
-    Private mobjConnectionParameters As Object
+    Private mobjConnectionParameters As Utilities.UtilitiesHelper.UtilityConnParameters
 
     Public Sub New()
 
@@ -60,7 +60,7 @@ Public Class GetDataForStocks
     ''' PROXYSERVER, PROXYPORT, PROXYUSER, PROXYPASSWORD, LoginKeyName, LoginKeyValue,
     ''' ThickClientParameter, ThickClientValue, UserId) and the secure-servlet list.
     ''' </summary>
-    Public Sub InitializeGetDataForStock(ByVal pobjConnectionParameters As Object, ByVal pobjSecureServletList As Hashtable)
+    Public Sub InitializeGetDataForStock(ByVal pobjConnectionParameters As Utilities.UtilitiesHelper.UtilityConnParameters, ByVal pobjSecureServletList As Hashtable)
         ConnectionParameters = pobjConnectionParameters
         mobjSecureServletList = pobjSecureServletList
     End Sub
@@ -89,11 +89,11 @@ Public Class GetDataForStocks
         End Set
     End Property
 
-    Public Property ConnectionParameters() As Object
+    Public Property ConnectionParameters() As Utilities.UtilitiesHelper.UtilityConnParameters
         Get
             Return mobjConnectionParameters
         End Get
-        Set(ByVal Value As Object)
+        Set(ByVal Value As Utilities.UtilitiesHelper.UtilityConnParameters)
             mobjConnectionParameters = Value
             ReadConnectionParameters()
         End Set

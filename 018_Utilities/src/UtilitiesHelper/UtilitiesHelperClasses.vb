@@ -260,4 +260,12 @@ End Class
 
 End Class
 
+''' <summary>
+''' An exchange id and market id taken together; both stay 0 when either id is blank.
+''' </summary>
+<Serializable()> Friend Structure MyExMktKeySQL
+    Public ExchangeId As Int32
+    Public MarketId As Int32
+End Structure
+
 End Namespace
