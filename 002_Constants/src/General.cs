@@ -277,5 +277,14 @@ namespace Constants
         public const string VIEW_VVNETPOSITON_ID = "86";
         public const string VIEW_VVSCRIPTWISENETPOSITION_ID = "97";
         public const string VIEW_VVCLIENTWISENETPOSITION_ID = "98";
+        /// <summary>
+        /// Compare conditions of a colour rule (019 ColorSettingInfo); 021 InheritedList.CompareValues
+        /// matches these texts.
+        /// </summary>
+        public const string Equal = "=";
+        public const string GreatorThen = ">";
+        public const string GreatorThenEqualTo = ">=";
+        public const string SmallerThen = "<";
+        public const string SmallerThenEqualTo = "<=";
     }
 }

@@ -90,7 +90,7 @@ Public Class FormsFunctionsHash
         Dim dataReader As Finisar.SQLite.SQLiteDataReader
         Dim theFormColumnMapHash As System.Collections.Hashtable
         Dim theColumnHash As Hashtable
-        Dim theFormColumnMap As FormColumnMap
+        Dim theFormColumnMap As KeyMaps.FormColumnMap
 
         Try
             Dim db As SQLite.Database = SQLite.Database.GetDB("KeyMap")
@@ -98,7 +98,7 @@ Public Class FormsFunctionsHash
             If Not dataReader Is Nothing Then
                 theFormColumnMapHash = New Hashtable
                 While dataReader.Read()
-                    theFormColumnMap = New FormColumnMap
+                    theFormColumnMap = New KeyMaps.FormColumnMap
                     theFormColumnMap.FormId = CLng(CStr(dataReader("FormId")))
                     theFormColumnMap.FormName = dataReader("FormName")
                     theFormColumnMap.CommonColumnName = dataReader("CommonColumnName")

@@ -46,14 +46,12 @@ Imports ScreensConstants
     End Function
 
     ''' <summary>
-    ''' GetSQLStringValue keeping the text's case: Nothing or blank gives Null, otherwise the
-    ''' trimmed text quoted with its single quotes doubled.
+    ''' GetSQLStringValue keeping the text's case: the trimmed text quoted with its single quotes
+    ''' doubled; Nothing or blank gives '' (a removed shortcut is read back as text).
     ''' </summary>
     Public Shared Function GetSQLStringValue1(ByVal pstrValue As String) As String
 
-        If pstrValue Is Nothing OrElse pstrValue.Trim = "" Then
-            Return " Null "
-        End If
+        If pstrValue Is Nothing Then pstrValue = ""
 
         Return " '" & pstrValue.Trim.Replace("'", "''") & "' "
 

@@ -2,6 +2,8 @@ Public Class OtherMarketIndices
 
     Public Event IndicesEvent As IndicesFound
 
+    Private Const SERVICE_URL_KEY As String = "ReadIndices_ForeinExhReaderWS_Service"
+
     Private mMktName As String
 
     Private mIndicesThread As Threading.Thread
@@ -49,8 +51,20 @@ Public Class OtherMarketIndices
         RaiseEvent IndicesEvent(pstrIndices)
     End Sub
 
+    ''' <summary>
+    ''' Points the proxy at the address of the ReadIndices_ForeinExhReaderWS_Service setting.
+    ''' Without that setting there is no service to ask, and False is returned.
+    ''' </summary>
+    Private Function SetServiceUrl() As Boolean
+        Dim lstrUrl As String = System.Configuration.ConfigurationManager.AppSettings(SERVICE_URL_KEY)
+        If lstrUrl Is Nothing OrElse lstrUrl.Trim = "" Then Return False
+        mobjForeinExhReaderWS.Url = lstrUrl.Trim
+        Return True
+    End Function
+
     Private Sub ShowAsianMarketsIndices()
         Try
+            If Not SetServiceUrl() Then Exit Sub
             ' Runs on the worker thread. Invoke hands the text to the parent form's UI thread, so
             ' IndicesEvent handlers run there. Any failure, including an unset parent form or a
             ' service error, ends here with no event raised.
@@ -61,6 +75,7 @@ Public Class OtherMarketIndices
 
     Private Sub ShowUSMarketsIndices()
         Try
+            If Not SetServiceUrl() Then Exit Sub
             Me.mparentForm.Invoke(Me.mobjdel, System.Convert.ToString(Me.mobjForeinExhReaderWS.ReadUSIndices()))
         Catch ex As Exception
         End Try
