@@ -28,8 +28,8 @@ namespace Constants
         public const string FirstTimeLogIn = "3";
 
         // Reply layout of view and pre-edit servlets: record 1 names the columns, data from record 2
-        public const int ROW_COLUMN_NAME = 1;
-        public const int ROW_DATA_START = 2;
+        public const int ROW_COLUMN_NAME = 2;
+        public const int ROW_DATA_START = 3;
         public const long ADD_MODE = -1;
 
         // Exchanges: the id is the position of the name in the EMS list of the login reply

@@ -42,7 +42,7 @@ Partial Public Class frmContractMCX
 		' The detail fields stay disabled until a contract is loaded.
 		modGeneric.EnableDisableControls(tapMCXContract.Controls, False)
 
-		modGeneric.ShowDockableMsgPnl(Me, pnlFindContract, "MCXContracts Search", DockManger.cmpDockStyle.Bottom, pnlAllControls, dockmanger)
+		modGeneric.ShowDockableMsgPnl(Me, pnlFindContract, "MCXContracts Search", General.DISPLAY_PANEL_FIND, pnlAllControls, dockmanger)
 
 	End Sub
 

@@ -383,7 +383,7 @@ Public Class frmContractNMCE
         ' moves before then.
         If mobjUtilityScrip IsNot Nothing Then
             ' The expiry list is narrowed to the symbol and instrument typed so far.
-            ctlExpiryDate.ExpiryDates = mobjUtilityScrip.GetExpiryDates(ConstantsPricing.General.EX_NMCE_VALUE, ConstantsPricing.General.MKT_COMMODITIES_VALUE, txtSymbol.Text, txtInstrumentName.Text)
+            ctlExpiryDate.ExpiryDates = mobjUtilityScrip.GetExpiryDates(ConstantsPricing.General.EX_NMCE_VALUE, ConstantsPricing.General.MKT_COMMODITIES_VALUE, txtSymbol.Text, txtInstrumentName.Text, False)
         End If
     End Sub
 

@@ -6,7 +6,7 @@
 Public Class RecordHelper
     Private Const RECORD_SEPARATOR As Char = "~"c
     Private Const FIELD_SEPARATOR As Char = "|"c
-    Private Const DEFAULT_NAME_RECORD As Integer = 1
+    Private Const DEFAULT_NAME_RECORD As Integer = 2
 
     Private mstrData()() As String
 

@@ -1,7 +1,0 @@
-Option Strict Off
-Option Explicit On
-
-Partial Public Class frmContract
-	Inherits GUI.cmpForm
-
-End Class

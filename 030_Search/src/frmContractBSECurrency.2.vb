@@ -1,3 +1,0 @@
-Partial Public Class frmContractBSECurrency
-    Inherits GUI.cmpForm
-End Class

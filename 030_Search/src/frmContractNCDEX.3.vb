@@ -1,6 +1,0 @@
-Imports GUI
-Partial Public Class frmContractNCDEX
-    Inherits cmpForm
-
-
-End Class

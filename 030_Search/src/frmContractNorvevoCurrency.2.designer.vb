@@ -1,4 +1,0 @@
-Partial Class frmContractNorvevoCurrency
-    Inherits GUI.cmpForm
-
-End Class

@@ -1,4 +1,0 @@
-Partial Public Class frmSecurity
-    Inherits GUI.cmpForm
-
-End Class
