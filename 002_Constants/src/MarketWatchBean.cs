@@ -18,6 +18,10 @@ namespace Constants
         public static String f_SortType = "MWSortType";
         public static String f_SortOrder = "MWSortOrder";
         public static String f_SortFrequency = "MWSortFrequency";
+        public static String f_CreatedBy = "MWCreatedBy";
+        public static String f_CreatedAt = "MWCreatedAt";
+        public static String f_LastUpdatedBy = "MWLastUpdatedBy";
+        public static String f_LastUpdatedAt = "MWLastUpdatedAt";
         public static String f_Field1 = "MWFIELD1";
         public static String f_Field2 = "MWFIELD2";
         public static String f_Field3 = "MWFIELD3";

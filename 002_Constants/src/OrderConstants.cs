@@ -22,6 +22,7 @@ namespace Constants
         public static String URL_ORDER_TRADE_SUMMARY = "/OrderTradeSummary";
         public static String URL_LIST_ACTIVITYLOG = "/ListActivityLog";
         public static String URL_DELTA_DOWNLOAD_TRADES = "/DeltaDownloadTrades";
+        public static String URL_DELTA_DOWNLOAD_ORDERS = "/DeltaDownloadOrders";
         public static String URL_ADD_EXERCISE = "/AddExercise";
         public static String URL_EDIT_EXERCISE = "/EditExercise";
         public static String URL_LIST_EXERCISE = "/ListExercise";

@@ -1,6 +1,6 @@
-Imports LDB.ScreensConstants
-Imports LDB.Utilities.UtilitiesHelper
-Imports LDB.Utilities.LocalDbUtilitySQL
+Imports Utilities.ScreensConstants
+Imports Utilities.UtilitiesHelper
+Imports Utilities.LocalDbUtilitySQL
 Imports System.Text
 Imports GetDataForStocks.ModuleGetDataForStocks
 Imports GetDataForStocks

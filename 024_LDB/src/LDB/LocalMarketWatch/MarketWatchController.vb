@@ -189,8 +189,8 @@ Public Class MarketWatchController
     ''' resizes it.
     ''' </summary>
     Private mobjMWTokensRowWise(0)() As MarketWatchToken
-    Private mobjScreens As LocalDb.Screen
-    Private mobjFormulas As LocalDb.Screen
+    Private mobjScreens As InheritedList.LocalDb.Screen
+    Private mobjFormulas As InheritedList.LocalDb.Screen
     Private mobjScreensConn As SQLiteConnection
     Private mobjUtilityLoginDetails As Utilities.UtilitiesHelper.UtilityLoginDetails
     Dim APPLICATION_STARTUP_PATH As String
@@ -204,8 +204,8 @@ Public Class MarketWatchController
         mobjConnection = pobjConnection
         mintMarketWatchId = pintMarketWatchId
         mobjUtilityLoginDetails = UtilitiesHelper.UtilityLoginDetails.GETInstance
-        mobjScreens = New LDB.LocalDb.Screen(mlngUsId, CInt(Constants.ScreenConstants.SCREEN_ARBITRAGE_MARKET_WATCH), mobjScreensConn, mobjConnection)
-        mobjFormulas = New LDB.LocalDb.Screen(mlngUsId, CInt(Constants.ScreenConstants.SCREEN_LIST_FORMULA), mobjScreensConn, mobjConnection)
+        mobjScreens = New InheritedList.LocalDb.Screen(mlngUsId, CInt(Constants.ScreenConstants.SCREEN_ARBITRAGE_MARKET_WATCH), mobjScreensConn, mobjConnection)
+        mobjFormulas = New InheritedList.LocalDb.Screen(mlngUsId, CInt(Constants.ScreenConstants.SCREEN_LIST_FORMULA), mobjScreensConn, mobjConnection)
 
         ' When no connection is passed in, the user's own database is opened into mobjConnection,
         ' but only for a positive user id.
@@ -574,7 +574,7 @@ Public Class MarketWatchController
     ''' </summary>
     ''' <remarks></remarks>
     Public Sub GenerateMWFieldList()
-        Dim lobjField As LocalDb.Screen.ScreenField
+        Dim lobjField As InheritedList.LocalDb.Screen.ScreenField
         Dim lobjMWField As MarketWatchField
 
         If Not mobjScreens.ScreenFieldsArray Is Nothing Then
@@ -639,17 +639,17 @@ Public Class MarketWatchController
             ' Every formula column sits on leg 0, is selected, and uses the screen field's SFId as
             ' its Id.
             lobjMarketWatchField.LegId = 0
-            lobjMarketWatchField.Id = CType(pobjMWFormulaFieldColl(lintIndex), LDB.LocalDb.Screen.ScreenField).SFId
-            lobjMarketWatchField.Width = CType(pobjMWFormulaFieldColl(lintIndex), LDB.LocalDb.Screen.ScreenField).Width
+            lobjMarketWatchField.Id = CType(pobjMWFormulaFieldColl(lintIndex), InheritedList.LocalDb.Screen.ScreenField).SFId
+            lobjMarketWatchField.Width = CType(pobjMWFormulaFieldColl(lintIndex), InheritedList.LocalDb.Screen.ScreenField).Width
             ' The width is also kept as text in Field3, e.g. a width of 80 gives "80".
-            lobjMarketWatchField.Field3 = CStr(CType(pobjMWFormulaFieldColl(lintIndex), LDB.LocalDb.Screen.ScreenField).Width)
-            lobjMarketWatchField.Position = CType(pobjMWFormulaFieldColl(lintIndex), LDB.LocalDb.Screen.ScreenField).Position
-            lobjMarketWatchField.Name = CType(pobjMWFormulaFieldColl(lintIndex), LDB.LocalDb.Screen.ScreenField).Name
-            lobjMarketWatchField.MarketWatchType = CType(pobjMWFormulaFieldColl(lintIndex), LDB.LocalDb.Screen.ScreenField).MarketWatchType
-            lobjMarketWatchField.DisplayName = CType(pobjMWFormulaFieldColl(lintIndex), LDB.LocalDb.Screen.ScreenField).DisplayName
-            lobjMarketWatchField.FormatInfo = CType(pobjMWFormulaFieldColl(lintIndex), LDB.LocalDb.Screen.ScreenField).FormatInfo
-            lobjMarketWatchField.Removeable = CType(pobjMWFormulaFieldColl(lintIndex), LDB.LocalDb.Screen.ScreenField).IsRemovable()
-            lobjMarketWatchField.DefaultField = CType(pobjMWFormulaFieldColl(lintIndex), LDB.LocalDb.Screen.ScreenField).IsDefault()
+            lobjMarketWatchField.Field3 = CStr(CType(pobjMWFormulaFieldColl(lintIndex), InheritedList.LocalDb.Screen.ScreenField).Width)
+            lobjMarketWatchField.Position = CType(pobjMWFormulaFieldColl(lintIndex), InheritedList.LocalDb.Screen.ScreenField).Position
+            lobjMarketWatchField.Name = CType(pobjMWFormulaFieldColl(lintIndex), InheritedList.LocalDb.Screen.ScreenField).Name
+            lobjMarketWatchField.MarketWatchType = CType(pobjMWFormulaFieldColl(lintIndex), InheritedList.LocalDb.Screen.ScreenField).MarketWatchType
+            lobjMarketWatchField.DisplayName = CType(pobjMWFormulaFieldColl(lintIndex), InheritedList.LocalDb.Screen.ScreenField).DisplayName
+            lobjMarketWatchField.FormatInfo = CType(pobjMWFormulaFieldColl(lintIndex), InheritedList.LocalDb.Screen.ScreenField).FormatInfo
+            lobjMarketWatchField.Removeable = CType(pobjMWFormulaFieldColl(lintIndex), InheritedList.LocalDb.Screen.ScreenField).IsRemovable()
+            lobjMarketWatchField.DefaultField = CType(pobjMWFormulaFieldColl(lintIndex), InheritedList.LocalDb.Screen.ScreenField).IsDefault()
             lobjMarketWatchField.Selected = True
             lobjMWFieldsCollection.Add(lobjMarketWatchField)
         Next

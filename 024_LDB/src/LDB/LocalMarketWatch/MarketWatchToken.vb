@@ -1,6 +1,6 @@
 Imports Finisar.SQLite
-Imports LDB.Utilities
-Imports LDB.Constants
+Imports Utilities.LocalDbUtility
+Imports Constants
 
 Namespace LDB.LocalMarketWatch
 ''' <summary>

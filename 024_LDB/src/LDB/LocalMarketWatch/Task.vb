@@ -1,7 +1,7 @@
 Option Explicit On 
 
 Imports LDB.LocalMarketWatch
-Imports LDB.LocalDb.Screen
+Imports InheritedList.LocalDb.Screen
 Imports Finisar.SQLite
 Imports System.Collections
 

@@ -1,9 +1,9 @@
 Imports Finisar.SQLite
-Imports ZALRORO.Constants
-Imports ZALRORO.Constants.MarketWatchBean
-Imports ZALRORO.Utilities.LocalDbUtility
+Imports Constants
+Imports Constants.MarketWatchBean
+Imports Utilities.LocalDbUtility
 
-Namespace ZALRORO.LocalMarketWatch
+Namespace LDB.LocalMarketWatch
     ''' <summary>
     ''' Holds one market watch list row and the shared methods that insert, update, delete and load
     ''' rows of the MarketWatch table.
@@ -485,9 +485,9 @@ Namespace ZALRORO.LocalMarketWatch
                 ' Only rows with a positive RowState are returned, and the row named DEFAULT is
                 ' left out. LIKE with no wildcard matches the whole name, and SQLite's LIKE
                 ' ignores the case of ASCII letters.
-                strSQL = "SELECT * FROM MarketWatch WHERE " & ZALRORO.Constants.MarketWatchBean.f_RowState & " > 0  " & _
-                         " AND " & ZALRORO.Constants.MarketWatchBean.f_Name & " Not Like 'DEFAULT' "
-                If plngUserId > 0 Then strSQL &= " AND " & ZALRORO.Constants.MarketWatchBean.f_UsId & " = " & plngUserId
+                strSQL = "SELECT * FROM MarketWatch WHERE " & Constants.MarketWatchBean.f_RowState & " > 0  " & _
+                         " AND " & Constants.MarketWatchBean.f_Name & " Not Like 'DEFAULT' "
+                If plngUserId > 0 Then strSQL &= " AND " & Constants.MarketWatchBean.f_UsId & " = " & plngUserId
                 objCommand.CommandText = strSQL
                 objReader = objCommand.ExecuteReader
                 If Not objReader Is Nothing Then
@@ -531,8 +531,8 @@ Namespace ZALRORO.LocalMarketWatch
 
             Try
                 objCommand = pobjConnection.CreateCommand
-                strSQL = "SELECT * FROM MarketWatch WHERE " & ZALRORO.Constants.MarketWatchBean.f_RowState & " > 0 "
-                strSQL &= " AND " & ZALRORO.Constants.MarketWatchBean.f_Id & " = " & pintMarketWatchId
+                strSQL = "SELECT * FROM MarketWatch WHERE " & Constants.MarketWatchBean.f_RowState & " > 0 "
+                strSQL &= " AND " & Constants.MarketWatchBean.f_Id & " = " & pintMarketWatchId
                 objCommand.CommandText = strSQL
                 objReader = objCommand.ExecuteReader
                 If Not objReader Is Nothing Then
@@ -565,28 +565,28 @@ Namespace ZALRORO.LocalMarketWatch
             ' Id, UsId, Name, SegmentId, Format, CreatedBy, CreatedAt and RowState are read
             ' without a DBNull check. Every other column keeps the object's current value when it
             ' is null.
-            pobjMarketWatch.Id = GetStringValue(pobjReader.Item(ZALRORO.Constants.MarketWatchBean.f_Id))
-            pobjMarketWatch.UserId = GetStringValue(pobjReader.Item(ZALRORO.Constants.MarketWatchBean.f_UsId))
-            pobjMarketWatch.Name = GetStringValue(pobjReader.Item(ZALRORO.Constants.MarketWatchBean.f_Name))
-            pobjMarketWatch.SegmentId = GetStringValue(pobjReader.Item(ZALRORO.Constants.MarketWatchBean.f_SegmentId))
-            pobjMarketWatch.Format = GetStringValue(pobjReader.Item(ZALRORO.Constants.MarketWatchBean.f_Format))
+            pobjMarketWatch.Id = GetStringValue(pobjReader.Item(Constants.MarketWatchBean.f_Id))
+            pobjMarketWatch.UserId = GetStringValue(pobjReader.Item(Constants.MarketWatchBean.f_UsId))
+            pobjMarketWatch.Name = GetStringValue(pobjReader.Item(Constants.MarketWatchBean.f_Name))
+            pobjMarketWatch.SegmentId = GetStringValue(pobjReader.Item(Constants.MarketWatchBean.f_SegmentId))
+            pobjMarketWatch.Format = GetStringValue(pobjReader.Item(Constants.MarketWatchBean.f_Format))
             ' When NoOfLegs is null in the row, the object keeps its initial value of 1.
-            If Not pobjReader.Item(ZALRORO.Constants.MarketWatchBean.f_NoOfLegs) Is DBNull.Value Then pobjMarketWatch.NoOfLegs = GetStringValue(pobjReader.Item(ZALRORO.Constants.MarketWatchBean.f_NoOfLegs))
-            If Not pobjReader.Item(ZALRORO.Constants.MarketWatchBean.f_SortType) Is DBNull.Value Then pobjMarketWatch.SortType = GetStringValue(pobjReader.Item(ZALRORO.Constants.MarketWatchBean.f_SortType))
-            If Not pobjReader.Item(ZALRORO.Constants.MarketWatchBean.f_SortFrequency) Is DBNull.Value Then pobjMarketWatch.SortFrequency = GetStringValue(pobjReader.Item(ZALRORO.Constants.MarketWatchBean.f_SortFrequency))
-            If Not pobjReader.Item(ZALRORO.Constants.MarketWatchBean.f_Field4) Is DBNull.Value Then pobjMarketWatch.Field4 = GetStringValue(pobjReader.Item(ZALRORO.Constants.MarketWatchBean.f_Field4))
-            If Not pobjReader.Item(ZALRORO.Constants.MarketWatchBean.f_Type) Is DBNull.Value Then pobjMarketWatch.Type = GetStringValue(pobjReader.Item(ZALRORO.Constants.MarketWatchBean.f_Type))
-            If Not pobjReader.Item(ZALRORO.Constants.MarketWatchBean.f_Admin) Is DBNull.Value Then pobjMarketWatch.Admin = GetStringValue(pobjReader.Item(ZALRORO.Constants.MarketWatchBean.f_Admin))
+            If Not pobjReader.Item(Constants.MarketWatchBean.f_NoOfLegs) Is DBNull.Value Then pobjMarketWatch.NoOfLegs = GetStringValue(pobjReader.Item(Constants.MarketWatchBean.f_NoOfLegs))
+            If Not pobjReader.Item(Constants.MarketWatchBean.f_SortType) Is DBNull.Value Then pobjMarketWatch.SortType = GetStringValue(pobjReader.Item(Constants.MarketWatchBean.f_SortType))
+            If Not pobjReader.Item(Constants.MarketWatchBean.f_SortFrequency) Is DBNull.Value Then pobjMarketWatch.SortFrequency = GetStringValue(pobjReader.Item(Constants.MarketWatchBean.f_SortFrequency))
+            If Not pobjReader.Item(Constants.MarketWatchBean.f_Field4) Is DBNull.Value Then pobjMarketWatch.Field4 = GetStringValue(pobjReader.Item(Constants.MarketWatchBean.f_Field4))
+            If Not pobjReader.Item(Constants.MarketWatchBean.f_Type) Is DBNull.Value Then pobjMarketWatch.Type = GetStringValue(pobjReader.Item(Constants.MarketWatchBean.f_Type))
+            If Not pobjReader.Item(Constants.MarketWatchBean.f_Admin) Is DBNull.Value Then pobjMarketWatch.Admin = GetStringValue(pobjReader.Item(Constants.MarketWatchBean.f_Admin))
             ' The string is converted implicitly to the field's type. A failed conversion throws,
             ' and the caller's Catch turns that into a Nothing result.
-            pobjMarketWatch.mintCreatedBy = GetStringValue(pobjReader.Item(ZALRORO.Constants.MarketWatchBean.f_CreatedBy))
-            pobjMarketWatch.mdtCreatedAt = GetStringValue(pobjReader.Item(ZALRORO.Constants.MarketWatchBean.f_CreatedAt))
-            If Not pobjReader.Item(ZALRORO.Constants.MarketWatchBean.f_LastUpdatedBy) Is DBNull.Value Then pobjMarketWatch.mintLastUpdatedBy = GetStringValue(pobjReader.Item(ZALRORO.Constants.MarketWatchBean.f_LastUpdatedBy))
-            If Not pobjReader.Item(ZALRORO.Constants.MarketWatchBean.f_LastUpdatedAt) Is DBNull.Value Then pobjMarketWatch.mdtLastUpdatedAt = GetStringValue(pobjReader.Item(ZALRORO.Constants.MarketWatchBean.f_LastUpdatedAt))
-            If Not pobjReader.Item(ZALRORO.Constants.MarketWatchBean.f_Field1) Is DBNull.Value Then pobjMarketWatch.mintField1 = GetStringValue(pobjReader.Item(ZALRORO.Constants.MarketWatchBean.f_Field1))
-            If Not pobjReader.Item(ZALRORO.Constants.MarketWatchBean.f_Field2) Is DBNull.Value Then pobjMarketWatch.mdtField2 = GetStringValue(pobjReader.Item(ZALRORO.Constants.MarketWatchBean.f_Field2))
-            If Not pobjReader.Item(ZALRORO.Constants.MarketWatchBean.f_Field3) Is DBNull.Value Then pobjMarketWatch.mstrField3 = GetStringValue(pobjReader.Item(ZALRORO.Constants.MarketWatchBean.f_Field3))
-            pobjMarketWatch.mintRowState = GetStringValue(pobjReader.Item(ZALRORO.Constants.MarketWatchBean.f_RowState))
+            pobjMarketWatch.mintCreatedBy = GetStringValue(pobjReader.Item(Constants.MarketWatchBean.f_CreatedBy))
+            pobjMarketWatch.mdtCreatedAt = GetStringValue(pobjReader.Item(Constants.MarketWatchBean.f_CreatedAt))
+            If Not pobjReader.Item(Constants.MarketWatchBean.f_LastUpdatedBy) Is DBNull.Value Then pobjMarketWatch.mintLastUpdatedBy = GetStringValue(pobjReader.Item(Constants.MarketWatchBean.f_LastUpdatedBy))
+            If Not pobjReader.Item(Constants.MarketWatchBean.f_LastUpdatedAt) Is DBNull.Value Then pobjMarketWatch.mdtLastUpdatedAt = GetStringValue(pobjReader.Item(Constants.MarketWatchBean.f_LastUpdatedAt))
+            If Not pobjReader.Item(Constants.MarketWatchBean.f_Field1) Is DBNull.Value Then pobjMarketWatch.mintField1 = GetStringValue(pobjReader.Item(Constants.MarketWatchBean.f_Field1))
+            If Not pobjReader.Item(Constants.MarketWatchBean.f_Field2) Is DBNull.Value Then pobjMarketWatch.mdtField2 = GetStringValue(pobjReader.Item(Constants.MarketWatchBean.f_Field2))
+            If Not pobjReader.Item(Constants.MarketWatchBean.f_Field3) Is DBNull.Value Then pobjMarketWatch.mstrField3 = GetStringValue(pobjReader.Item(Constants.MarketWatchBean.f_Field3))
+            pobjMarketWatch.mintRowState = GetStringValue(pobjReader.Item(Constants.MarketWatchBean.f_RowState))
         End Sub
 #End Region
 
@@ -689,7 +689,7 @@ Namespace ZALRORO.LocalMarketWatch
 
 End Namespace
 
-Namespace ZALRORO
+Namespace LDB
     ''' <summary>
     ''' These index formula column and value arrays in the same way as MWAdd: numbering starts at 1
     ''' and SIZE equals the last member.

@@ -1,11 +1,11 @@
 Option Strict Off
 Option Explicit On
 
-Namespace ZALRORO.LocalMarketWatch
+Namespace LDB.LocalMarketWatch
 Public Class MarketWatchTokensCollection
     Inherits System.Collections.CollectionBase
 
-    Default Private ReadOnly Property MarketWatchToken(ByVal pintId As Integer) As MarketWatchToken
+    Default Friend ReadOnly Property MarketWatchToken(ByVal pintId As Integer) As MarketWatchToken
         Get
             If Me.List.Count > 0 Then
                 Dim objToken As MarketWatchToken
