@@ -1,0 +1,646 @@
+' Plain stand-in for the trading server: orders, trades and positions. An order that is at market
+' or marketable when it is placed or modified trades in full at the last price; every change goes
+' out on the stream as the order (50) or trade (51) line, the text (57) and the position (82).
+Imports System.Globalization
+Imports Constants
+
+Public Module Trading
+
+    ''' <summary>
+    ''' The order book's servlet. No constant names it (005 frmListOrders.ListOrders, its caller, is
+    ''' missing); it is named after OrderConstants.URL_LIST_TRADE.
+    ''' </summary>
+    Public Const URL_LIST_ORDER As String = "/ListOrder"
+    ''' <summary>Margin blocked, as a part of the open position's value (ListMarginPositionNew).</summary>
+    Private Const MARGIN_PART As Double = 0.2
+    Private ReadOnly mdteEpoch1980 As New Date(1980, 1, 1)
+
+    Private Class Position
+        Public User As User
+        Public Scrip As Scrip
+        Public Delivery As String
+        Public BuyQuantity As Long
+        Public BuyValue As Double
+        Public SellQuantity As Long
+        Public SellValue As Double
+
+        Public ReadOnly Property NetQuantity() As Long
+            Get
+                Return BuyQuantity - SellQuantity
+            End Get
+        End Property
+
+        Public ReadOnly Property AverageBuy() As Double
+            Get
+                Return If(BuyQuantity = 0, 0, BuyValue / BuyQuantity)
+            End Get
+        End Property
+
+        Public ReadOnly Property AverageSell() As Double
+            Get
+                Return If(SellQuantity = 0, 0, SellValue / SellQuantity)
+            End Get
+        End Property
+
+        ''' <summary>The open quantity's price: the buy average when long, the sell average when short.</summary>
+        Public ReadOnly Property NetAverage() As Double
+            Get
+                Return If(NetQuantity > 0, AverageBuy, If(NetQuantity < 0, AverageSell, 0))
+            End Get
+        End Property
+
+        Public ReadOnly Property Realised() As Double
+            Get
+                Return Math.Min(BuyQuantity, SellQuantity) * (AverageSell - AverageBuy)
+            End Get
+        End Property
+
+        Public ReadOnly Property MarkToMarket() As Double
+            Get
+                Return (Scrip.Ltp - NetAverage) * NetQuantity
+            End Get
+        End Property
+
+        Public ReadOnly Property DeliveryText() As String
+            Get
+                Return If(Delivery = General.YESNO_Y, "Delv", "Intra")
+            End Get
+        End Property
+    End Class
+
+#Region "Orders"
+
+    ''' <summary>
+    ''' The order entry fields (OrderBean names): ORToken, ORDestination, ORMarket, ORVolume,
+    ''' ORPrice in rupees (empty or 0 = at market), ORTriggerPrice, ORBuySellIndicator 1/2,
+    ''' USBackOfficeId, ORFIELD3 (delivery Y/N), ORBookType, ORProClientIndicator.
+    ''' </summary>
+    Public Function AddOrder(ByVal pobjRequest As ServletRequest) As String
+        Dim lobjScrip As Scrip = Market.FindScrip(pobjRequest(OrderBean.f_Token), pobjRequest(OrderBean.f_Destination), pobjRequest(OrderBean.f_Market))
+        If lobjScrip Is Nothing Then Return Servlets.Failure("Scrip " & pobjRequest(OrderBean.f_Token) & " is not traded on exchange " & pobjRequest(OrderBean.f_Destination))
+        If pobjRequest(OrderBean.f_BuySellIndicator) <> General.BUY_VALUE AndAlso pobjRequest(OrderBean.f_BuySellIndicator) <> General.SELL_VALUE Then Return Servlets.Failure("Please select Buy or Sell")
+        Dim lobjOrder As New Order With {.Id = Store.NextId, .Scrip = lobjScrip, .BuySell = pobjRequest(OrderBean.f_BuySellIndicator), _
+            .BookType = If(pobjRequest(OrderBean.f_BookType) = "", General.ORDER_TYPE_RL_VALUE, pobjRequest(OrderBean.f_BookType)), _
+            .ProClient = If(pobjRequest(OrderBean.f_ProClientIndicator) = "", "1", pobjRequest(OrderBean.f_ProClientIndicator)), _
+            .Delivery = If(pobjRequest(OrderBean.f_Field3) = General.YESNO_Y, General.YESNO_Y, General.YESNO_N), .Status = STATUS_PENDING, .Time = Now}
+        lobjOrder.User = OrderUser(pobjRequest)
+        lobjOrder.BackOfficeId = lobjOrder.User.BackOfficeId
+        For Each lobjField As KeyValuePair(Of String, String) In pobjRequest.Fields
+            lobjOrder.Values(lobjField.Key) = lobjField.Value
+        Next
+        Dim lstrError As String = SetTerms(lobjOrder, pobjRequest(OrderBean.f_Volume), pobjRequest(OrderBean.f_Price), pobjRequest(OrderBean.f_TriggerPrice), pobjRequest(OrderBean.f_DisclosedVolume))
+        If lstrError <> "" Then Return Servlets.Failure(lstrError)
+        PlaceOrder(lobjOrder, pobjRequest.Session)
+        Return Servlets.Success("Order " & lobjOrder.Id & " placed")
+    End Function
+
+    ''' <summary>
+    ''' An administrator's order for another user's back-office id is that user's; every other
+    ''' order is the caller's.
+    ''' </summary>
+    Private Function OrderUser(ByVal pobjRequest As ServletRequest) As User
+        Dim lobjUser As User = Store.Users.FirstOrDefault(Function(u) String.Equals(u.BackOfficeId, pobjRequest(UserBean.f_BackOfficeId).Trim, StringComparison.OrdinalIgnoreCase))
+        If lobjUser IsNot Nothing AndAlso Store.Sees(pobjRequest.User, lobjUser) Then Return lobjUser
+        Return pobjRequest.User
+    End Function
+
+    ''' <summary>
+    ''' Quantity (a whole number of lots), price (on the tick), trigger and disclosed quantity;
+    ''' the quantity given is what stays open after the quantity already traded. Returns the
+    ''' refusal text, or "".
+    ''' </summary>
+    Private Function SetTerms(ByVal pobjOrder As Order, ByVal pstrVolume As String, ByVal pstrPrice As String, ByVal pstrTrigger As String, ByVal pstrDisclosed As String) As String
+        Dim lobjScrip As Scrip = pobjOrder.Scrip
+        Dim llngVolume As Long = Servlets.ToLong(pstrVolume)
+        Dim ldblPrice As Double = Servlets.ToDouble(pstrPrice)
+        Dim ldblTrigger As Double = Servlets.ToDouble(pstrTrigger)
+        If llngVolume <= 0 OrElse llngVolume Mod lobjScrip.Lot <> 0 Then Return "Please enter a valid Qty which is multiple of " & lobjScrip.Lot
+        If ldblPrice < 0 OrElse Math.Abs(lobjScrip.RoundToTick(ldblPrice) - ldblPrice) > 0.000001 Then Return "Price " & pstrPrice & " is not a multiple of the tick size " & lobjScrip.Text(lobjScrip.Tick)
+        If ldblTrigger < 0 OrElse Math.Abs(lobjScrip.RoundToTick(ldblTrigger) - ldblTrigger) > 0.000001 Then Return "Trigger price " & pstrTrigger & " is not a multiple of the tick size " & lobjScrip.Text(lobjScrip.Tick)
+        pobjOrder.Volume = pobjOrder.Traded + llngVolume
+        pobjOrder.Price = ldblPrice
+        pobjOrder.TriggerPrice = ldblTrigger
+        pobjOrder.DisclosedVolume = Servlets.ToLong(pstrDisclosed)
+        Return ""
+    End Function
+
+    Private Sub PlaceOrder(ByVal pobjOrder As Order, ByVal pobjSession As Session)
+        SyncLock Store.Lock
+            pobjOrder.TransactionCode = StockConstants.ORDER_ENTRY_CONFIRMATION
+            Store.PlacedOrders.Add(pobjOrder)
+            Announce(pobjOrder, "Order Confirmation", pobjSession)
+            Match(pobjOrder, pobjSession)
+        End SyncLock
+    End Sub
+
+    ''' <summary>
+    ''' A pending order at market (price 0), or whose limit reaches the last price, trades its whole
+    ''' pending quantity at the last price. A stop-loss order (trigger set) waits until the last
+    ''' price reaches its trigger.
+    ''' </summary>
+    Private Sub Match(ByVal pobjOrder As Order, ByVal pobjSession As Session)
+        Dim lobjScrip As Scrip = pobjOrder.Scrip
+        Dim lblnBuy As Boolean = pobjOrder.BuySell = General.BUY_VALUE
+        If pobjOrder.Pending <= 0 Then Exit Sub
+        If pobjOrder.TriggerPrice > 0 AndAlso If(lblnBuy, lobjScrip.Ltp < pobjOrder.TriggerPrice, lobjScrip.Ltp > pobjOrder.TriggerPrice) Then Exit Sub
+        If pobjOrder.Price > 0 AndAlso If(lblnBuy, pobjOrder.Price < lobjScrip.Ltp, pobjOrder.Price > lobjScrip.Ltp) Then Exit Sub
+        Dim lobjTrade As New Trade With {.Number = Store.NextId, .Order = pobjOrder, .Quantity = pobjOrder.Pending, .Price = lobjScrip.Ltp, .Time = Now}
+        Store.Trades.Add(lobjTrade)
+        pobjOrder.Traded += lobjTrade.Quantity
+        pobjOrder.Status = STATUS_TRADED
+        pobjOrder.TransactionCode = StockConstants.TRADE_CONFIRMATION
+        Market.Traded(lobjScrip, lobjTrade.Quantity, lobjTrade.Price)
+        StreamServer.PushToUser(pobjOrder.User, TradeLine(lobjTrade), pobjSession)
+        StreamServer.PushToUser(pobjOrder.User, TextLine(lobjTrade.Number, "T", pobjOrder.BuySell, _
+            ExchangeText(pobjOrder) & ": Trade Confirmation " & If(lblnBuy, "BOUGHT", "SOLD") & " Scrip: " & lobjScrip.Description & " Qty: " & lobjTrade.Quantity & _
+            " at Price : " & lobjScrip.Text(lobjTrade.Price) & " for " & pobjOrder.BackOfficeId & " Trd No: " & lobjTrade.Number & " against Ord No. : " & pobjOrder.Id), pobjSession)
+        For Each lobjPosition As Position In Positions(pobjOrder.User).Where(Function(p) p.User Is pobjOrder.User AndAlso p.Scrip Is lobjScrip AndAlso p.Delivery = pobjOrder.Delivery)
+            StreamServer.PushToUser(pobjOrder.User, PositionLine(lobjPosition), pobjSession)
+        Next
+    End Sub
+
+    ''' <summary>
+    ''' The order line and the text line for a confirmation (entry, modification, cancellation).
+    ''' </summary>
+    Private Sub Announce(ByVal pobjOrder As Order, ByVal pstrWhat As String, ByVal pobjSession As Session)
+        StreamServer.PushToUser(pobjOrder.User, OrderLine(pobjOrder), pobjSession)
+        StreamServer.PushToUser(pobjOrder.User, TextLine(pobjOrder.Id, "O", pobjOrder.BuySell, _
+            ExchangeText(pobjOrder) & ": " & pstrWhat & " : " & If(pobjOrder.BuySell = General.BUY_VALUE, General.BUY, General.SELL) & ": " & ExchangeText(pobjOrder) & _
+            " Ord No: " & pobjOrder.Id & " Time: " & pobjOrder.Time.ToString("HH:mm:ss") & " Scrip: " & pobjOrder.Scrip.Description & " Qty: " & (pobjOrder.Volume - pobjOrder.Traded) & _
+            " at Price : " & If(pobjOrder.Price > 0, pobjOrder.Scrip.Text(pobjOrder.Price), "MKT")), pobjSession)
+    End Sub
+
+    Private Function ExchangeText(ByVal pobjOrder As Order) As String
+        Return Market.ExchangeName(pobjOrder.Scrip.Exchange)
+    End Function
+
+    ''' <summary>
+    ''' ORID (or OROrderNumber) names the order; ORVolume is the new open quantity, with ORPrice,
+    ''' ORTriggerPrice and ORDisclosedVolume.
+    ''' </summary>
+    Public Function EditOrder(ByVal pobjRequest As ServletRequest) As String
+        SyncLock Store.Lock
+            Dim lobjOrder As Order = FindOrder(pobjRequest, If(pobjRequest(OrderBean.f_Id) <> "", pobjRequest(OrderBean.f_Id), pobjRequest(OrderBean.f_OrderNumber)))
+            If lobjOrder Is Nothing OrElse lobjOrder.Pending <= 0 Then Return Servlets.Failure("Order " & pobjRequest(OrderBean.f_Id) & " is not pending")
+            Dim lstrError As String = SetTerms(lobjOrder, pobjRequest(OrderBean.f_Volume), pobjRequest(OrderBean.f_Price), pobjRequest(OrderBean.f_TriggerPrice), pobjRequest(OrderBean.f_DisclosedVolume))
+            If lstrError <> "" Then Return Servlets.Failure(lstrError)
+            lobjOrder.TransactionCode = StockConstants.ORDER_MODIFICATION_CONFIRMATION
+            lobjOrder.Time = Now
+            Announce(lobjOrder, "Order Modification Confirmation", pobjRequest.Session)
+            Match(lobjOrder, pobjRequest.Session)
+            Return Servlets.Success("Order " & lobjOrder.Id & " modified")
+        End SyncLock
+    End Function
+
+    ''' <summary>
+    ''' OEID (or OEID0, OEID1 ... for cancel-all) holds order ids separated by commas.
+    ''' </summary>
+    Public Function DeleteOrder(ByVal pobjRequest As ServletRequest) As String
+        Dim lobjIds As New List(Of String)
+        For Each lobjField As KeyValuePair(Of String, String) In pobjRequest.Fields.Where(Function(f) f.Key.StartsWith(Orders.OE_ID, StringComparison.OrdinalIgnoreCase))
+            lobjIds.AddRange(lobjField.Value.Split(","c).Select(Function(i) i.Trim).Where(Function(i) i <> ""))
+        Next
+        If lobjIds.Count = 0 Then Return Servlets.Failure("Select Order to Cancel")
+        SyncLock Store.Lock
+            Dim lobjRefused As New List(Of String)
+            For Each lstrId As String In lobjIds
+                Dim lobjOrder As Order = FindOrder(pobjRequest, lstrId)
+                If lobjOrder Is Nothing OrElse lobjOrder.Pending <= 0 Then
+                    lobjRefused.Add(lstrId)
+                Else
+                    lobjOrder.Status = STATUS_CANCELLED
+                    lobjOrder.TransactionCode = StockConstants.ORDER_CANCELLATION_CONFIRMATION
+                    lobjOrder.Time = Now
+                    Announce(lobjOrder, "Order Cancellation Confirmation", pobjRequest.Session)
+                End If
+            Next
+            If lobjRefused.Count > 0 Then Return Servlets.Failure("Order " & String.Join(",", lobjRefused) & " is not pending")
+            Return Servlets.Success("Order Cancelled")
+        End SyncLock
+    End Function
+
+    Private Function FindOrder(ByVal pobjRequest As ServletRequest, ByVal pstrId As String) As Order
+        Return Store.PlacedOrders.FirstOrDefault(Function(o) CStr(o.Id) = pstrId.Trim AndAlso Store.Sees(pobjRequest.User, o.User))
+    End Function
+
+    ''' <summary>
+    ''' The view form with every OrderBean field name (OEID names the order), prices in rupees and
+    ''' ORVolumeRemaining the open quantity.
+    ''' </summary>
+    Public Function PreEditOrder(ByVal pobjRequest As ServletRequest) As String
+        SyncLock Store.Lock
+            Dim lobjOrder As Order = FindOrder(pobjRequest, pobjRequest(Orders.OE_ID))
+            If lobjOrder Is Nothing Then Return Servlets.Failure("Order " & pobjRequest(Orders.OE_ID) & " does not exist")
+            Dim lobjValues As New Dictionary(Of String, String)
+            For Each lobjField As Reflection.FieldInfo In GetType(OrderBean).GetFields().Where(Function(f) f.IsStatic AndAlso f.Name.StartsWith("f_") AndAlso f.FieldType Is GetType(String))
+                Dim lstrName As String = CStr(lobjField.GetValue(Nothing))
+                If Not lobjValues.ContainsKey(lstrName) Then lobjValues.Add(lstrName, If(lobjOrder.Values.ContainsKey(lstrName), lobjOrder.Values(lstrName), ""))
+            Next
+            With lobjOrder
+                lobjValues(OrderBean.f_Id) = CStr(.Id)
+                lobjValues(OrderBean.f_OrderNumber) = CStr(.Id)
+                lobjValues(OrderBean.f_Source) = .Scrip.Exchange
+                lobjValues(OrderBean.f_Destination) = .Scrip.Exchange
+                lobjValues(OrderBean.f_Exchange) = .Scrip.Exchange
+                lobjValues(OrderBean.f_Market) = .Scrip.Market
+                lobjValues(OrderBean.f_Segment) = .Scrip.Segment
+                lobjValues(OrderBean.f_Token) = .Scrip.Token
+                lobjValues(OrderBean.f_NorvevoToken) = .Scrip.Token
+                lobjValues(OrderBean.f_Symbol) = .Scrip.Symbol
+                lobjValues(OrderBean.f_Series) = .Scrip.Series
+                lobjValues(OrderBean.f_Name) = .Scrip.Name
+                lobjValues(OrderBean.f_InstrumentType) = .Scrip.InstrumentType
+                lobjValues(OrderBean.f_ExpiryDate) = CStr(.Scrip.Expiry)
+                lobjValues(OrderBean.f_StrikePrice) = Servlets.Number(.Scrip.Strike * 100, 0)
+                lobjValues(OrderBean.f_OptionType) = .Scrip.OptionType
+                lobjValues(OrderBean.f_BuySellIndicator) = .BuySell
+                lobjValues(OrderBean.f_UsId) = CStr(.User.Id)
+                lobjValues(OrderBean.f_UsLoginId) = .User.LoginId
+                lobjValues(OrderBean.f_USBackOfficeId) = .BackOfficeId
+                lobjValues(OrderBean.f_Volume) = CStr(.Volume)
+                lobjValues(OrderBean.f_VolumeRemaining) = CStr(.Pending)
+                lobjValues(OrderBean.f_DisclosedVolume) = CStr(.DisclosedVolume)
+                lobjValues(OrderBean.f_Price) = .Scrip.Text(.Price)
+                lobjValues(OrderBean.f_TriggerPrice) = .Scrip.Text(.TriggerPrice)
+                lobjValues(OrderBean.f_BookType) = .BookType
+                lobjValues(OrderBean.f_ProClientIndicator) = .ProClient
+                lobjValues(OrderBean.f_Field3) = .Delivery
+                lobjValues(OrderBean.f_TransactionCode) = CStr(.TransactionCode)
+                lobjValues(OrderBean.f_Status) = .Status
+                lobjValues(OrderBean.f_GoodTillDate) = If(lobjValues(OrderBean.f_GoodTillDate) = "", "0", lobjValues(OrderBean.f_GoodTillDate))
+                lobjValues(OrderBean.f_RowState) = "1"
+            End With
+            Return Servlets.View(lobjValues)
+        End SyncLock
+    End Function
+
+    ''' <summary>
+    ''' The order book. Filters (SearchConstants names): exchange, token, ordernumber, account,
+    ''' buysellindicator, and ORStatus when it is one of the status texts. The last row holds the
+    ''' totals: quantities, and in Price the value (quantity x price) the book shows as its total.
+    ''' </summary>
+    Public Function ListOrders(ByVal pobjRequest As ServletRequest) As String
+        Dim lobjList As New ListReply("Order No:" & ListReply.NUMBER, "Status", "Exchange", "Segment", "Token:" & ListReply.NUMBER, "Symbol", "Series/Expiry", _
+            "Buy/Sell", "Quantity:" & ListReply.NUMBER, "Pending Qty:" & ListReply.NUMBER, "Traded Qty:" & ListReply.NUMBER, "Price:" & ListReply.NUMBER, _
+            "Trigger Price:" & ListReply.NUMBER, "Account", "Del/Intra", "Time", Orders.OE_ID & ":" & ListReply.HIDDEN)
+        Dim llngQuantity, llngPending, llngTraded As Long
+        Dim ldblValue As Double
+        SyncLock Store.Lock
+            For Each lobjOrder As Order In Store.PlacedOrders.Where(Function(o) Store.Sees(pobjRequest.User, o.User) AndAlso Wanted(pobjRequest, o.Scrip, o.BackOfficeId, o.BuySell) _
+                    AndAlso (pobjRequest(SearchConstants.PARAMORDERNUMBER) = "" OrElse CStr(o.Id) = pobjRequest(SearchConstants.PARAMORDERNUMBER).Trim) _
+                    AndAlso (Not {STATUS_PENDING, STATUS_TRADED, STATUS_CANCELLED}.Contains(pobjRequest(OrderBean.f_Status), StringComparer.OrdinalIgnoreCase) OrElse String.Equals(o.Status, pobjRequest(OrderBean.f_Status), StringComparison.OrdinalIgnoreCase)))
+                With lobjOrder
+                    Dim ldblPrice As Double = If(.Price > 0, .Price, AveragePrice(lobjOrder))
+                    lobjList.AddRow(New Dictionary(Of String, String) From {{"Order No", CStr(.Id)}, {"Status", .Status}, {"Exchange", Market.ExchangeName(.Scrip.Exchange)}, _
+                        {"Segment", Market.SegmentName(.Scrip.Segment)}, {"Token", .Scrip.Token}, {"Symbol", .Scrip.Symbol}, {"Series/Expiry", If(.Scrip.Series <> "", .Scrip.Series, .Scrip.DisplayExpiry)}, _
+                        {"Buy/Sell", If(.BuySell = General.BUY_VALUE, General.BUY, General.SELL)}, {"Quantity", CStr(.Volume)}, {"Pending Qty", CStr(.Pending)}, _
+                        {"Traded Qty", CStr(.Traded)}, {"Price", .Scrip.Text(ldblPrice)}, {"Trigger Price", .Scrip.Text(.TriggerPrice)}, {"Account", .BackOfficeId}, _
+                        {"Del/Intra", If(.Delivery = General.YESNO_Y, "Delv", "Intra")}, {"Time", .Time.ToString("HH:mm:ss")}, {Orders.OE_ID, CStr(.Id)}})
+                    llngQuantity += .Volume : llngPending += .Pending : llngTraded += .Traded : ldblValue += .Volume * ldblPrice
+                End With
+            Next
+        End SyncLock
+        If lobjList.Count > 0 Then
+            lobjList.AddRow(New Dictionary(Of String, String) From {{"Quantity", CStr(llngQuantity)}, {"Pending Qty", CStr(llngPending)}, {"Traded Qty", CStr(llngTraded)}, {"Price", Servlets.Number(ldblValue)}})
+        End If
+        Return lobjList.Reply(True)
+    End Function
+
+    Private Function AveragePrice(ByVal pobjOrder As Order) As Double
+        Dim lobjTrades As List(Of Trade) = Store.Trades.Where(Function(t) t.Order Is pobjOrder).ToList
+        If lobjTrades.Sum(Function(t) t.Quantity) = 0 Then Return 0
+        Return lobjTrades.Sum(Function(t) t.Quantity * t.Price) / lobjTrades.Sum(Function(t) t.Quantity)
+    End Function
+
+    ''' <summary>
+    ''' The search filters the books share: exchange (id or name; "" and "0" = all), token,
+    ''' account (back-office id) and buysellindicator.
+    ''' </summary>
+    Private Function Wanted(ByVal pobjRequest As ServletRequest, ByVal pobjScrip As Scrip, ByVal pstrBackOfficeId As String, ByVal pstrBuySell As String) As Boolean
+        Dim lstrExchange As String = pobjRequest(SearchConstants.PARAMEXCHANGE).Trim
+        Dim lstrBuySell As String = pobjRequest(SearchConstants.PARAMBUYSELLINDICATOR).Trim
+        Dim lstrAccount As String = pobjRequest(SearchConstants.PARAMACCOUNT).Trim
+        If lstrAccount = "" Then lstrAccount = pobjRequest(UserBean.f_BackOfficeId).Trim
+        If lstrExchange <> "" AndAlso lstrExchange <> "0" AndAlso Market.IdOf(Market.ExchangeNames, lstrExchange) <> pobjScrip.Exchange Then Return False
+        If pobjRequest(SearchConstants.PARAMTOKEN).Trim <> "" AndAlso pobjRequest(SearchConstants.PARAMTOKEN).Trim <> pobjScrip.Token Then Return False
+        If lstrAccount <> "" AndAlso Not String.Equals(lstrAccount, pstrBackOfficeId, StringComparison.OrdinalIgnoreCase) Then Return False
+        If (lstrBuySell = General.BUY_VALUE OrElse lstrBuySell = General.SELL_VALUE) AndAlso lstrBuySell <> pstrBuySell Then Return False
+        Return True
+    End Function
+
+    ''' <summary>
+    ''' ListPendingOrders before logout: "0||pending orders Y/N|open positions Y/N".
+    ''' </summary>
+    Public Function PendingOrdersAndPositions(ByVal pobjRequest As ServletRequest) As String
+        SyncLock Store.Lock
+            Dim lblnPending As Boolean = Store.PlacedOrders.Any(Function(o) o.User Is pobjRequest.User AndAlso o.Pending > 0)
+            Dim lblnOpen As Boolean = Positions(pobjRequest.User).Any(Function(p) p.User Is pobjRequest.User AndAlso p.NetQuantity <> 0)
+            Return General.SUCCESS_FLAG & "||" & If(lblnPending, General.YESNO_Y, General.YESNO_N) & "|" & If(lblnOpen, General.YESNO_Y, General.YESNO_N)
+        End SyncLock
+    End Function
+
+#End Region
+
+#Region "Trades and positions"
+
+    ''' <summary>
+    ''' The trade book, with the order book's filters and TRNumber (the trade number); the last
+    ''' row holds the total quantity and, in Price, the traded value.
+    ''' </summary>
+    Public Function ListTrades(ByVal pobjRequest As ServletRequest) As String
+        Dim lobjList As New ListReply("Trade No:" & ListReply.NUMBER, "Order No:" & ListReply.NUMBER, "Exchange", "Segment", "Token:" & ListReply.NUMBER, "Symbol", _
+            "Series/Expiry", "Buy/Sell", "Quantity:" & ListReply.NUMBER, "Price:" & ListReply.NUMBER, "Market Lot:" & ListReply.NUMBER, "Account", "Del/Intra", "Time")
+        Dim llngQuantity As Long
+        Dim ldblValue As Double
+        SyncLock Store.Lock
+            For Each lobjTrade As Trade In Store.Trades.Where(Function(t) Store.Sees(pobjRequest.User, t.Order.User) AndAlso Wanted(pobjRequest, t.Order.Scrip, t.Order.BackOfficeId, t.Order.BuySell) _
+                    AndAlso (pobjRequest(SearchConstants.PARAMORDERNUMBER) = "" OrElse CStr(t.Order.Id) = pobjRequest(SearchConstants.PARAMORDERNUMBER).Trim) _
+                    AndAlso (pobjRequest(TradeBean.f_Number) = "" OrElse CStr(t.Number) = pobjRequest(TradeBean.f_Number).Trim))
+                With lobjTrade
+                    lobjList.AddRow(New Dictionary(Of String, String) From {{"Trade No", CStr(.Number)}, {"Order No", CStr(.Order.Id)}, {"Exchange", Market.ExchangeName(.Order.Scrip.Exchange)}, _
+                        {"Segment", Market.SegmentName(.Order.Scrip.Segment)}, {"Token", .Order.Scrip.Token}, {"Symbol", .Order.Scrip.Symbol}, _
+                        {"Series/Expiry", If(.Order.Scrip.Series <> "", .Order.Scrip.Series, .Order.Scrip.DisplayExpiry)}, {"Buy/Sell", If(.Order.BuySell = General.BUY_VALUE, General.BUY, General.SELL)}, _
+                        {"Quantity", CStr(.Quantity)}, {"Price", .Order.Scrip.Text(.Price)}, {"Market Lot", CStr(.Order.Scrip.Lot)}, {"Account", .Order.BackOfficeId}, _
+                        {"Del/Intra", If(.Order.Delivery = General.YESNO_Y, "Delv", "Intra")}, {"Time", .Time.ToString("HH:mm:ss")}})
+                    llngQuantity += .Quantity : ldblValue += .Quantity * .Price
+                End With
+            Next
+        End SyncLock
+        If lobjList.Count > 0 Then lobjList.AddRow(New Dictionary(Of String, String) From {{"Quantity", CStr(llngQuantity)}, {"Price", Servlets.Number(ldblValue)}})
+        Return lobjList.Reply(True)
+    End Function
+
+    ''' <summary>
+    ''' The trades the viewer sees, summed per user, scrip and delivery flag.
+    ''' </summary>
+    Private Function Positions(ByVal pobjViewer As User) As List(Of Position)
+        Dim lobjPositions As New List(Of Position)
+        For Each lobjTrade As Trade In Store.Trades.Where(Function(t) Store.Sees(pobjViewer, t.Order.User))
+            Dim lobjOrder As Order = lobjTrade.Order
+            Dim lobjPosition As Position = lobjPositions.FirstOrDefault(Function(p) p.User Is lobjOrder.User AndAlso p.Scrip Is lobjOrder.Scrip AndAlso p.Delivery = lobjOrder.Delivery)
+            If lobjPosition Is Nothing Then
+                lobjPosition = New Position With {.User = lobjOrder.User, .Scrip = lobjOrder.Scrip, .Delivery = lobjOrder.Delivery}
+                lobjPositions.Add(lobjPosition)
+            End If
+            If lobjOrder.BuySell = General.BUY_VALUE Then
+                lobjPosition.BuyQuantity += lobjTrade.Quantity : lobjPosition.BuyValue += lobjTrade.Quantity * lobjTrade.Price
+            Else
+                lobjPosition.SellQuantity += lobjTrade.Quantity : lobjPosition.SellValue += lobjTrade.Quantity * lobjTrade.Price
+            End If
+        Next
+        Return lobjPositions
+    End Function
+
+    ''' <summary>
+    ''' Net position per user, scrip and delivery flag, the last row the totals. Columns carry the
+    ''' names KeyMap.db's FormColumnMap gives (Token, ExchangeId, MarketId, UserId, Del/Intra, Buy
+    ''' Qty ... M2M+PL) and, hidden, the names the square-off buttons read by header (Exch, Select,
+    ''' Mkt, Seg, Delv/Intra Day, C/F Qty). UserId comes first: square-off sends only rows whose
+    ''' first cell is a number above 0. Filters: exchange, token, userId, USBackOfficeId.
+    ''' </summary>
+    Public Function ListNetPosition(ByVal pobjRequest As ServletRequest) As String
+        Dim lobjList As New ListReply("UserId:" & ListReply.NUMBER, "Account", "Exchange", "Segment", "Symbol", "Series/Expiry", "Token:" & ListReply.NUMBER, _
+            "ExchangeId:" & ListReply.NUMBER, "MarketId:" & ListReply.NUMBER, "Del/Intra", "Buy Qty:" & ListReply.NUMBER, "Buy Value:" & ListReply.NUMBER, _
+            "Sell Qty:" & ListReply.NUMBER, "Sell Value:" & ListReply.NUMBER, "BF Qty:" & ListReply.NUMBER, "BF Value:" & ListReply.NUMBER, "BF Avg Price:" & ListReply.NUMBER, _
+            "Net Qty:" & ListReply.NUMBER, "Net Value:" & ListReply.NUMBER, "Net Avg Price:" & ListReply.NUMBER, "LTP:" & ListReply.NUMBER, "M2M:" & ListReply.NUMBER, _
+            "P/L:" & ListReply.NUMBER, "M2M+PL:" & ListReply.NUMBER, "Exch:" & ListReply.HIDDEN, "Mkt:" & ListReply.HIDDEN, "Seg:" & ListReply.HIDDEN, _
+            "Select:" & ListReply.HIDDEN, "Delv/Intra Day:" & ListReply.HIDDEN, "C/F Qty:" & ListReply.HIDDEN)
+        Dim lobjTotals As New Dictionary(Of String, Double)
+        SyncLock Store.Lock
+            For Each lobjPosition As Position In Positions(pobjRequest.User).Where(Function(p) Wanted(pobjRequest, p.Scrip, p.User.BackOfficeId, "") _
+                    AndAlso (pobjRequest(SearchConstants.PARAMUSERID) = "" OrElse pobjRequest(SearchConstants.PARAMUSERID).Trim = CStr(p.User.Id)))
+                With lobjPosition
+                    Dim lobjNumbers As New Dictionary(Of String, Double) From {{"Buy Qty", .BuyQuantity}, {"Buy Value", .BuyValue}, {"Sell Qty", .SellQuantity}, _
+                        {"Sell Value", .SellValue}, {"Net Qty", .NetQuantity}, {"Net Value", .NetQuantity * .NetAverage}, {"M2M", .MarkToMarket}, {"P/L", .Realised}, _
+                        {"M2M+PL", .MarkToMarket + .Realised}}
+                    Dim lobjRow As New Dictionary(Of String, String) From {{"UserId", CStr(.User.Id)}, {"Account", .User.BackOfficeId}, {"Exchange", Market.ExchangeName(.Scrip.Exchange)}, _
+                        {"Segment", Market.SegmentName(.Scrip.Segment)}, {"Symbol", .Scrip.Symbol}, {"Series/Expiry", If(.Scrip.Series <> "", .Scrip.Series, .Scrip.DisplayExpiry)}, _
+                        {"Token", .Scrip.Token}, {"ExchangeId", .Scrip.Exchange}, {"MarketId", .Scrip.Market}, {"Del/Intra", .DeliveryText}, {"BF Qty", "0"}, _
+                        {"BF Value", .Scrip.Text(0)}, {"BF Avg Price", .Scrip.Text(0)}, {"Net Avg Price", .Scrip.Text(.NetAverage)}, {"LTP", .Scrip.Text(.Scrip.Ltp)}, _
+                        {"Exch", .Scrip.Exchange}, {"Mkt", .Scrip.Market}, {"Seg", .Scrip.Segment}, {"Select", .Scrip.Token}, {"Delv/Intra Day", .DeliveryText}, {"C/F Qty", CStr(.NetQuantity)}}
+                    For Each lobjNumber As KeyValuePair(Of String, Double) In lobjNumbers
+                        lobjRow(lobjNumber.Key) = If(lobjNumber.Key.EndsWith("Qty"), CStr(CLng(lobjNumber.Value)), .Scrip.Text(lobjNumber.Value))
+                        lobjTotals(lobjNumber.Key) = If(lobjTotals.ContainsKey(lobjNumber.Key), lobjTotals(lobjNumber.Key), 0) + lobjNumber.Value
+                    Next
+                    lobjList.AddRow(lobjRow)
+                End With
+            Next
+        End SyncLock
+        If lobjList.Count > 0 Then lobjList.AddRow(lobjTotals.ToDictionary(Function(t) t.Key, Function(t) If(t.Key.EndsWith("Qty"), CStr(CLng(t.Value)), Servlets.Number(t.Value))))
+        Return lobjList.Reply(True)
+    End Function
+
+    ''' <summary>
+    ''' SquareOff and PartialSquareOff: per row i, OETokeni, OEDestinationi (exchange), OEMarketi,
+    ''' OEUSIDi, INTRADELVi and, for a partial square-off, OEQTYi (signed like the open quantity).
+    ''' Each row gets a market order on the opposite side, which trades at the last price.
+    ''' </summary>
+    Public Function SquareOff(ByVal pobjRequest As ServletRequest) As String
+        Dim lintPlaced As Integer
+        SyncLock Store.Lock
+            Dim lobjPositions As List(Of Position) = Positions(pobjRequest.User)
+            For Each lstrRow As String In pobjRequest.Fields.Keys.Where(Function(k) k.StartsWith("OEToken", StringComparison.OrdinalIgnoreCase)).Select(Function(k) k.Substring(7)).ToList
+                Dim lstrToken As String = pobjRequest("OEToken" & lstrRow).Trim
+                Dim lstrExchange As String = Market.IdOf(Market.ExchangeNames, pobjRequest("OEDestination" & lstrRow))
+                Dim lstrMarket As String = Market.IdOf(Market.MarketNames, pobjRequest("OEMarket" & lstrRow))
+                Dim lstrUserId As String = pobjRequest("OEUSID" & lstrRow).Trim
+                Dim lstrProduct As String = pobjRequest("INTRADELV" & lstrRow).Trim
+                For Each lobjPosition As Position In lobjPositions.Where(Function(p) p.Scrip.Token = lstrToken AndAlso (lstrExchange = "" OrElse p.Scrip.Exchange = lstrExchange) _
+                        AndAlso (lstrMarket = "" OrElse p.Scrip.Market = lstrMarket) AndAlso (lstrUserId = "" OrElse CStr(p.User.Id) = lstrUserId) _
+                        AndAlso (lstrProduct = "" OrElse String.Equals(p.DeliveryText, lstrProduct, StringComparison.OrdinalIgnoreCase)) AndAlso p.NetQuantity <> 0).ToList
+                    Dim llngQuantity As Long = Math.Abs(lobjPosition.NetQuantity)
+                    If pobjRequest("OEQTY" & lstrRow) <> "" Then llngQuantity = Math.Min(llngQuantity, Math.Abs(Servlets.ToLong(pobjRequest("OEQTY" & lstrRow))))
+                    If llngQuantity = 0 Then Continue For
+                    Dim lobjOrder As New Order With {.Id = Store.NextId, .User = lobjPosition.User, .Scrip = lobjPosition.Scrip, .BackOfficeId = lobjPosition.User.BackOfficeId, _
+                        .BuySell = If(lobjPosition.NetQuantity > 0, General.SELL_VALUE, General.BUY_VALUE), .Volume = llngQuantity, .BookType = General.ORDER_TYPE_RL_VALUE, _
+                        .ProClient = "1", .Delivery = lobjPosition.Delivery, .Status = STATUS_PENDING, .Time = Now}
+                    PlaceOrder(lobjOrder, pobjRequest.Session)
+                    lintPlaced += 1
+                Next
+            Next
+        End SyncLock
+        If lintPlaced = 0 Then Return Servlets.Failure("There is no open position to Squareoff")
+        Return Servlets.Success(lintPlaced & " Square off order(s) placed")
+    End Function
+
+    ''' <summary>
+    ''' Two lists in one reply (005 frmUserMarginDetail.RefreshForm): the deposits (none are
+    ''' kept yet) and then the margin blocked per open position (MARGIN_PART of its value at the
+    ''' last price).
+    ''' </summary>
+    Public Function ListMargins(ByVal pobjRequest As ServletRequest) As String
+        Dim lobjDeposits As New ListReply("Date", "Amount:" & ListReply.NUMBER, "Remarks")
+        Dim lobjMargins As New ListReply("Account", "Exchange", "Segment", "Symbol", "Series/Expiry", "Net Qty:" & ListReply.NUMBER, "LTP:" & ListReply.NUMBER, _
+            "Exposure:" & ListReply.NUMBER, "Margin:" & ListReply.NUMBER)
+        Dim ldblMargin As Double
+        SyncLock Store.Lock
+            For Each lobjPosition As Position In Positions(pobjRequest.User).Where(Function(p) p.NetQuantity <> 0 AndAlso Wanted(pobjRequest, p.Scrip, p.User.BackOfficeId, ""))
+                With lobjPosition
+                    Dim ldblExposure As Double = Math.Abs(.NetQuantity * .Scrip.Ltp)
+                    lobjMargins.AddRow(New Dictionary(Of String, String) From {{"Account", .User.BackOfficeId}, {"Exchange", Market.ExchangeName(.Scrip.Exchange)}, _
+                        {"Segment", Market.SegmentName(.Scrip.Segment)}, {"Symbol", .Scrip.Symbol}, {"Series/Expiry", If(.Scrip.Series <> "", .Scrip.Series, .Scrip.DisplayExpiry)}, _
+                        {"Net Qty", CStr(.NetQuantity)}, {"LTP", .Scrip.Text(.Scrip.Ltp)}, {"Exposure", Servlets.Number(ldblExposure)}, {"Margin", Servlets.Number(ldblExposure * MARGIN_PART)}})
+                    ldblMargin += ldblExposure * MARGIN_PART
+                End With
+            Next
+        End SyncLock
+        If lobjMargins.Count > 0 Then lobjMargins.AddRow(New Dictionary(Of String, String) From {{"Margin", Servlets.Number(ldblMargin)}})
+        Return lobjDeposits.Reply() & "~" & lobjMargins.Reply(True)
+    End Function
+
+#End Region
+
+#Region "Stream lines"
+
+    ''' <summary>
+    ''' Seconds since 1980-01-01 (local time), as 024 OrderMessageProcessor formats field 39.
+    ''' </summary>
+    Private Function Seconds(ByVal pdteTime As Date) As String
+        Return CStr(CLng((pdteTime - mdteEpoch1980).TotalSeconds))
+    End Function
+
+    Private Function Blank(ByVal pintCount As Integer) As String()
+        Return Enumerable.Repeat("", pintCount).ToArray
+    End Function
+
+    ''' <summary>
+    ''' The order stream line, 69 fields (notes/constants.md, 024 OrderMessageProcessor, 005
+    ''' OrderStreamFields): 1 transaction code, 3 exchange, 4 market, 5 segment, 8 token,
+    ''' 11 instrument, 12 symbol, 13 series, 14 expiry, 15 strike, 16 option type, 20 back-office
+    ''' id, 21 user id, 22 order number, 24 buy/sell, 25 quantity, 26 open quantity, 27 disclosed
+    ''' quantity (-1 none), 28 book type, 29 pro/client, 30 delivery flag, 31 price and 32 trigger
+    ''' in paise (x10000 currency), 39 time, 48 good-till date.
+    ''' </summary>
+    Private Function OrderLine(ByVal pobjOrder As Order) As String
+        Dim lstrFields() As String = Blank(69)
+        With pobjOrder
+            lstrFields(0) = MessageIdentifiers.MESSAGE_ORDER_STREAM
+            lstrFields(1) = CStr(.TransactionCode)
+            lstrFields(3) = .Scrip.Exchange
+            lstrFields(4) = .Scrip.Market
+            lstrFields(5) = .Scrip.Segment
+            lstrFields(6) = .Scrip.Token
+            lstrFields(8) = .Scrip.Token
+            lstrFields(11) = .Scrip.InstrumentType
+            lstrFields(12) = .Scrip.Symbol
+            lstrFields(13) = .Scrip.Series
+            lstrFields(14) = CStr(.Scrip.Expiry)
+            lstrFields(15) = Servlets.Number(.Scrip.Strike, 0)
+            lstrFields(16) = .Scrip.OptionType
+            lstrFields(20) = .BackOfficeId
+            lstrFields(21) = CStr(.User.Id)
+            lstrFields(22) = CStr(.Id)
+            lstrFields(24) = .BuySell
+            lstrFields(25) = CStr(.Volume)
+            lstrFields(26) = CStr(.Pending)
+            lstrFields(27) = If(.DisclosedVolume > 0, CStr(.DisclosedVolume), "-1")
+            lstrFields(28) = .BookType
+            lstrFields(29) = .ProClient
+            lstrFields(30) = .Delivery
+            lstrFields(31) = .Scrip.Wire(.Price)
+            lstrFields(32) = .Scrip.Wire(.TriggerPrice)
+            lstrFields(39) = Seconds(.Time)
+            lstrFields(48) = "0"
+        End With
+        Return String.Join("|", lstrFields)
+    End Function
+
+    ''' <summary>
+    ''' The trade stream line, 55 fields in 024 Trade.TRADES order: 2 exchange, 3 market,
+    ''' 4 segment, 5 token, 7 token, 10 instrument, 11 symbol, 12 series, 13 expiry, 14 strike,
+    ''' 15 option type, 16 product (2 delivery, 1 intraday), 19 transaction code, 21 user id,
+    ''' 22 back-office id, 23 trade number, 24 buy/sell, 25 quantity, 26 price in paise, 27 order
+    ''' number, 28 broker id (-1), 30 order quantity, 32 open quantity, 34 traded so far, 35 time.
+    ''' The transaction code is also in field 1 (024's trade id): 005 frmMDI.8 RefreshBookData,
+    ''' which keeps the books with the local database off, reads it from there.
+    ''' </summary>
+    Private Function TradeLine(ByVal pobjTrade As Trade) As String
+        Dim lstrFields() As String = Blank(55)
+        Dim lobjOrder As Order = pobjTrade.Order
+        With lobjOrder.Scrip
+            lstrFields(0) = MessageIdentifiers.MESSAGE_TRADE_STREAM
+            lstrFields(1) = CStr(StockConstants.TRADE_CONFIRMATION)
+            lstrFields(2) = .Exchange
+            lstrFields(3) = .Market
+            lstrFields(4) = .Segment
+            lstrFields(5) = .Token
+            lstrFields(7) = .Token
+            lstrFields(10) = .InstrumentType
+            lstrFields(11) = .Symbol
+            lstrFields(12) = .Series
+            lstrFields(13) = CStr(.Expiry)
+            lstrFields(14) = Servlets.Number(.Strike, 0)
+            lstrFields(15) = .OptionType
+            lstrFields(26) = .Wire(pobjTrade.Price)
+        End With
+        lstrFields(16) = If(lobjOrder.Delivery = General.YESNO_Y, "2", "1")
+        lstrFields(17) = Seconds(pobjTrade.Time)
+        lstrFields(19) = CStr(StockConstants.TRADE_CONFIRMATION)
+        lstrFields(21) = CStr(lobjOrder.User.Id)
+        lstrFields(22) = lobjOrder.BackOfficeId
+        lstrFields(23) = CStr(pobjTrade.Number)
+        lstrFields(24) = lobjOrder.BuySell
+        lstrFields(25) = CStr(pobjTrade.Quantity)
+        lstrFields(27) = CStr(lobjOrder.Id)
+        lstrFields(28) = "-1"
+        lstrFields(30) = CStr(lobjOrder.Volume)
+        lstrFields(32) = CStr(lobjOrder.Pending)
+        lstrFields(34) = CStr(lobjOrder.Traded)
+        lstrFields(35) = pobjTrade.Time.ToString("HH:mm:ss")
+        Return String.Join("|", lstrFields)
+    End Function
+
+    ''' <summary>
+    ''' "57|time|user|text~number|O or T|buy/sell": frmMDI.AddMessages shows field 3 and colours it
+    ''' by record 1 (O order, T trade; 1 buy, 2 sell).
+    ''' </summary>
+    Private Function TextLine(ByVal plngNumber As Long, ByVal pstrKind As String, ByVal pstrBuySell As String, ByVal pstrText As String) As String
+        Return "57|" & Now.ToString("HH:mm:ss") & "||" & Servlets.Clean(pstrText) & "~" & plngNumber & "|" & pstrKind & "|" & pstrBuySell
+    End Function
+
+    ''' <summary>
+    ''' The position line "82|...~N" (frmListNetPosition PopulateNetPosColMap positions: 3 exchange,
+    ''' 4 user id, 5 client, 6 market, 7 token, 8 segment, 9 exchange name, 10/11 average buy and
+    ''' sell, 20 and 25 delivery, 21..24 buy and sell quantity and value, 29..31 open quantity,
+    ''' price and value, 33 P/L, 42/43 buy and sell value, 47..53 segment and scrip); record 1 "N"
+    ''' makes the client refresh that position.
+    ''' </summary>
+    Private Function PositionLine(ByVal pobjPosition As Position) As String
+        Dim lstrFields() As String = Blank(54)
+        With pobjPosition
+            lstrFields(0) = MessageIdentifiers.MESSAGE_MARGIN_POSITION
+            lstrFields(3) = .Scrip.Exchange
+            lstrFields(4) = CStr(.User.Id)
+            lstrFields(5) = .User.BackOfficeId
+            lstrFields(6) = .Scrip.Market
+            lstrFields(7) = .Scrip.Token
+            lstrFields(8) = .Scrip.Segment
+            lstrFields(9) = Market.ExchangeName(.Scrip.Exchange)
+            lstrFields(10) = .Scrip.Text(.AverageBuy)
+            lstrFields(11) = .Scrip.Text(.AverageSell)
+            lstrFields(20) = .DeliveryText
+            lstrFields(21) = CStr(.BuyQuantity)
+            lstrFields(22) = .Scrip.Text(.BuyValue)
+            lstrFields(23) = CStr(.SellQuantity)
+            lstrFields(24) = .Scrip.Text(.SellValue)
+            lstrFields(25) = .DeliveryText
+            lstrFields(29) = CStr(.NetQuantity)
+            lstrFields(30) = .Scrip.Text(.NetAverage)
+            lstrFields(31) = .Scrip.Text(.NetQuantity * .NetAverage)
+            lstrFields(33) = .Scrip.Text(.Realised)
+            lstrFields(42) = .Scrip.Text(.BuyValue)
+            lstrFields(43) = .Scrip.Text(.SellValue)
+            lstrFields(47) = Market.SegmentName(.Scrip.Segment)
+            lstrFields(48) = .Scrip.InstrumentType
+            lstrFields(49) = .Scrip.Symbol
+            lstrFields(50) = .Scrip.Series
+            lstrFields(51) = .Scrip.DisplayExpiry
+            lstrFields(52) = If(.Scrip.Strike > 0, .Scrip.Text(.Scrip.Strike), "")
+            lstrFields(53) = .Scrip.OptionType
+        End With
+        Return String.Join("|", lstrFields) & "~N"
+    End Function
+
+#End Region
+
+End Module
