@@ -1,4 +1,5 @@
-Imports DownloaderApp.GetDataForStocks
+Imports DataForStocks
+Imports RecordSplitter
 Imports VersionLister
 Imports System.Diagnostics
 Imports System.Windows.Forms
@@ -21,7 +22,7 @@ Public Class DownloadUpdates
     Private mstrLoginId As String = Nothing
     Private mstrLoginKey As String = Nothing
     Private mstrDownloadType As String = "O"
-    Private mobjGetDataForStocks As DownloaderApp.GetDataForStocks.GetDataForStocks = Nothing
+    Private mobjGetDataForStocks As DataForStocks.GetDataForStocks = Nothing
     Private mobjFileVersionColl As Collections.Specialized.NameValueCollection
     Private mstrCheckUpdateResult As String
 
@@ -197,7 +198,7 @@ Public Class DownloadUpdates
 
     Private Sub PrepareDataForStocksObject()
         Dim lobjSettings As New ConnSettings
-        mobjGetDataForStocks = New DownloaderApp.GetDataForStocks.GetDataForStocks
+        mobjGetDataForStocks = New DataForStocks.GetDataForStocks
 
         lobjSettings.ReadSettings()
         mobjGetDataForStocks.LoginKey = mstrLoginKey
@@ -335,13 +336,13 @@ Public Class DownloadUpdates
         Dim larrFile() As String
         Dim lstrFile As String = ""
         If Not pstrFileNameWithPath Is Nothing AndAlso pstrFileNameWithPath.Length > 0 Then
-            larrFile = pstrFileNameWithPath.Trim.Split("\")
+            larrFile = pstrFileNameWithPath.Trim.Split("\"c, "/"c)
             lstrFile = larrFile(larrFile.Length - 1).ToString
         End If
         Return lstrFile
     End Function
     Private Function IsPathInsideFolder(ByVal pstrFullPath As String, ByVal pstrFolder As String) As Boolean
-        Dim lstrBase As String = System.IO.Path.GetFullPath(pstrFolder).TrimEnd("\"c) & "\"
+        Dim lstrBase As String = System.IO.Path.GetFullPath(pstrFolder).TrimEnd("\"c, "/"c) & System.IO.Path.DirectorySeparatorChar
         Return System.IO.Path.GetFullPath(pstrFullPath).StartsWith(lstrBase, StringComparison.OrdinalIgnoreCase)
     End Function
 
@@ -349,8 +350,8 @@ Public Class DownloadUpdates
         Dim larrFile() As String
         Dim lstrFile As String = ""
         If Not pstrFileNameWithPath Is Nothing AndAlso pstrFileNameWithPath.Length > 0 Then
-            larrFile = pstrFileNameWithPath.Trim.Split("\")
-            lstrFile = pstrFileNameWithPath.Trim.Replace("\" & larrFile(larrFile.Length - 1).ToString, "")
+            larrFile = pstrFileNameWithPath.Trim.Split("\"c, "/"c)
+            lstrFile = pstrFileNameWithPath.Trim.Replace("\" & larrFile(larrFile.Length - 1).ToString, "").Replace("/" & larrFile(larrFile.Length - 1).ToString, "")
         End If
         Return lstrFile
     End Function
@@ -390,9 +391,9 @@ Public Class DownloadUpdates
             lintCounter = 3
             For lintIndex As Integer = 0 To mobjFileVersionColl.Count - 1
                 larrFields(lintIndex * 4 + lintCounter) = "FileName" & lintIndex + 1
-                larrValues(lintIndex * 4 + (lintCounter + 1)) = mobjFileVersionColl(lintIndex).ToString
+                larrValues(lintIndex * 4 + lintCounter) = mobjFileVersionColl.GetKey(lintIndex).ToString
                 larrFields(lintIndex * 4 + (lintCounter + 2)) = "FileVersion" & lintIndex + 1
-                larrValues(lintIndex * 4 + (lintCounter + 3)) = mobjFileVersionColl.GetKey(lintIndex).ToString
+                larrValues(lintIndex * 4 + (lintCounter + 2)) = mobjFileVersionColl(lintIndex).ToString
             Next
             lstrReturn = mobjGetDataForStocks.GetDataFromServer("GetPatchesToDownload", larrFields, larrValues, False)
         Catch ex As Exception

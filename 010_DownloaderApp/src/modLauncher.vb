@@ -56,7 +56,7 @@ Module modLauncher
 				'1st param : Exe Name
 				
 				If intCount = PARAMETERS.EXE_NAME Then
-					gstrExeName = pstrParameters(intCount).Trim().ToUpper()
+					gstrExeName = pstrParameters(intCount).Trim()
 				ElseIf intCount = PARAMETERS.USER_ID Then 
 					'2nd param : User Id
 					gstrUserId = pstrParameters(intCount).Trim()
@@ -69,7 +69,7 @@ Module modLauncher
 				End If
 				
 				' This runs on every pass but appends only once, since the name then ends with
-				' ".EXE". For example, "downloader" becomes "DOWNLOADER.EXE". An empty name is
+				' ".EXE" in any case. For example, "downloader" becomes "downloader.EXE". An empty name is
 				' left empty.
 				If Not gstrExeName Is Nothing AndAlso gstrExeName.Trim.Length > 0 Then
 					If gstrExeName.Trim.ToUpper.EndsWith(".EXE") = False Then
