@@ -158,9 +158,9 @@ Public Class frmExport
             ' *******************************************************************************************
 
             ' ****************************** Release Excel Object From Memoery ***********************
-            Marshal.ReleaseComObject(objExcel)
-            Marshal.ReleaseComObject(objWorkbook)
-            Marshal.ReleaseComObject(objWorksheet)
+            If Marshal.IsComObject(objExcel) Then Marshal.ReleaseComObject(objExcel)
+            If Marshal.IsComObject(objWorkbook) Then Marshal.ReleaseComObject(objWorkbook)
+            If Marshal.IsComObject(objWorksheet) Then Marshal.ReleaseComObject(objWorksheet)
             '*********************************************************************************
 
             mlobjLvw1 = Nothing
@@ -351,9 +351,9 @@ Public Class frmExport
             objWordApp.Activate()
 
             ' ******************************************releae object ************************************
-            Marshal.ReleaseComObject(objWordSelection)
-            Marshal.ReleaseComObject(objWordApp)
-            Marshal.ReleaseComObject(objWordDoc)
+            If Marshal.IsComObject(objWordSelection) Then Marshal.ReleaseComObject(objWordSelection)
+            If Marshal.IsComObject(objWordApp) Then Marshal.ReleaseComObject(objWordApp)
+            If Marshal.IsComObject(objWordDoc) Then Marshal.ReleaseComObject(objWordDoc)
             ' *********************************************************************************************
 
             mlobjLvw1 = Nothing
@@ -466,8 +466,8 @@ Public Class frmExport
             lobjWdTable.Rows(1).Range.Font.Size = 8
             ' *********************************************************************************
             ' ******************************** Release Object From Momory *************************
-            Marshal.ReleaseComObject(lobjWdRng)
-            Marshal.ReleaseComObject(lobjWdTable)
+            If Marshal.IsComObject(lobjWdRng) Then Marshal.ReleaseComObject(lobjWdRng)
+            If Marshal.IsComObject(lobjWdTable) Then Marshal.ReleaseComObject(lobjWdTable)
             ' **********************************************************************************
             lobjEmptyColList.Clear()
             lobjEmptyColList = Nothing

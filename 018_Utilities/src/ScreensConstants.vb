@@ -91,20 +91,22 @@
         ''' Shared initializers run in the order they are written, so this string must be declared
         ''' before the members derived from it. Changing its length shifts every position below.
         ''' </summary>
-        Public Shared FORMAT_FOR_TYPE_STRING As String = "00000"
+        Public Shared FORMAT_FOR_TYPE_STRING As String = "0000000"
         ''' <summary>
-        ''' Length is an Integer and is stored as text, so this holds "5".
+        ''' Length is an Integer and is stored as text, so this holds "7".
         ''' </summary>
         Public Shared TYPE_STRING_LENGTH As String = FORMAT_FOR_TYPE_STRING.Length
         ''' <summary>
-        ''' Each position converts the length back to a Double and subtracts an offset. With five
-        ''' characters, 5 - 1 gives "4" here, then "3", "2" and "1", down to 5 - 5 giving "0" for
-        ''' EXCHANGE_POSITION.
+        ''' Each position converts the length back to a Double and subtracts an offset. With seven
+        ''' characters, 7 - 1 gives "6" here, then "5", "4", "3" and "2" for EXCHANGE_POSITION, down
+        ''' to 7 - 6 giving "1" for FIXED_POSITION. A type of five digits or fewer, padded on the
+        ''' left, reads the same as with a five-character format.
         ''' </summary>
         Public Shared DEFAULT_POSITION As String = CType(CType(TYPE_STRING_LENGTH, Double) - 1, String)
         Public Shared REMOVABLE_POSITION As String = CType(CType(TYPE_STRING_LENGTH, Double) - 2, String)
         Public Shared HIDDEN_POSITION As String = CType(CType(TYPE_STRING_LENGTH, Double) - 3, String)
         Public Shared ALIGNMENT_POSITION As String = CType(CType(TYPE_STRING_LENGTH, Double) - 4, String)
         Public Shared EXCHANGE_POSITION As String = CType(CType(TYPE_STRING_LENGTH, Double) - 5, String)
+        Public Shared FIXED_POSITION As String = CType(CType(TYPE_STRING_LENGTH, Double) - 6, String)
     End Class
 End Class

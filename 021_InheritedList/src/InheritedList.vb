@@ -65,6 +65,15 @@ Public Class InheritedList
     Private mobjLastItem As ListViewItem = Nothing
     Private WM_ERASEBKGND As Integer = &H14
 
+    ''' <summary>
+    ''' The list itself, for callers that reach its items through .ListView.
+    ''' </summary>
+    Public ReadOnly Property ListView() As ListView
+        Get
+            Return Me
+        End Get
+    End Property
+
     Public Property stopFlicker() As Boolean
         Get
             Return mblnStopFlicker

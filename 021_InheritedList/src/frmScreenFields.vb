@@ -729,7 +729,7 @@ Public Class frmScreenFields
         Dim lintCnt As Integer
         Dim lintWidth As Integer
         ' Returns 0 when no row has the id.
-        For lintCnt = 1 To mintNumberOfRecords - 1
+        For lintCnt = 1 To mintNumberOfRecords
             If mobjRecordHelper.getField(lintCnt, UserScreenFieldsPosition.SFId) = pstrFieldId Then
                 lintWidth = CInt(mobjRecordHelper.getField(lintCnt, UserScreenFieldsPosition.Width))
                 Exit For

@@ -310,10 +310,10 @@ Public Class UploadUserScreenFields
             lstrSQL.Append(LocalDbUtility.GetSQLDateValue(pstrArray(UserScreenFields.USFFIELD2)))
             lstrSQL.Append(" , ")
             'USFFIELD3           
-            lstrSQL.Append(LocalDbUtility.GetSQLStringValue(pstrArray(UserScreenFields.USFFIELD3)))
+            lstrSQL.Append(LocalDbUtility.GetSQLStringValue1(pstrArray(UserScreenFields.USFFIELD3)))
             lstrSQL.Append(" , ")
             'USFFIELD4           
-            lstrSQL.Append(LocalDbUtility.GetSQLStringValue(pstrArray(UserScreenFields.USFFIELD4)))
+            lstrSQL.Append(LocalDbUtility.GetSQLStringValue1(pstrArray(UserScreenFields.USFFIELD4)))
             lstrSQL.Append(" , ")
             'USFROWSTATE           
             lstrSQL.Append(LocalDbUtility.GetSQLNumericValue(pstrArray(UserScreenFields.USFROWSTATE)))
