@@ -8,9 +8,7 @@ Imports Utilities.UtilitiesHelper
 Imports RecordSplitter.RecordHelper
 Imports Utilities.Contract
 Imports Utilities.ScriptCollection
-Imports Utilities.IScript
 Imports Utilities.DateTimeHelper
-Imports Search.ISearchEventArgs
 
 Public Class frmListMarketByMovement
     Implements IBaseForm

@@ -291,7 +291,6 @@ Partial Public Class frmListNetPosition
 #End Region
 
 #Region "ForKeyEvents"
-    Private Delegate Sub RefreshBook()
     Public Delegate Sub SetDelegatedMessage(ByVal pobjRecordHelper As RecordSplitter.RecordHelper)
 
     Private Sub frmListNetPosition_KeyDown(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles Me.KeyDown

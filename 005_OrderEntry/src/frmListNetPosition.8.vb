@@ -8,12 +8,6 @@ Partial Public Class frmListNetPosition
     Inherits GUI.cmpForm
     Implements IBaseForm
 
-    ''' <summary>
-    ''' This is the Unicode form of the Win32 list-view message LVM_SETCOLUMN (LVM_FIRST 0x1000 plus
-    ''' 96). It is used only to change a column's display order.
-    ''' </summary>
-    Private Const LVM_SETCOLUMN As Int32 = &H1000 + 96
-
     Private Sub btnPartialSquareOff_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnPartialSquareOff.Click
         Dim STrData As String
         Dim intListIndex As Integer

@@ -161,7 +161,7 @@ Partial Public Class frmListNetPosition
     ''' <summary>
     ''' Not created here, so it stays Nothing until assigned. The same holds for lstrSearchKey.
     ''' </summary>
-    Private lstrToken As Text.StringBuilder
+    Private lstrToken As System.Text.StringBuilder
     Private lstrUsId As String = ""
     Private lstrDelIntra As String = ""
     Private lintBQTY As Integer = 0
@@ -196,7 +196,7 @@ Partial Public Class frmListNetPosition
 
     Private lintMPIDColIndx As Short
     Private lintActualRecCnt As Short
-    Private lstrSearchKey As Text.StringBuilder
+    Private lstrSearchKey As System.Text.StringBuilder
     Private lobjBroadRefRecordHelper As RecordSplitter.RecordHelper
     Private mintPartialSquareOffQty As Integer
 

@@ -2,6 +2,24 @@ Partial Public Class frmListOrders
     Inherits GUI.cmpForm
     Implements IBaseForm
 
+    Private components As System.ComponentModel.IContainer
+    Friend WithEvents pnlSearch As GUI.cmpPanel
+    Friend WithEvents lblOrderNumber As GUI.cmpLabel
+    Friend WithEvents lblBook As GUI.cmpLabel
+    Friend WithEvents lblStatus As GUI.cmpLabel
+    Friend WithEvents plnSearchControlExtraControls As GUI.cmpPanel
+    Friend WithEvents lblNote As System.Windows.Forms.Label
+    Friend WithEvents lblfrmname As System.Windows.Forms.Label
+    Friend WithEvents btnCancel As GUI.cmpButton
+    Friend WithEvents btnReleaseAll As GUI.cmpButton
+    Friend WithEvents btnRelease As GUI.cmpButton
+    Friend WithEvents pnlSearchResult As GUI.cmpPanel
+    Friend WithEvents pnlTrade As GUI.cmpPanel
+    Friend WithEvents pnlSeperator As GUI.cmpPanel
+    Friend WithEvents lblTrades As System.Windows.Forms.Label
+    Friend WithEvents SplitterDtls As System.Windows.Forms.Splitter
+    Friend WithEvents pnlOrder As GUI.cmpPanel
+    Friend WithEvents sbpTradesTotal As System.Windows.Forms.StatusBarPanel
 
     <System.Diagnostics.DebuggerStepThrough()> _
     Private Sub InitializeComponent()

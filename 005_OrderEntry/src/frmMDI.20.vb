@@ -9,10 +9,6 @@ Partial Public Class frmMDI
     Inherits System.Windows.Forms.Form
     Implements IBaseForm
 
-    ''' <summary>
-    ''' Win32 SetFocus gives keyboard focus straight to a window handle.
-    ''' </summary>
-    Private Declare Function Putfocus Lib "user32" Alias "SetFocus" (ByVal hwnd As IntPtr) As Long
 
     ''' <summary>
     ''' Builds one OrderInfo per script key in pstrKeysTEM. Keys are separated by "~" and each key

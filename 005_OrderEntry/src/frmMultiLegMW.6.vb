@@ -509,7 +509,7 @@ Partial Public Class frmMultiLegMW
             ' hold more entries than the hash or the loop below indexes past the end.
             ReDim lintColumnPositions(mobjMarketWatchController.ScreenFieldsHash.Count - 1)
             For llngColumns = 0 To mobjMarketWatchController.ScreenFieldsArray.Count - 1
-                lintColumnPositions(llngColumns) = CType(mobjMarketWatchController.ScreenFieldsArray(llngColumns), LDB.LocalDb.Screen.ScreenField).Position
+                lintColumnPositions(llngColumns) = CType(mobjMarketWatchController.ScreenFieldsArray(llngColumns), InheritedList.LocalDb.Screen.ScreenField).Position
             Next
             Array.Sort(lintColumnPositions)
             ' Largest Position after sorting, e.g. positions 3, 0, 7 give 7. Slots past
@@ -620,7 +620,7 @@ Partial Public Class frmMultiLegMW
             lsbData.Append("|")
             ReDim lintColumnPositions(mobjMarketWatchController.ScreenFieldsHash.Count - 1)
             For llngColumns As Integer = 0 To mobjMarketWatchController.ScreenFieldsArray.Count - 1
-                lintColumnPositions(llngColumns) = CType(mobjMarketWatchController.ScreenFieldsArray(llngColumns), LDB.LocalDb.Screen.ScreenField).Position
+                lintColumnPositions(llngColumns) = CType(mobjMarketWatchController.ScreenFieldsArray(llngColumns), InheritedList.LocalDb.Screen.ScreenField).Position
             Next
             Array.Sort(lintColumnPositions)
             lintLastWidthAtColumn = lintColumnPositions(lintColumnPositions.Length - 1)

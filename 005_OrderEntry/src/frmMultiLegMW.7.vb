@@ -56,7 +56,7 @@ Partial Public Class frmMultiLegMW
   End Function
 
   Private Function GetColumnInfo(ByRef pobjMWField As LDB.LocalMarketWatch.MarketWatchField, _
-                                    ByRef pobjScreenField As LDB.LocalDb.Screen.ScreenField, _
+                                    ByRef pobjScreenField As InheritedList.LocalDb.Screen.ScreenField, _
                                     ByVal pintPosition As Integer) As String
 
     Try
@@ -121,7 +121,7 @@ Partial Public Class frmMultiLegMW
     ' The array is sized from ScreenFieldsHash but filled from ScreenFieldsArray, so both must
     ' hold the same count.
     Dim lintPositionArray(mobjMarketWatchController.ScreenFieldsHash.Count - 1) As Integer
-    Dim lobjScreenField As LDB.LocalDb.Screen.ScreenField
+    Dim lobjScreenField As InheritedList.LocalDb.Screen.ScreenField
 
     For i = 0 To mobjMarketWatchController.ScreenFieldsArray.Count - 1
       lobjScreenField = mobjMarketWatchController.ScreenFieldsArray(i)

@@ -9,7 +9,7 @@ Public Class frmScreenFields
     Dim mintNumberOfShowRecords As Integer
     Dim mintNumberOfRecords As Integer
     Dim mobjGetDataForStocks As DataForStocks.GetDataForStocks
-    Dim mobjScreens As LocalDb.Screen
+    Dim mobjScreens As InheritedList.LocalDb.Screen
     Dim mlngUserId As Long
     Dim mblnFetchNSaveToLDB As Boolean
     Dim mobjSQLLiteScreensCon As Finisar.SQLite.SQLiteConnection
@@ -204,7 +204,7 @@ ByRef objLVCOLUMN As LV_COLUMN) As Int32
                 If mobjScreens Is Nothing Then
                     ' This is created once per form with the screen id of the first load. Later
                     ' loads of another screen reuse it.
-                    mobjScreens = New LocalDb.Screen(mlngUserId, CInt(mlngScreenId), mobjSQLLiteScreensCon, mobjSQLLiteUserScreenFieldsCon)
+                    mobjScreens = New InheritedList.LocalDb.Screen(mlngUserId, CInt(mlngScreenId), mobjSQLLiteScreensCon, mobjSQLLiteUserScreenFieldsCon)
                 End If
                 strResult = mobjScreens.GetPreEditUserScreenFields()
             Else

@@ -35,7 +35,6 @@ Partial Module modMDI
 #Region " Variables Declarations "
 
 
-    Public Declare Function GetInputState Lib "user32" () As Long
 
 #End Region
 

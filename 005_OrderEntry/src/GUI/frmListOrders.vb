@@ -9,17 +9,13 @@ Imports LDB
 Imports Utilities
 
 
-Namespace GUI
 Partial Public Class frmListOrders
     Inherits GUI.cmpForm
     Implements IBaseForm
 
 #Region "Private Memebers"
 
-    Private mobjScripColl As ScriptCollection
     Private mblnFocusOnOrdList As Boolean
-
-    Friend WithEvents ctlInheritedList As InheritedList.InheritedList
 
     Public Delegate Sub EditOrderEventEventHandler(ByVal plngOrderId As Long)
 
@@ -145,4 +141,3 @@ Partial Public Class frmListOrders
 
     Public Delegate Sub SetDelegatedMessage(ByVal pobjRecordHelper As RecordHelper)
 End Class
-End Namespace

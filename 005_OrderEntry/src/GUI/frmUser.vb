@@ -2,7 +2,6 @@ Option Explicit On
 
 Imports System.Windows.Forms
 
-Namespace GUI
 Partial Public Class frmUser
     Inherits GUI.cmpForm
 
@@ -807,5 +806,3 @@ Partial Public Class frmUser
     End Sub
 
 End Class
-
-End Namespace

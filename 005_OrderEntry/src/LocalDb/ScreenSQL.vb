@@ -578,7 +578,7 @@ Public Class ScreenSQL
     Private mstrHeaderFull As String
 
     Private mobjScreenFieldsHashColl As New Hashtable
-    Private mobjScreenFieldsColl As New ScreenFieldsArraylistSQL
+    Private mobjScreenFieldsColl As New InheritedList.LocalDb.ScreenFieldsArraylistSQL
     Private mobjUserScreenFieldsColl As New ArrayList
     Private mobjDtResult As New DataTable
 #End Region
@@ -2278,7 +2278,7 @@ Public Class ScreenSQL
                 lobjDataRowCollection = lobjDataSet.Tables(0).Rows
                 lobjDataColumnCollection = lobjDataSet.Tables(0).Columns
                 If Not lobjDataRowCollection Is Nothing AndAlso Not lobjDataColumnCollection Is Nothing Then
-                    mobjScreenFieldsColl = New ScreenFieldsArraylistSQL
+                    mobjScreenFieldsColl = New InheritedList.LocalDb.ScreenFieldsArraylistSQL
                     mobjScreenFieldsHashColl = New Hashtable
                     mblnAggregateFunctionIsPresent = IsColumnPresentInTable(lobjDataColumnCollection, "SFAggregateFunction")
                     For Each lobjDataRow In lobjDataRowCollection

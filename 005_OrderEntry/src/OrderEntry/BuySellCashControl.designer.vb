@@ -2,7 +2,7 @@ Imports ContractSelector
 Imports GUI
 Namespace OrderEntry
 Partial Class BuySellCashControl
-    Inherits OrderEntry.BuySellControlBase
+    Inherits BuySellControlBase
 
 #Region " Component Designer generated code "
 

@@ -5,8 +5,8 @@ Imports Utilities
 
 Namespace OrderEntry
 Partial Public Class BuySellCashControl
-    Inherits OrderEntry.BuySellControlBase
-    Implements OrderEntry.IBuySellControl
+    Inherits BuySellControlBase
+    Implements IBuySellControl
 
     Private mstrTitle As String = modMDI.gstrMyTitle
     Private mlngUserId As Long

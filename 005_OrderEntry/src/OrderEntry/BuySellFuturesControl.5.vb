@@ -21,8 +21,6 @@ Partial Public Class BuySellFuturesControl
 #End Region
 
 #Region "Focus Windows API"
-    'This declaration is used to send focus to the control.
-    Private Declare Function Putfocus Lib "user32" Alias "SetFocus" (ByVal hwnd As Long) As Long
 #End Region
 
 #Region "Private Sub Routine"

@@ -143,21 +143,6 @@ Public Class CashOrderInfo
         End Set
     End Property
 
-    ''' <summary>
-    ''' Builds the status text from Mode. Mode 1 or 3 gives " Order Submitted", Mode 2 gives " Order
-    ''' Submitted For Modification ", and any other value returns an empty string. The leading
-    ''' space, and the trailing space in the modification text, are part of the returned value.
-    ''' </summary>
-    Public Function GetFakeMessage() As String
-        Dim lsbFakeMessage As New StringBuilder
-
-        If Mode = 1 OrElse Mode = 3 Then
-            lsbFakeMessage.Append(" Order Submitted")
-        ElseIf Mode = 2 Then
-            lsbFakeMessage.Append(" Order Submitted For Modification ")
-        End If
-        Return lsbFakeMessage.ToString
-    End Function
 
 End Class
 End Namespace

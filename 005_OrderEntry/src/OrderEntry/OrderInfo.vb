@@ -386,6 +386,22 @@ Public Class OrderInfo
     End Property
 
     ''' <summary>
+    ''' Builds the status text from Mode. Mode 1 or 3 gives " Order Submitted", Mode 2 gives " Order
+    ''' Submitted For Modification ", and any other value returns an empty string. The leading
+    ''' space, and the trailing space in the modification text, are part of the returned value.
+    ''' </summary>
+    Public Function GetFakeMessage() As String
+        Dim lsbFakeMessage As New System.Text.StringBuilder
+
+        If Mode = 1 OrElse Mode = 3 Then
+            lsbFakeMessage.Append(" Order Submitted")
+        ElseIf Mode = 2 Then
+            lsbFakeMessage.Append(" Order Submitted For Modification ")
+        End If
+        Return lsbFakeMessage.ToString
+    End Function
+
+    ''' <summary>
     ''' Shows the lock dialog in transaction password mode only when no transaction password is held
     ''' yet. The result depends only on whether gstrTransactionPwd is non-empty after the dialog
     ''' closes.

@@ -1,12 +1,8 @@
 Option Strict Off
 Option Explicit On
 
-Namespace SS.RenmeRio
 Partial Public Class frmUserSettings
     Inherits GUI.cmpForm
-
-    Dim mblnLoadComplete As Boolean
-    Private mstrKeydata As String
 
     Public Enum FontParameters
         FontFamilyName = 0
@@ -133,21 +129,4 @@ Partial Public Class frmUserSettings
     End Sub
 
 
-    Friend WithEvents btnSave As GUI.cmpButton
-    Friend WithEvents tabUserSettings As GUI.cmpTabControl
-    Friend WithEvents chkControlOnOrderEntry As GUI.cmpCheckbox
-    Friend WithEvents chkRefreshBooksOnBroadcast As GUI.cmpCheckbox
-    Friend WithEvents tapConnectionSettings As GUI.cmpTabPage
-    Friend WithEvents ctlConnectionSettings As ConnectionSettings
-    Friend WithEvents chkRefreshMTM As GUI.cmpCheckbox
-    Friend WithEvents chkUseOrderDefaultDQ As GUI.cmpCheckbox
-    Friend WithEvents txtOrdKey1 As GUI.cmpTextbox
-    Friend WithEvents lblOrdKey1 As GUI.cmpLabel
-    Friend WithEvents txtOrdKey2 As GUI.cmpTextbox
-    Friend WithEvents lblOrdKey2 As GUI.cmpLabel
-    Friend WithEvents chkCustomOrdKeys As GUI.cmpCheckbox
-    Friend WithEvents txtDefaultProtectionPrice As GUI.cmpTextbox
-    Friend WithEvents chkDQInpercentage As GUI.cmpCheckbox
-    Friend WithEvents txtDQPercentage As GUI.cmpTextbox
 End Class
-End Namespace
