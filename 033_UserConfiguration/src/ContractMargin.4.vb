@@ -41,9 +41,9 @@ Partial Public Class ContractMargin
             If pintMarketId = General.MKT_EQUITY_VALUE Then
                 ' The string ReceiveSelectedScript is not checked by the compiler; keep it in step
                 ' with the name it refers to.
-                ShowScripSearchForm(mobjUtilityScript, pintExchangeId, pintMarketId, (mobjSearchedScriptSearchForm), Me, mobjGetControlParent.MdiParent, "ReceiveSelectedScript", txtCMSymbol.Text, "", "", "", txtCMSeries.Text, True)
+                ShowScripSearchForm(mobjUtilityScript, pintExchangeId, pintMarketId, mobjSearchedScriptSearchForm, Me, mobjGetControlParent.MdiParent, "ReceiveSelectedScript", txtCMSymbol.Text, "", "", "", txtCMSeries.Text, True)
             Else
-                ShowScripSearchForm(mobjUtilityScript, pintExchangeId, pintMarketId, (mobjSearchedScriptSearchForm), Me, mobjGetControlParent.MdiParent, "ReceiveSelectedScript", Me.ctlContractSelector.Symbol, Me.ctlContractSelector.InstrumentName, Me.ctlContractSelector.OptionType, Me.ctlContractSelector.ExpiryDate, "", True)
+                ShowScripSearchForm(mobjUtilityScript, pintExchangeId, pintMarketId, mobjSearchedScriptSearchForm, Me, mobjGetControlParent.MdiParent, "ReceiveSelectedScript", Me.ctlContractSelector.Symbol, Me.ctlContractSelector.InstrumentName, Me.ctlContractSelector.OptionType, Me.ctlContractSelector.ExpiryDate, "", True)
             End If
         Catch ex As Exception
             mobjGetControlParent.Parent.Cursor = Cursors.Default

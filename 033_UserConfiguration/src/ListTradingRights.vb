@@ -719,17 +719,17 @@ Public Class ListTradingRights
         cboTRLevel.Items.Clear()
         ' The blank first entry lets the list be left unfiltered by level or permission.
         cboTRLevel.Items.Add(New TRItem("", " "))
-        cboTRLevel.Items.Add(New TRItem(CType(TradingRights.LEVEL.RIGHTS_FOR_GROUP, String), "Group"))
+        cboTRLevel.Items.Add(New TRItem(CType(LEVEL.RIGHTS_FOR_GROUP, String), "Group"))
         ' Items are added in the order Group, Individual, System. Their order in the list does not
         ' follow their numeric ids.
-        cboTRLevel.Items.Add(New TRItem(CType(TradingRights.LEVEL.RIGHTS_FOR_INDIVIDUAL, String), "Individual"))
-        cboTRLevel.Items.Add(New TRItem(CType(TradingRights.LEVEL.RIGHTS_FOR_SYSTEM, String), "System"))
+        cboTRLevel.Items.Add(New TRItem(CType(LEVEL.RIGHTS_FOR_INDIVIDUAL, String), "Individual"))
+        cboTRLevel.Items.Add(New TRItem(CType(LEVEL.RIGHTS_FOR_SYSTEM, String), "System"))
 
         cboTRPermission.Items.Clear()
         cboTRPermission.Items.Add(New TRItem("", " "))
-        cboTRPermission.Items.Add(New TRItem(CType(TradingRights.PERMISSION.COMPLETE_GRANT, String), "Complete Grant"))
-        cboTRPermission.Items.Add(New TRItem(CType(TradingRights.PERMISSION.COMPLETELY_BLOCKED, String), "Completly Blocked"))
-        cboTRPermission.Items.Add(New TRItem(CType(TradingRights.PERMISSION.PARTILLY_BLOCKED, String), "Partially Blocked"))
+        cboTRPermission.Items.Add(New TRItem(CType(PERMISSION.COMPLETE_GRANT, String), "Complete Grant"))
+        cboTRPermission.Items.Add(New TRItem(CType(PERMISSION.COMPLETELY_BLOCKED, String), "Completly Blocked"))
+        cboTRPermission.Items.Add(New TRItem(CType(PERMISSION.PARTILLY_BLOCKED, String), "Partially Blocked"))
 
     End Sub
 

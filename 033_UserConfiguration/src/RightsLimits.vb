@@ -2,8 +2,6 @@ Option Strict Off
 Option Explicit On
 
 Imports System.Math
-Imports Search.frmUserSearch.SelectionDone
-Imports Search.frmProfileSearch.SelectionDone
 Imports RecordSplitter.DatabaseAccess
 Imports MagicLibrary
 Imports Constants.General

@@ -180,10 +180,10 @@ Partial Public Class TradingRights
     Private Sub FillintoUserControl()
         Dim lstrExchangeCode As String = CType(0, String)
 
-        Dim lstrMarketCode As String = mobjRecordHelper.getFieldByName(ROW_DATA_START, f_Market)
-        Dim lstrSegmentCode As String = mobjRecordHelper.getFieldByName(ROW_DATA_START, f_Segment)
+        Dim lstrMarketCode As String = mobjRecordHelper.getFieldByName(ROW_DATA_START, Constants.TradingRights.f_Market)
+        Dim lstrSegmentCode As String = mobjRecordHelper.getFieldByName(ROW_DATA_START, Constants.TradingRights.f_Segment)
 
-        lstrExchangeCode = mobjRecordHelper.getFieldByName(ROW_DATA_START, f_Exchange)
+        lstrExchangeCode = mobjRecordHelper.getFieldByName(ROW_DATA_START, Constants.TradingRights.f_Exchange)
 
         ' The selector receives exchange and market only when at least one of them is non-blank.
         ' Otherwise it keeps its current ones.
@@ -336,7 +336,7 @@ Partial Public Class TradingRights
         End With
         ' Permissions are written after the control loop and are built only from the group box's
         ' controls.
-        mobjRecordHelper.setFieldByName(ROW_DATA_START, f_Permissions, CType(GetPermissionFromControls(grpTRGPermissions.Controls), String))
+        mobjRecordHelper.setFieldByName(ROW_DATA_START, Constants.TradingRights.f_Permissions, CType(GetPermissionFromControls(grpTRGPermissions.Controls), String))
     End Sub
 
 #End Region
@@ -422,7 +422,7 @@ Partial Public Class TradingRights
         mblnFillingOnEdit = False
         ' The stored permissions must be numeric. A blank or non-numeric value makes the
         ' conversion to Integer throw.
-        SetPermissionsControls(grpTRGPermissions.Controls, CType(mobjRecordHelper.getFieldByName(ROW_DATA_START, f_Permissions), Integer))
+        SetPermissionsControls(grpTRGPermissions.Controls, CType(mobjRecordHelper.getFieldByName(ROW_DATA_START, Constants.TradingRights.f_Permissions), Integer))
 
     End Sub
 #End Region

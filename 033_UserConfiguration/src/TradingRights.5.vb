@@ -395,7 +395,7 @@ Partial Public Class TradingRights
             pnlSymbolSeries.Enabled = True
             btnFindSymbol.Enabled = True
         ElseIf mobjUtilityEMS.GetMarketId(cboTRGMarket.Text) = MKT_DERIVATIVE_VALUE OrElse _
-            mobjUtilityEMS.GetMarketId(cboTRGMarket.Text) = Constants.MKT_COMMODITIES_VALUE OrElse _
+            mobjUtilityEMS.GetMarketId(cboTRGMarket.Text) = General.MKT_COMMODITIES_VALUE OrElse _
              mobjUtilityEMS.GetMarketId(cboTRGMarket.Text) = MKT_CURRENCY_VALUE Then
 
             ' As in the segment handler, the symbol survives only while filling on edit.

@@ -203,6 +203,44 @@ Module modGeneralUtility
 
 #Region "Show DockableMessage Panel"
 
+    ''' <summary>
+    ''' Opens the contract search for the exchange and market, or brings back the one this caller
+    ''' opened for them, and looks for the given contract. The chosen script goes to the caller's
+    ''' method named pstrReceiveScripsFucnName through ReceiveSelectedScript; the form is handed
+    ''' back in pobjSearchFormObject.
+    ''' </summary>
+    Public Sub ShowScripSearchForm(ByVal pobjUtilityScript As Utilities.UtilitiesHelper.UtilityScript, ByVal pintExchangeId As Integer, ByVal pintMarketId As Integer, _
+                                   ByRef pobjSearchFormObject As Object, ByVal pobjCallerForm As Object, _
+                                   ByVal pobjMdiParent As Form, ByVal pstrReceiveScripsFucnName As String, _
+                                   ByVal pstrSymbol As String, ByVal pstrInstrumentName As String, _
+                                   ByVal pstrOptionType As String, ByVal pstrExpiryDate As String, _
+                                   ByVal pstrSeries As String, ByVal pblnAutoRefresh As Boolean)
+        Dim lobjSearchForm As Search.ISearchedScriptSearchForm = DirectCast(pobjSearchFormObject, Search.ISearchedScriptSearchForm)
+
+        If lobjSearchForm Is Nothing OrElse lobjSearchForm.ExchangeId <> pintExchangeId OrElse _
+            lobjSearchForm.MarketId <> pintMarketId OrElse lobjSearchForm.Caller IsNot pobjCallerForm Then
+            If lobjSearchForm IsNot Nothing Then
+                RemoveHandler lobjSearchForm.SelectionDone, AddressOf ReceiveSelectedScript
+                lobjSearchForm.Close()
+            End If
+            lobjSearchForm = New Search.frmSearchContracts
+            If Not pobjMdiParent Is Nothing Then lobjSearchForm.MdiParent = pobjMdiParent
+            lobjSearchForm.Caller = pobjCallerForm
+            lobjSearchForm.MultiSelect = False
+            If Not pobjUtilityScript Is Nothing AndAlso pintMarketId > CInt(Constants.General.MKT_EQUITY_VALUE) Then
+                lobjSearchForm.ExpiryDates = pobjUtilityScript.FetchScriptExpiryDates(CStr(pintExchangeId), CStr(pintMarketId))
+                lobjSearchForm.LongExpiryDates = pobjUtilityScript.FetchScriptLongExpiryDates(CStr(pintExchangeId), CStr(pintMarketId))
+            End If
+            AddHandler lobjSearchForm.SelectionDone, AddressOf ReceiveSelectedScript
+        End If
+        lobjSearchForm.ReceiveFunctionName = pstrReceiveScripsFucnName
+        lobjSearchForm.Show()
+        lobjSearchForm.ExchangeId = pintExchangeId
+        lobjSearchForm.MarketId = pintMarketId
+        lobjSearchForm.FindScrip(pstrSymbol, pstrInstrumentName, pstrOptionType, pstrExpiryDate, pstrSeries, pblnAutoRefresh)
+        lobjSearchForm.Focus()
+        pobjSearchFormObject = lobjSearchForm
+    End Sub
 
     Private Sub ReceiveSelectedScript(ByVal sender As Object, ByVal e As Search.ISearchEventArgs)
         Dim objCallerForm As Object

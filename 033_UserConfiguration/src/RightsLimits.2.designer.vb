@@ -1,4 +1,0 @@
-Partial Public Class RightsLimits
-    Inherits GUI.cmpUserControl
-
-End Class

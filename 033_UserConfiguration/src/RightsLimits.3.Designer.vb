@@ -1,4 +1,0 @@
-Partial Class RightsLimits
-    Inherits GUI.cmpUserControl
-
-End Class
