@@ -17,7 +17,7 @@ Public Class frmFloatingOrder
         'Add any initialization after the InitializeComponent() call
         ctlBuySellControl.BusinessLogic = gobjBusinessLogic
         AddHandler ctlBuySellControl.OrderSent, AddressOf OrderSent
-        AddHandler ctlBuySellControl.ForceFullOrderSent, AddressOf gfrmMDIMain.OrderSentShowBroadCastMsg
+        AddHandler ctlBuySellControl.ForceFullOrderSent, AddressOf ForceFullOrderSent
         AddHandler ctlBuySellControl.SetFocusToOrderBook, AddressOf SetFocusToOrderBook
         SetSizeNLoc()
     End Sub
@@ -109,6 +109,10 @@ Public Class frmFloatingOrder
     Private Sub OrderSent(ByVal pblnOrderSent As Boolean)
         If Me.Visible Then Me.Hide()
         gfrmMDIMain.HideOrderEntryControl(pblnOrderSent)
+    End Sub
+
+    Private Sub ForceFullOrderSent(ByVal pstrMessage As String, ByVal pstrBuySellIndicator As String)
+        gfrmMDIMain.OrderSentShowBroadCastMsg(pstrMessage, pstrBuySellIndicator)
     End Sub
 
     Private Sub SetFocusToOrderBook()

@@ -1,4 +1,3 @@
-Imports System.Text
 Imports Constants
 
 ''' <summary>
@@ -161,7 +160,7 @@ Public Class frmMarketByPrice
         If pstrTokenString Is Nothing OrElse pstrTokenString.Trim.Length = 0 Then pstrTokenString = mstrTokenString
         Dim lobjKeysInUse As ArrayList = Nothing
         If Not pblnOpen Then lobjKeysInUse = GetKeysInUseElsewhere()
-        Dim lsbKeys As New StringBuilder
+        Dim lsbKeys As New System.Text.StringBuilder
         For Each lstrKey As String In GetKeys(pstrTokenString)
             If lobjKeysInUse Is Nothing OrElse Not lobjKeysInUse.Contains(lstrKey) Then
                 lsbKeys.Append(lstrKey).Append("~")
