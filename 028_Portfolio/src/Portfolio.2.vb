@@ -13,7 +13,7 @@ Imports Constants.CurrencyConst
 ''' Form with two sets of state, both tracked through button captions: portfolio header entry
 ''' (Add/Save/Cancel Portfolio) and record editing (Add/Edit/Save/Delete/Cancel).
 ''' </summary>
-Public Class frmPortfolio
+Partial Public Class frmPortfolio
     Inherits GUI.cmpForm
 #Region "Coustom"
     ''' <summary>
@@ -38,7 +38,7 @@ Public Class frmPortfolio
         InitializeComponent()
 
         'Add any initialization after the InitializeComponent() call
-        GetDataForStocks = pobjGetDataForStocks
+        Portfolio.GetDataForStocks = pobjGetDataForStocks
     End Sub
 #End Region
 

@@ -66,7 +66,7 @@ Public Class Portfolio
             ' Sends no parameters only when both lists are Nothing. If just one is Nothing, it is
             ' passed on as is.
             If pParamNamesList Is Nothing And pParamValuesList Is Nothing Then
-                lstrData = mobjGetDataForStocks.GetDataFromServer(pstrURL, Nothing, Nothing, False, Nothing)
+                lstrData = mobjGetDataForStocks.GetDataFromServer(pstrURL, pParamNamesList, Nothing, False, Nothing)
             Else
                 lstrData = mobjGetDataForStocks.GetDataFromServer(pstrURL, pParamNamesList, pParamValuesList, False, Nothing)
             End If

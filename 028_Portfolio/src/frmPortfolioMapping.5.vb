@@ -315,11 +315,11 @@ Partial Public Class frmPortfolioMapping
             ldblCalSellNo = ldblCalSellNo + ldblCalSellAmt
         Next
         ' Totals are scaled by txtQuantity * 100, so a total of 1,000,000 with quantity 50 shows
-        ' 200. The division is in Double, so a zero quantity shows Infinity or NaN rather than
-        ' throwing.
-        lblCalQtyVal.Text = (Math.Round((ldblCalAmtTotal / (CInt(txtQuantity.Text) * 100)), 2)).ToString
-        lblBestBuyCalQtyVal.Text = Math.Round((ldblBestBuyCalNo / (CInt(txtQuantity.Text) * 100)), 2).ToString
-        lblBestSellCalQtyVal.Text = Math.Round((ldblCalSellNo / (CInt(txtQuantity.Text) * 100)), 2).ToString
+        ' 200. The division is in Double, so a zero or blank (amount mode) quantity shows Infinity
+        ' or NaN rather than throwing.
+        lblCalQtyVal.Text = (Math.Round((ldblCalAmtTotal / (CInt(Val(txtQuantity.Text)) * 100)), 2)).ToString
+        lblBestBuyCalQtyVal.Text = Math.Round((ldblBestBuyCalNo / (CInt(Val(txtQuantity.Text)) * 100)), 2).ToString
+        lblBestSellCalQtyVal.Text = Math.Round((ldblCalSellNo / (CInt(Val(txtQuantity.Text)) * 100)), 2).ToString
 
         ' The text "Total" is this row's first cell, and each later summed column gets its total.
         ' SYMBOL, BUY PRICE and SELL PRICE receive no cell.

@@ -284,7 +284,8 @@ Public Class GetDataForStocks
     End Function
 
     ''' <summary>
-    ''' The same request from lists of names and values. The login-key and thick-client pairs are
+    ''' The same request from lists of names and values (values may be numbers; each is sent as its
+    ''' text). The login-key and thick-client pairs are
     ''' added after the caller's, and the caller's lists are left as they are; Nothing lists send
     ''' only those two pairs.
     ''' </summary>
@@ -294,7 +295,11 @@ Public Class GetDataForStocks
         Dim lobjValues As New ArrayList
 
         If Not pParameters Is Nothing Then lobjParameters.AddRange(pParameters)
-        If Not pValues Is Nothing Then lobjValues.AddRange(pValues)
+        If Not pValues Is Nothing Then
+            For Each lobjValue As Object In pValues
+                lobjValues.Add(If(lobjValue Is Nothing, Nothing, CStr(lobjValue)))
+            Next
+        End If
         lobjParameters.Add(Nothing)
         lobjParameters.Add(Nothing)
         lobjValues.Add(Nothing)
