@@ -17,12 +17,16 @@ namespace Constants
         public static String URL_EDIT_ORDER = "/EditOrder";
         public static String URL_UPLOAD_BULK_ORDERS = "/UploadBulkOrders";
         public static String URL_LIST_UNSENT_ORDERS = "/ListUnsentOrders";
+        public static String URL_LIST_ORDER = "/ListOrder";
         public static String URL_LIST_TRADE = "/ListTrade";
         public static String URL_LIST_INSTITUTIONAL_TRADE = "/ListInstitutionalTrade";
+        public static String URL_TRANSFER_INSTITUTIONAL_POSITION = "/TransferInstitutionalPosition";
         public static String URL_ORDER_TRADE_SUMMARY = "/OrderTradeSummary";
         public static String URL_LIST_ACTIVITYLOG = "/ListActivityLog";
         public static String URL_DELTA_DOWNLOAD_TRADES = "/DeltaDownloadTrades";
         public static String URL_DELTA_DOWNLOAD_ORDERS = "/DeltaDownloadOrders";
+        public static String URL_DOWNLOAD_TRADES = "/DownloadTrades";
+        public static String URL_DOWNLOAD_ORDERS = "/DownloadOrders";
         public static String URL_ADD_EXERCISE = "/AddExercise";
         public static String URL_EDIT_EXERCISE = "/EditExercise";
         public static String URL_LIST_EXERCISE = "/ListExercise";

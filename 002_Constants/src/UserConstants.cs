@@ -15,6 +15,9 @@ namespace Constants
         public static String PARAMUSERFIRSTNAME = "userfirstname";
         public static String PARAMUSERBACKOFFICEID = "userbackofficeid";
         public static String PARAMLoginID = "LoginId";
+        public static String PARAMUSERSTATUS = "userstatus";
+        public static String PARAMUSERACCESSMODE = "useraccessmode";
+        public static String PARAMUSEROWNERLOGINID = "userownerloginid";
 
         public static String PARAMEMPLOYEEUSERID = "employeeuserid";
         public static String PARAMEMPLOYEEADDUSERS = "employeeaddusers";
@@ -50,13 +53,20 @@ namespace Constants
         public static String PARAMPORTFOLIOTYPE1 = "portfoliotype";
         public static String PARAMFROMDATE1 = "fromdate";
         public static String PARAMTODATE1 = "todate";
+        public static String PARAMSAUDADATE1 = "saudadate";
 
         //Servlet Uri
         public static String SERVLET_ForgotPassword = "ForgotPassword";
         public static String SERVLET_GET_USER_DETAILS = "GetUserDetails";
         public static String SERVLET_USER_SEARCH = "UserSearch";
+        public static String SERVLET_ADD_USER = "AddUser";
+        public static String SERVLET_EDIT_USER = "EditUser";
+        public static String SERVLET_GET_ADDRESS = "GetAddress";
+        public static String SERVLET_ADD_ADDRESS = "AddAddress";
+        public static String SERVLET_EDIT_ADDRESS = "EditAddress";
         public static String SERVLET_SPANMARGIN = "SpanMargin";
         public static String SERVLET_PORTFOLIO = "Portfolio";
+        public static String SERVLET_AddPortfolioScript = "AddPortfolioScript";
         public static String SERVLET_EditPortfolioScript = "EditPortfolioScript";
         public static String SERVLET_DeletePortfolioScript = "DeletePortfolioScript";
         public static String SERVLET_SearchPortfolioScript = "SearchPortfolioScript";

@@ -736,15 +736,15 @@ Public Class SearchControl
         End Set
     End Property
 
-    ''' <summary>The chosen expiry date as the masters store it; "" when none is chosen or it is unknown.</summary>
+    ''' <summary>The chosen expiry date as the masters store it; "0" when none is chosen or it is unknown.</summary>
     Public ReadOnly Property SelectedLongExpiryDate() As String
         Get
-            If SelectedDisplayExpiryDate = "" Then Return ""
+            If SelectedDisplayExpiryDate = "" Then Return "0"
             Try
                 Return UtilityScript.GetInstance.GetLongExpiryDateForScript(CInt(SelectedExchangeId), SelectedDisplayExpiryDate, SelectedMarketId)
             Catch ex As Exception
                 System.Diagnostics.Debug.WriteLine("Error in SelectedLongExpiryDate : " & ex.Message)
-                Return ""
+                Return "0"
             End Try
         End Get
     End Property
