@@ -1,5 +1,5 @@
 Imports System.Drawing.Imaging
-Imports ScreensConstants
+Imports Utilities.ScreensConstants
 Imports Constants
 Imports System.Drawing
 Imports System.Data.SqlClient

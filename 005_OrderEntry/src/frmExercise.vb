@@ -199,7 +199,7 @@ Public Class frmExercise
 
                 Dim strValidated As String
                 ' Any result other than "Success" is reported after the word "Quantity ".
-                strValidated = Utilities.UtilityValidateChar.ValidateVolume(txtEXQuantity.Text, 999999999, 1)
+                strValidated = Utilities.UtilityValidateChar.ValidateVolume(txtEXQuantity.Text, 999999999, 1, 0)
                 If strValidated <> "Success" Then
                     MessageBox.Show("Quantity " & strValidated, Text, MessageBoxButtons.OK, MessageBoxIcon.Stop)
                     txtEXQuantity.Focus()

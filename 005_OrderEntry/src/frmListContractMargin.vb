@@ -19,6 +19,18 @@ Public Class frmListContractMargin
 
 	End Sub
 
+	Private Sub InitializeCustomComponent()
+		Dim lfrmContractMargin As New frmContractMargin
+		lfrmContractMargin.ListContractMargin = ctlListContractMargin
+		ctlListContractMargin.GetParentForm = Me
+		ctlListContractMargin.IsMdiChild = gblnMDIChild
+		ctlListContractMargin.CalledForm = lfrmContractMargin
+		ctlListContractMargin.ContractMargin = lfrmContractMargin.ContractMargin
+		ctlListContractMargin.ProfileVisible = gblnProfiles
+		AddHandler FormClosing1, AddressOf ctlListContractMargin.MainFormIsActuallyClosed
+		AddHandler FormClosing2, AddressOf lfrmContractMargin.ParentFormClosing
+	End Sub
+
 	'Required by the Windows Form Designer
 	Private components As System.ComponentModel.IContainer
 

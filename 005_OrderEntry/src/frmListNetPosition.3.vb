@@ -52,7 +52,7 @@ Partial Public Class frmListNetPosition
             SyncLock gobjTransactionConn
                 Order.OpenTable(gobjTransactionConn, gobjUtilityLoginDetails.UserId, Application.StartupPath, False)
                 MarginPosition.OpenTable(gobjTransactionConn, gobjUtilityLoginDetails.UserId, False)
-                NetPositions.CheckViews(gobjTransactionConn, gobjUtilityLoginDetails.UserId, Application.StartupPath, 0, False)
+                LDB.NetPositions.CheckViews(gobjTransactionConn, gobjUtilityLoginDetails.UserId, Application.StartupPath, 0, False)
             End SyncLock
         End If
         mblnLoadCompleted = True
@@ -135,7 +135,7 @@ Partial Public Class frmListNetPosition
             If gobjUtilityLoginDetails.HasSubUsers = False Then
                 mstrValueParameters(8) = CStr(gobjUtilityLoginDetails.UserId)
             Else
-                mstrValueParameters(8) = CStr(User.GetUserId(gobjUserTransConn, gobjUtilityLoginDetails.UserId, pstrBackOfficeId))
+                mstrValueParameters(8) = CStr(LDB.User.GetUserId(gobjUserTransConn, gobjUtilityLoginDetails.UserId, pstrBackOfficeId))
             End If
         Else
             mstrValueParameters(8) = pstrBackOfficeId
@@ -279,8 +279,8 @@ Partial Public Class frmListNetPosition
                         AddHandler ctlInheritedList.ColumnResizePositionComplete, AddressOf onColoPositonsChanged
                         PopulateNetPosColMap()
                         mobjNetPositionScreen.NameLocationMap = mobjNetPosLocationMap
-                        NetPositions.mstrAppPath = System.Windows.Forms.Application.StartupPath
-                        NetPositions.CheckViews(gobjNetTransactionConn, gobjUtilityLoginDetails.UserId, System.Windows.Forms.Application.StartupPath, CInt(GetRecordTypeFilter()), False)
+                        LDB.NetPositions.mstrAppPath = System.Windows.Forms.Application.StartupPath
+                        LDB.NetPositions.CheckViews(gobjNetTransactionConn, gobjUtilityLoginDetails.UserId, System.Windows.Forms.Application.StartupPath, CInt(GetRecordTypeFilter()), False)
                     End If
                     If pblnGetValuesFromControl Then
                         SetValueParametersFromControl()
@@ -331,8 +331,8 @@ Partial Public Class frmListNetPosition
             AddHandler ctlInheritedList.ColumnResizePositionComplete, AddressOf onColoPositonsChanged
             PopulateNetPosColMap()
             mobjNetPositionScreen.NameLocationMap = mobjNetPosLocationMap
-            NetPositions.mstrAppPath = System.Windows.Forms.Application.StartupPath
-            NetPositions.CheckViews(gobjNetTransactionConn, gobjUtilityLoginDetails.UserId, System.Windows.Forms.Application.StartupPath, CInt(GetRecordTypeFilter()), False)
+            LDB.NetPositions.mstrAppPath = System.Windows.Forms.Application.StartupPath
+            LDB.NetPositions.CheckViews(gobjNetTransactionConn, gobjUtilityLoginDetails.UserId, System.Windows.Forms.Application.StartupPath, CInt(GetRecordTypeFilter()), False)
         End If
         ' Values are re-read from the control on every update, so checkForFilter sees the current
         ' search. The server path does not do this and uses the filter from the last load.

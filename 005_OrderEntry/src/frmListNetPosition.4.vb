@@ -75,7 +75,7 @@ Partial Public Class frmListNetPosition
             mobjNetPosLocationMap.Add("MKT", 6)
 
             ''Margin Positions
-            mobjNetPosLocationMap.Add("CONTRACT NAME", MarginPositionMessage.contractName)
+            mobjNetPosLocationMap.Add("CONTRACT NAME", MarginPositionMessage.MPINSERTSYMBOL)
 
         Catch objException As Exception
         End Try

@@ -24,7 +24,7 @@ Partial Public Class frmListOrders
     ''' Column 0 of each row holds the code sent to the server, picked by the combo's SelectedIndex.
     ''' Rows must line up with the combo items, and a SelectedIndex of -1 throws.
     ''' </summary>
-    Public mStrBookType(,) As String
+    Public mStrBookType(,) As String = {{"-1", "All"}, {"1", "Normal"}, {"7", "Auction"}}
     Private mstrFilterParam() As String
     Private mobjTempMW As TemporaryMW
     Private mobjSearchEventArg As Search.SearchEventArgs
@@ -380,7 +380,7 @@ Partial Public Class frmListOrders
         Return lobjValue
     End Function
 
-    Private Sub btnRelease_Click(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub btnRelease_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles btnRelease.Click
         Dim objItem As ListViewItem
         Dim strArr() As String
         Dim sLength As Integer
@@ -449,7 +449,7 @@ Partial Public Class frmListOrders
         End If
     End Sub
 
-    Private Sub btnReleaseAll_Click(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub btnReleaseAll_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles btnReleaseAll.Click
         Dim strParameters(5) As String
         Dim strValues(5) As String
 
@@ -513,7 +513,7 @@ Partial Public Class frmListOrders
     ''' Records this form as the active popup. If no row is selected, the first row is selected and
     ''' focused so keyboard actions have a target.
     ''' </summary>
-    Private Sub frmListOrders_Activated(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub frmListOrders_Activated(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Activated
 
         gstrActivePopupWin = "frmListOrders"
         If gblnSetBlankBankOfficeId = True Then

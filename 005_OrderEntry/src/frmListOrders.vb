@@ -38,7 +38,11 @@ Partial Public Class frmListOrders
     Private mstrTradeNameParameters() As String
     Private mobjOrderScreen As LocalDb.ScreenSQL
     Private mobjTradeScreen As LocalDb.ScreenSQL
-    Public mStrStatus(,) As String
+    ''' <summary>
+    ''' Column 0 is the code sent as the order status filter, column 1 the text in cboStatus; the
+    ''' combo index is the row. Code 5 (pending orders) makes a cancellation reload the book.
+    ''' </summary>
+    Public mStrStatus(,) As String = {{"-1", "All"}, {"5", "Pending"}, {"2", "Traded"}, {"3", "Cancelled"}, {"4", "Unsent Orders"}}
     Private mblnDockpnlstate As Boolean
 #End Region
 
@@ -47,6 +51,290 @@ Partial Public Class frmListOrders
     ''' </summary>
     ''' <param name="pintRowNum"></param>
     ''' <param name="pblnRemove"></param>
+    Private Const REQUEST_LIST_ORDERS As String = "LISTORDERS"
+    Private Const REQUEST_LIST_TRADES As String = "LISTTRADES"
+    Private Delegate Sub ServletReplyDelegate(ByVal pstrResult As String, ByVal pstrOrderNumber As String, ByVal pstrRequestType As String)
+
+    Public Sub New()
+        MyBase.New()
+
+        'This call is required by the Windows Form Designer.
+        InitializeComponent()
+    End Sub
+
+#Region "Form Load"
+    ''' <summary>
+    ''' Sizes the parameter arrays (two spare slots at the end: GetDataFromServer writes the login
+    ''' key and the thick client parameter there), fills the book type and status combos and joins
+    ''' the order book to the main window's edit and refresh events.
+    ''' </summary>
+    Private Sub frmListOrders_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
+        Dim lintLoop As Integer
+
+        ReDim mstrNameParameters(OrderList.SIZE + 1)
+        ReDim mstrValueParameters(OrderList.SIZE + 1)
+        ReDim mstrTradeNameParameters(TradeList.SIZE + 1)
+        ReDim mstrTradeValueParameters(TradeList.SIZE + 1)
+        ReDim mstrUnsentOrdersNameParameters(3)
+        ReDim mstrUnsentOrdersValueParameters(3)
+        ReDim mstrFilterParam(4)
+
+        For lintLoop = 0 To mStrBookType.GetUpperBound(0)
+            cboBookType.Items.Add(mStrBookType(lintLoop, 1))
+        Next
+        cboBookType.SelectedIndex = 0
+        For lintLoop = 0 To mStrStatus.GetUpperBound(0)
+            cboStatus.Items.Add(mStrStatus(lintLoop, 1))
+        Next
+        cboStatus.SelectedIndex = 0
+
+        ctlInheritedList.ScreenId = ScreenConstants.SCREEN_LIST_ORDER
+        ctlTradeInheritedListview.ScreenId = ScreenConstants.SCREEN_LIST_TRADES
+        ctlSearchControl.LoginDetails = gobjUtilityLoginDetails
+        FillSearchControlDefaults(ctlSearchControl)
+        Me.AcceptButton = cmdFind
+        btnDelete.Tag = ""
+        btnDeleteAll.Tag = ""
+
+        SetNameParameters()
+        Me.sbarStatusBar.Visible = True
+        Me.ctlInheritedList.FetchNSaveToLDB = FetchFromLocalDatabase(gobjUtilityLoginDetails.UserId, gobjUtilityLoginDetails.UserBackOfficeId)
+        showCombinedBook(chkShowCombinedBook.Checked)
+
+        AddHandler txtOrderNumber.KeyPress, AddressOf Utilities.UtilityKeyEvents.TextBox_Numeric_KeyPress
+        AddHandler EditOrderEvent, AddressOf gfrmMDIMain.EditOrder
+        AddHandler gfrmMDIMain.RefreshOrderBookAfterPartialDownload, AddressOf HandleOrderBookRefreshAfterPartialDownload
+
+        ShowDockableMsgPnl(CType(Me, GUI.cmpForm), Me.pnlSearch, "OrderBook Search.", DockStyle.Left, Me.pnlSearchResult, dockmanger)
+
+        Try
+            If CBool(New System.Configuration.AppSettingsReader().GetValue("BookAutoRefresh", GetType(Boolean))) Then
+                ListOrders(True, True, "", "", "", "", "", "", Nothing)
+            End If
+        Catch ex As Exception
+            Debug.WriteLine("frmListOrders : " & ex.Message)
+        End Try
+        ShowHideSearchPnl(Me.dockmanger, Me.mblnDockpnlstate)
+    End Sub
+
+    Private Sub cmdFind_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmdFind.Click
+        ListOrders(True, False, "", "", "", "", "", "", Nothing)
+    End Sub
+
+    Private Sub chkShowCombinedBook_CheckedChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles chkShowCombinedBook.CheckedChanged
+        showCombinedBook(chkShowCombinedBook.Checked)
+    End Sub
+#End Region
+
+#Region "Search Methods"
+    Public WriteOnly Property SetSymbol() As String
+        Set(ByVal Value As String)
+            ctlSearchControl.SelectedSymbol = Value
+            ctlSearchControl.ShowSymbol = True
+        End Set
+    End Property
+
+    Public WriteOnly Property SetSeries() As String
+        Set(ByVal Value As String)
+            ctlSearchControl.SelectedSeries = Value
+            ctlSearchControl.ShowSeries = True
+        End Set
+    End Property
+
+    Public WriteOnly Property SetInstrumentName() As String
+        Set(ByVal Value As String)
+            ctlSearchControl.SelectedInstrumentName = Value
+            ctlSearchControl.ShowInstrumentType = True
+        End Set
+    End Property
+
+    Public Sub SetPrefix(Optional ByVal pblnSetPrefix As Boolean = True)
+        If pblnSetPrefix Then
+            If LoginBackOfficeIdControl.BackOffice.AccountPrefix.Trim.Length > 0 Then
+                ctlSearchControl.SelectedAccount = LoginBackOfficeIdControl.BackOffice.AccountPrefix
+            End If
+        End If
+    End Sub
+
+    ''' <summary>
+    ''' Shows or hides the executed orders (trade book) under the order list. With it hidden the
+    ''' order list takes the whole window.
+    ''' </summary>
+    Public Sub showCombinedBook(ByVal pblnShowCombinedBook As Boolean)
+        chkShowCombinedBook.Checked = pblnShowCombinedBook
+        pnlTrade.Visible = pblnShowCombinedBook
+        pnlSeperator.Visible = pblnShowCombinedBook
+        SplitterDtls.Visible = pblnShowCombinedBook
+        If pblnShowCombinedBook Then
+            pnlOrder.Dock = DockStyle.Top
+        Else
+            pnlOrder.Dock = DockStyle.Fill
+            sbpTradedValue.Text = ""
+            sbpTradesTotal.Text = ""
+        End If
+    End Sub
+#End Region
+
+#Region "Fetch Orders"
+    ''' <summary>
+    ''' Fills the order book, and the executed orders when the combined book is shown. With the
+    ''' local database on, the orders come from its Orders table; otherwise from the order list
+    ''' servlet (the unsent orders servlet when that status is chosen), the reply arriving in
+    ''' RefreshForm. A broadcast order event (order number and record given) reloads the book
+    ''' with the current search.
+    ''' </summary>
+    Public Sub ListOrders(Optional ByVal pblnGetValuesFromControl As Boolean = True, Optional ByVal pblnSetPrefix As Boolean = True, _
+        Optional ByVal pstrOrdNum As String = "", Optional ByVal pstrUsId As String = "", Optional ByVal pstrExch As String = "", _
+        Optional ByVal pstrToken As String = "", Optional ByVal pstrTrdNum As String = "", Optional ByVal pstrOrdTrnsCd As String = "", _
+        Optional ByVal pobjRecordHelper As RecordHelper = Nothing)
+
+        SetPrefix(pblnSetPrefix)
+
+        SyncLock Me
+            Try
+                If pblnGetValuesFromControl Then
+                    SetValueParametersFromControl()
+                End If
+
+                If FetchFromLocalDatabase(gobjUtilityLoginDetails.UserId, ctlSearchControl.SelectedAccount) Then
+                    If mobjOrderScreen Is Nothing Then
+                        mobjOrderScreen = New LocalDb.ScreenSQL(gobjUtilityLoginDetails.UserId, CInt(ScreenConstants.SCREEN_LIST_ORDER), gobjSQLScreensConn, gobjUserScreenFieldsConn)
+                        AddHandler mobjOrderScreen.GetDatabaseConnection, AddressOf GetOrdersDbConnection
+                    End If
+                    mobjOrderScreen.ProcessHeaderData(GetWhereClauseForLDB(), Nothing)
+                    ctlInheritedList.Clear()
+                    ctlInheritedList.SetMessage(mobjOrderScreen.FullData)
+                    SetOrderBookStatusBar()
+                Else
+                    If cboStatus.Text.Trim.ToUpper = "Unsent Orders".ToUpper Then
+                        GetDataByCallingServlet(OrderConstants.URL_LIST_UNSENT_ORDERS, mstrNameParameters, mstrValueParameters, False, REQUEST_LIST_ORDERS, "")
+                    Else
+                        GetDataByCallingServlet(OrderConstants.URL_LIST_ORDER, mstrNameParameters, mstrValueParameters, False, REQUEST_LIST_ORDERS, "")
+                    End If
+                End If
+
+                If chkShowCombinedBook.Checked Then
+                    GetDataByCallingServlet(OrderConstants.URL_LIST_TRADE, mstrTradeNameParameters, mstrTradeValueParameters, False, REQUEST_LIST_TRADES, "")
+                End If
+            Catch ex As Exception
+                Debug.WriteLine("Error in frmListOrders.ListOrders : " & ex.Message)
+            End Try
+        End SyncLock
+    End Sub
+
+    ''' <summary>
+    ''' Only numeric filters are used, so no text goes into the clause.
+    ''' </summary>
+    Private Function GetWhereClauseForLDB() As String
+        Dim lobjWhereClause As New StringBuilder
+        Dim lstrColumns() As String = {OrderBean.f_Exchange, OrderBean.f_UsId, OrderBean.f_Token, OrderBean.f_BuySellIndicator, OrderBean.f_OrderNumber}
+        Dim lstrValues() As String = {mstrValueParameters(OrderList.Exchange), mstrValueParameters(OrderList.Account), mstrValueParameters(OrderList.Token), _
+            mstrValueParameters(OrderList.BuySellIndicator), mstrValueParameters(OrderList.OrderNumber)}
+        Dim lintLoop As Integer
+
+        For lintLoop = 0 To lstrColumns.Length - 1
+            ' Blank, "0" and "-1" mean no filter.
+            If IsNumeric(lstrValues(lintLoop)) AndAlso CLng(lstrValues(lintLoop)) > 0 Then
+                If lobjWhereClause.Length > 0 Then lobjWhereClause.Append(" AND ")
+                lobjWhereClause.Append(lstrColumns(lintLoop)).Append(" = ").Append(CLng(lstrValues(lintLoop)))
+            End If
+        Next
+        Return lobjWhereClause.ToString
+    End Function
+
+    Private Sub GetOrdersDbConnection(ByRef pobjDatabaseConn As System.Data.SqlClient.SqlConnection, ByVal pintScreenId As Integer)
+        If gobjTransactionConn Is Nothing OrElse gobjTransactionConn.State <> ConnectionState.Open Then
+            gobjTransactionConn = Nothing
+            LDB.Order.OpenTable(gobjTransactionConn, gobjUtilityLoginDetails.UserId, Application.StartupPath, False)
+        End If
+        pobjDatabaseConn = gobjTransactionConn
+    End Sub
+
+    ''' <summary>
+    ''' Sends the request without waiting; the reply comes to RefreshForm with the request type
+    ''' (LISTORDERS, LISTTRADES, or the action the caller names: CANCELALL, RELEASEALL, ...). The
+    ''' buttons stay disabled until the reply arrives.
+    ''' </summary>
+    Private Function GetDataByCallingServlet(ByVal pstrServletName As String, ByVal pstrNameParameters() As String, ByVal pstrValueParameters() As String, _
+        ByVal pblnSecure As Boolean, ByVal pstrRequestType As String, ByVal pstrOrderNumber As String) As Boolean
+        Try
+            EnabledDisable(False)
+            Dim lobjResponseReturned As HTTPRequestHelper.HTTPHelper.ResponseReturnedForOrder = _
+                Sub(pstrResult As String, pstrNumber As String) RefreshForm(pstrResult, pstrNumber, pstrRequestType)
+            GetDataFromServer(pstrServletName, pstrNameParameters, pstrValueParameters, pblnSecure, lobjResponseReturned, True, pstrOrderNumber)
+            Return True
+        Catch ex As Exception
+            Trace.WriteLine("frmListOrders GetDataByCallingServlet Exception " & ex.Message)
+            EnabledDisable(True)
+            Return False
+        End Try
+    End Function
+
+    ''' <summary>
+    ''' Runs on the form's thread. A list reply fills its list (an error reply empties it and shows
+    ''' the message); any other request reloads the book once it succeeded.
+    ''' </summary>
+    Private Sub RefreshForm(ByVal pstrResult As String, ByVal pstrOrderNumber As String, ByVal pstrRequestType As String)
+        If Me.InvokeRequired Then
+            Me.BeginInvoke(New ServletReplyDelegate(AddressOf RefreshForm), New Object() {pstrResult, pstrOrderNumber, pstrRequestType})
+            Exit Sub
+        End If
+
+        Dim lobjRecordHelper As RecordHelper
+        Try
+            lobjRecordHelper = New RecordHelper(pstrResult)
+            If lobjRecordHelper.getField(0, 0) <> General.SUCCESS_FLAG Then
+                If pstrRequestType = REQUEST_LIST_ORDERS Then
+                    ClearList(lobjRecordHelper)
+                    ClearStatusBar()
+                ElseIf pstrRequestType = REQUEST_LIST_TRADES Then
+                    ClearTradeBook(lobjRecordHelper)
+                End If
+                MessageBox.Show(lobjRecordHelper.getField(0, 1), gstrMyTitle, MessageBoxButtons.OK, MessageBoxIcon.Error)
+            ElseIf pstrRequestType = REQUEST_LIST_ORDERS Then
+                ctlInheritedList.SetMessage(lobjRecordHelper)
+                SetOrderBookStatusBar()
+            ElseIf pstrRequestType = REQUEST_LIST_TRADES Then
+                ctlTradeInheritedListview.SetMessage(lobjRecordHelper)
+                If ctlTradeInheritedListview.Items.Count > 0 Then
+                    sbpTradesTotal.Text = "Tot. No. of Trades = " & CStr(ctlTradeInheritedListview.Items.Count - 1)
+                Else
+                    sbpTradesTotal.Text = ""
+                End If
+                SetTradeBookStatusBar()
+            Else
+                ListOrders(True, False, "", "", "", "", "", "", Nothing)
+            End If
+        Catch ex As Exception
+            Trace.WriteLine("frmListOrders RefreshForm Exception " & ex.Message)
+        Finally
+            EnabledDisable(True)
+            Me.Cursor = Cursors.Default
+        End Try
+    End Sub
+
+    Private Sub ClearStatusBar()
+        sbpTotal.Text = ""
+        sbpQty.Text = ""
+        sbpPendingQty.Text = ""
+        sbpValue.Text = ""
+    End Sub
+
+    ''' <summary>
+    ''' The totals come from the list's last row (GetValue), the count from the rows holding an
+    ''' order.
+    ''' </summary>
+    Private Sub SetOrderBookStatusBar()
+        ClearStatusBar()
+        If ctlInheritedList.Items.Count > 0 Then
+            sbpTotal.Text = GetListDetails()
+            sbpQty.Text = "Total Qty = " & CStr(GetValue(KeyMaps.KeyMapConstants.TOTALQTY))
+            sbpPendingQty.Text = "Total Pending Qty = " & CStr(GetValue(KeyMaps.KeyMapConstants.TOTALPENDINGQTY))
+            sbpValue.Text = "Total Order Value = " & CStr(GetValue(KeyMaps.KeyMapConstants.TOTALVALUE))
+        End If
+    End Sub
+#End Region
+
 #Region "Functions"
     ''' <summary>
     ''' The last list row is the totals row. The row at pintRowNum is added to it or, when
@@ -142,7 +430,7 @@ Partial Public Class frmListOrders
     Private Sub ClearTradeBook(ByVal pobjDumpVariable As RecordHelper)
         Me.ctlTradeInheritedListview.Items.Clear()
     End Sub
-    Private Sub CancelSelectedOrder(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub CancelSelectedOrder(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnDelete.Click
         CancelOrder()
     End Sub
 
@@ -394,17 +682,17 @@ Partial Public Class frmListOrders
     ''' Column changes are saved only when the local database is enabled, but the order list is
     ''' always reloaded.
     ''' </summary>
-    Private Sub ctlInheritedList_ColumnResizePositionComplete()
+    Private Sub ctlInheritedList_ColumnResizePositionComplete() Handles ctlInheritedList.ColumnResizePositionComplete
         If gblnLDBAll OrElse gblnLDBSelf Then ' if not condition is used not to save the Column width change as LDB is disabled (if -Ldb=No in Vb.ini)
             mobjOrderScreen.ColumnSettingChanged()
         End If
         ListOrders(True, True, "", "", "", "", "", "", Nothing)
     End Sub
 
-    Private Sub ctlTradeInheritedListview_ColumnResizePositionComplete()
+    Private Sub ctlTradeInheritedListview_ColumnResizePositionComplete() Handles ctlTradeInheritedListview.ColumnResizePositionComplete
         mobjTradeScreen.ColumnSettingChanged()
     End Sub
-    Private Sub CancelAllOrders(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub CancelAllOrders(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnDeleteAll.Click
         Try
             If Me.ctlInheritedList.Items.Count > 0 Then
                 Dim POEIDIndex As Short = -999
@@ -515,7 +803,7 @@ Partial Public Class frmListOrders
         End Try
     End Sub
 
-    Private Sub EditOrder(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub EditOrder(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnEditorder.Click
         EditOrder()
     End Sub
     ''' <summary>
@@ -561,7 +849,7 @@ Partial Public Class frmListOrders
         End If
     End Sub
 
-    Private Sub frmListOrders_KeyDown(ByVal sender As System.Object, ByVal e As System.Windows.Forms.KeyEventArgs)
+    Private Sub frmListOrders_KeyDown(ByVal sender As System.Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles MyBase.KeyDown
         ' Delete enters this branch but does nothing. Escape closes only when SetMultiFrmOnwer is
         ' Nothing. When the keyboard is frozen it switches popups instead.
         If e.KeyCode = Keys.Escape OrElse e.KeyCode = Keys.Delete Then
@@ -596,13 +884,13 @@ Partial Public Class frmListOrders
     ''' Closing is cancelled and the form only hidden, so the same instance is reused. It is also
     ''' taken out of the popup switch collection, and the search panel state is reset.
     ''' </summary>
-    Private Sub frmListOrders_Closing(ByVal sender As Object, ByVal e As System.ComponentModel.CancelEventArgs)
+    Private Sub frmListOrders_Closing(ByVal sender As Object, ByVal e As System.ComponentModel.CancelEventArgs) Handles MyBase.Closing
         Me.Hide()
         gfrmSwitchPopupWinColl.Remove("frmListOrders")
         mblnDockpnlstate = False
         e.Cancel = True
     End Sub
-    Private Sub btnCancel_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub btnCancel_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnCancel.Click
         Me.Close()
     End Sub
     ''' <summary>
@@ -674,6 +962,7 @@ Partial Public Class frmListOrders
         mstrTradeNameParameters(13) = SearchConstants.PARAMAGGREGATE
         mstrTradeNameParameters(15) = SearchConstants.PARAMEXPIRYDATE
         mstrTradeNameParameters(16) = SearchConstants.PARAMORDERNUMBER
+        mstrTradeNameParameters(17) = TradeBean.f_Number
     End Sub
 
 #End Region

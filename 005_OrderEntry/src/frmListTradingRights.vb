@@ -19,6 +19,18 @@ Public Class frmListTradingRights
         InitializeCustomComponent()
     End Sub
 
+    Private Sub InitializeCustomComponent()
+        Dim lfrmTradingRights As New frmTradingRights
+        lfrmTradingRights.ListTradingRights = ctlListTradingRights
+        ctlListTradingRights.GetParentForm = Me
+        ctlListTradingRights.IsMdiChild = gblnMDIChild
+        ctlListTradingRights.CalledForm = lfrmTradingRights
+        ctlListTradingRights.TradingRights = lfrmTradingRights.TradingRightsControl
+        ctlListTradingRights.ProfileVisible = gblnProfiles
+        AddHandler FormClosing1, AddressOf ctlListTradingRights.MainFormIsActuallyClosed
+        AddHandler FormClosing2, AddressOf lfrmTradingRights.ParentFormClosing
+    End Sub
+
     ''' <summary>
     ''' Raises FormClosing1 then FormClosing2 on every close attempt; listeners get no arguments, so
     ''' they cannot cancel it.

@@ -15,6 +15,20 @@ Public Class frmListUserConfiguration
         InitializeCustomComponent()
     End Sub
 
+    Private Sub InitializeCustomComponent()
+        Dim lfrmUserConfigurationDetails As New frmUserConfigurationDetails
+        lfrmUserConfigurationDetails.ListUserConfiguration = ctlListUserConfiguration
+        ctlListUserConfiguration.GetParentForm = Me
+        ctlListUserConfiguration.BusinessLayer = modMDI.gobjBusinessLogic
+        ctlListUserConfiguration.LoginDetails = modMDI.gobjUtilityLoginDetails
+        ctlListUserConfiguration.GetDataFromServer = modMDI.gobjGetDataForStocks
+        ctlListUserConfiguration.IsMdiChild = gblnMDIChild
+        ctlListUserConfiguration.CalledForm = lfrmUserConfigurationDetails
+        ctlListUserConfiguration.UserConfiguration = lfrmUserConfigurationDetails.ctlUserConfigurationDetails
+        AddHandler FormClosing1, AddressOf ctlListUserConfiguration.MainFormIsActuallyClosed
+        AddHandler FormClosing2, AddressOf lfrmUserConfigurationDetails.ParentFormClosing
+    End Sub
+
 #End Region
 
     Public Event FormClosing1()

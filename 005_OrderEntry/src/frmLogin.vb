@@ -846,11 +846,11 @@ Public Class frmLogin
                             If Not marrIndicesChange Is Nothing Then objIndices.ChangeValue = marrIndicesChange(mintCounter).Trim
 
                             If marrIndicesDisplayPosition(mintCounter).Trim = "R" Then
-                                objIndices.DisplayPosition = Utilities.UtilitiesHelper.Indices.DISPLAY_POSITION.RIGHT
+                                objIndices.DisplayPosition = Indices.IndicePosition.Right
                             ElseIf marrIndicesDisplayPosition(mintCounter).Trim = "L" Then
-                                objIndices.DisplayPosition = Utilities.UtilitiesHelper.Indices.DISPLAY_POSITION.LEFT
+                                objIndices.DisplayPosition = Indices.IndicePosition.Left
                             ElseIf marrIndicesDisplayPosition(mintCounter).Trim = "N" Then
-                                objIndices.DisplayPosition = Utilities.UtilitiesHelper.Indices.DISPLAY_POSITION.NONE
+                                objIndices.DisplayPosition = Indices.IndicePosition.Hide
                             End If
 
                             gobjIndicesByName.Add(objIndices.Name.Trim.ToUpper, objIndices)
@@ -987,7 +987,7 @@ Public Class frmLogin
                     marrDownloaderArgs(4) = " "
                     marrDownloaderArgs(5) = gobjUtilityLoginDetails.LoginKeyValue
                     Shell(String.Concat(marrDownloaderArgs), AppWinStyle.MinimizedFocus, False, -1)
-                    gfrmMDIMain.LogOut(LOGOUT_TYPE.FORCE_LOGOUT, "", False)
+                    gfrmMDIMain.LogOut(LOG_OUT.AFTER_LOGIN_EXIT, "", False)
                     blnGetUserObject = False
                 End If
 
@@ -1053,7 +1053,7 @@ Public Class frmLogin
         txtUserId.Select()
 
         If System.IO.File.Exists(Application.StartupPath & "\Login.JPG") Then
-            pnlImage.BackgroundImage = New Bitmap(New Bitmap(Application.StartupPath & "\Login.JPG"), pnlImage.DisplayRectangle.Width, pnlImage.DisplayRectangle.Height)
+            pnlImage.BackgroundImage = New Bitmap(New Bitmap(IO.Path.Combine(Application.StartupPath, "Login.JPG")), pnlImage.DisplayRectangle.Width, pnlImage.DisplayRectangle.Height)
         End If
 
         Me.lblDescription.BackColor = Me.BackColor
@@ -1097,7 +1097,7 @@ Public Class frmLogin
             ForceDoEvent()
             gobjUtilityLoginDetails = Nothing
             gblnMDIClosing = True
-            gfrmMDIMain.LogOut(LOGOUT_TYPE.NORMAL_LOGOUT, "", False)
+            gfrmMDIMain.LogOut(LOG_OUT.BEFORE_LOGIN, "", False)
             Return False
         End If
         CType(Me.Owner, frmMDI).prgbarLoginStatus.Visible = True
@@ -1179,7 +1179,7 @@ Public Class frmLogin
 
     Private Sub btnExit2_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnExit1.Click, btnexit3.Click
         gblnMDIClosing = True
-        gfrmMDIMain.LogOut(LOGOUT_TYPE.NORMAL_LOGOUT, "", False)
+        gfrmMDIMain.LogOut(LOG_OUT.BEFORE_LOGIN, "", False)
     End Sub
 
     Private Sub btnFetch_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnFetch.Click

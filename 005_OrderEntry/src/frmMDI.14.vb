@@ -312,6 +312,104 @@ Partial Public Class frmMDI
 
     End Sub
 
+    ''' <summary>
+    ''' Runs on gobjConnectThread until the form is closing. Connects the receive socket to the
+    ''' broadcast server in the broadcast mode of the settings; in UDP and MULTICAST mode a TCP
+    ''' heartbeat socket to the same server carries the commands and the heartbeat. Sends CONNECT
+    ''' and the open windows' subscriptions, then receives until the socket is stopped or dropped
+    ''' (ReConnectServer, tmrForceFullConnect, logout), and connects again a second later.
+    ''' </summary>
+    Private Sub ConnectToServer()
+        Dim lobjSocket As SocketHelper
+        Dim lobjCommandSocket As SocketHelper
+
+        While gblnMDIClosing = False
+            lobjSocket = New SocketHelper
+            AddHandler lobjSocket.MessageArrived, AddressOf MessageReceived
+            If lobjSocket.connect(gstrBroadcastServerIP, gstrBroadcastReceiveIP, gstrBroadcastMode) Then
+                lobjCommandSocket = lobjSocket
+                If lobjSocket.SocketType <> "TCP" Then
+                    If Not gobjHBSocket Is Nothing Then gobjHBSocket.stop = True
+                    gobjHBSocket = New SocketHelper
+                    AddHandler gobjHBSocket.MessageArrived, AddressOf MessageReceived
+                    gobjHBSocket.connect(gstrBroadcastServerIP, "TCP")
+                    lobjCommandSocket = gobjHBSocket
+                    If gobjHBThread Is Nothing OrElse Not gobjHBThread.IsAlive Then
+                        gobjHBThread = New Thread(AddressOf SendHeartBeat)
+                        gobjHBThread.Name = "HeartBeat"
+                        gobjHBThread.Start()
+                    End If
+                End If
+                gobjReceiveSocket = lobjSocket
+
+                lobjCommandSocket.send(GetConnectMessage())
+                SendMWAndMBPMessage(lobjCommandSocket)
+                ' The rest of what the HTTP CONNECT carries: indices board, auctions, net position.
+                Try
+                    For Each lstrMessage As String In GetConcizeIndexMessageString(True)
+                        lobjCommandSocket.send(lstrMessage)
+                    Next
+                    For Each lstrMessage As String In GetOpenAuctionMessage()
+                        lobjCommandSocket.send(lstrMessage)
+                    Next
+                    If gblnRefreshMTM Then
+                        For Each lstrMessage As String In GetOpenMBPMsgFromNetposition()
+                            lobjCommandSocket.send(lstrMessage)
+                        Next
+                    End If
+                Catch ex As Exception
+                    Debug.WriteLine("Error while sending open messages : " & ex.Message)
+                End Try
+                SetTextToStatusBarPanel(sbpBroadcast, "ON")
+                SetBorderStyleToStatusBarPanel(sbpBroadcast, StatusBarPanelBorderStyle.Raised)
+                SetTextToStatusBarPanel(sbpHeartBeat, "ON")
+                SetBorderStyleToStatusBarPanel(sbpHeartBeat, StatusBarPanelBorderStyle.Raised)
+
+                While gblnMDIClosing = False AndAlso lobjSocket.ConnectedToServer AndAlso gobjReceiveSocket Is lobjSocket
+                    lobjSocket.receive()
+                End While
+
+                SetTextToStatusBarPanel(sbpBroadcast, "OFF")
+                SetBorderStyleToStatusBarPanel(sbpBroadcast, StatusBarPanelBorderStyle.Sunken)
+                SetTextToStatusBarPanel(sbpHeartBeat, "OFF")
+                SetBorderStyleToStatusBarPanel(sbpHeartBeat, StatusBarPanelBorderStyle.Sunken)
+            End If
+            RemoveHandler lobjSocket.MessageArrived, AddressOf MessageReceived
+            lobjSocket.stop = True
+            If gblnMDIClosing = False Then Thread.Sleep(1000)
+        End While
+    End Sub
+
+    ''' <summary>
+    ''' Runs on gobjInteractiveThread when orders go over TCP, until the form is closing: connects
+    ''' the interactive socket to the interactive server, sends CONNECT and receives the order and
+    ''' trade messages until the socket is stopped or dropped, then connects again a second later.
+    ''' </summary>
+    Private Sub ConnectToIntractiveServer()
+        Dim lobjSocket As SocketHelper
+
+        While gblnMDIClosing = False
+            lobjSocket = New SocketHelper
+            AddHandler lobjSocket.MessageArrived, AddressOf MessageReceived
+            If lobjSocket.connect(gstrInteractiveIP, "TCP") Then
+                gobjInteractiveSocket = lobjSocket
+                lobjSocket.send(GetConnectMessage())
+                SetTextToStatusBarPanel(sbpInteractive, "ON")
+                SetBorderStyleToStatusBarPanel(sbpInteractive, StatusBarPanelBorderStyle.Raised)
+
+                While gblnMDIClosing = False AndAlso lobjSocket.ConnectedToServer
+                    lobjSocket.receive()
+                End While
+
+                SetTextToStatusBarPanel(sbpInteractive, "OFF")
+                SetBorderStyleToStatusBarPanel(sbpInteractive, StatusBarPanelBorderStyle.Sunken)
+            End If
+            RemoveHandler lobjSocket.MessageArrived, AddressOf MessageReceived
+            lobjSocket.stop = True
+            If gblnMDIClosing = False Then Thread.Sleep(1000)
+        End While
+    End Sub
+
     Private Sub InitialiseTicker()
         'Ticker Initialization
         If gobjTickerBSE.Visible = True Then
@@ -489,8 +587,13 @@ Partial Public Class frmMDI
     End Sub
 
     Private Sub stratMainMsgThread()
-
-
+        If mMainMsgThread IsNot Nothing Then
+            mMainMsgThread.Abort()
+            mMainMsgThread = Nothing
+        End If
+        mMainMsgThread = New Thread(AddressOf splitMesgAndProcess)
+        mMainMsgThread.Name = "Main Message Thread"
+        mMainMsgThread.Start()
     End Sub
 
     ''' <summary>
@@ -513,7 +616,7 @@ Partial Public Class frmMDI
                     While lFoundAt >= 0
                         lStringBuffer = lData.Substring(0, lFoundAt)
                         If lStringBuffer.Length > 0 Then
-                            mobjSync_MsgQueue.Enqueue(lStringBuffer)
+                            mobjSync_MsgQueue.Enqueue(New MessageArrivedEventArgs(lStringBuffer))
                         End If
                         lData = lData.Substring(lFoundAt + 1)
                         lFoundAt = lData.IndexOf(vbLf)
@@ -521,7 +624,7 @@ Partial Public Class frmMDI
                     ' The text after the last line feed is queued only if it is longer than one
                     ' character; shorter remainders are dropped.
                     If lData.Length > 1 Then
-                        mobjSync_MsgQueue.Enqueue(lData)
+                        mobjSync_MsgQueue.Enqueue(New MessageArrivedEventArgs(lData))
                     End If
 
                 End While
@@ -595,6 +698,70 @@ Partial Public Class frmMDI
         Catch ex As Exception
             Debug.WriteLine("Error in BroadcastMessagePump : " & ex.Message)
         End Try
+    End Sub
+
+    ''' <summary>
+    ''' Hands one line of the broadcast queue to the windows that show it: 61 quotes (expanded from
+    ''' the SETCOLUMNS layout when compact quotes are on) and 70 open interest to the market
+    ''' watches, 61 also to the web charts and the local LTP store; 60 depth to market depth, the
+    ''' net position and online MTM windows and the chart program; 72 index values to the indices
+    ''' board and index windows; 59 text to the broadcast messages window and the message pane.
+    ''' </summary>
+    Private Sub BroadcastMessageReceived(ByVal sender As Object, ByVal pobjMessageArrivedEventArgs As MessageArrivedEventArgs)
+        Dim lstrMessage As String = pobjMessageArrivedEventArgs.MessageString
+        Dim lintIndex As Integer
+        Try
+            Select Case lstrMessage.Substring(0, 2)
+                Case MessageIdentifiers.MESSAGE_MARKET_WATCH_TEXT, MessageIdentifiers.MESSAGE_OPEN_INTEREST_TEXT
+                    If gblnUseConsizedMWMsg AndAlso lstrMessage.StartsWith(MessageIdentifiers.MESSAGE_MARKET_WATCH_TEXT) Then
+                        lstrMessage = MessageConverter.ConstructFull61Message(lstrMessage)
+                    End If
+                    For lintIndex = 0 To gfrmMarketWatch.Length - 1
+                        If Not gfrmMarketWatch(lintIndex) Is Nothing AndAlso Not gfrmMarketWatch(lintIndex).IsDisposed Then
+                            gfrmMarketWatch(lintIndex).MessageArrived(lstrMessage)
+                        End If
+                    Next
+                    If lstrMessage.StartsWith(MessageIdentifiers.MESSAGE_MARKET_WATCH_TEXT) Then
+                        If gobjCharts.Count > 0 Then SetBroadcastMsgToCharts(lstrMessage)
+                        UpdateLTPinDatabase(lstrMessage)
+                    End If
+                Case MessageIdentifiers.MESSAGE_MARKET_BY_PRICE_TEXT
+                    If Not gfrmMarketByPrice Is Nothing AndAlso Not gfrmMarketByPrice.IsDisposed Then
+                        gfrmMarketByPrice.UpdateMarketByPrice(lstrMessage)
+                    End If
+                    RefreshMTMinNetposition(lstrMessage)
+                    If IsOnlineMTMOpen() Then gfrmOnlineMTMPL.UpdateOnlineMTM(lstrMessage)
+                    If Not gobjChartsListner Is Nothing Then gobjChartsListner.sendBroadcastToChart(lstrMessage & vbLf)
+                Case "72"
+                    Me.BeginInvoke(New MessageArrivedDelegate(AddressOf IndexMessageArrived), New Object() {lstrMessage})
+                Case "59"
+                    If Not gfrmMessages(1) Is Nothing AndAlso Not gfrmMessages(1).IsDisposed Then
+                        gfrmMessages(1).BeginInvoke(New MessageArrivedDelegate(AddressOf gfrmMessages(1).MessageArrived), New Object() {lstrMessage})
+                    End If
+                    CallAddMessageOnUIThread(lstrMessage)
+            End Select
+        Catch ex As Exception
+            Debug.WriteLine("Error in BroadcastMessageReceived : " & ex.Message)
+        End Try
+    End Sub
+
+    ''' <summary>
+    ''' Runs on the UI thread. An index line carries the index name in field 4, its value in field 5
+    ''' and its change in field 6; the index is updated in gobjIndicesByName and shown on the
+    ''' indices board and in its open index windows.
+    ''' </summary>
+    Private Sub IndexMessageArrived(ByVal pstrMessage As String)
+        Dim lobjRecordHelper As New RecordSplitter.RecordHelper(pstrMessage)
+        Dim lobjIndice As Indices = Nothing
+        If Not gobjIndicesByName Is Nothing Then
+            lobjIndice = CType(gobjIndicesByName.Item(lobjRecordHelper.getField(0, 4).Trim.ToUpper), Indices)
+        End If
+        If Not lobjIndice Is Nothing Then
+            lobjIndice.Value = lobjRecordHelper.getField(0, 5)
+            lobjIndice.ChangeValue = lobjRecordHelper.getField(0, 6)
+            UpdateIndexControl(lobjIndice)
+            UpdateIndexForms(lobjIndice, pstrMessage)
+        End If
     End Sub
 
     Private Sub InteractiveMessagePump()

@@ -556,6 +556,20 @@ Partial Public Class frmMDI
 
 #End Region
 
+    ' Quote positions (MultiLegMW.BROADCAST_MSG_NEW) that OpenArbitrageOrder reads. SEL_PRICE and
+    ' BUY_PRICE give the exchanges of the best sell and buy, whose prices and quantities are then
+    ' read for those exchanges. A fixed-row watch takes its exchanges from its legs instead.
+    Private Const SEL_PRICE As Integer = MultiLegMW.MultiLegMW.BROADCAST_MSG_NEW.SellExchange
+    Private Const BUY_PRICE As Integer = MultiLegMW.MultiLegMW.BROADCAST_MSG_NEW.BuyExchange
+    Private Const CPrice As Integer = MultiLegMW.MultiLegMW.BROADCAST_MSG_NEW.LastTradePrice
+    Private Const BEST_BUY_PRICE As Integer = MultiLegMW.MultiLegMW.BROADCAST_MSG_NEW.BuyPrice
+    Private Const BEST_SELL_PRICE As Integer = MultiLegMW.MultiLegMW.BROADCAST_MSG_NEW.SellPrice
+    Private Const Volume As Integer = MultiLegMW.MultiLegMW.BROADCAST_MSG_NEW.BuyQuantity
+    Private Const SEL_QUANTITY As Integer = MultiLegMW.MultiLegMW.BROADCAST_MSG_NEW.SellQuantity
+    Private Const DEFAULT_VALUE As String = "0"
+    Private Const DEFAULT_STRING_VALUE As String = ""
+    Private Const JACKBOX_NONARRAY_MW As Long = MultiLegMW.MultilegMarketWatchType.FixedRowMarketWatch
+
     Private Sub OpenArbitrageOrder(ByVal pobjEvent As System.Windows.Forms.KeyEventArgs)
 
 
@@ -814,7 +828,7 @@ Partial Public Class frmMDI
             ' application logs out with the Exit option.
             MessageBox.Show("Failed to copy DataBase Files. Possible cause you dont have SQL Express properlly installed. ", " Masters Copy Failed ", MessageBoxButtons.OK, MessageBoxIcon.Information)
             'for master if Copy Masters failed Then Exit Application
-            LogOut(LogoutButtons.Exit, "", True)
+            LogOut(LOG_OUT.AFTER_LOGIN_EXIT, "", True)
         End If
         CopyDataBases = blnDataBaseCreated
 1:

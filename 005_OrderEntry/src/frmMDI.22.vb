@@ -281,11 +281,11 @@ Partial Public Class frmMDI
     End Function
 
     ''' <summary>
-    ''' Variant driven by the active MDI child. Unlike the public overload, when the child has no
-    ''' mapping the MDI mapping is used but TargetObject stays the child, so parameter values are
+    ''' Variant driven by the active MDI child. Unlike the two-argument overload, when the child has
+    ''' no mapping the MDI mapping is used but TargetObject stays the child, so parameter values are
     ''' read from the child.
     ''' </summary>
-    Private Function CallKeyMappedFunction(ByRef e As KeyEventArgs) As Boolean
+    Public Function CallKeyMappedFunction(ByRef e As KeyEventArgs) As Boolean
         Dim blnUpdateDefaultVal As Boolean = False
         Dim blnFormDisplayFlag As Boolean
         Dim strTempFuncName As String

@@ -332,7 +332,7 @@ Partial Public Class frmMDI
             Try
                 ' The image is stretched to the display rectangle minus 100 pixels in height. For
                 ' example, 1024x700 becomes 1024x600. A load failure just leaves no background.
-                Me.BackgroundImage = New Bitmap(CType(New Bitmap(Application.StartupPath() & "\" & strImageUrl), Image), Me.DisplayRectangle.Width, Me.DisplayRectangle.Height - 100)
+                Me.BackgroundImage = New Bitmap(CType(New Bitmap(IO.Path.Combine(Application.StartupPath(), strImageUrl)), Image), Me.DisplayRectangle.Width, Me.DisplayRectangle.Height - 100)
 
 
             Catch ex As Exception

@@ -9,6 +9,9 @@ Imports MagicLibrary
 Imports System.Collections
 Imports Portfolio.clsPortfolio
 Imports Constants
+Imports Constants.General
+Imports Constants.MessageIdentifiers
+Imports Constants.StockConstants
 Imports Utilities.UtilitiesHelper
 
 #End Region
@@ -75,15 +78,15 @@ Partial Public Class frmMDI
                         ' value, not the display text.
                         lstrMkt = pobjRecordHelper.getField(FromRecord:=0, Index:=OrderStreamFields.INSTRUMENT).Trim()
                         lstrToken = pobjRecordHelper.getField(FromRecord:=0, Index:=OrderStreamFields.TOKEN).Trim()
+                        lstrInstr = pobjRecordHelper.getField(FromRecord:=0, Index:=OrderStreamFields.SCRIPCODE).Trim()
                         If UCase(lstrMkt) <> UCase(MKT_EQUITY_VALUE) Then
                             ' For non-equity instruments, the display segment is looked up from
-                            ' the token rather than from the instrument field.
-                            pobjRecordHelper.setField(Fromrecord:=0, Index:=OrderStreamFields.INSTRUMENT, Value:=gobjUtilityEMS.GetSegmentString(gobjUtilityEMS.GetSegmentIDBasedonInstrument(lstrToken)))
+                            ' the instrument type.
+                            pobjRecordHelper.setField(Fromrecord:=0, Index:=OrderStreamFields.INSTRUMENT, Value:=gobjUtilityEMS.GetSegmentString(gobjUtilityEMS.GetSegmentIDBasedonInstrument(lstrInstr)))
                         Else
                             pobjRecordHelper.setField(Fromrecord:=0, Index:=OrderStreamFields.INSTRUMENT, Value:="Equity")
                         End If
 
-                        lstrInstr = pobjRecordHelper.getField(FromRecord:=0, Index:=OrderStreamFields.SCRIPCODE).Trim()
                         lstrLimitMKT = pobjRecordHelper.getField(FromRecord:=0, Index:=OrderStreamFields.LIMITMARKET).Trim()
                         lstrTotQty = pobjRecordHelper.getField(FromRecord:=0, Index:=OrderStreamFields.TOTALQUANTITY).Trim()
 
@@ -203,12 +206,12 @@ Partial Public Class frmMDI
                     lstrMkt = pobjRecordHelper.getField(FromRecord:=0, Index:=TradeStreamFields.INSTRUMENT).Trim()
                     lstrToken = pobjRecordHelper.getField(FromRecord:=0, Index:=TradeStreamFields.TOKEN).Trim()
 
-                    ' Trades always get a display segment derived from the token, even for equity.
-                    ' Orders use "Equity" for that case instead.
-                    pobjRecordHelper.setField(Fromrecord:=0, Index:=TradeStreamFields.SEGMENTS, Value:=gobjUtilityEMS.GetSegmentString(gobjUtilityEMS.GetSegmentIDBasedonInstrument(lstrToken)))
-
-
                     lstrInstr = pobjRecordHelper.getField(FromRecord:=0, Index:=TradeStreamFields.SCRIPCODE).Trim()
+
+                    ' Trades always get a display segment derived from the instrument type, even
+                    ' for equity. Orders use "Equity" for that case instead.
+                    pobjRecordHelper.setField(Fromrecord:=0, Index:=TradeStreamFields.SEGMENTS, Value:=gobjUtilityEMS.GetSegmentString(gobjUtilityEMS.GetSegmentIDBasedonInstrument(lstrInstr)))
+
                     lstrLimitMKT = pobjRecordHelper.getField(FromRecord:=0, Index:=TradeStreamFields.TRADEPRICE).Trim()
 
 

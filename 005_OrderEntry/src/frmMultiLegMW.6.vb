@@ -1,5 +1,6 @@
 Imports System.Collections.Generic
 Imports Constants
+Imports Constants.General
 Imports System.Text
 
 Partial Public Class frmMultiLegMW

@@ -284,7 +284,11 @@ Partial Public Class frmMypf
 
     End Sub
 
-    Private Sub DataRefresh()
+    ''' <summary>
+    ''' Lists the portfolio entries of the checked symbol and returns their count ("0" for none or
+    ''' an error reply).
+    ''' </summary>
+    Private Function Modify() As String
 
         ' Column 0 is kept narrow as the check-box column. It is set again after the list is
         ' reloaded.
@@ -327,7 +331,7 @@ Partial Public Class frmMypf
             MessageBox.Show("Please select Exchange NORVEVO for Futures & Options.", gstrMyTitle, MessageBoxButtons.OK, MessageBoxIcon.Information)
             Me.cmbExchange.Focus()
             Me.Cursor = Cursors.Default
-            Return
+            Return "0"
         End If
         strResponseDataName = GetDataFromServer(Constants.UserConstants.SERVLET_SearchPortfolioScript, strFieldNames, strFieldData, False, Nothing)
         colFieldsPositionName = strResponseDataName.Split(CChar("|"))
@@ -342,12 +346,129 @@ Partial Public Class frmMypf
             Dim nextRecordCode As String = (strResponseDataName.Substring(strResponseDataName.LastIndexOf("~") + 1, strResponseDataName.Length - ((strResponseDataName.LastIndexOf("~")) + 1)))
             Dim subRecordData As String = (strResponseDataName.Substring(0, strResponseDataName.LastIndexOf("~")))
             recInfoName = New RecordHelper(subRecordData)
+            ' Edit and Delete read the checked row's fields from this reply.
+            Me.totalqty = strResponseDataName.Split("~"c)
             ctlInheritedList.SetMessage(recInfoName)
         Else
         End If
         Me.Cursor = Cursors.Default
         ctlInheritedList.Columns(0).Width = 20
+        Return colFieldsPositionName(2)
 
+    End Function
+
+    ''' <summary>
+    ''' Names of the Portfolio request in the slots setData fills (the last two slots are
+    ''' GetDataFromServer's); the add panel stays hidden until Add or Edit.
+    ''' </summary>
+    Private Sub frmMypf_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
+        mstrNameParameters(0) = Constants.SearchConstants.PARAMEXCHANGE
+        mstrNameParameters(1) = Constants.UserConstants.PARAMPORTFOLIOTYPE1
+        mstrNameParameters(2) = Constants.UserBean.f_BackOfficeId
+        mstrNameParameters(3) = Constants.UserConstants.PARAMFROMDATE1
+        mstrNameParameters(4) = Constants.UserConstants.PARAMTODATE1
+        mstrNameParameters(5) = "Market"
+
+        ctlBackOffice.LoginDetails = gobjUtilityLoginDetails
+        cmbExchange.SelectedIndex = 0
+        cmbPFType.SelectedIndex = 0
+        cmbMarket.SelectedIndex = 0
+        cboExchange.SelectedIndex = 0
+        cboSeries.SelectedIndex = 0
+        cboBUYSELL.SelectedIndex = 0
+        pnlAdd.Visible = False
+        btnScriptdelete.Visible = False
+        btnEdit.Enabled = False
+    End Sub
+
+    ''' <summary>
+    ''' Lists the entries behind the checked holding, so one of them can be edited or deleted.
+    ''' </summary>
+    Private Sub btnModify_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnModify.Click
+        If ctlInheritedList.CheckedItems.Count = 0 OrElse ctlInheritedList.CheckedItems(0).SubItems(1).Text = "Total" Then
+            MessageBox.Show("Please select proper Symbol!!", gstrMyTitle, MessageBoxButtons.OK, MessageBoxIcon.Information)
+            Return
+        End If
+        If ctlInheritedList.CheckedItems.Count > 1 Then
+            MessageBox.Show("Please select only one symbol!!", gstrMyTitle, MessageBoxButtons.OK, MessageBoxIcon.Information)
+            Return
+        End If
+
+        btnDisable()
+        If Modify() = "0" Then
+            MessageBox.Show("No Records Found !!", gstrMyTitle, MessageBoxButtons.OK, MessageBoxIcon.Information)
+        Else
+            btnEdit.Enabled = True
+        End If
+    End Sub
+
+    ''' <summary>
+    ''' Adds the holding typed in the add panel to the client's portfolio and lists the portfolio
+    ''' again.
+    ''' </summary>
+    Private Sub btnScriptadd_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnScriptadd.Click
+        Dim lstrFieldNames(10) As String
+        Dim lstrFieldData(10) As String
+        Dim lstrResponse() As String
+
+        If ctlBackOffice.SubUserBackOfficeId = "" Then
+            MessageBox.Show("please enter client code !!", gstrMyTitle, MessageBoxButtons.OK, MessageBoxIcon.Information)
+            ctlBackOffice.Focus()
+            Return
+        End If
+        If txtSymbol.Text.Trim = "" Then
+            MessageBox.Show("Please Enter Symbol !!", gstrMyTitle, MessageBoxButtons.OK, MessageBoxIcon.Information)
+            txtSymbol.Focus()
+            Return
+        End If
+        If txtQty.Text = "" Then
+            MessageBox.Show("Please Enter Quantity !!", gstrMyTitle, MessageBoxButtons.OK, MessageBoxIcon.Information)
+            txtQty.Focus()
+            Return
+        ElseIf IsInteger(txtQty.Text) = False Then
+            MessageBox.Show("Please Enter numbers!!", gstrMyTitle, MessageBoxButtons.OK, MessageBoxIcon.Information)
+            txtQty.Focus()
+            Return
+        ElseIf txtPrice.Text = "" Then
+            MessageBox.Show("Please Enter Price !!", gstrMyTitle, MessageBoxButtons.OK, MessageBoxIcon.Information)
+            txtPrice.Focus()
+            Return
+        ElseIf IsPositiveNumber(txtPrice.Text) = False Then
+            MessageBox.Show("Please Enter Numbers OR Decimal Numbers!!", gstrMyTitle, MessageBoxButtons.OK, MessageBoxIcon.Information)
+            txtPrice.Focus()
+            Return
+        End If
+
+        ' Exchange, market and buy/sell go out as 1-based combo codes, as in the portfolio list.
+        lstrFieldNames(0) = Constants.SearchConstants.PARAMEXCHANGE
+        lstrFieldData(0) = CStr(cboExchange.SelectedIndex + 1)
+        lstrFieldNames(1) = "Market"
+        lstrFieldData(1) = CStr(cmbMarket.SelectedIndex + 1)
+        lstrFieldNames(2) = Constants.UserBean.f_BackOfficeId
+        lstrFieldData(2) = ctlBackOffice.SubUserBackOfficeId
+        lstrFieldNames(3) = Constants.SearchConstants.PARAMSYMBOL
+        lstrFieldData(3) = txtSymbol.Text.Trim.ToUpper
+        lstrFieldNames(4) = Constants.SearchConstants.PARAMSERIES
+        lstrFieldData(4) = cboSeries.Text
+        lstrFieldNames(5) = Constants.SearchConstants.PARAMBUYSELLINDICATOR
+        lstrFieldData(5) = CStr(cboBUYSELL.SelectedIndex + 1)
+        lstrFieldNames(6) = Constants.UserConstants.PARAMQUANTITY1
+        lstrFieldData(6) = txtQty.Text
+        lstrFieldNames(7) = Constants.UserConstants.PARAMPRICE1
+        lstrFieldData(7) = txtPrice.Text
+        lstrFieldNames(8) = Constants.UserConstants.PARAMSAUDADATE1
+        lstrFieldData(8) = Strings.Format(txtSaudaDate.Value, "MM-dd-yyyy")
+
+        Me.Cursor = Cursors.WaitCursor
+        lstrResponse = GetDataFromServer(Constants.UserConstants.SERVLET_AddPortfolioScript, lstrFieldNames, lstrFieldData, False, Nothing).Split(CChar("|"))
+        Me.Cursor = Cursors.Default
+        If lstrResponse(0) = "1" Then
+            MessageBox.Show(lstrResponse(1))
+        Else
+            MessageBox.Show(lstrResponse(1), gstrMyTitle, MessageBoxButtons.OK, MessageBoxIcon.Information)
+            pnlAdd.Hide()
+            btnRefresh_Click(sender, e)
+        End If
     End Sub
 
     Private Sub btnDisable()

@@ -137,8 +137,8 @@ Partial Class frmOrdTrdSummary
         ' With no account given, the back-office prefix, if any, is shown as the selected account.
         ' It is not passed on as a filter, because pstrBackOfficeId stays "".
         If pstrBackOfficeId.Trim.Length = 0 Then
-            If BackOffice.AccountPrefix.Trim.Length > 0 Then
-                ctlSearchControl.SelectedAccount = BackOffice.AccountPrefix
+            If LoginBackOfficeIdControl.BackOffice.AccountPrefix.Trim.Length > 0 Then
+                ctlSearchControl.SelectedAccount = LoginBackOfficeIdControl.BackOffice.AccountPrefix
             End If
         Else
             pstrBackOfficeId = ctlSearchControl.SelectedAccount
@@ -615,8 +615,8 @@ Partial Class frmOrdTrdSummary
     Public Sub SetPrefix(Optional ByVal pblnSetPrefix As Boolean = True)
         If pblnSetPrefix Then
 
-            If BackOffice.AccountPrefix.Trim.Length > 0 Then
-                ctlSearchControl.SelectedAccount = BackOffice.AccountPrefix
+            If LoginBackOfficeIdControl.BackOffice.AccountPrefix.Trim.Length > 0 Then
+                ctlSearchControl.SelectedAccount = LoginBackOfficeIdControl.BackOffice.AccountPrefix
             End If
         End If
     End Sub

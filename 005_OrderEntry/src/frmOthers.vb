@@ -69,6 +69,18 @@ Public Class frmListRightLimits
 
     End Sub
 
+    Private Sub InitializeCustomComponent()
+        Dim lfrmRightsLimits As New frmRightsLimits
+        lfrmRightsLimits.ListRightsLimits = ctlListRightLimits
+        ctlListRightLimits.GetParentForm = Me
+        ctlListRightLimits.IsMdiChild = gblnMDIChild
+        ctlListRightLimits.CalledForm = lfrmRightsLimits
+        ctlListRightLimits.RightsLimits = lfrmRightsLimits.RightsLimits
+        ctlListRightLimits.ProfileVisible = gblnProfiles
+        AddHandler FormClosing1, AddressOf ctlListRightLimits.MainFormIsActuallyClosed
+        AddHandler FormClosing2, AddressOf lfrmRightsLimits.ParentFormClosing
+    End Sub
+
 
     ''' <summary>
     ''' FormClosing1 listeners always run before FormClosing2 ones.

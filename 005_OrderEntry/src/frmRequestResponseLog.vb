@@ -76,7 +76,7 @@ Public Class frmRequestResponseLog
         Dim strResponse As New Text.StringBuilder
         Dim strResultSet() As String
         Dim strDelimiters(0) As Char
-        strDelimiters(0) = Delimiters.Chr126
+        strDelimiters(0) = Constants.Characters.TILDA_CHAR
 
         ' Every exit path must reach ResumeLayout to keep the suspend and resume calls balanced.
         SuspendLayout()
@@ -155,7 +155,7 @@ Public Class frmRequestResponseLog
         Dim strResponse As New Text.StringBuilder
         Dim strResultSet() As String
         Dim strDelimiters(0) As Char
-        strDelimiters(0) = Delimiters.Chr126
+        strDelimiters(0) = Constants.Characters.TILDA_CHAR
 
         SuspendLayout()
         rtfRequest.Clear()

@@ -33,7 +33,7 @@ Partial Public Class frmSMSMailUserAlert
             sParameterNameList(0) = "LoginKey"
             sParameterNameList(1) = "USBackOfficeId"
 
-            sParameterValueList(0) = gobjUtilityLoginDetails.LoginKey
+            sParameterValueList(0) = gobjUtilityLoginDetails.LoginKeyValue
             sParameterValueList(1) = ctlBackofficeIdControl.SubUserBackOfficeId
 
 
@@ -116,7 +116,7 @@ Partial Public Class frmSMSMailUserAlert
             sParameterNameList(5) = "timeInterval"
             sParameterNameList(6) = "smsTimeInterval"
 
-            sParameterValueList(0) = gobjUtilityLoginDetails.LoginKey
+            sParameterValueList(0) = gobjUtilityLoginDetails.LoginKeyValue
             sParameterValueList(1) = ctlBackofficeIdControl.SubUserBackOfficeId
             If chkEndOfDayMail.Checked Then
                 ' Sends 1 or 0, the same end-of-day flag the refresh reads from field 1.

@@ -86,7 +86,7 @@ ByRef objLVCOLUMN As LV_COLUMN) As Int32
                 ' Each line must be "id,name". The first line that fails to parse ends reading,
                 ' and screens already added stay. A missing file leaves the list empty because the
                 ' exception is swallowed.
-                Me.cboScreenName.Items.Add(New ScreenIds(CLng(mstrScreenIds(0)), mstrScreenIds(1)))
+                Me.cboScreenName.Items.Add(New InheritedList.ScreenIds(CLng(mstrScreenIds(0)), mstrScreenIds(1)))
             End While
         Catch objException As Exception
         Finally
@@ -108,7 +108,7 @@ ByRef objLVCOLUMN As LV_COLUMN) As Int32
 
 
     Private Sub LoadScreenFields()
-        Dim objScreenIds As ScreenIds
+        Dim objScreenIds As InheritedList.ScreenIds
 
         'Screen Names
         ReDim mstrSaveParameterNames(UserScreenFieldBean.NUMBER_OF_USERSCREENFIELD_PARAMETERS)
@@ -152,7 +152,7 @@ ByRef objLVCOLUMN As LV_COLUMN) As Int32
     End Sub
 
     Private Sub btnGetScreenFields_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnGetScreenFields.Click
-        Dim objScreenIds As ScreenIds
+        Dim objScreenIds As InheritedList.ScreenIds
         For Each objScreenIds In Me.cboScreenName.Items
             ' No match leaves the previous screen id; with duplicate names the last match wins.
             If objScreenIds.ScreenName = Me.cboScreenName.Text Then

@@ -117,7 +117,7 @@ Public Class frmScreenFieldsSQL
                 strId = strLine.Split(strDelimit)
                 ' Each line must be "id,name". A line without a comma or with a non-numeric id
                 ' throws, and the Catch then silently stops reading the remaining lines.
-                cboScreenName.Items.Add(New ScreenIds(CLng(strId(0)), strId(1)))
+                cboScreenName.Items.Add(New ScreenIdsSQL(CLng(strId(0)), strId(1)))
             End While
 
         Catch ex As Exception
@@ -295,7 +295,7 @@ Public Class frmScreenFieldsSQL
         Dim strData As String
         Dim lvcLVCOLUMN As LV_COLUMN
         Dim strFieldName As String
-        Dim colFldHeader As ListView.ColumnHeader
+        Dim colFldHeader As ColumnHeader
 
         lvcLVCOLUMN = New LV_COLUMN
         ' 0x20 is LVCF_ORDER, so LVM_GETCOLUMN fills in only iOrder.

@@ -15,7 +15,7 @@ Public Class frmSplash
         ' scaled to the panel size.
         If System.IO.File.Exists(Application.StartupPath & "\Splash.JPG") Then
             ' set the Background image from the ApplicationPath
-            Me.pnlmain.BackgroundImage = New Bitmap(New Bitmap(Application.StartupPath & "\Splash.JPG"), Me.pnlmain.DisplayRectangle.Width, Me.pnlmain.DisplayRectangle.Height)
+            Me.pnlmain.BackgroundImage = New Bitmap(New Bitmap(IO.Path.Combine(Application.StartupPath, "Splash.JPG")), Me.pnlmain.DisplayRectangle.Width, Me.pnlmain.DisplayRectangle.Height)
         End If
     End Sub
 End Class

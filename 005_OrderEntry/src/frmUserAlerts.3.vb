@@ -33,8 +33,8 @@ Partial Public Class frmUserAlerts
         Dim intCount As Integer
         Dim objControl As Control
         For intCount = 0 To intControlCount - 1
-            stPriceType = mobjRecordHelper.getFieldByName(ROW_DATA_START + 3 + intCount, f_PriceType, ROW_DATA_START + 2)
-            stCount = mobjRecordHelper.getFieldByName(ROW_DATA_START + 3 + intCount, f_Count, ROW_DATA_START + 2)
+            stPriceType = mobjRecordHelper.getFieldByName(ROW_DATA_START + 3 + intCount, Constants.UserAlertDetailBean.f_PriceType, ROW_DATA_START + 2)
+            stCount = mobjRecordHelper.getFieldByName(ROW_DATA_START + 3 + intCount, Constants.UserAlertDetailBean.f_Count, ROW_DATA_START + 2)
             mobjAssignedPriceTypes.Add(intCount, GetPriceTypeName(CInt(stPriceType)))
             For Each objControl In pobjControl.Controls
                 Try
@@ -77,7 +77,7 @@ Partial Public Class frmUserAlerts
                     ' throws, and this loop has no Try.
                     If objPanelControl.Name.Substring(3).StartsWith(CStr(mobjControlNames(intCount1))) Then
                         If objPanelControl.GetType.ToString = TYPE_TEXT_BOX Then
-                            stValue = mobjRecordHelper.getFieldByName(ROW_DATA_START + 3 + intCount1, f_Value, ROW_DATA_START + 2)
+                            stValue = mobjRecordHelper.getFieldByName(ROW_DATA_START + 3 + intCount1, Constants.UserAlertDetailBean.f_Value, ROW_DATA_START + 2)
 
                             If Not stValue Is Nothing AndAlso stValue <> "" Then
                                 If Not CType(objPanelControl, TextBox).Tag Is Nothing Then
@@ -98,10 +98,10 @@ Partial Public Class frmUserAlerts
                         If objPanelControl.GetType.ToString = TYPE_COMBO_BOX Then
                             ' CInt throws on an empty or non-numeric field. That exception leaves
                             ' the method, because this loop has no Try.
-                            CType(objPanelControl, ComboBox).Text = GetTypeValue(CInt(mobjRecordHelper.getFieldByName(ROW_DATA_START + 3 + intCount1, f_Type, ROW_DATA_START + 2)))
+                            CType(objPanelControl, ComboBox).Text = GetTypeValue(CInt(mobjRecordHelper.getFieldByName(ROW_DATA_START + 3 + intCount1, Constants.UserAlertDetailBean.f_Type, ROW_DATA_START + 2)))
                         End If
                         If objPanelControl.GetType.ToString = TYPE_RADIO_BUTTON Then
-                            stValue = mobjRecordHelper.getFieldByName(ROW_DATA_START + 3 + intCount1, f_ValueType, ROW_DATA_START + 2)
+                            stValue = mobjRecordHelper.getFieldByName(ROW_DATA_START + 3 + intCount1, Constants.UserAlertDetailBean.f_ValueType, ROW_DATA_START + 2)
                             ' Radio buttons matched here must carry a Tag, or ToString throws.
                             If CType(objPanelControl, RadioButton).Tag.ToString.ToUpper = GetValueType(CInt(stValue)).ToString.ToUpper Then
                                 CType(objPanelControl, RadioButton).Checked = True
@@ -114,7 +114,7 @@ Partial Public Class frmUserAlerts
                             Dim objPanelControl1 As Control
                             For Each objPanelControl1 In objPanelControl.Controls
                                 If objPanelControl1.GetType.ToString = TYPE_RADIO_BUTTON Then
-                                    stValue = mobjRecordHelper.getFieldByName(ROW_DATA_START + 3 + intCount1, f_ValueType, ROW_DATA_START + 2)
+                                    stValue = mobjRecordHelper.getFieldByName(ROW_DATA_START + 3 + intCount1, Constants.UserAlertDetailBean.f_ValueType, ROW_DATA_START + 2)
                                     If CType(objPanelControl1, RadioButton).Tag.ToString.ToUpper = GetValueType(CInt(stValue)).ToString.ToUpper Then
                                         CType(objPanelControl1, RadioButton).Checked = True
                                     End If

@@ -214,11 +214,11 @@ Partial Public Class frmUserAlerts
                         If lobjControl1.GetType.ToString = TYPE_COMBO_BOX Then
                             lstrValue = CType(lobjControl1, ComboBox).Text
 
-                            mobjRecordHelper.setFieldByName(ROW_DATA_START, f_Value & CStr(lintCount), lstrValue)
+                            mobjRecordHelper.setFieldByName(ROW_DATA_START, Constants.UserAlertDetailBean.f_Value & CStr(lintCount), lstrValue)
                         ElseIf lobjControl1.GetType.ToString = TYPE_TEXT_BOX Then
                             lstrValue = CType(lobjControl1, TextBox).Text
 
-                            mobjRecordHelper.setFieldByName(ROW_DATA_START, f_Value & CStr(lintCount), lstrValue)
+                            mobjRecordHelper.setFieldByName(ROW_DATA_START, Constants.UserAlertDetailBean.f_Value & CStr(lintCount), lstrValue)
                         ElseIf lobjControl1.GetType.ToString = TYPE_PANEL Then
                         End If
                     End If

@@ -6,6 +6,7 @@ Imports LoginBackOfficeIdControl
 Imports Utilities.UtilitiesHelper
 Imports RecordSplitter
 Imports Constants
+Imports Constants.General
 Imports ExportData
 
 Public Class frmUserBankDetails

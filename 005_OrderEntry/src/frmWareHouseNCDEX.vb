@@ -218,8 +218,8 @@ Partial Public Class frmWareHouseNCDEX
 
     Private Sub frmWareHouseNCDEX_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
         Me.btnClearAll.Enabled = False
-        Me.ctlInheritedList.Columns.Add("Symbol", Me.ctlInheritedList.Width / 2 - 2, HorizontalAlignment.Left)
-        Me.ctlInheritedList.Columns.Add("Location Name", Me.ctlInheritedList.Width / 2 - 2, HorizontalAlignment.Center)
+        Me.ctlInheritedList.Columns.Add("Symbol", CInt(Me.ctlInheritedList.Width / 2 - 2), HorizontalAlignment.Left)
+        Me.ctlInheritedList.Columns.Add("Location Name", CInt(Me.ctlInheritedList.Width / 2 - 2), HorizontalAlignment.Center)
         ' Nothing here enables this box, so the details stay display-only.
         Me.grpWarehouseDetails.Enabled = False
     End Sub

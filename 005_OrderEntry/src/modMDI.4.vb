@@ -368,6 +368,12 @@ Partial Module modMDI
                 End Try
             End If
 
+            ' The chart viewer connects back to this listener for its depth lines.
+            If gobjChartsListner Is Nothing Then
+                gobjChartsListner = New ChartsListner
+                gobjChartsListner.startListner()
+            End If
+
             ' Shell returns the new process ID, kept so the viewer can be killed later.
             mintChartExeProcId = Shell("Chart.exe " & pstrkey, AppWinStyle.MaximizedFocus)
         Catch ex As Exception
@@ -388,6 +394,11 @@ Partial Module modMDI
                 Catch ex As Exception
                     mintChartExeProcId = 0
                 End Try
+            End If
+
+            If Not gobjChartsListner Is Nothing Then
+                gobjChartsListner.stopListenerthread()
+                gobjChartsListner = Nothing
             End If
 
             If File.Exists(Application.StartupPath & CHART_EXE_BO_FILE_NAME) Then

@@ -222,6 +222,7 @@ Partial Module modMDI
     Public Const UsefullLinksFile As String = "UsefullLinks.txt"
 
     Private mintChartExeProcId As Integer
+    Public gobjChartsListner As ChartsListner
     Public Const CHART_EXE_BO_FILE_NAME As String = "\BusinessLogic.data"
     Public gfrmFloatingOrder As frmFloatingOrder
     Public gblnConnectedToServerEntered As Boolean

@@ -120,16 +120,16 @@ Partial Public Class frmListOrders
     End Function
 
 
-    Private Sub ctlInheritedList_LostFocus(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub ctlInheritedList_LostFocus(ByVal sender As Object, ByVal e As System.EventArgs) Handles ctlInheritedList.LostFocus
         mblnFocusOnOrdList = False
     End Sub
 
-    Private Sub ctlInheritedList_GotFocus(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub ctlInheritedList_GotFocus(ByVal sender As Object, ByVal e As System.EventArgs) Handles ctlInheritedList.GotFocus
         mblnFocusOnOrdList = True
     End Sub
 
 
-    Private Sub frmListOrders_GotFocus(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub frmListOrders_GotFocus(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.GotFocus
 
         ctlInheritedList.Focus()
         ' An existing selection is kept. An empty list is left alone.

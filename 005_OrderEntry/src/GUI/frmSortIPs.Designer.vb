@@ -1,4 +1,3 @@
-Namespace GUI
 Partial Class frmSortIPs
 #Region "Windows Form Designer generated code "
 
@@ -128,4 +127,3 @@ Partial Class frmSortIPs
 #End Region
 
 End Class
-End Namespace

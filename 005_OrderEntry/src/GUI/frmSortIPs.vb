@@ -3,7 +3,6 @@ Option Explicit On
 
 Imports System.Text
 
-Namespace GUI
 Public Class frmSortIPs
     Inherits GUI.cmpForm
 
@@ -116,4 +115,3 @@ Public Class frmSortIPs
 
 
 End Class
-End Namespace

@@ -32,8 +32,8 @@ Public Class ScreenFieldsArraylist
         ' returned when none matches.
         Dim lintCounter As Integer
         For lintCounter = 0 To Me.Count - 1
-            If DirectCast(Me.Item(lintCounter), Screen.ScreenField).DisplayName.Trim.ToUpper = lstrFieldDisplayName.Trim.ToUpper Then
-                FetchPositionBasedOnName = DirectCast(Me.Item(lintCounter), Screen.ScreenField).Position
+            If DirectCast(Me.Item(lintCounter), InheritedList.LocalDb.Screen.ScreenField).DisplayName.Trim.ToUpper = lstrFieldDisplayName.Trim.ToUpper Then
+                FetchPositionBasedOnName = DirectCast(Me.Item(lintCounter), InheritedList.LocalDb.Screen.ScreenField).Position
                 Exit For
             End If
         Next

@@ -213,7 +213,7 @@ Namespace OrderEntry
                 ' already loaded.
                 SetValuesToControl(pblnAddOrderEntery)
 
-                If mobjOrderEntry.Mode = clsEMS.enumOrderMode.EnumNew OrElse mobjOrderEntry.Mode = clsEMS.enumOrderMode.EnumTemplate Then
+                If mobjOrderEntry.Mode = MODES.Add OrElse mobjOrderEntry.Mode = MODES.Arbitrage Then
                     If Me.cboBookType.Items.Count > 0 Then
                         ' New and template orders always start on the first book type. The
                         ' protection field is then recomputed for that type.
@@ -238,7 +238,7 @@ Namespace OrderEntry
                 End If
 
 
-                If Me.mobjOrderEntry.Mode = clsEMS.enumOrderMode.EnumAmended Then
+                If Me.mobjOrderEntry.Mode = MODES.Edit Then
                     ' On amendment, NORVEVO derivatives keep book type editable. Elsewhere it stays
                     ' editable only for stop-loss orders.
                     If CStr(gobjUtilityEMS.GetExchangeId(mobjOrderEntry.Exchange)) = Constants.General.EX_NORVEVO_VALUE AndAlso CStr(gobjUtilityEMS.GetMarketId(mobjOrderEntry.Market)) = Constants.General.MKT_DERIVATIVE_VALUE Then
@@ -288,7 +288,7 @@ Namespace OrderEntry
         Private Sub SetValuesFromControl()
             ' New and template orders take every field from the screen. Amendments take only
             ' price, quantity, trigger and validity. Any other mode writes nothing.
-            If Me.mobjOrderEntry.Mode = clsEMS.enumOrderMode.EnumNew OrElse Me.mobjOrderEntry.Mode = clsEMS.enumOrderMode.EnumTemplate Then
+            If Me.mobjOrderEntry.Mode = MODES.Add OrElse Me.mobjOrderEntry.Mode = MODES.Arbitrage Then
                 Me.mobjOrderEntry.Exchange = Me.cboExchange.Text
                 mobjOrderEntry.InstrumentName = Me.ctlContractSelector.InstrumentName
 
@@ -347,7 +347,7 @@ Namespace OrderEntry
 
                 Me.mobjOrderEntry.ParticipantCode = Me.txtParticipantCode.Text
 
-            ElseIf Me.mobjOrderEntry.Mode = clsEMS.enumOrderMode.EnumAmended Then
+            ElseIf Me.mobjOrderEntry.Mode = MODES.Edit Then
 
                 Me.mobjOrderEntry.Volume = Me.txtVolume.Text.Trim
                 Me.mobjOrderEntry.DisclosedVolume = Me.txtDisclosedVolume.Text.Trim
@@ -439,15 +439,15 @@ Namespace OrderEntry
 
             ' Amended orders always show their own quantity, price and disclosed volume. The
             ' defaults apply only to new and template orders.
-            If gblnUseDefaultQuantity = False Or Me.mobjOrderEntry.Mode = clsEMS.enumOrderMode.EnumAmended Then
+            If gblnUseDefaultQuantity = False Or Me.mobjOrderEntry.Mode = MODES.Edit Then
                 Me.txtVolume.Text = Me.mobjOrderEntry.Volume
             End If
 
-            If gblnUseDefaultPrice = False Or Me.mobjOrderEntry.Mode = clsEMS.enumOrderMode.EnumAmended Then
+            If gblnUseDefaultPrice = False Or Me.mobjOrderEntry.Mode = MODES.Edit Then
                 Me.txtPrice.Text = Me.mobjOrderEntry.Price
             End If
 
-            If gblnUseDefaultDQ = False Or Me.mobjOrderEntry.Mode = clsEMS.enumOrderMode.EnumAmended Then
+            If gblnUseDefaultDQ = False Or Me.mobjOrderEntry.Mode = MODES.Edit Then
                 Me.txtDisclosedVolume.Text = mobjOrderEntry.DisclosedVolume
             End If
 
@@ -471,7 +471,7 @@ Namespace OrderEntry
                 ' on. A previous id of "BROKER", or an Institution or Others client type, leaves
                 ' the back office box untouched.
                 If RETAIN_CLIENT Then
-                    If Me.mobjOrderEntry.Mode = clsEMS.enumOrderMode.EnumNew OrElse Me.mobjOrderEntry.Mode = clsEMS.enumOrderMode.EnumTemplate Then
+                    If Me.mobjOrderEntry.Mode = MODES.Add OrElse Me.mobjOrderEntry.Mode = MODES.Arbitrage Then
                         If BACKOFFICE_ID_OF_PREVIOUS_ORDER.Trim.ToUpper = "BROKER" Then
 
                         ElseIf Me.cboClientType.Text.Trim = Constants.General.INSTITUTION Then
@@ -487,7 +487,7 @@ Namespace OrderEntry
                     If Not Me.ctlBackOfficeId.LoginDetails Is Nothing Then
                         ' Only a new order uses the account prefix. Templates, and new orders
                         ' without a prefix, show the order's own back office id.
-                        If Me.mobjOrderEntry.Mode = clsEMS.enumOrderMode.EnumNew AndAlso gstrAccountPrefix.Trim.Length > 0 Then
+                        If Me.mobjOrderEntry.Mode = MODES.Add AndAlso gstrAccountPrefix.Trim.Length > 0 Then
                             Me.ctlBackOfficeId.SetTxtBackOfficeId = gstrAccountPrefix
                         Else
                             Me.ctlBackOfficeId.SetTxtBackOfficeId = Me.mobjOrderEntry.BackOfficeId
@@ -508,15 +508,15 @@ Namespace OrderEntry
             ' New orders on NMCE, MCX, GBOT and BSE default the client type to Client, overriding
             ' the value set from the order above.
             If CStr(gobjUtilityEMS.GetExchangeId(cboExchange.Text)) = Constants.General.EX_NMCE_VALUE OrElse CStr(gobjUtilityEMS.GetExchangeId(cboExchange.Text)) = Constants.General.EX_MCX_VALUE OrElse CStr(gobjUtilityEMS.GetExchangeId(cboExchange.Text)) = Constants.General.EX_GBOT_VALUE Then
-                If Me.mobjOrderEntry.Mode = clsEMS.enumOrderMode.EnumNew Then
+                If Me.mobjOrderEntry.Mode = MODES.Add Then
                     Me.cboClientType.Text = Constants.General.CLIENT
                 End If
             ElseIf CStr(gobjUtilityEMS.GetExchangeId(cboExchange.Text)) = Constants.General.EX_BSE_VALUE Then
-                If Me.mobjOrderEntry.Mode = clsEMS.enumOrderMode.EnumNew Then
+                If Me.mobjOrderEntry.Mode = MODES.Add Then
                     Me.cboClientType.Text = Constants.General.CLIENT
                 End If
             End If
-            If Me.mobjOrderEntry.Mode = clsEMS.enumOrderMode.EnumAmended Then
+            If Me.mobjOrderEntry.Mode = MODES.Edit Then
 
                 ' An amended broker order shows the client type as Own.
                 If mobjOrderEntry.BackOfficeId = BROKER_ID Then

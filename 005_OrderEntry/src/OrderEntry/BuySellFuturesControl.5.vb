@@ -172,7 +172,7 @@ Partial Public Class BuySellFuturesControl
             dtpGoodTillDate.Enabled = True
             pnlGoogTill.Visible = True
 
-            If mobjOrderEntry.Mode = OrderMode.Modify Then
+            If mobjOrderEntry.Mode = MODES.Edit Then
                 'If selected good till cancel is not equal to good till date of respective orderbook record
                 'the you need increase minimum selectable date by 1 day from today.
                 If (mobjOrderEntry.GoodTillCancel.Trim.ToUpper <> cboGoodTillCancel.Text.Trim.ToUpper) Then
@@ -195,7 +195,7 @@ Partial Public Class BuySellFuturesControl
                     dtpGoodTillDate.MaxDate = DateTime.Parse(mobjOrderEntry.ExpiryDate)
                 End If
             End If
-            If (mobjOrderEntry.Mode = OrderMode.Modify) Then
+            If (mobjOrderEntry.Mode = MODES.Edit) Then
                 sDate = "1980-01-01"
 
                 If gobjUtilityEMS.GetExchangeId(cboExchange.Text) = EX_MCX_VALUE OrElse gobjUtilityEMS.GetExchangeId(cboExchange.Text) = EX_GBOT_VALUE Then
@@ -269,7 +269,7 @@ Partial Public Class BuySellFuturesControl
 
     Private Sub btnSaveOrder_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnSaveOrder.Click
         ' In arbitrage mode the owner performs the save, so only the key is passed on.
-        If mobjOrderEntry.Mode = OrderMode.Arbitrage Then
+        If mobjOrderEntry.Mode = MODES.Arbitrage Then
             RaiseEvent SaveArbitrageOrder(Keys.Enter)
         Else
             SaveOrder()
@@ -299,9 +299,9 @@ Partial Public Class BuySellFuturesControl
                 ' This is the two-step submit. Enter sends the first SaveOrder while in
                 ' ClickedOnce. Ctrl sends the confirming one in Double, and only when
                 ' CONTROL_ON_ORDER_ENTRY is set.
-                If (e.KeyCode = Keys.Enter AndAlso mobjOrderEntry.OrderEntryState = OrderEntryStates.ClickedOnce) OrElse _
-                    (e.KeyCode = Keys.ControlKey AndAlso mobjOrderEntry.OrderEntryState = OrderEntryStates.Double AndAlso CONTROL_ON_ORDER_ENTRY = True) Then
-                    If mobjOrderEntry.Mode = OrderMode.Arbitrage Then
+                If (e.KeyCode = Keys.Enter AndAlso mobjOrderEntry.OrderEntryState = ORDER_ENTRY_STATE.ValidationRequired) OrElse _
+                    (e.KeyCode = Keys.ControlKey AndAlso mobjOrderEntry.OrderEntryState = ORDER_ENTRY_STATE.SendForConfirmation AndAlso CONTROL_ON_ORDER_ENTRY = True) Then
+                    If mobjOrderEntry.Mode = MODES.Arbitrage Then
                         RaiseEvent SaveArbitrageOrder(e.KeyCode)
                     Else
                         SaveOrder()
@@ -311,9 +311,9 @@ Partial Public Class BuySellFuturesControl
                 ' Custom keys apply only when both are non-blank; otherwise no key submits. They
                 ' are matched against the Keys enum name, for example "F12".
                 If gstrOrderKey1.Trim.Length > 0 AndAlso gstrOrderKey2.Trim.Length > 0 Then
-                    If (e.KeyCode.ToString = gstrOrderKey1 AndAlso mobjOrderEntry.OrderEntryState = OrderEntryStates.ClickedOnce) OrElse _
-                       (e.KeyCode.ToString = gstrOrderKey2 AndAlso mobjOrderEntry.OrderEntryState = OrderEntryStates.Double) Then
-                        If mobjOrderEntry.Mode = OrderMode.Arbitrage Then
+                    If (e.KeyCode.ToString = gstrOrderKey1 AndAlso mobjOrderEntry.OrderEntryState = ORDER_ENTRY_STATE.ValidationRequired) OrElse _
+                       (e.KeyCode.ToString = gstrOrderKey2 AndAlso mobjOrderEntry.OrderEntryState = ORDER_ENTRY_STATE.SendForConfirmation) Then
+                        If mobjOrderEntry.Mode = MODES.Arbitrage Then
                             RaiseEvent SaveArbitrageOrder(e.KeyCode)
                         Else
                             SaveOrder()
@@ -399,7 +399,7 @@ Partial Public Class BuySellFuturesControl
 
             SetValuesFromControl()
             SaveOrder = mobjOrderEntry.SaveOrder(sMessage, iCtrlIndex, False, False, True)
-            If mobjOrderEntry.OrderEntryState = OrderEntryStates.Saved Then
+            If mobjOrderEntry.OrderEntryState = DerivativesOrderEntry.ORDER_ENTRY_STATE.OrderEntered Then
                 mlbnOrderEntered = True
             End If
             ' Show min max warning messages if validation fails
@@ -447,7 +447,7 @@ Partial Public Class BuySellFuturesControl
             ' orders, and it is cleared only when the box is unchecked. Because the field is
             ' Shared, the id is shared by every panel instance.
             If RETAIN_CLIENT = True Then
-                If mobjOrderEntry.Mode = OrderMode.OrderEntry OrElse mobjOrderEntry.Mode = OrderMode.Arbitrage Then
+                If mobjOrderEntry.Mode = MODES.Add OrElse mobjOrderEntry.Mode = MODES.Arbitrage Then
                     If chkRetainClient.Checked = True Then
                         If BACKOFFICE_ID_OF_PREVIOUS_ORDER = "" Then
                             BACKOFFICE_ID_OF_PREVIOUS_ORDER = mobjOrderEntry.BackOfficeId
@@ -461,8 +461,8 @@ Partial Public Class BuySellFuturesControl
             ' After the first successful step the fields are locked and the confirm prompt is
             ' shown. In Modify mode only the editable fields are locked. Bulk orders skip the
             ' prompt.
-            If SaveOrder = True AndAlso mobjOrderEntry.OrderEntryState = OrderEntryStates.Double AndAlso mobjOrderEntry.UsedForBulkOrders = False Then
-                If mobjOrderEntry.Mode = OrderMode.Modify Then
+            If SaveOrder = True AndAlso mobjOrderEntry.OrderEntryState = ORDER_ENTRY_STATE.SendForConfirmation AndAlso mobjOrderEntry.UsedForBulkOrders = False Then
+                If mobjOrderEntry.Mode = MODES.Edit Then
                     EnableDisableEditableControls(False)
                 Else
                     EnableDisableEditableControls(False)
@@ -484,8 +484,8 @@ Partial Public Class BuySellFuturesControl
                 End If
                 lblConfirm.Visible = True
                 lblConfirm.Focus()
-            ElseIf SaveOrder = False AndAlso mobjOrderEntry.OrderEntryState = OrderEntryStates.ClickedOnce Then
-                If mobjOrderEntry.Mode = OrderMode.Modify Then
+            ElseIf SaveOrder = False AndAlso mobjOrderEntry.OrderEntryState = ORDER_ENTRY_STATE.ValidationRequired Then
+                If mobjOrderEntry.Mode = MODES.Edit Then
                     EnableDisableEditableControls(True)
                 Else
                     EnableDisableControls(True)
@@ -510,11 +510,11 @@ Partial Public Class BuySellFuturesControl
             End If
             ' Bulk orders hand their values back to the caller and close, and the function always
             ' returns False on this path.
-            If mobjOrderEntry.UsedForBulkOrders AndAlso mobjOrderEntry.OrderEntryState <> OrderEntryStates.ClickedOnce Then
+            If mobjOrderEntry.UsedForBulkOrders AndAlso mobjOrderEntry.OrderEntryState <> ORDER_ENTRY_STATE.ValidationRequired Then
                 RaiseEvent ReturnOrderValues(mobjOrderEntry.GetValues)
                 Me.Hide()
                 Return False
-            ElseIf mobjOrderEntry.OrderEntryState = OrderEntryStates.Saved Then
+            ElseIf mobjOrderEntry.OrderEntryState = DerivativesOrderEntry.ORDER_ENTRY_STATE.OrderEntered Then
                 ' Controls are re-enabled before hiding so the panel is editable when it is shown
                 ' again.
                 EnableDisableEditableControls(True)
@@ -530,7 +530,7 @@ Partial Public Class BuySellFuturesControl
                 End If
                 ' New orders return focus to the active popup window if it is visible, otherwise
                 ' to the active MDI child. Modified orders go back to the order book.
-                If mobjOrderEntry.Mode <> OrderMode.Modify Then
+                If mobjOrderEntry.Mode <> MODES.Edit Then
                     If gfrmPopupWinColl IsNot Nothing Then
                         Dim frmWin As cmpForm = CType(gfrmPopupWinColl(gstrActivePopupWin), cmpForm)
                         If Not frmWin Is Nothing Then
@@ -555,7 +555,7 @@ Partial Public Class BuySellFuturesControl
     ''' the same prompts again.
     ''' </summary>
     Public Function ValidateArbitrageOrder() As Boolean
-        If mobjOrderEntry.OrderEntryState = OrderEntryStates.Double Then
+        If mobjOrderEntry.OrderEntryState = ORDER_ENTRY_STATE.SendForConfirmation Then
             Return True
         End If
         Return Me.ValidateOrder
@@ -569,7 +569,7 @@ Partial Public Class BuySellFuturesControl
             cboBookType.Items.Add(ORDER_TYPE_LIMIT)
             cboBookType.Items.Add(ORDER_TYPE_PF_KILL)
             cboBookType.Items.Add(ORDER_TYPE_PF_CONV)
-            If mobjOrderEntry.Mode = OrderMode.Modify Then
+            If mobjOrderEntry.Mode = MODES.Edit Then
                 cboBookType.Items.Add(ORDER_TYPE_STOPLOSS_CONV)
             End If
             cboBookType.Items.Add(ORDER_TYPE_STOPLOSS_NONCONV)

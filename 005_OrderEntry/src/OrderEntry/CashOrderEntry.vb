@@ -332,7 +332,7 @@ Namespace OrderEntry
             End If
             If IsNumeric(gstrMaxOrderValue) Then
                 If CLng(gstrMaxOrderValue) < Long.Parse(Utilities.UtilityValidateChar.ShiftDecimalInText(Price, 2)) * Long.Parse(Volume) Then
-                    lstrError = "The Order value entered is more than the Maximum Order Value " & Format(CDbl(gstrMaxOrderValue) / 100, "###0.00") & " set."
+                    lstrError = "The Order value entered is more than the Maximum Order Value " & Strings.Format(CDbl(gstrMaxOrderValue) / 100, "###0.00") & " set."
                     pstrError = lstrError
                     pintPropertyId = 8
                     Return False
