@@ -843,7 +843,7 @@ Public Class ContractSelector
         If mblnLoadingComplete Then
             Try
                 If CheckParameters(CInt(mstrExchangeId), CInt(mstrMarketId), txtSymbol.Text, cmbInstrumentName.Text, ctlExpiryDate.ExpiryDate, txtStrikePrice.Text, cmbOptionType.Text) Then
-                    Dim objContract As Utilities.Contract = mobjUtilityScip.GetScript(CInt(mstrExchangeId), CInt(mstrMarketId), txtSymbol.Text, cmbInstrumentName.Text, mobjUtilityScip.GetLongExpiryDateForScript(CInt(mstrExchangeId), ctlExpiryDate.ExpiryDate, mstrMarketId), txtStrikePrice.Text, cmbOptionType.Text)
+                    Dim objContract As Utilities.Contract = mobjUtilityScip.GetScript(CInt(mstrExchangeId), CInt(mstrMarketId), txtSymbol.Text, cmbInstrumentName.Text, mobjUtilityScip.GetLongExpiryDateForScript(CInt(mstrExchangeId), ctlExpiryDate.ExpiryDate, mstrMarketId), ActualStrikePrice, cmbOptionType.Text)
                     If Not objContract Is Nothing Then mintToken = objContract.Id Else mintToken = 0
                 Else
                     mintToken = 0

@@ -34,8 +34,8 @@ Class DownloadScript
     ''' </summary>
     Public Sub New(ByVal pobjGetDataForStocks As DataForStocks.GetDataForStocks)
         Dim lstrLocation() As String
-        lstrLocation = APPLICATION_STARTUP_PATH.Split("\")
-        APPLICATION_STARTUP_PATH = APPLICATION_STARTUP_PATH.Replace("\" & lstrLocation(lstrLocation.Length - 1), "")
+        lstrLocation = APPLICATION_STARTUP_PATH.Split(System.IO.Path.DirectorySeparatorChar)
+        APPLICATION_STARTUP_PATH = APPLICATION_STARTUP_PATH.Replace(System.IO.Path.DirectorySeparatorChar & lstrLocation(lstrLocation.Length - 1), "")
         Call Debug.WriteLine("Location = " & APPLICATION_STARTUP_PATH)
         If Not pobjGetDataForStocks Is Nothing Then
             Me.mobjGetDataForStocks = pobjGetDataForStocks
@@ -1610,7 +1610,6 @@ Class DownloadScript
                         Catch inex As Exception
                         End Try
 
-                        lobjSQLLiteCommand.ExecuteNonQuery()
 
                         ' Contracts commit every 10000 affected rows, the other tables every
                         ' 100. A larger batch means fewer commits, but more uncommitted work
@@ -1650,7 +1649,6 @@ Class DownloadScript
                         Catch inex As Exception
                         End Try
 
-                        lobjSQLLiteCommand.ExecuteNonQuery()
                         If lintTxnCount Mod 100 = 0 Then
                             lobjSQLLiteCommand.Transaction.Commit()
                             Me.mobjSQLLiteMastersCon.BeginTransaction()
@@ -1684,7 +1682,6 @@ Class DownloadScript
                         End Try
 
 
-                        lobjSQLLiteCommand.ExecuteNonQuery()
                         If lintTxnCount Mod 100 = 0 Then
                             lobjSQLLiteCommand.Transaction.Commit()
                             Me.mobjSQLLiteMastersCon.BeginTransaction()
@@ -1717,7 +1714,6 @@ Class DownloadScript
                             lintTxnCount += lobjSQLLiteCommand.ExecuteNonQuery
                         Catch inex As Exception
                         End Try
-                        lobjSQLLiteCommand.ExecuteNonQuery()
 
                         If lintTxnCount Mod 100 = 0 Then
                             lobjSQLLiteCommand.Transaction.Commit()
@@ -1803,7 +1799,6 @@ Class DownloadScript
                         Catch inex As Exception
                         End Try
 
-                        lobjSQLLiteCommand.ExecuteNonQuery()
 
                         If lintTxnCount Mod 100 = 0 Then
                             lobjSQLLiteCommand.Transaction.Commit()
@@ -1847,7 +1842,6 @@ Class DownloadScript
                         Catch inex As Exception
                         End Try
 
-                        lobjSQLLiteCommand.ExecuteNonQuery()
                         If lintTxnCount Mod 100 = 0 Then
                             lobjSQLLiteCommand.Transaction.Commit()
                             Me.mobjSQLLiteMastersCon.BeginTransaction()
@@ -1882,7 +1876,6 @@ Class DownloadScript
                         Catch inex As Exception
                         End Try
 
-                        lobjSQLLiteCommand.ExecuteNonQuery()
 
                         If lintTxnCount Mod 100 = 0 Then
                             lobjSQLLiteCommand.Transaction.Commit()
@@ -1915,7 +1908,6 @@ Class DownloadScript
                         Catch inex As Exception
                         End Try
 
-                        lobjSQLLiteCommand.ExecuteNonQuery()
                         If lintTxnCount Mod 100 = 0 Then
                             lobjSQLLiteCommand.Transaction.Commit()
                             Me.mobjSQLLiteMastersCon.BeginTransaction()

@@ -240,7 +240,7 @@ Partial Public Class frmDeltaDownload
                             End Try
                         End If
                         If File.Exists(mstrFtpMastersFileName) Then
-                            If Not UnZipDownloadedFile() Then
+                            If Not UnZipDownloadedFile(mstrFtpMastersFileName) Then
                                 blnDownLoadStatus = False
                             End If
                         End If
@@ -295,7 +295,7 @@ Partial Public Class frmDeltaDownload
                             File.Move(DATABASE_FILE_SCREENS, SCREENS_OLD_FILE)
                         End If
                         If File.Exists(mstrFtpScreensFileName) Then
-                            If Not UnZipDownloadedFile() Then
+                            If Not UnZipDownloadedFile(mstrFtpScreensFileName) Then
                                 blnDownLoadStatus = False
                             End If
                         End If
@@ -328,7 +328,7 @@ Partial Public Class frmDeltaDownload
         End Try
         Return strErrProcess
     End Function
-    Private Function UnZipDownloadedFile() As Boolean
+    Private Function UnZipDownloadedFile(ByVal pstrZipFileName As String) As Boolean
         Dim mobjZip As Chilkat.Zip
         Dim mblnSuccess As Boolean
         Dim mlngFiles As Long
@@ -341,7 +341,7 @@ Partial Public Class frmDeltaDownload
             If mblnSuccess <> True Then
                 Debug.WriteLine(mstrFtpMastersFileName & "Download Error : Unable to Unlock Zip Component " & mobjZip.LastErrorText)
             Else
-                mblnSuccess = mobjZip.OpenZip(mstrFtpMastersFileName)
+                mblnSuccess = mobjZip.OpenZip(pstrZipFileName)
                 If mblnSuccess <> True Then
                     Debug.WriteLine(mstrFtpMastersFileName & "Download Error : Unable to OpenZip " & mobjZip.LastErrorText)
                 ElseIf Not EntriesStayInFolder(mobjZip, Application.StartupPath) Then

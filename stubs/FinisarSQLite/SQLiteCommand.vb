@@ -3,6 +3,7 @@ Public Class SQLiteCommand
     Implements IDisposable
 
     Private mobjCommand As New Mono.Data.Sqlite.SqliteCommand
+    Private mobjParameters As New SQLiteParameterCollection(mobjCommand.Parameters)
     Private mobjConnection As SQLiteConnection
     Private mobjTransaction As SQLiteTransaction
 
@@ -30,6 +31,12 @@ Public Class SQLiteCommand
         Set(ByVal Value As CommandType)
             mobjCommand.CommandType = Value
         End Set
+    End Property
+
+    Public ReadOnly Property Parameters() As SQLiteParameterCollection
+        Get
+            Return mobjParameters
+        End Get
     End Property
 
     Public Property Connection() As SQLiteConnection

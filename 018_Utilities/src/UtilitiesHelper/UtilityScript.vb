@@ -154,9 +154,9 @@ Namespace UtilitiesHelper
                 Try
                     If ConnectToSQLLiteMasters() Then
                         strQuery.Append("SELECT * FROM Securities WHERE ((")
-                        strQuery.Append(Constants.SecurityBean.f_Symbol & " = " & SQLiteText(pstrSymbol) & " AND ")
-                        strQuery.Append(Constants.SecurityBean.f_Series & " = " & SQLiteText(pstrSeries) & ") OR ")
-                        strQuery.Append("CAST(BSCScripCode AS TEXT) = " & SQLiteText(pstrSymbol) & ")")
+                        strQuery.Append(Constants.SecurityBean.f_Symbol & " = @Symbol AND ")
+                        strQuery.Append(Constants.SecurityBean.f_Series & " = @Series) OR ")
+                        strQuery.Append("CAST(BSCScripCode AS TEXT) = @Symbol)")
 
                         If pintExchange <> 0 Then
                             If pintExchange = Constants.General.EX_BSE_VALUE Then
@@ -169,6 +169,8 @@ Namespace UtilitiesHelper
                         objSqlleCmd = mobjSQLMastersCon.CreateCommand
                         objSqlleCmd.CommandType = CommandType.Text
                         objSqlleCmd.CommandText = strQuery.ToString
+                        objSqlleCmd.Parameters.AddWithValue("@Symbol", If(pstrSymbol, ""))
+                        objSqlleCmd.Parameters.AddWithValue("@Series", If(pstrSeries, ""))
 
                         objDataReader = objSqlleCmd.ExecuteReader
 
@@ -229,11 +231,12 @@ Namespace UtilitiesHelper
             SyncLock mobjSharedObj
                 Try
                     If ConnectToSQLLiteMasters() Then
-                        strQuery = "SELECT * FROM Securities WHERE " & Constants.SecurityBean.f_Id & " = " & plngSecurityId
+                        strQuery = "SELECT * FROM Securities WHERE " & Constants.SecurityBean.f_Id & " = @Id"
 
                         objSqlleCmd = mobjSQLMastersCon.CreateCommand
                         objSqlleCmd.CommandType = CommandType.Text
                         objSqlleCmd.CommandText = strQuery
+                        objSqlleCmd.Parameters.AddWithValue("@Id", plngSecurityId)
 
                         objDataReader = objSqlleCmd.ExecuteReader
 
@@ -429,12 +432,13 @@ OtherExchanges:
                         objMyContractFieldName = mobjMyContractFieldController.GetMyContractFieldNames(pintExchangeId, pintMarketId)
 
                         If Not objMyContractFieldName Is Nothing Then
-                            strQuery = "SELECT * FROM " & objMyContractFieldName.TableName & " WHERE " & objMyContractFieldName.Id & " = " & plngScriptId
+                            strQuery = "SELECT * FROM " & objMyContractFieldName.TableName & " WHERE " & objMyContractFieldName.Id & " = @Id"
 
                             objSqlleCmd = mobjSQLMastersCon.CreateCommand
 
                             objSqlleCmd.CommandType = CommandType.Text
                             objSqlleCmd.CommandText = strQuery
+                            objSqlleCmd.Parameters.AddWithValue("@Id", plngScriptId)
                             If (mobjSQLMastersCon.State = ConnectionState.Closed) Then
                                 mobjSQLMastersCon.Open()
                             End If
@@ -528,19 +532,24 @@ OtherExchanges:
                         End If
 
                         strQuery.Append("SELECT * FROM " & objMyContractFieldName.TableName & " WHERE ")
-                        strQuery.Append(objMyContractFieldName.InstrumentName & " = " & SQLiteText(pstrInstrumentName) & " AND ")
-                        strQuery.Append(objMyContractFieldName.Symbol & " = " & SQLiteText(pstrSymbol) & " AND ")
-                        strQuery.Append(objMyContractFieldName.ExpiryDate & " = " & Double.Parse(pstrExpiryDate, CultureInfo.InvariantCulture).ToString(CultureInfo.InvariantCulture) & " AND ")
-                        strQuery.Append(objMyContractFieldName.StrikePrice & " = " & Double.Parse(pstrStrikePrice, CultureInfo.InvariantCulture).ToString(CultureInfo.InvariantCulture) & " AND ")
+                        strQuery.Append(objMyContractFieldName.InstrumentName & " = @InstrumentName AND ")
+                        strQuery.Append(objMyContractFieldName.Symbol & " = @Symbol AND ")
+                        strQuery.Append(objMyContractFieldName.ExpiryDate & " = @ExpiryDate AND ")
+                        strQuery.Append(objMyContractFieldName.StrikePrice & " = @StrikePrice AND ")
                         If Not pstrOptionType Is Nothing AndAlso (pstrOptionType.Trim.ToUpper = "XX" OrElse pstrOptionType.Trim.Length = 0) Then
                             strQuery.Append("( " & objMyContractFieldName.OptionType & " = 'XX' OR " & objMyContractFieldName.OptionType & "='')")
                         Else
-                            strQuery.Append(objMyContractFieldName.OptionType & " = " & SQLiteText(pstrOptionType) & " ")
+                            strQuery.Append(objMyContractFieldName.OptionType & " = @OptionType ")
                         End If
 
                         objSqlleCmd = mobjSQLMastersCon.CreateCommand
                         objSqlleCmd.CommandType = CommandType.Text
                         objSqlleCmd.CommandText = strQuery.ToString
+                        objSqlleCmd.Parameters.AddWithValue("@InstrumentName", If(pstrInstrumentName, ""))
+                        objSqlleCmd.Parameters.AddWithValue("@Symbol", If(pstrSymbol, ""))
+                        objSqlleCmd.Parameters.AddWithValue("@ExpiryDate", Double.Parse(pstrExpiryDate, CultureInfo.InvariantCulture))
+                        objSqlleCmd.Parameters.AddWithValue("@StrikePrice", Double.Parse(pstrStrikePrice, CultureInfo.InvariantCulture))
+                        objSqlleCmd.Parameters.AddWithValue("@OptionType", If(pstrOptionType, ""))
 
                         objDataReader = objSqlleCmd.ExecuteReader
 
@@ -600,12 +609,13 @@ OtherExchanges:
                         objMyContractFieldName = mobjMyContractFieldController.GetMyContractFieldNames(pintExchangeId, pintMarketId)
 
                         strQuery.Append("SELECT * FROM " & objMyContractFieldName.TableName & " WHERE ")
-                        strQuery.Append(objMyContractFieldName.Symbol & " = " & SQLiteText(pstrSymbol) & " ")
+                        strQuery.Append(objMyContractFieldName.Symbol & " = @Symbol ")
                         strQuery.Append(" ORDER BY " & objMyContractFieldName.InstrumentName)
 
                         objSqlleCmd = mobjSQLMastersCon.CreateCommand
                         objSqlleCmd.CommandType = CommandType.Text
                         objSqlleCmd.CommandText = strQuery.ToString
+                        objSqlleCmd.Parameters.AddWithValue("@Symbol", If(pstrSymbol, ""))
 
                         objDataReader = objSqlleCmd.ExecuteReader
                         While (objDataReader.Read)
@@ -680,13 +690,15 @@ OtherExchanges:
                         objMyContractFieldName = mobjMyContractFieldController.GetMyContractFieldNames(pintExchangeId, pintMarketId)
 
                         strQuery.Append("SELECT * FROM " & objMyContractFieldName.TableName & " WHERE ")
-                        strQuery.Append(objMyContractFieldName.ExpiryDate & " = " & SQLiteText(GetLongExpiryDateForScript(pintExchangeId, pstrExpDate.Trim, pintMarketId)) & " ")
-                        strQuery.Append(" AND " & objMyContractFieldName.Token & " > " & pintAfterToken)
+                        strQuery.Append(objMyContractFieldName.ExpiryDate & " = @ExpiryDate ")
+                        strQuery.Append(" AND " & objMyContractFieldName.Token & " > @AfterToken")
                         strQuery.Append(" ORDER BY " & objMyContractFieldName.InstrumentName)
 
                         objSqlleCmd = mobjSQLMastersCon.CreateCommand
                         objSqlleCmd.CommandType = CommandType.Text
                         objSqlleCmd.CommandText = strQuery.ToString
+                        objSqlleCmd.Parameters.AddWithValue("@ExpiryDate", If(GetLongExpiryDateForScript(pintExchangeId, pstrExpDate.Trim, pintMarketId), ""))
+                        objSqlleCmd.Parameters.AddWithValue("@AfterToken", pintAfterToken)
 
                         objDataReader = objSqlleCmd.ExecuteReader
                         While (objDataReader.Read)
@@ -821,7 +833,8 @@ OtherExchanges:
                             If pstrSymbol.Trim.Length > 0 Then
                                 strQuery.Append(" WHERE ")
                                 strQuery.Append(objMyContractFieldName.Symbol)
-                                strQuery.Append(" = " & SQLiteText(pstrSymbol) & " ")
+                                strQuery.Append(" = @Symbol ")
+                                objSqlleCmd.Parameters.AddWithValue("@Symbol", pstrSymbol)
                                 blnIsSymbolFound = True
                             End If
                             If pstrInstType.Trim.Length > 0 Then
@@ -831,7 +844,8 @@ OtherExchanges:
                                     strQuery.Append(" AND ")
                                 End If
                                 strQuery.Append(objMyContractFieldName.InstrumentName)
-                                strQuery.Append(" = " & SQLiteText(pstrInstType) & " ")
+                                strQuery.Append(" = @InstType ")
+                                objSqlleCmd.Parameters.AddWithValue("@InstType", pstrInstType)
                             End If
                             strQuery.Append(" ORDER BY ")
                             strQuery.Append(objMyContractFieldName.ExpiryDate)
@@ -986,7 +1000,7 @@ OtherExchanges:
                                 End If
 
                                 If (pstrCompanyName <> "") Then
-                                    strQuery += " AND sccompanyname like " & SQLiteText(pstrCompanyName.Trim & "%")
+                                    strQuery += " AND sccompanyname like @CompanyName"
                                 End If
 
                                 strQuery += " ORDER BY " & Constants.SecurityBean.f_Symbol & " asc"
@@ -1000,7 +1014,7 @@ OtherExchanges:
                         If Not blnIsQueryDefined AndAlso Not objMyContractFieldName Is Nothing Then
                             strQuery = "SELECT DISTINCT " & objMyContractFieldName.Symbol & " FROM " & objMyContractFieldName.TableName
                             If (pstrInstrumentName.Trim.Length > 0) Then
-                                strQuery += " WHERE " & objMyContractFieldName.InstrumentName & " = " & SQLiteText(pstrInstrumentName) & " "
+                                strQuery += " WHERE " & objMyContractFieldName.InstrumentName & " = @InstrumentName "
                             End If
                             strQuery += " ORDER BY " & objMyContractFieldName.Symbol & " ASC "
                             blnIsQueryDefined = True
@@ -1011,6 +1025,10 @@ OtherExchanges:
                             objSqlleCmd = mobjSQLMastersCon.CreateCommand
                             objSqlleCmd.CommandType = CommandType.Text
                             objSqlleCmd.CommandText = strQuery
+                            If (pstrCompanyName <> "") Then
+                                objSqlleCmd.Parameters.AddWithValue("@CompanyName", pstrCompanyName.Trim & "%")
+                            End If
+                            objSqlleCmd.Parameters.AddWithValue("@InstrumentName", If(pstrInstrumentName, ""))
 
                             objDataReader = objSqlleCmd.ExecuteReader()
 
@@ -1071,7 +1089,7 @@ OtherExchanges:
                             End If
 
                             If (pstrSymbol.Trim.Length > 0) Then
-                                strQuery += " AND " & Constants.SecurityBean.f_Symbol & " Like " & SQLiteText(pstrSymbol)
+                                strQuery += " AND " & Constants.SecurityBean.f_Symbol & " Like @Symbol"
                             End If
 
                             strQuery += " ORDER BY " & Constants.SecurityBean.f_CompanyName & " asc"
@@ -1083,6 +1101,7 @@ OtherExchanges:
                             objSqlleCmd = mobjSQLMastersCon.CreateCommand
                             objSqlleCmd.CommandType = CommandType.Text
                             objSqlleCmd.CommandText = strQuery
+                            objSqlleCmd.Parameters.AddWithValue("@Symbol", pstrSymbol)
 
                             objDataReader = objSqlleCmd.ExecuteReader()
 
@@ -1127,11 +1146,12 @@ OtherExchanges:
             SyncLock mobjSharedObj
                 Try
                     If ConnectToSQLLiteMasters() Then
-                        strQuery = "SELECT * FROM Securities WHERE BSCScripCode <>-1 and  SCSymbol   = " & SQLiteText(pstrSymbol)
+                        strQuery = "SELECT * FROM Securities WHERE BSCScripCode <>-1 and  SCSymbol   = @Symbol"
 
                         objSqlleCmd = mobjSQLMastersCon.CreateCommand
                         objSqlleCmd.CommandType = CommandType.Text
                         objSqlleCmd.CommandText = strQuery
+                        objSqlleCmd.Parameters.AddWithValue("@Symbol", pstrSymbol)
 
                         objDataReader = objSqlleCmd.ExecuteReader
 
@@ -1234,7 +1254,7 @@ OtherExchanges:
             SyncLock mobjSharedObj
                 Try
                     If ConnectToSQLLiteMasters() Then
-                        strQuery = "Select * from Securities Where ISIN  like  " & SQLiteText(pstrISIN_No) & " and "
+                        strQuery = "Select * from Securities Where ISIN  like  @ISIN and "
                         If pstrExchangeId = Constants.General.EX_BSE_VALUE Then
                             strQuery &= " BSCSCRIPCODE <> -1"
                         ElseIf pstrExchangeId = Constants.General.EX_NORVEVO_VALUE Then
@@ -1244,6 +1264,7 @@ OtherExchanges:
                         objSqlleCmd = mobjSQLMastersCon.CreateCommand
                         objSqlleCmd.CommandType = CommandType.Text
                         objSqlleCmd.CommandText = strQuery
+                        objSqlleCmd.Parameters.AddWithValue("@ISIN", pstrISIN_No)
 
                         objDataReader = objSqlleCmd.ExecuteReader
                         While objDataReader.Read()
@@ -1318,14 +1339,6 @@ OtherExchanges:
 #End Region
 
 #Region "Private Utility Functions"
-
-        ''' <summary>
-        ''' A text value as an SQLite string literal, single quotes doubled; Nothing becomes ''. The
-        ''' Finisar.SQLite stand-in takes no command parameters.
-        ''' </summary>
-        Private Shared Function SQLiteText(ByVal pstrValue As String) As String
-            Return "'" & Replace(If(pstrValue, ""), "'", "''") & "'"
-        End Function
 
         Public Shared Function GetFormatedExpiryDate(ByVal pstrExpiryDate As String) As String
             Try
@@ -1435,10 +1448,10 @@ OtherExchanges:
                     If ConnectToSQLLiteMasters() Then
                         objMyContractFieldName = mobjMyContractFieldController.GetMyContractFieldNames(pintExchangeId, pstrMarketId)
                         strQuery = "SELECT DISTINCT ( " & objMyContractFieldName.StrikePrice & " / 100 ) FROM " & objMyContractFieldName.TableName
-                        strQuery += " WHERE " & objMyContractFieldName.InstrumentName & " = " & SQLiteText(pstrInstrumentName) & " "
-                        strQuery += " AND " & objMyContractFieldName.Symbol & " = " & SQLiteText(pstrSymbol) & " "
+                        strQuery += " WHERE " & objMyContractFieldName.InstrumentName & " = @InstrumentName "
+                        strQuery += " AND " & objMyContractFieldName.Symbol & " = @Symbol "
                         If plngExpiryDate > 0 Then
-                            strQuery += " AND " & objMyContractFieldName.ExpiryDate & " = " & CStr(plngExpiryDate)
+                            strQuery += " AND " & objMyContractFieldName.ExpiryDate & " = @ExpiryDate"
                         End If
 
                         strQuery += " ORDER BY " & objMyContractFieldName.StrikePrice & " ASC "
@@ -1447,6 +1460,9 @@ OtherExchanges:
                             objSqlleCmd = mobjSQLMastersCon.CreateCommand
                             objSqlleCmd.CommandType = CommandType.Text
                             objSqlleCmd.CommandText = strQuery
+                            objSqlleCmd.Parameters.AddWithValue("@InstrumentName", If(pstrInstrumentName, ""))
+                            objSqlleCmd.Parameters.AddWithValue("@Symbol", If(pstrSymbol, ""))
+                            objSqlleCmd.Parameters.AddWithValue("@ExpiryDate", plngExpiryDate)
                             objDataReader = objSqlleCmd.ExecuteReader
                             arrList = New ArrayList
 
@@ -1484,10 +1500,10 @@ OtherExchanges:
                     If ConnectToSQLLiteMasters() Then
                         objMyContractFieldName = mobjMyContractFieldController.GetMyContractFieldNames(pintExchangeId, pstrMarketId)
                         strQuery = "SELECT DISTINCT ( " & objMyContractFieldName.OptionType & " ) FROM " & objMyContractFieldName.TableName
-                        strQuery += " WHERE " & objMyContractFieldName.InstrumentName & " = " & SQLiteText(pstrInstrumentName) & " "
-                        strQuery += " AND " & objMyContractFieldName.Symbol & " = " & SQLiteText(pstrSymbol) & " "
+                        strQuery += " WHERE " & objMyContractFieldName.InstrumentName & " = @InstrumentName "
+                        strQuery += " AND " & objMyContractFieldName.Symbol & " = @Symbol "
                         If plngExpiryDate > 0 Then
-                            strQuery += " AND " & objMyContractFieldName.ExpiryDate & " = " & CStr(plngExpiryDate)
+                            strQuery += " AND " & objMyContractFieldName.ExpiryDate & " = @ExpiryDate"
                         End If
 
                         strQuery += " ORDER BY " & objMyContractFieldName.OptionType & " ASC "
@@ -1495,6 +1511,9 @@ OtherExchanges:
                             objSqlleCmd = mobjSQLMastersCon.CreateCommand
                             objSqlleCmd.CommandType = CommandType.Text
                             objSqlleCmd.CommandText = strQuery
+                            objSqlleCmd.Parameters.AddWithValue("@InstrumentName", If(pstrInstrumentName, ""))
+                            objSqlleCmd.Parameters.AddWithValue("@Symbol", If(pstrSymbol, ""))
+                            objSqlleCmd.Parameters.AddWithValue("@ExpiryDate", plngExpiryDate)
                             objDataReader = objSqlleCmd.ExecuteReader
                             arrList = New ArrayList
 
