@@ -10,7 +10,6 @@ Partial Public Class frmChart
     ' SCR 3765 - Added below API including its declaration and altered following routine to make
     ' break up chart socommand button faster
     ' Stop repeated repainting of Chart while setting data
-    Private Declare Function LockWindowUpdate Lib "User32" (ByVal hWnd As Long) As Long
 
     ''' <summary>
     ''' AddHandler adds a new subscription on every call, so running this routine twice would make

@@ -298,7 +298,7 @@ Partial Public Class frmChart
 					StopRotation()
 				Case "DIVISION"
 					Dim lstrInput As String
-					lstrInput = InputBox("Please Enter No of max. Divisions required.", "Chart")
+					lstrInput = Interaction.InputBox("Please Enter No of max. Divisions required.", "Chart")
 					' An empty entry or Cancel leaves the divisions unchanged. Text that CLng
 					' cannot convert throws and is ignored by the catch.
 					If lstrInput = "" Then Exit Sub

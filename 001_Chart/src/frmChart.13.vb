@@ -7,22 +7,26 @@ Partial Public Class frmChart
     Inherits System.Windows.Forms.Form
 
 #Region "Class Variables"
-    ''' <summary>
-    ''' Raster operation for BitBlt that copies source pixels unchanged.
-    ''' </summary>
-    Public Const SRCCOPY As Int32 = &HCC0020
 #End Region
 
 #Region "Controls"
 #End Region
 
 #Region "Windows APIs"
-    Declare Function BitBlt Lib "gdi32" (ByVal hDestDC As Int32, ByVal x As Int32, ByVal y As Int32, ByVal nWidth As Int32, ByVal nHeight As Int32, ByVal hSrcDC As Int32, ByVal xSrc As Int32, ByVal ySrc As Int32, ByVal dwRop As Int32) As Int32
-    Declare Function GetWindowDC Lib "user32" (ByVal hwnd As Int32) As Int32
-    Declare Function ReleaseDC Lib "user32" (ByVal hwnd As Int32, ByVal hdc As Int32) As Int32
 #End Region
 
 #Region "Enumerations"
+    ''' <summary>
+    ''' The Tag of each tbMain button that tbMain_ButtonClick acts on.
+    ''' </summary>
+    Private Enum ENUM_TOOLBAR_BTN
+        BtnIndHelp = 1
+        BtnZoomIn = 2
+        BtnZoomOut = 3
+        BtnScrollLeft = 4
+        BtnScrollRight = 5
+    End Enum
+
     ''' <summary>
     ''' Each enum holds the red, green and blue parts of one default colour. Equal member values are
     ''' allowed, as in the all-zero enums.
@@ -119,23 +123,17 @@ Partial Public Class frmChart
     End Sub
 
     Public Function CreateBitmap(ByVal Control As System.Windows.Forms.Control) As Bitmap
-        Dim intPtr As Int32
         ''Creates a bitmap for printing
-        intPtr = Control.Handle.ToInt32()
-        ' The bitmap is 21 pixels shorter than the control and BitBlt copies from the window's
+        ' The bitmap is 21 pixels shorter than the control and is drawn from the control's
         ' top-left corner, so the bottom 21 pixels are left out. For example, a 600x400 control
         ' gives a 600x379 image.
         Dim bmp As New Bitmap(Control.Width, Control.Height - 21)
-        Dim gfx As Graphics = Graphics.FromImage(bmp)
-        ' GetWindowDC covers the whole window, including any non-client area. The DC must be
-        ' released with ReleaseDC on the same handle.
-        Dim hdcSrc As Int32 = GetWindowDC(intPtr)
-        Dim Hdc As IntPtr = gfx.GetHdc()
-        BitBlt(Hdc.ToInt32, 0, 0, Control.Width, Control.Height - 21, hdcSrc, 0, 0, SRCCOPY)
-        ' GDI+ cannot draw into the bitmap while the HDC is held, so ReleaseHdc must come before
-        ' the bitmap is used or saved.
-        gfx.ReleaseHdc(Hdc)
-        ReleaseDC(intPtr, hdcSrc)
+        ' The control draws itself into the bitmap (the window copy through user32 and gdi32 is
+        ' not to be had here), then its visible children over it, the frontmost last.
+        Control.DrawToBitmap(bmp, New Rectangle(0, 0, Control.Width, Control.Height))
+        For intChild As Integer = Control.Controls.Count - 1 To 0 Step -1
+            If Control.Controls(intChild).Visible Then Control.Controls(intChild).DrawToBitmap(bmp, Control.Controls(intChild).Bounds)
+        Next
         Return bmp
     End Function
 
@@ -167,7 +165,7 @@ Partial Public Class frmChart
                     Application.DoEvents()
                     ' Save captures the panel, while print and e-mail capture only MSChart1.
                     mPrinbitMap = CreateBitmap(pnlChart)
-                    mPrinbitMap.Save(objSave.FileName)
+                    mPrinbitMap.Save(objSave.FileName, Imaging.ImageFormat.Bmp)
                     mPrinbitMap = Nothing
                 End If
             Else
@@ -236,8 +234,13 @@ Partial Public Class frmChart
 
         ' The email form is closed before anything else, so it is gone even when no recipient was
         ' given.
+        ' Every open chart hears the shared event, once per RefreshChart; only the chart whose
+        ' email form is open answers it, once.
+        If mobjEmail Is Nothing Then Exit Sub
         mobjEmail.Close()
-        mobjEmail.Dispose()
+        ' Not disposed here: disposing the dialog inside its own Send click keeps Mono's
+        ' ShowDialog from returning.
+        mobjEmail = Nothing
 
         ' An empty recipient cancels quietly, without sending mail or showing a message.
         If pstrToEmailID = "" Then
@@ -246,10 +249,10 @@ Partial Public Class frmChart
         Try
             Dim strBitMap As String
             ''saves the chart bitmap
-            strBitMap = System.Windows.Forms.Application.StartupPath & "\" & mstrTitle & ".bmp"
+            strBitMap = Path.Combine(System.Windows.Forms.Application.StartupPath, mstrTitle & ".bmp")
             ' mPrintBitMap must already hold a capture from SendEmail. It is cleared after saving,
             ' so every mail needs a fresh capture.
-            mPrintBitMap.Save(strBitMap)
+            mPrintBitMap.Save(strBitMap, Imaging.ImageFormat.Bmp)
             mPrintBitMap = Nothing
 
             objOutLook = CreateObject("Outlook.Application")
@@ -288,6 +291,7 @@ Partial Public Class frmChart
         mobjEmail = New frmEmail
         ' Modal: getEmailParams works from the bitmap captured above.
         mobjEmail.ShowDialog()
+        mobjEmail = Nothing
     End Sub
 
 #End Region
@@ -441,8 +445,8 @@ Partial Public Class frmChart
     ''' <param name="sender"></param>
     ''' <param name="e"></param>
     Private Sub MnuChart2DBar_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MnuChart2DBar.Click, MnuChart3DBar.Click, MnuChart2DLine.Click, MnuChart3DLine.Click, MnuChart2DArea.Click, MnuChart3DArea.Click, MnuChart2DStep.Click, MnuChart3DStep.Click, MnuChart2DCombo.Click, MnuChart3DCombo.Click, Mnu2dBar.Click, Mnu3dBar.Click, Mnu2dLine.Click, Mnu3dLine.Click, Mnu2dArea.Click, Mnu3dArea.Click, Mnu2dStep.Click, Mnu3dStep.Click, Mnu2dCombo.Click, Mnu3dCombo.Click
-        ''Changes the chart type on click of menu
-        toolBarFucntion(CType(sender, GUI.cmpMenuItem).Text)
+        ''Changes the chart type on click of menu (the context menu's captions are mixed case)
+        toolBarFucntion(UCase(CType(sender, GUI.cmpMenuItem).Text))
     End Sub
 
     ''' <summary>
@@ -584,7 +588,7 @@ Partial Public Class frmChart
         ' Only chart type 0 sends this message when the form closes.
         If mintChartType = 0 Then
             If Not mobjSocketHelper Is Nothing Then
-                strMsg = "OPENMBP|" & mobjBusinessLogic.LoginDetails.UserId & "|" & mobjBusinessLogic.LoginDetails.LoginKeyValue & "|" & mstrToken
+                strMsg = "CLOSEMBP|" & mobjBusinessLogic.LoginDetails.UserId & "|" & mobjBusinessLogic.LoginDetails.LoginKeyValue & "|" & mstrToken
                 mobjSocketHelper.SendData(strMsg)
             End If
         End If
@@ -615,9 +619,10 @@ Partial Public Class frmChart
     ''' <param name="e">arguments</param>
     Private Sub frmChart_Closed(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Closed
         Try
-            ' Errors are ignored so that closing always completes.
-            Me.MdiParent = Nothing
-            gfrmMdiMain.SetWindowStyle()
+            ' Errors are ignored so that closing always completes. The other charts are arranged
+            ' once this one is gone (taking it out of the MDI parent here makes Mono rebuild the
+            ' closing window and end the program).
+            gfrmMdiMain.BeginInvoke(New MethodInvoker(AddressOf gfrmMdiMain.SetWindowStyle))
         Catch objExp As Exception
         End Try
     End Sub

@@ -131,6 +131,7 @@ Partial Public Class frmChart : Inherits System.Windows.Forms.Form
         Me.lblDataValues = New System.Windows.Forms.Label
         Me.HScroll1 = New System.Windows.Forms.HScrollBar
         Me.MSChart1 = New AxMSChart20Lib.AxMSChart
+        Me.CD1 = New AxMSComDlg.AxCommonDialog
         Me.MnuTechChartCntxt = New System.Windows.Forms.ContextMenu
         Me.mntTechCntxtVw = New GUI.cmpMenuItem(Me.components)
         Me.mntV1 = New GUI.cmpMenuItem(Me.components)

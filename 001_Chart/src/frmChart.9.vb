@@ -4,11 +4,6 @@ Imports MSChart20Lib
 Partial Public Class frmChart
     Inherits System.Windows.Forms.Form
 
-    ''' <summary>
-    ''' Win32 GetInputState returns nonzero when mouse or keyboard input is waiting in this thread's
-    ''' message queue.
-    ''' </summary>
-    Private Declare Function GetInputState Lib "user32" () As Integer
 
     ''' <summary>
     ''' Each part of the chart falls back to its default on its own: when its colour array is

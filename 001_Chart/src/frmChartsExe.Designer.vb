@@ -75,7 +75,7 @@ Partial Class frmChartsExe
         Me.cmbChartDataType.DropDownStyle = System.Windows.Forms.ComboBoxStyle.DropDownList
         Me.cmbChartDataType.Font = New System.Drawing.Font("Tahoma", 8.25!)
         Me.cmbChartDataType.ForeColor = System.Drawing.SystemColors.ControlText
-        Me.cmbChartDataType.Items.AddRange(New Object() {"IntraDay"})
+        Me.cmbChartDataType.Items.AddRange(New Object() {"IntraDay", "Historical"})
         Me.cmbChartDataType.Location = New System.Drawing.Point(443, 5)
         Me.cmbChartDataType.Name = "cmbChartDataType"
         Me.cmbChartDataType.Size = New System.Drawing.Size(69, 21)
@@ -275,11 +275,11 @@ Partial Class frmChartsExe
         Me.Controls.Add(Me.lblWindowStyle)
         Me.Controls.Add(Me.txtChartDataType)
         Me.Controls.Add(Me.lblFrndt)
-        Me.Controls.Add(Me.TbCharts)
         Me.Controls.Add(Me.CboIntraData)
         Me.Controls.Add(Me.FrmDt)
         Me.Controls.Add(Me.lblProgress)
         Me.Controls.Add(Me.todt)
+        Me.Controls.Add(Me.TbCharts)
         Me.Font = New System.Drawing.Font("Tahoma", 8.25!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
         Me.Icon = CType(resources.GetObject("$this.Icon"), System.Drawing.Icon)
         Me.IsMdiContainer = True

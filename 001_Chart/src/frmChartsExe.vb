@@ -709,6 +709,7 @@ Public Class frmChartsExe
         ' Colours must be loaded before any chart is created, since ShowCharts copies them into
         ' each new window.
         ReadUsersColors()
+        startBroadCastThread()
 
         ' The data helper must exist before Key is assigned, because a non-empty key starts
         ' DisplayChart and a download.
