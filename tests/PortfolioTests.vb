@@ -69,7 +69,7 @@ Public Class PortfolioTests
     End Function
 
     ''' <summary>Runs pobjTest with the shared GetDataForStocks pointed at a server answering with pobjReply.</summary>
-    Private Shared Function WithServer(pobjReply As Func(Of String, NameValueCollection, String), pobjTest As Action) As PortfolioServer
+    Private Shared Function WithServer(pobjReply As Func(Of String, NameValueCollection, String), pobjTest As System.Action) As PortfolioServer
         Dim lobjParameters As Utilities.UtilitiesHelper.UtilityConnParameters = Utilities.UtilitiesHelper.UtilityConnParameters.GetInstance()
         Dim lstrServer As String = lobjParameters.SERVER
         Dim lobjServer As New PortfolioServer(pobjReply)

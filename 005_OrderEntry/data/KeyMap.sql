@@ -12,16 +12,16 @@ INSERT INTO FormMaster VALUES (2, 'frmListOrders', 'Order Book');
 INSERT INTO FormMaster VALUES (3, 'frmListTrades', 'Trade Book');
 INSERT INTO FormMaster VALUES (4, 'frmListNetPosition', 'Net Position');
 
--- FunctionName is invoked by reflection on frmMDI; "()" passes one Nothing argument, the
--- KeyEventArgs these methods take and do not need.
+-- FunctionName is invoked by reflection on frmMDI; "(Nothing)" passes one Nothing argument, the
+-- KeyEventArgs these methods take and do not need ("()" passes none: MDIbase FuncInfo.ParameterNames).
 CREATE TABLE ActionMaster (ActionId INTEGER, Name VARCHAR(50), FunctionName VARCHAR(200));
-INSERT INTO ActionMaster VALUES (1, 'Buy Order', 'CMBuyOrder()');
-INSERT INTO ActionMaster VALUES (2, 'Sell Order', 'CMSellOrder()');
-INSERT INTO ActionMaster VALUES (3, 'Order Book', 'OpenOrderList()');
-INSERT INTO ActionMaster VALUES (4, 'Market Depth', 'ShowMarketByPrice()');
-INSERT INTO ActionMaster VALUES (5, 'Net Position', 'OpenNetPosition()');
-INSERT INTO ActionMaster VALUES (6, 'Trade Book', 'OpenTradeBook()');
-INSERT INTO ActionMaster VALUES (7, 'My Margins', 'OpenRMS()');
+INSERT INTO ActionMaster VALUES (1, 'Buy Order', 'CMBuyOrder(Nothing)');
+INSERT INTO ActionMaster VALUES (2, 'Sell Order', 'CMSellOrder(Nothing)');
+INSERT INTO ActionMaster VALUES (3, 'Order Book', 'OpenOrderList(Nothing)');
+INSERT INTO ActionMaster VALUES (4, 'Market Depth', 'ShowMarketByPrice(Nothing)');
+INSERT INTO ActionMaster VALUES (5, 'Net Position', 'OpenNetPosition(Nothing)');
+INSERT INTO ActionMaster VALUES (6, 'Trade Book', 'OpenTradeBook(Nothing)');
+INSERT INTO ActionMaster VALUES (7, 'My Margins', 'OpenRMS(Nothing)');
 
 -- KeyData is the System.Windows.Forms.Keys value (F1 = 112 ... F10 = 121); only rows whose Show
 -- is 'True' are loaded. MenuId names the MYMenuItem row whose menu shows the shortcut.
@@ -78,12 +78,12 @@ INSERT INTO FormColumnMap VALUES (3, 'frmListTrades', 'ORDERNUMBER', 'Order No')
 INSERT INTO FormColumnMap VALUES (3, 'frmListTrades', 'TOTAL QUANTITY', 'Quantity');
 INSERT INTO FormColumnMap VALUES (3, 'frmListTrades', 'TOTAL VALUE', 'Price');
 INSERT INTO FormColumnMap VALUES (3, 'frmListTrades', 'MARKETLOT', 'Market Lot');
-INSERT INTO FormColumnMap VALUES (4, 'frmListNetPosition', 'TOKEN', 'Token');
-INSERT INTO FormColumnMap VALUES (4, 'frmListNetPosition', 'EXCHANGE', 'ExchangeId');
-INSERT INTO FormColumnMap VALUES (4, 'frmListNetPosition', 'MARKET', 'MarketId');
-INSERT INTO FormColumnMap VALUES (4, 'frmListNetPosition', 'KEY', 'Token');
+INSERT INTO FormColumnMap VALUES (4, 'frmListNetPosition', 'TOKEN', 'Select');
+INSERT INTO FormColumnMap VALUES (4, 'frmListNetPosition', 'EXCHANGE', 'Exch');
+INSERT INTO FormColumnMap VALUES (4, 'frmListNetPosition', 'MARKET', 'Mkt');
+INSERT INTO FormColumnMap VALUES (4, 'frmListNetPosition', 'KEY', 'Select');
 INSERT INTO FormColumnMap VALUES (4, 'frmListNetPosition', 'USERID', 'UserId');
-INSERT INTO FormColumnMap VALUES (4, 'frmListNetPosition', 'DELINTRA', 'Del/Intra');
+INSERT INTO FormColumnMap VALUES (4, 'frmListNetPosition', 'DELINTRA', 'Delv/Intra Day');
 INSERT INTO FormColumnMap VALUES (4, 'frmListNetPosition', 'BQTY', 'Buy Qty');
 INSERT INTO FormColumnMap VALUES (4, 'frmListNetPosition', 'BVAL', 'Buy Value');
 INSERT INTO FormColumnMap VALUES (4, 'frmListNetPosition', 'SQTY', 'Sell Qty');
@@ -91,7 +91,7 @@ INSERT INTO FormColumnMap VALUES (4, 'frmListNetPosition', 'SVAL', 'Sell Value')
 INSERT INTO FormColumnMap VALUES (4, 'frmListNetPosition', 'BFQTY', 'BF Qty');
 INSERT INTO FormColumnMap VALUES (4, 'frmListNetPosition', 'BFVAL', 'BF Value');
 INSERT INTO FormColumnMap VALUES (4, 'frmListNetPosition', 'BFAVPR', 'BF Avg Price');
-INSERT INTO FormColumnMap VALUES (4, 'frmListNetPosition', 'CFQTY', 'Net Qty');
+INSERT INTO FormColumnMap VALUES (4, 'frmListNetPosition', 'CFQTY', 'C/F Qty');
 INSERT INTO FormColumnMap VALUES (4, 'frmListNetPosition', 'CFVAL', 'Net Value');
 INSERT INTO FormColumnMap VALUES (4, 'frmListNetPosition', 'CFAVPR', 'Net Avg Price');
 INSERT INTO FormColumnMap VALUES (4, 'frmListNetPosition', 'CMP', 'LTP');

@@ -259,8 +259,10 @@ Partial Public Class frmListOrders
         ByVal pblnSecure As Boolean, ByVal pstrRequestType As String, ByVal pstrOrderNumber As String) As Boolean
         Try
             EnabledDisable(False)
+            ' The reply comes on the HTTP thread, also while Load runs, when Mono's InvokeRequired
+            ' still reads False; so it always goes through BeginInvoke.
             Dim lobjResponseReturned As HTTPRequestHelper.HTTPHelper.ResponseReturnedForOrder = _
-                Sub(pstrResult As String, pstrNumber As String) RefreshForm(pstrResult, pstrNumber, pstrRequestType)
+                Sub(pstrResult As String, pstrNumber As String) BeginInvoke(New ServletReplyDelegate(AddressOf RefreshForm), New Object() {pstrResult, pstrNumber, pstrRequestType})
             GetDataFromServer(pstrServletName, pstrNameParameters, pstrValueParameters, pblnSecure, lobjResponseReturned, True, pstrOrderNumber)
             Return True
         Catch ex As Exception
@@ -275,11 +277,6 @@ Partial Public Class frmListOrders
     ''' the message); any other request reloads the book once it succeeded.
     ''' </summary>
     Private Sub RefreshForm(ByVal pstrResult As String, ByVal pstrOrderNumber As String, ByVal pstrRequestType As String)
-        If Me.InvokeRequired Then
-            Me.BeginInvoke(New ServletReplyDelegate(AddressOf RefreshForm), New Object() {pstrResult, pstrOrderNumber, pstrRequestType})
-            Exit Sub
-        End If
-
         Dim lobjRecordHelper As RecordHelper
         Try
             lobjRecordHelper = New RecordHelper(pstrResult)

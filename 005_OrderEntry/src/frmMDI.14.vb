@@ -341,6 +341,9 @@ Partial Public Class frmMDI
                     End If
                 End If
                 gobjReceiveSocket = lobjSocket
+                ' The market watches send their row subscriptions (Open, Remove) on these.
+                mobjReceiveSocket = lobjSocket
+                mobjHBSocket = gobjHBSocket
 
                 lobjCommandSocket.send(GetConnectMessage())
                 SendMWAndMBPMessage(lobjCommandSocket)

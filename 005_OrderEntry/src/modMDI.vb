@@ -22,6 +22,9 @@ Imports System.Data.SqlClient
 Imports System.Threading
 Imports System.Diagnostics
 
+' The tests (tests/OrderFlowTests.vb) set the login globals as frmLogin does.
+<Assembly: System.Runtime.CompilerServices.InternalsVisibleTo("Tests")>
+
 Partial Module modMDI
 
     Public gobjLoginStatusThread As Thread

@@ -819,6 +819,28 @@ Public Class cmpForm
         MyBase.OnLoad(e)
     End Sub
 
+    Private mfrmPopupParent As Form
+    ''' <summary>
+    ''' Mono cannot take a shown form out of the MDI area, as AddTabPage does with a popup
+    ''' (IS_MWLinked): its old window stays and the MDI handlers left on it fail. There a popup is
+    ''' never made an MDI child; the parent is kept for ShowTab, and the form stays off the taskbar
+    ''' from the start.
+    ''' </summary>
+    Public Shadows Property MdiParent() As Form
+        Get
+            If Not mfrmPopupParent Is Nothing Then Return mfrmPopupParent
+            Return MyBase.MdiParent
+        End Get
+        Set(ByVal Value As Form)
+            If IS_MWLinked AndAlso Not Type.GetType("Mono.Runtime") Is Nothing Then
+                mfrmPopupParent = Value
+                If Not Value Is Nothing Then ShowInTaskbar = False
+            Else
+                MyBase.MdiParent = Value
+            End If
+        End Set
+    End Property
+
     Private Sub cmpForm_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Load
         ShowTab()
         If Me.DockObjReq Then SetDockDetails()

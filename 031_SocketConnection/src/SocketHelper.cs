@@ -179,17 +179,22 @@ namespace SocketConnection
 			int intMessages=0;
 			lock(mobjReceiveLock)
 			{
+				// stop or connect on another thread may close these under a waiting read.
+				TcpClient objTcpClient=mobjTcpClient;
+				NetworkStream objStream=mobjStream;
+				XUDPClient objUdpClient=mobjUdpClient;
 				try
 				{
-					Socket objSocket=(mobjTcpClient!=null)?mobjTcpClient.Client:(mobjUdpClient!=null?mobjUdpClient.Client:null);
+					Socket objSocket=(objTcpClient!=null)?objTcpClient.Client:(objUdpClient!=null?objUdpClient.Client:null);
 					if(!mblnConnectedToServer || objSocket==null || !objSocket.Poll(RECEIVE_WAIT,SelectMode.SelectRead))
 						return 0;
-					if(mobjStream!=null)
+					if(objStream!=null)
 					{
-						int intRead=mobjStream.Read(mbytBuffer,0,mbytBuffer.Length);
+						int intRead=objStream.Read(mbytBuffer,0,mbytBuffer.Length);
 						if(intRead==0)
 						{
-							Close();
+							if(objStream==mobjStream)
+								Close();
 							return 0;
 						}
 						intMessages=RaiseMessages(mbytBuffer,intRead);
@@ -197,14 +202,18 @@ namespace SocketConnection
 					else
 					{
 						IPEndPoint objFrom=null;
-						byte[] bytData=mobjUdpClient.Receive(ref objFrom);
+						byte[] bytData=objUdpClient.Receive(ref objFrom);
 						intMessages=RaiseMessages(bytData,bytData.Length);
 					}
 				}
 				catch(Exception e)
 				{
-					Debug.WriteLine("Error in SocketHelper.receive : "+e.Message);
-					Close();
+					// Only a failure of the connection still in use is an error and ends it.
+					if(mblnConnectedToServer && objStream==mobjStream && objUdpClient==mobjUdpClient)
+					{
+						Debug.WriteLine("Error in SocketHelper.receive : "+e.Message);
+						Close();
+					}
 				}
 			}
 			return intMessages;

@@ -86,6 +86,9 @@ Public Module HttpServer
                 lbytReply = Encoding.UTF8.GetBytes(lstrReply)
                 lobjContext.Response.ContentType = lobjRequest.ContentType
             End If
+            ' Each reply closes its connection: the listener drops idle ones, and a client POST
+            ' sent on a dropped one fails with "connection reset".
+            lobjContext.Response.KeepAlive = False
             lobjContext.Response.ContentLength64 = lbytReply.Length
             lobjContext.Response.OutputStream.Write(lbytReply, 0, lbytReply.Length)
             lobjContext.Response.Close()

@@ -35,7 +35,7 @@ Public Module Servlets
         Add(OrderConstants.URL_EDIT_ORDER, AddressOf Trading.EditOrder)
         Add(Orders.SERVLET_NAME_PRE_EDIT_ORDER, AddressOf Trading.PreEditOrder)
         Add(Orders.SERVLET_NAME_DELETE_ORDER, AddressOf Trading.DeleteOrder)
-        Add(Trading.URL_LIST_ORDER, AddressOf Trading.ListOrders)
+        Add(OrderConstants.URL_LIST_ORDER, AddressOf Trading.ListOrders)
         Add(OrderConstants.URL_LIST_TRADE, AddressOf Trading.ListTrades)
         Add("ListNetPosition", AddressOf Trading.ListNetPosition)
         Add("SquareOff", AddressOf Trading.SquareOff)

@@ -7,10 +7,10 @@ Imports Constants
 Public Module Trading
 
     ''' <summary>
-    ''' The order book's servlet. No constant names it (005 frmListOrders.ListOrders, its caller, is
-    ''' missing); it is named after OrderConstants.URL_LIST_TRADE.
+    ''' The order book's status filter (005 frmListOrders mStrStatus): the code it sends and the
+    ''' status it keeps; -1 (All) and any other code keep every order.
     ''' </summary>
-    Public Const URL_LIST_ORDER As String = "/ListOrder"
+    Private ReadOnly mobjStatusCodes As New Dictionary(Of String, String) From {{"5", STATUS_PENDING}, {"2", STATUS_TRADED}, {"3", STATUS_CANCELLED}}
     ''' <summary>Margin blocked, as a part of the open position's value (ListMarginPositionNew).</summary>
     Private Const MARGIN_PART As Double = 0.2
     Private ReadOnly mdteEpoch1980 As New Date(1980, 1, 1)
@@ -276,7 +276,7 @@ Public Module Trading
 
     ''' <summary>
     ''' The order book. Filters (SearchConstants names): exchange, token, ordernumber, account,
-    ''' buysellindicator, and ORStatus when it is one of the status texts. The last row holds the
+    ''' buysellindicator, and the ORStatus code. The last row holds the
     ''' totals: quantities, and in Price the value (quantity x price) the book shows as its total.
     ''' </summary>
     Public Function ListOrders(ByVal pobjRequest As ServletRequest) As String
@@ -288,7 +288,7 @@ Public Module Trading
         SyncLock Store.Lock
             For Each lobjOrder As Order In Store.PlacedOrders.Where(Function(o) Store.Sees(pobjRequest.User, o.User) AndAlso Wanted(pobjRequest, o.Scrip, o.BackOfficeId, o.BuySell) _
                     AndAlso (pobjRequest(SearchConstants.PARAMORDERNUMBER) = "" OrElse CStr(o.Id) = pobjRequest(SearchConstants.PARAMORDERNUMBER).Trim) _
-                    AndAlso (Not {STATUS_PENDING, STATUS_TRADED, STATUS_CANCELLED}.Contains(pobjRequest(OrderBean.f_Status), StringComparer.OrdinalIgnoreCase) OrElse String.Equals(o.Status, pobjRequest(OrderBean.f_Status), StringComparison.OrdinalIgnoreCase)))
+                    AndAlso (Not mobjStatusCodes.ContainsKey(pobjRequest(OrderBean.f_Status).Trim) OrElse o.Status = mobjStatusCodes(pobjRequest(OrderBean.f_Status).Trim)))
                 With lobjOrder
                     Dim ldblPrice As Double = If(.Price > 0, .Price, AveragePrice(lobjOrder))
                     lobjList.AddRow(New Dictionary(Of String, String) From {{"Order No", CStr(.Id)}, {"Status", .Status}, {"Exchange", Market.ExchangeName(.Scrip.Exchange)}, _
@@ -393,31 +393,29 @@ Public Module Trading
 
     ''' <summary>
     ''' Net position per user, scrip and delivery flag, the last row the totals. Columns carry the
-    ''' names KeyMap.db's FormColumnMap gives (Token, ExchangeId, MarketId, UserId, Del/Intra, Buy
-    ''' Qty ... M2M+PL) and, hidden, the names the square-off buttons read by header (Exch, Select,
-    ''' Mkt, Seg, Delv/Intra Day, C/F Qty). UserId comes first: square-off sends only rows whose
-    ''' first cell is a number above 0. Filters: exchange, token, userId, USBackOfficeId.
+    ''' names the square-off buttons read by header and KeyMap.db's FormColumnMap maps to (Select =
+    ''' token, Exch and Mkt ids, Seg, UserId, Delv/Intra Day, C/F Qty = net quantity), and Buy Qty
+    ''' ... M2M+PL. UserId comes first: square-off sends only rows whose first cell is a number
+    ''' above 0. Filters: exchange, token, userId, USBackOfficeId.
     ''' </summary>
     Public Function ListNetPosition(ByVal pobjRequest As ServletRequest) As String
-        Dim lobjList As New ListReply("UserId:" & ListReply.NUMBER, "Account", "Exchange", "Segment", "Symbol", "Series/Expiry", "Token:" & ListReply.NUMBER, _
-            "ExchangeId:" & ListReply.NUMBER, "MarketId:" & ListReply.NUMBER, "Del/Intra", "Buy Qty:" & ListReply.NUMBER, "Buy Value:" & ListReply.NUMBER, _
+        Dim lobjList As New ListReply("UserId:" & ListReply.NUMBER, "Account", "Exchange", "Segment", "Symbol", "Series/Expiry", "Select:" & ListReply.NUMBER, _
+            "Exch:" & ListReply.NUMBER, "Mkt:" & ListReply.NUMBER, "Seg:" & ListReply.HIDDEN, "Delv/Intra Day", "Buy Qty:" & ListReply.NUMBER, "Buy Value:" & ListReply.NUMBER, _
             "Sell Qty:" & ListReply.NUMBER, "Sell Value:" & ListReply.NUMBER, "BF Qty:" & ListReply.NUMBER, "BF Value:" & ListReply.NUMBER, "BF Avg Price:" & ListReply.NUMBER, _
-            "Net Qty:" & ListReply.NUMBER, "Net Value:" & ListReply.NUMBER, "Net Avg Price:" & ListReply.NUMBER, "LTP:" & ListReply.NUMBER, "M2M:" & ListReply.NUMBER, _
-            "P/L:" & ListReply.NUMBER, "M2M+PL:" & ListReply.NUMBER, "Exch:" & ListReply.HIDDEN, "Mkt:" & ListReply.HIDDEN, "Seg:" & ListReply.HIDDEN, _
-            "Select:" & ListReply.HIDDEN, "Delv/Intra Day:" & ListReply.HIDDEN, "C/F Qty:" & ListReply.HIDDEN)
+            "C/F Qty:" & ListReply.NUMBER, "Net Value:" & ListReply.NUMBER, "Net Avg Price:" & ListReply.NUMBER, "LTP:" & ListReply.NUMBER, "M2M:" & ListReply.NUMBER, _
+            "P/L:" & ListReply.NUMBER, "M2M+PL:" & ListReply.NUMBER)
         Dim lobjTotals As New Dictionary(Of String, Double)
         SyncLock Store.Lock
             For Each lobjPosition As Position In Positions(pobjRequest.User).Where(Function(p) Wanted(pobjRequest, p.Scrip, p.User.BackOfficeId, "") _
                     AndAlso (pobjRequest(SearchConstants.PARAMUSERID) = "" OrElse pobjRequest(SearchConstants.PARAMUSERID).Trim = CStr(p.User.Id)))
                 With lobjPosition
                     Dim lobjNumbers As New Dictionary(Of String, Double) From {{"Buy Qty", .BuyQuantity}, {"Buy Value", .BuyValue}, {"Sell Qty", .SellQuantity}, _
-                        {"Sell Value", .SellValue}, {"Net Qty", .NetQuantity}, {"Net Value", .NetQuantity * .NetAverage}, {"M2M", .MarkToMarket}, {"P/L", .Realised}, _
+                        {"Sell Value", .SellValue}, {"C/F Qty", .NetQuantity}, {"Net Value", .NetQuantity * .NetAverage}, {"M2M", .MarkToMarket}, {"P/L", .Realised}, _
                         {"M2M+PL", .MarkToMarket + .Realised}}
                     Dim lobjRow As New Dictionary(Of String, String) From {{"UserId", CStr(.User.Id)}, {"Account", .User.BackOfficeId}, {"Exchange", Market.ExchangeName(.Scrip.Exchange)}, _
                         {"Segment", Market.SegmentName(.Scrip.Segment)}, {"Symbol", .Scrip.Symbol}, {"Series/Expiry", If(.Scrip.Series <> "", .Scrip.Series, .Scrip.DisplayExpiry)}, _
-                        {"Token", .Scrip.Token}, {"ExchangeId", .Scrip.Exchange}, {"MarketId", .Scrip.Market}, {"Del/Intra", .DeliveryText}, {"BF Qty", "0"}, _
-                        {"BF Value", .Scrip.Text(0)}, {"BF Avg Price", .Scrip.Text(0)}, {"Net Avg Price", .Scrip.Text(.NetAverage)}, {"LTP", .Scrip.Text(.Scrip.Ltp)}, _
-                        {"Exch", .Scrip.Exchange}, {"Mkt", .Scrip.Market}, {"Seg", .Scrip.Segment}, {"Select", .Scrip.Token}, {"Delv/Intra Day", .DeliveryText}, {"C/F Qty", CStr(.NetQuantity)}}
+                        {"Select", .Scrip.Token}, {"Exch", .Scrip.Exchange}, {"Mkt", .Scrip.Market}, {"Seg", .Scrip.Segment}, {"Delv/Intra Day", .DeliveryText}, {"BF Qty", "0"}, _
+                        {"BF Value", .Scrip.Text(0)}, {"BF Avg Price", .Scrip.Text(0)}, {"Net Avg Price", .Scrip.Text(.NetAverage)}, {"LTP", .Scrip.Text(.Scrip.Ltp)}}
                     For Each lobjNumber As KeyValuePair(Of String, Double) In lobjNumbers
                         lobjRow(lobjNumber.Key) = If(lobjNumber.Key.EndsWith("Qty"), CStr(CLng(lobjNumber.Value)), .Scrip.Text(lobjNumber.Value))
                         lobjTotals(lobjNumber.Key) = If(lobjTotals.ContainsKey(lobjNumber.Key), lobjTotals(lobjNumber.Key), 0) + lobjNumber.Value

@@ -982,7 +982,7 @@ Partial Public Class BuySellCashControl
             Dim mintIndices() As Integer = CompareOrderDetailForChanges(mobjOldOrderEntry)
             mobjOrderDetails = New frmOrderDetails(mobjParameterNames, mobjParameterValues, mintIndices)
         End If
-        mobjOrderDetails.MdiParent = Me.ParentForm
+        mobjOrderDetails.MdiParent = gfrmMDIMain
         mobjOrderDetails.Location = New System.Drawing.Point(300, 300)
         mobjOrderDetails.Show()
         mobjOrderDetails.SetSize()

@@ -120,7 +120,7 @@ Namespace OrderEntry
                 mobjOrderDetails = New frmOrderDetails(mobjParameterNames, mobjParameterValues, arrintRefNos)
             End If
 
-            mobjOrderDetails.MdiParent = Me.ParentForm
+            mobjOrderDetails.MdiParent = gfrmMDIMain
             mobjOrderDetails.Location = New Point(300, 300)
             mobjOrderDetails.Show()
             mobjOrderDetails.SetSize()
