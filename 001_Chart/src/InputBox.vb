@@ -29,6 +29,14 @@ Public Class InputBox
     End Sub
 
 
+    ''' <summary>
+    ''' Mono takes the caption that a title adds out of the designed client height, which cuts the
+    ''' buttons off; the height is set again to reach 2 pixels below them, as designed.
+    ''' </summary>
+    Private Sub InputBox_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Load
+        Me.ClientSize = New Size(Me.ClientSize.Width, cmdOK.Bottom + 2)
+    End Sub
+
     Private Sub cmdOK_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmdOK.Click
         retVal = False
         Me.Close()

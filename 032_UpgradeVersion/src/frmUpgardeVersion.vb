@@ -12,7 +12,7 @@ Public Class frmUpgardeVersion
         AddHandler mobjDownLoadVersion.EshowIndividualFileDownloadProgrs, AddressOf showIndividualFileDownloadProgrs
 
         If System.IO.File.Exists(System.Windows.Forms.Application.StartupPath & "\Login.JPG") Then
-            pnlImage.BackgroundImage = New Bitmap(New Bitmap(System.Windows.Forms.Application.StartupPath & "\Login.JPG"), pnlImage.DisplayRectangle.Width, pnlImage.DisplayRectangle.Height)
+            pnlImage.BackgroundImage = New Bitmap(New Bitmap(IO.Path.Combine(System.Windows.Forms.Application.StartupPath, "Login.JPG")), pnlImage.DisplayRectangle.Width, pnlImage.DisplayRectangle.Height)
         End If
 
     End Sub
