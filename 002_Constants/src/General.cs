@@ -162,10 +162,10 @@ namespace Constants
         public const string EXERCISE_TYPE_DO_VALUE = "1";
         public const string EXERCISE_TYPE_DONT_VALUE = "2";
 
-        // Margin types
-        public const string MARGIN_TYPE_BOARDLOTAMT = "Board Lot Amount";
-        public const string MARGIN_TYPE_SINGLESECURITY = "Single Security";
-        public const string MARGIN_TYPE_PERCENTAGE = "Percentage";
+        // Margin types, upper case: the margin type screens upper-case the combo text before comparing.
+        public const string MARGIN_TYPE_BOARDLOTAMT = "BOARD LOT AMOUNT";
+        public const string MARGIN_TYPE_SINGLESECURITY = "SINGLE SECURITY";
+        public const string MARGIN_TYPE_PERCENTAGE = "PERCENTAGE";
         public const string MARGIN_TYPE_BOARDLOTAMT_VALUE = "1";
         public const string MARGIN_TYPE_SINGLESECURITY_VALUE = "2";
         public const string MARGIN_TYPE_PERCENTAGE_VALUE = "3";
@@ -224,15 +224,16 @@ namespace Constants
         public const int LENGTH_TEXTFIELD254 = 254;
         public const int DISPLAY_PANEL_FIND = 3;
 
-        // Control type names as returned by GetType.ToString
-        public const string TYPE_TEXT_BOX = "System.Windows.Forms.TextBox";
-        public const string TYPE_COMBO_BOX = "System.Windows.Forms.ComboBox";
-        public const string TYPE_CHECK_BOX = "System.Windows.Forms.CheckBox";
-        public const string TYPE_RADIO_BUTTON = "System.Windows.Forms.RadioButton";
+        // Control type names as returned by GetType.ToString; the screens that compare them hold
+        // 016 GUI's cmp controls.
+        public const string TYPE_TEXT_BOX = "GUI.cmpTextbox";
+        public const string TYPE_COMBO_BOX = "GUI.cmpCombobox";
+        public const string TYPE_CHECK_BOX = "GUI.cmpCheckbox";
+        public const string TYPE_RADIO_BUTTON = "GUI.cmpRadioButton";
         public const string TYPE_LIST_BOX = "System.Windows.Forms.ListBox";
         public const string TYPE_DATE_TIME_PICKER = "System.Windows.Forms.DateTimePicker";
-        public const string TYPE_GROUP_BOX = "System.Windows.Forms.GroupBox";
-        public const string TYPE_PANEL = "System.Windows.Forms.Panel";
+        public const string TYPE_GROUP_BOX = "GUI.cmpGroupBox";
+        public const string TYPE_PANEL = "GUI.cmpPanel";
         public const string TYPE_FORM = "System.Windows.Forms.Form";
         public const string TYPE_AUTOCOMPLETE_TEXT_BOX = "GUI.AutoCompleteTextBox";
 

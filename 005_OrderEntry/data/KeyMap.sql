@@ -11,6 +11,10 @@ INSERT INTO FormMaster VALUES (1, 'frmMDI', 'Main Window');
 INSERT INTO FormMaster VALUES (2, 'frmListOrders', 'Order Book');
 INSERT INTO FormMaster VALUES (3, 'frmListTrades', 'Trade Book');
 INSERT INTO FormMaster VALUES (4, 'frmListNetPosition', 'Net Position');
+INSERT INTO FormMaster VALUES (1101, 'frmListTopGainers', 'Top Gainers');
+INSERT INTO FormMaster VALUES (1102, 'frmListTopLosers', 'Top Losers');
+INSERT INTO FormMaster VALUES (1103, 'frmListMostActiveByValue', 'Most Active By Value');
+INSERT INTO FormMaster VALUES (1104, 'frmListMostActiveByVolume', 'Most Active By Volume');
 
 -- FunctionName is invoked by reflection on frmMDI; "(Nothing)" passes one Nothing argument, the
 -- KeyEventArgs these methods take and do not need ("()" passes none: MDIbase FuncInfo.ParameterNames).
@@ -92,9 +96,22 @@ INSERT INTO FormColumnMap VALUES (4, 'frmListNetPosition', 'BFQTY', 'BF Qty');
 INSERT INTO FormColumnMap VALUES (4, 'frmListNetPosition', 'BFVAL', 'BF Value');
 INSERT INTO FormColumnMap VALUES (4, 'frmListNetPosition', 'BFAVPR', 'BF Avg Price');
 INSERT INTO FormColumnMap VALUES (4, 'frmListNetPosition', 'CFQTY', 'C/F Qty');
-INSERT INTO FormColumnMap VALUES (4, 'frmListNetPosition', 'CFVAL', 'Net Value');
-INSERT INTO FormColumnMap VALUES (4, 'frmListNetPosition', 'CFAVPR', 'Net Avg Price');
-INSERT INTO FormColumnMap VALUES (4, 'frmListNetPosition', 'CMP', 'LTP');
+INSERT INTO FormColumnMap VALUES (4, 'frmListNetPosition', 'CFVAL', 'C/F Val');
+INSERT INTO FormColumnMap VALUES (4, 'frmListNetPosition', 'CFAVPR', 'C/F Av Pr');
+INSERT INTO FormColumnMap VALUES (4, 'frmListNetPosition', 'CMP', 'CMP');
 INSERT INTO FormColumnMap VALUES (4, 'frmListNetPosition', 'M2M', 'M2M');
 INSERT INTO FormColumnMap VALUES (4, 'frmListNetPosition', 'P/L', 'P/L');
 INSERT INTO FormColumnMap VALUES (4, 'frmListNetPosition', 'M2M+PL', 'M2M+PL');
+-- The market statistics lists (the stand-in's list headers): Create MW reads the scrips back by these.
+INSERT INTO FormColumnMap VALUES (1101, 'frmListTopGainers', 'EXCHANGE', 'Exchange');
+INSERT INTO FormColumnMap VALUES (1101, 'frmListTopGainers', 'MARKET', 'Segment');
+INSERT INTO FormColumnMap VALUES (1101, 'frmListTopGainers', 'TOKEN', 'Token');
+INSERT INTO FormColumnMap VALUES (1102, 'frmListTopLosers', 'EXCHANGE', 'Exchange');
+INSERT INTO FormColumnMap VALUES (1102, 'frmListTopLosers', 'MARKET', 'Segment');
+INSERT INTO FormColumnMap VALUES (1102, 'frmListTopLosers', 'TOKEN', 'Token');
+INSERT INTO FormColumnMap VALUES (1103, 'frmListMostActiveByValue', 'EXCHANGE', 'Exchange');
+INSERT INTO FormColumnMap VALUES (1103, 'frmListMostActiveByValue', 'MARKET', 'Segment');
+INSERT INTO FormColumnMap VALUES (1103, 'frmListMostActiveByValue', 'TOKEN', 'Token');
+INSERT INTO FormColumnMap VALUES (1104, 'frmListMostActiveByVolume', 'EXCHANGE', 'Exchange');
+INSERT INTO FormColumnMap VALUES (1104, 'frmListMostActiveByVolume', 'MARKET', 'Segment');
+INSERT INTO FormColumnMap VALUES (1104, 'frmListMostActiveByVolume', 'TOKEN', 'Token');

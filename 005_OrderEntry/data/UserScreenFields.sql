@@ -1,7 +1,8 @@
 -- UserScreenFields.db: the global settings database (General.DATABASE_USER_SCREEN_FIELDS), built
 -- into bin/ by Data.targets. It is also the template the code copies to bin/<user id>/ on first
 -- login (018 LocalDbUtility.OpenUserSpecificDatabase), so each user starts from these tables.
--- No rows: every reader falls back to its own default for a missing row.
+-- Rows only for the temporary market watches' template (below); every other reader falls back to
+-- its own default for a missing row.
 
 -- Key/value settings: 005 UserSettings.vb (GetGlobalSettings at start, GetUserSettings after login).
 CREATE TABLE UserSettings (UStKey VARCHAR(100), UStValue VARCHAR(500));
@@ -18,3 +19,31 @@ CREATE TABLE ColorInfo (
     ShowInfo VARCHAR(5), IsListView VARCHAR(5));
 
 CREATE TABLE FormMaster (Id INTEGER, Name VARCHAR(50), Description VARCHAR(100));
+
+-- Local market watches (024 LDB.LocalMarketWatch; columns MarketWatchBean, MarketWatchTokenBean,
+-- MarketWatchFieldBean): the temporary watches (005 TemporaryMW) and LoadMWFromLocalDb. TemporaryMW
+-- copies the watch named Default and its fields (Screens.db screen 141) into each new watch; its one
+-- leg (FIELD4 name^exchange^market) has no name and no fixed exchange or market.
+CREATE TABLE MarketWatch (MWID int, MWUSID bigint, MWName varchar(50), MWSegmentId int, MWFormat int, MWNoOfLegs int,
+    MWType varchar(10), MWAdmin varchar(10), MWSortType int, MWSortOrder int, MWSortFrequency int, MWCreatedBy bigint,
+    MWCreatedAt datetime, MWLastUpdatedBy bigint, MWLastUpdatedAt datetime, MWFIELD1 bigint, MWFIELD2 datetime,
+    MWFIELD3 varchar(30), MWFIELD4 varchar(254), MWROWSTATE int);
+CREATE TABLE MarketWatchTokens (MWTID int, MWTMWID int, MWTRowNo int, MWTLegId int, MWTEXID int, MWTSegmentId int,
+    MWTToken bigint, MWNSEToken bigint, MWBSEToken bigint, MWTCreatedBy bigint, MWTCreatedAt datetime,
+    MWTLastUpdatedBy bigint, MWTLastUpdatedAt datetime, MWTFIELD1 bigint, MWTFIELD2 datetime, MWTFIELD3 varchar(30),
+    MWTFIELD4 varchar(254), MWTROWSTATE int);
+CREATE TABLE MarketWatchFields (MWFID int, MWFMWID int, MWFFieldId int, MWFLegId int, MWFFMId int, MWFSortSequence int,
+    MWFSortOrder int, MWFPosition int, MWFCreatedBy bigint, MWFCreatedAt datetime, MWFLastUpdatedBy bigint,
+    MWFLastUpdatedAt datetime, MWFFIELD1 bigint, MWFFIELD2 datetime, MWFFIELD3 varchar(30), MWFFIELD4 varchar(254),
+    MWFROWSTATE int);
+INSERT INTO MarketWatch VALUES (1, 0, 'Default', 1, 3, 1, '1', 'N', 1, 0, -1, 0, NULL, 0, NULL, 0, NULL, '', '^0^0', 1);
+INSERT INTO MarketWatchFields VALUES (1, 1, 1, 0, 0, 0, 0, 0, 0, NULL, 0, NULL, 0, NULL, '80', '', 1);
+INSERT INTO MarketWatchFields VALUES (2, 1, 2, 0, 0, 0, 0, 1, 0, NULL, 0, NULL, 0, NULL, '80', '', 1);
+INSERT INTO MarketWatchFields VALUES (3, 1, 3, 0, 0, 0, 0, 2, 0, NULL, 0, NULL, 0, NULL, '80', '', 1);
+INSERT INTO MarketWatchFields VALUES (4, 1, 5, 0, 0, 0, 0, 3, 0, NULL, 0, NULL, 0, NULL, '80', '', 1);
+INSERT INTO MarketWatchFields VALUES (5, 1, 6, 0, 0, 0, 0, 4, 0, NULL, 0, NULL, 0, NULL, '80', '', 1);
+INSERT INTO MarketWatchFields VALUES (6, 1, 7, 0, 0, 0, 0, 5, 0, NULL, 0, NULL, 0, NULL, '80', '', 1);
+INSERT INTO MarketWatchFields VALUES (7, 1, 8, 0, 0, 0, 0, 6, 0, NULL, 0, NULL, 0, NULL, '80', '', 1);
+INSERT INTO MarketWatchFields VALUES (8, 1, 9, 0, 0, 0, 0, 7, 0, NULL, 0, NULL, 0, NULL, '80', '', 1);
+INSERT INTO MarketWatchFields VALUES (9, 1, 10, 0, 0, 0, 0, 8, 0, NULL, 0, NULL, 0, NULL, '80', '', 1);
+INSERT INTO MarketWatchFields VALUES (10, 1, 12, 0, 0, 0, 0, 9, 0, NULL, 0, NULL, 0, NULL, '80', '', 1);

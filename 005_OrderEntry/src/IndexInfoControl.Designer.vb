@@ -90,7 +90,7 @@ Partial Class IndexInfoControl
         Me.Font = New System.Drawing.Font("Microsoft Sans Serif", 8.25!)
         Me.ForeColor = System.Drawing.SystemColors.ControlText
         Me.Name = "IndexInfoControl"
-        Me.Size = New System.Drawing.Size(192, 20)
+        Me.Size = New System.Drawing.Size(192, 22)
         Me.pnlIndices.ResumeLayout(False)
         Me.ResumeLayout(False)
 

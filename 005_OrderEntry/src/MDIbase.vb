@@ -168,13 +168,14 @@ Partial Public Class frmMDI
             lobjTabPage = New cmpTabPage
             lobjTabPage.ShowCloseButton = True
             lobjTabPage.TabStop = True
-            lobjTabPage.Parent = gfrmMDIMain.TabMenu
             Try
                 ' A failed conversion shows the error, and the tab is still added.
                 lobjTabPage.Text = StrConv(childForm.MyText, VbStrConv.ProperCase)
             Catch ex As Exception
                 MessageBox.Show(ex.Message)
             End Try
+            ' After the text: Mono paints the tabs as soon as the page is added.
+            lobjTabPage.Parent = gfrmMDIMain.TabMenu
             lobjTabPage.Show()
             ' The flag is true only while the new tab is being selected. It is reset at the end of
             ' this method.

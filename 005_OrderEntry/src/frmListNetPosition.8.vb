@@ -188,7 +188,8 @@ Partial Public Class frmListNetPosition
 
                     End If
                     mintPartialSquareOffQty = 0
-                    btnFind.PerformClick()
+                    ' Refresh is disabled until Finally, and PerformClick does nothing on a disabled button.
+                    btnFind_Click(btnFind, EventArgs.Empty)
                 Else
                     MessageBox.Show("Please select the CFQty Column from the Select Column Option", gstrMyTitle, MessageBoxButtons.OK, MessageBoxIcon.Information)
                 End If
@@ -320,7 +321,7 @@ Partial Public Class frmListNetPosition
 
             End If
 
-            btnFind.PerformClick()
+            btnFind_Click(btnFind, EventArgs.Empty)
         Catch ex As Exception
             Trace.WriteLine("frmListNetPosition btnSquareOff_Click Exception = " + ex.Message)
         Finally

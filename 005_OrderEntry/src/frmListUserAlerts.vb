@@ -181,6 +181,9 @@ Public Class frmListUserAlerts
         AddHandler objfrmUserAlerts.AlertSaved, AddressOf FillListView
         ' ADD_MODE in place of an id opens the form for a new alert.
         objfrmUserAlerts.UserAlertId = General.ADD_MODE
+        ' A new alert is the logged-in user's until the user search picks another.
+        objfrmUserAlerts.UserID = CStr(gobjUtilityLoginDetails.UserId)
+        objfrmUserAlerts.UserLogin = gobjUtilityLoginDetails.UserLoginId
         objfrmUserAlerts.ListUserAlertsForm = Me
         If gblnMDIChild Then
             objfrmUserAlerts.MdiParent = Me.MdiParent

@@ -880,6 +880,12 @@ Partial Public Class frmMDI
                         If Not lfrmMDIChildForm.Modal Then
                             If lfrmMDIChildForm.Visible Then
                                 lfrmMDIChildForm.WindowState = pFormWindowState
+                                ' Under Mono a child restored from minimised keeps the minimised size
+                                ' until it is shown again.
+                                If pFormWindowState = FormWindowState.Normal Then
+                                    lfrmMDIChildForm.Visible = False
+                                    lfrmMDIChildForm.Visible = True
+                                End If
                             End If
                         End If
                     End If

@@ -750,7 +750,7 @@ Partial Public Class frmMDI
 
     ''' <summary>
     ''' Runs on the UI thread. An index line carries the index name in field 4, its value in field 5
-    ''' and its change in field 6; the index is updated in gobjIndicesByName and shown on the
+    ''' and its change in field 10 (the layout frmIndices reads); the index is updated in gobjIndicesByName and shown on the
     ''' indices board and in its open index windows.
     ''' </summary>
     Private Sub IndexMessageArrived(ByVal pstrMessage As String)
@@ -761,7 +761,7 @@ Partial Public Class frmMDI
         End If
         If Not lobjIndice Is Nothing Then
             lobjIndice.Value = lobjRecordHelper.getField(0, 5)
-            lobjIndice.ChangeValue = lobjRecordHelper.getField(0, 6)
+            lobjIndice.ChangeValue = lobjRecordHelper.getField(0, 10)
             UpdateIndexControl(lobjIndice)
             UpdateIndexForms(lobjIndice, pstrMessage)
         End If

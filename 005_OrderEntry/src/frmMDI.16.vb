@@ -740,6 +740,8 @@ Partial Public Class frmMDI
                 ' only if the lock minimised it.
                 If blnLoginCondition AndAlso gblnMDIClosing = False AndAlso gblnDoNotCloseMWonLock = False Then
                     gfrmMDIMain.ToggleWindowState(FormWindowState.Normal)
+                    ' The lock closed the windows' subscriptions (SendMWAndMBPCloseMessage).
+                    SendMWAndMBPMessage(gobjReceiveSocket)
                 End If
             ElseIf myDialogresult = Windows.Forms.DialogResult.Abort Then
 

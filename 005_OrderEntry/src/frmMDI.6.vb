@@ -463,6 +463,7 @@ Partial Public Class frmMDI
             ' Initializing 
             gobjGetDataForStocks.ConnectionParameters = gobjUtilityConnParameters
             mobjTradeTickerController = New TradeTickerController(sbarTradeTicker)
+            InitialiseTicker()
         End If
         ' The market watch popup size comes from the form size. For example, 1200x900 gives
         ' 1000x360.

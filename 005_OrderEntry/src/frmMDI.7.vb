@@ -46,6 +46,8 @@ Partial Public Class frmMDI
     ''' Without a login, LogOut(1) runs with no prompt.
     ''' </summary>
     Private Sub frmMDI_Closing(ByVal sender As Object, ByVal e As System.ComponentModel.CancelEventArgs) Handles Me.Closing
+        ' LogOut's own Application.Exit raises this again under Mono (.NET does not while it exits).
+        If gblnMDIClosing Then Exit Sub
         If (Not gobjUtilityLoginDetails Is Nothing) AndAlso gobjUtilityLoginDetails.LoginDone = True Then
             If MessageBox.Show("Are you sure you want to exit the Application?", gstrMyTitle, MessageBoxButtons.YesNo, MessageBoxIcon.Question) = Windows.Forms.DialogResult.Yes Then
                 LogOut(2, "", False)

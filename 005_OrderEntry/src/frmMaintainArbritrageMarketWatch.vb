@@ -670,16 +670,16 @@ Public Class frmMaintainArbritrageMarketWatch
                     Dim lMarketWatchFieldParameter As MarketWatchFieldParameter = CType(mHTobjMWFParam.Item(mstrName & "|" & mstrFieldId), MarketWatchFieldParameter)
                     If Not IsNothing(lMarketWatchFieldParameter) Then
                         Dim lListViewItem As New ListViewItem
-                        lListViewItem.Text = mstrDisplayName
-                        lListViewItem.SubItems.Add(mstrLegId)
+                        lListViewItem.Text = mstrLegId
+                        lListViewItem.SubItems.Add(mstrDisplayName)
                         lListViewItem.SubItems.Add(mstrFieldId)
                         pobjListView.Items.Insert(lintCheckedItemsIndex, lListViewItem)
                         pobjListView.Items.Item(lintCheckedItemsIndex).Checked = True
                         lintCheckedItemsIndex = lintCheckedItemsIndex + 1
                     Else
                         pobjListView.Items.Add("")
-                        pobjListView.Items.Item(pobjListView.Items.Count - 1).Text = mstrDisplayName
-                        pobjListView.Items.Item(pobjListView.Items.Count - 1).SubItems.Add(mstrLegId)
+                        pobjListView.Items.Item(pobjListView.Items.Count - 1).Text = mstrLegId
+                        pobjListView.Items.Item(pobjListView.Items.Count - 1).SubItems.Add(mstrDisplayName)
                         pobjListView.Items.Item(pobjListView.Items.Count - 1).SubItems.Add(mstrFieldId)
                     End If
                 End If
@@ -688,16 +688,16 @@ Public Class frmMaintainArbritrageMarketWatch
                 ' watch.
                 If mobjRecordHelper.getField(pintRecordPointer, 4) = "1" Then
                     Dim lListViewItem As New ListViewItem
-                    lListViewItem.Text = mstrDisplayName
-                    lListViewItem.SubItems.Add(mstrLegId)
+                    lListViewItem.Text = mstrLegId
+                    lListViewItem.SubItems.Add(mstrDisplayName)
                     lListViewItem.SubItems.Add(mstrFieldId)
                     pobjListView.Items.Insert(lintCheckedItemsIndex, lListViewItem)
                     pobjListView.Items.Item(lintCheckedItemsIndex).Checked = True
                     lintCheckedItemsIndex = lintCheckedItemsIndex + 1
                 Else
                     pobjListView.Items.Add("")
-                    pobjListView.Items.Item(pobjListView.Items.Count - 1).Text = mstrDisplayName
-                    pobjListView.Items.Item(pobjListView.Items.Count - 1).SubItems.Add(mstrLegId)
+                    pobjListView.Items.Item(pobjListView.Items.Count - 1).Text = mstrLegId
+                    pobjListView.Items.Item(pobjListView.Items.Count - 1).SubItems.Add(mstrDisplayName)
                     pobjListView.Items.Item(pobjListView.Items.Count - 1).SubItems.Add(mstrFieldId)
                 End If
             End If

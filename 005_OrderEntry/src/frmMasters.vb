@@ -46,9 +46,16 @@ Public Class frmMasters
     Private mPnlFrmRel As Hashtable
 
     ''' <summary>
-    ''' Used to move form windows into panels by handle.
+    ''' Moves a form's window into a panel by handle, as user32's SetParent did (not to be had under
+    ''' Mono): the form stops being a top-level window and becomes the panel's child.
     ''' </summary>
-    Public Declare Auto Function SetParent Lib "user32" (ByVal hWndChild As IntPtr, ByVal nWndPArent As IntPtr) As Integer
+    Public Shared Function SetParent(ByVal hWndChild As IntPtr, ByVal nWndPArent As IntPtr) As Integer
+        Dim lfrmChild As Form = CType(Control.FromHandle(hWndChild), Form)
+        lfrmChild.TopLevel = False
+        lfrmChild.StartPosition = FormStartPosition.Manual
+        Control.FromHandle(nWndPArent).Controls.Add(lfrmChild)
+        Return 1
+    End Function
 #End Region
 
 #Region "Constructor"
@@ -589,10 +596,10 @@ Public Class frmMasters
 
                 mobjfrmNet = New frmListNetPosition
                 mobjfrmNet.Location = New Point(0, 0)
-                ' SetParent makes the form a Win32 child of the panel without adding it to the
-                ' panel's Controls. WinForms layout therefore never resizes it, and the panel
-                ' Resize handlers re-fit it instead. Reading Handle creates the window handle if
-                ' it does not exist yet.
+                ' SetParent makes the form a child of the panel. It is neither docked nor
+                ' anchored, so WinForms layout never resizes it, and the panel Resize handlers
+                ' re-fit it instead. Reading Handle creates the window handle if it does not exist
+                ' yet.
                 SetParent(mobjfrmNet.Handle, pobjPanel.Handle)
                 mobjfrmNet.Size = New Size(pobjPanel.Width, pobjPanel.Height)
                 ' The panel name maps to the form hosted in it, and the Resize handlers find the

@@ -24,9 +24,6 @@ Public Class frmMultipleMW
 
 #Region "Restore/ Save MWs Size"
 
-    Public Declare Auto Function SetParent Lib "user32" (ByVal hWndChild As IntPtr, _
-    ByVal nWndPArent As IntPtr) As Integer
-
     Private Sub frmMultipleMW_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Load
         Me.FillMarketWatchCombo()
         Me.cmbMW1.Focus()
@@ -83,7 +80,7 @@ Public Class frmMultipleMW
     End Sub
     Private Sub RestoreMWsSize()
         ' The settings are per user: <StartupPath>\<UserId>\MWsSizeInMultipleMW.txt.
-        Dim strMWsSizeFile As String = Application.StartupPath + "\" + gobjUtilityLoginDetails.UserId & "\" & MWsSIZEFILE
+        Dim strMWsSizeFile As String = Application.StartupPath & "\" & gobjUtilityLoginDetails.UserId & "\" & MWsSIZEFILE
         If IO.File.Exists(strMWsSizeFile) Then
 
             Dim objFilestream As IO.FileStream
@@ -149,7 +146,7 @@ Public Class frmMultipleMW
     End Sub
 
     Private Sub SaveMwsSize()
-        Dim strMWsSizeFile As String = Application.StartupPath + "\" + gobjUtilityLoginDetails.UserId & "\" & MWsSIZEFILE
+        Dim strMWsSizeFile As String = Application.StartupPath & "\" & gobjUtilityLoginDetails.UserId & "\" & MWsSIZEFILE
 
         Dim objFilestream As IO.FileStream
         Dim objStreamWriter As IO.StreamWriter
@@ -471,7 +468,7 @@ Public Class frmMultipleMW
                         ' The Win32 SetParent call moves the form's window inside the pane, so the
                         ' position and maximized state below are relative to the pane rather than
                         ' the screen.
-                        SetParent(pobjname.Handle, pobjPnl.Handle)
+                        frmMasters.SetParent(pobjname.Handle, pobjPnl.Handle)
                         AddHandler pobjname.KeyDown, AddressOf Me.frmMultipleMW_KeyDown
                         pobjname.Location = New System.Drawing.Point(0, 0)
                         pobjname.WindowState = FormWindowState.Maximized

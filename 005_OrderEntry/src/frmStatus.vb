@@ -308,6 +308,7 @@ Public Class frmStatus
             If e.X > intStatusColumnTopPos And e.X < intStatusColummBottomPos _
                 And e.Y > intColumnTopPos And e.Y < intColumnBottomPos Then
                 lbxStatus.Visible = True
+                lbxStatus.BringToFront()
                 AddHandler lbxStatus.SelectedIndexChanged, AddressOf SetSelectedStatus
             Else
                 lbxStatus.Visible = False

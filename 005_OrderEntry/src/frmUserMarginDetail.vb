@@ -94,7 +94,8 @@ Public Class frmUserMarginDetail
     ''' <remarks></remarks>
     Private Function GetDataByCallingServlet() As Boolean
         Try
-            Dim objResonse As New ResponseReturned(AddressOf RefreshForm)
+            ' The reply comes on the HTTP thread; the lists are filled on the UI thread.
+            Dim objResonse As New ResponseReturned(Sub(pstrResult As String) BeginInvoke(New ResponseReturned(AddressOf RefreshForm), New Object() {pstrResult}))
             ' The result comes back through RefreshForm. Refresh stays disabled with a wait cursor
             ' until RefreshForm's Finally restores them.
             GetDataFromServer("ListMarginPositionNew", mstrNameParameters, mstrValueParameters, False, objResonse, False, "")

@@ -22,12 +22,13 @@ Partial Public Class frmtoolbar
     Private busy As Boolean
     ''' <summary>
     ''' These four sizes are what Resize snaps the form back to. DockToolBar recomputes hWidth and
-    ''' vHeight from the visible buttons, and ShowLables shrinks them for hidden ones.
+    ''' vHeight from the visible buttons, and ShowLables shrinks them for hidden ones. The row is 22
+    ''' high: a flat button lower than that shows no caption under Mono, only its image.
     ''' </summary>
     Private vWidth As Single = 65
     Private vHeight As Integer = 280
     Private hWidth As Integer = 910
-    Private hHeight As Integer = 20
+    Private hHeight As Integer = 22
     Private btnHeight As Integer = 20
     Private btnWidth As Integer = 65
     ''' <summary>

@@ -627,7 +627,7 @@ Partial Module modMDI
     ''' message, not the interactive one.
     ''' </summary>
     Public Function AllConnectionValuesAvaiable() As String
-        Dim blnAllAvailable As Boolean
+        Dim blnAllAvailable As Boolean = True
         Dim strMessage As String
 
         strMessage = ""

@@ -514,6 +514,8 @@ Public Class cmpTabControl
             End If
 
             Me.Invalidate()
+        Else
+            MyBase.OnMouseDown(e)
         End If
     End Sub
 

@@ -4,12 +4,11 @@
 Public Class UtilityKeyEvents
 
     ''' <summary>
-    ''' Whole numbers (quantities, ids): digits and control keys such as Backspace get through.
+    ''' Numbers (quantities, ids, and the prices and amounts of the order entry, deposit and limit
+    ''' screens): digits, control keys such as Backspace and one decimal point get through.
     ''' </summary>
     Public Shared Sub TextBox_Numeric_KeyPress(ByVal sender As Object, ByVal e As KeyPressEventArgs)
-        If Not (Char.IsDigit(e.KeyChar) OrElse Char.IsControl(e.KeyChar)) Then
-            e.Handled = True
-        End If
+        TextBox_Amount_KeyPress(sender, e)
     End Sub
 
     ''' <summary>

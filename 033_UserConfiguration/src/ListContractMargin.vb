@@ -434,6 +434,8 @@ Public Class ListContractMargin
                 ' and reuses it.
                 For Each objChildForms In mobjGetControlParent.MdiParent.MdiChildren
                     If mobjCalledForm.Handle.GetHashCode = objChildForms.Handle.GetHashCode Then
+                        ' The edit form is hidden, not closed, after a save; Activate alone does not show it again.
+                        objChildForms.Show()
                         objChildForms.Activate()
                         mobjContractMargin.CallingForm = mobjGetControlParent
                         ' The first column of the selected row holds the numeric margin id, so
@@ -469,6 +471,7 @@ Public Class ListContractMargin
                 Dim objChildForms As Form
                 For Each objChildForms In mobjGetControlParent.MdiParent.MdiChildren
                     If mobjCalledForm.Handle.GetHashCode = objChildForms.Handle.GetHashCode Then
+                        objChildForms.Show()
                         objChildForms.Activate()
                         mobjContractMargin.CallingForm = mobjGetControlParent
                         ' ADD_MODE in Id tells CheckMode to open an empty record instead of

@@ -78,6 +78,8 @@ Public Class ListMarkToMarket
                     ' child is activated and reused rather than shown a second time. Reading
                     ' Handle creates the handle if it does not exist yet.
                     If mobjCalledForm.Handle.GetHashCode = frm.Handle.GetHashCode() Then
+                        ' The edit form is hidden, not closed, after a save; Activate alone does not show it again.
+                        frm.Show()
                         frm.Activate()
                         mobjMarkToMarket.CallingForm = mobjGetControlParent
                         mobjMarkToMarket.MTMID = ADD_MODE
@@ -116,6 +118,7 @@ Public Class ListMarkToMarket
 
                         For Each frm In mobjGetControlParent.MdiParent.MdiChildren
                             If mobjCalledForm.Handle.GetHashCode = frm.Handle.GetHashCode() Then
+                                frm.Show()
                                 frm.Activate()
                                 mobjMarkToMarket.CallingForm = mobjGetControlParent
                                 ' The first column of the selected row is the record ID. CInt

@@ -5,14 +5,19 @@ Imports Constants
 
 Public Module Accounts
 
+    ''' <summary>The version /ParametersServlet announces (--version); empty: the client's own.</summary>
+    Public Version As String = ""
+    ''' <summary>With a text (--patch-notice), login record 4 is "21|text": the client starts DownloaderApp.exe.</summary>
+    Public PatchNotice As String = ""
+
     ''' <summary>
     ''' "0~date|||version|0": frmLogin reads the server date from record 1 field 0, the exchange
     ''' dates shifted by one field (so fields 1 and 2 stay empty), the version from field 3 and the
     ''' force-upgrade flag from field 4. The version sent back is the client's own, so nothing newer
-    ''' is offered here (DownloaderApp's GetPatchesToDownload offers updates).
+    ''' is offered, unless --version names one (Version): then the client offers UpgradeVersion.exe.
     ''' </summary>
     Public Function Parameters(ByVal pobjRequest As ServletRequest) As String
-        Return General.SUCCESS_FLAG & "~" & Now.ToString(General.CUSTOM_DATE_FORMAT & " HH:mm:ss", CultureInfo.InvariantCulture) & "|||" & pobjRequest(General.VERSION) & "|0"
+        Return General.SUCCESS_FLAG & "~" & Now.ToString(General.CUSTOM_DATE_FORMAT & " HH:mm:ss", CultureInfo.InvariantCulture) & "|||" & If(Version = "", pobjRequest(General.VERSION), Version) & "|0"
     End Function
 
     ''' <summary>
@@ -35,13 +40,14 @@ Public Module Accounts
         Dim lobjRecords As New List(Of String)
         SyncLock Store.Lock
             Store.Sessions.Add(lobjSession.Key, lobjSession)
-            lobjRecords.Add(General.SUCCESS_FLAG & "|")
+            ' Field 26: "Y" shows the NORVEVO ticker (frmLogin; its rows come from MarketData.TickerData).
+            lobjRecords.Add(General.SUCCESS_FLAG & "|" & New String("|"c, 25) & General.YESNO_Y)
             lobjRecords.Add(String.Join("|", lobjUser.Id, lobjSession.Key, lobjUser.FirstName, lobjUser.LastName, lobjUser.BackOfficeId, lobjUser.UserType, _
                 General.YESNO_Y, 0, 0, 0, 0, "", 0, General.YESNO_N, lobjUser.TransactionPassword))
             Dim lobjWatches As List(Of MarketWatch) = Store.MarketWatches.Where(Function(w) w.User Is lobjUser).ToList
             lobjRecords.Add(lobjWatches.Count & String.Concat(lobjWatches.Select(Function(w) "|" & w.Id & "|1|" & Servlets.Clean(w.Name))))
             lobjRecords.Add(CStr(lobjUser.DefaultMarketWatchId))
-            lobjRecords.Add(General.YESNO_N)
+            lobjRecords.Add(If(PatchNotice = "", General.YESNO_N, "21|" & Servlets.Clean(PatchNotice)))
         End SyncLock
 
         Dim lobjPairs As List(Of String()) = Market.Scrips.Select(Function(s) New String() {s.Exchange, s.Market, s.Segment}).ToList
@@ -58,7 +64,7 @@ Public Module Accounts
         lobjRecords.AddRange(New String() {"1", General.EX_NORVEVO_VALUE, General.SGT_EQUITY_VALUE, "NVX50", "NVX50", "R", Servlets.Number(lobjIndex(0)), Servlets.Number(lobjIndex(0) - lobjIndex(1))})
         lobjRecords.Add("")
         lobjRecords.Add(lobjUser.LastLogin)
-        lobjRecords.Add("||")
+        lobjRecords.Add(Admin.ExchangeLimitRecord)
         lobjUser.LastLogin = Now.ToString("yyyy-MM-dd HH:mm:ss")
         Return String.Join("~", lobjRecords)
     End Function

@@ -152,6 +152,7 @@ Public Module Market
                 Next
             End SyncLock
             StreamServer.PushQuotes()
+            MarketData.Pump()
         End While
     End Sub
 

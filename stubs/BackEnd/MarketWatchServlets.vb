@@ -121,7 +121,7 @@ Public Module MarketWatchServlets
     Private Function ColumnRecord(ByVal pobjColumn As MarketWatchColumn, ByVal pintPosition As Integer) As String
         Dim lobjField As FieldDefinition = mobjFields.First(Function(f) f.Id = pobjColumn.FieldId)
         Return String.Join("|", pobjColumn.Id, lobjField.Id, pobjColumn.LegId, pintPosition, lobjField.Name, "", pobjColumn.Width, _
-            CInt(lobjField.Alignment), "0", CInt(lobjField.DataType), lobjField.Position, pobjColumn.SortOrder, pobjColumn.SortSequence, ROW_STATE)
+            If(lobjField.Alignment = GridConstants.TextAlignment.RIGHT, 2, 0), "0", CInt(lobjField.DataType), lobjField.Position, pobjColumn.SortOrder, pobjColumn.SortSequence, ROW_STATE)
     End Function
 
     ''' <summary>

@@ -7,7 +7,8 @@ Module Program
 
     ''' <summary>
     ''' Arguments: --http-port N (8085), --tcp-port N (8086), --files DIR (the folder whose files
-    ''' GetPatchesToDownload offers; default "Patches" beside this program).
+    ''' GetPatchesToDownload offers; default "Patches" beside this program), --version V (the
+    ''' version /ParametersServlet announces), --patch-notice TEXT (login asks for DownloaderApp).
     ''' </summary>
     Public Sub Main(ByVal pstrArgs() As String)
         Dim lintHttpPort As Integer = 8085
@@ -18,6 +19,8 @@ Module Program
                 Case "--http-port" : lintHttpPort = CInt(pstrArgs(lintIndex + 1))
                 Case "--tcp-port" : lintTcpPort = CInt(pstrArgs(lintIndex + 1))
                 Case "--files" : lstrFiles = pstrArgs(lintIndex + 1)
+                Case "--version" : Accounts.Version = pstrArgs(lintIndex + 1)
+                Case "--patch-notice" : Accounts.PatchNotice = pstrArgs(lintIndex + 1)
             End Select
         Next
         Patches.Folder = lstrFiles

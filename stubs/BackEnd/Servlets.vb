@@ -40,13 +40,17 @@ Public Module Servlets
         Add("ListNetPosition", AddressOf Trading.ListNetPosition)
         Add("SquareOff", AddressOf Trading.SquareOff)
         Add("PartialSquareOff", AddressOf Trading.SquareOff)
-        Add("ListMarginPositionNew", AddressOf Trading.ListMargins)
+        Money.Register()
 
         Add("DataForFinChart", AddressOf Charts.DataForFinChart, False)
         Add("GetPatchesToDownload", AddressOf Patches.PatchesToDownload, False)
         Add("UpdatePatchUploadStatus", AddressOf Patches.UpdateStatus, False)
         Add(Patches.FILES_PATH & "*", AddressOf Patches.SendFile, False)
         Add("ForeinExhReaderWS/ForeignExchIndices.asmx", AddressOf Charts.ForeignIndices, False)
+        MarketData.Register()
+        SessionServlets.Register()
+        Admin.Register()
+        OrderScreens.Register()
     End Sub
 
     ''' <summary>

@@ -82,9 +82,9 @@ Public Module StreamServer
     ''' <summary>
     ''' CONNECT, DISCONNECT (nothing more is pushed to that connection), HEARTBEAT, OPEN/Open
     ''' (watch id, keys joined by "~"; adds to what that watch has open), Remove (watch id, keys),
-    ''' CLOSE (watch id), SETCOLUMNS (61, positions joined by "~"), OPENMBP/CLOSEMBP (keys). The
-    ''' index and auction commands are taken and not served. A command whose login key names no
-    ''' session is ignored.
+    ''' CLOSE (watch id), SETCOLUMNS (61, positions joined by "~"), OPENMBP/CLOSEMBP (keys), the
+    ''' index commands (MarketData.IndexCommand). The auction commands are taken and not served.
+    ''' A command whose login key names no session is ignored.
     ''' </summary>
     Public Sub Command(ByVal pobjConnection As StreamConnection, ByVal pstrLine As String)
         Dim lstrFields() As String = pstrLine.Split("|"c)
@@ -125,6 +125,8 @@ Public Module StreamServer
                         Dim lobjScrip As Scrip = Market.FindScrip(lstrKey)
                         If lobjScrip IsNot Nothing Then lobjFirstQuotes.Add(String.Join("|", Market.DepthFields(lobjScrip)))
                     Next
+                Case "OPENINDEX", "OPENCONCISEINDEX", "CLOSEINDEX", "CLOSECONCISEINDEX"
+                    MarketData.IndexCommand(lobjSession, lstrFields(0).Trim.ToUpper, lstrArgument)
                 Case "CLOSEMBP"
                     For Each lstrKey As String In lstrKeys.Where(Function(k) lobjSession.DepthKeys.ContainsKey(k))
                         lobjSession.DepthKeys(lstrKey) -= 1

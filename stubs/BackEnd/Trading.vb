@@ -15,7 +15,7 @@ Public Module Trading
     Private Const MARGIN_PART As Double = 0.2
     Private ReadOnly mdteEpoch1980 As New Date(1980, 1, 1)
 
-    Private Class Position
+    Public Class Position
         Public User As User
         Public Scrip As Scrip
         Public Delivery As String
@@ -68,6 +68,21 @@ Public Module Trading
         End Property
     End Class
 
+    ''' <summary>
+    ''' What a trade belongs to once it is made: the account (back-office id and the user it names) and
+    ''' the product, both of which the trade screens may change, and for an institutional client's
+    ''' order the clearing member's approval (P pending, A approved, R rejected; "" otherwise).
+    ''' </summary>
+    Public Class TradeAccount
+        Public User As User
+        Public BackOfficeId As String
+        Public Delivery As String
+        Public Permission As String = ""
+        Public ParticipantCode As String = ""
+    End Class
+
+    Public ReadOnly TradeAccounts As New Dictionary(Of Trade, TradeAccount)
+
 #Region "Orders"
 
     ''' <summary>
@@ -76,9 +91,23 @@ Public Module Trading
     ''' USBackOfficeId, ORFIELD3 (delivery Y/N), ORBookType, ORProClientIndicator.
     ''' </summary>
     Public Function AddOrder(ByVal pobjRequest As ServletRequest) As String
+        Dim lstrError As String = ""
+        Dim lobjOrder As Order = NewOrder(pobjRequest, lstrError)
+        If lobjOrder Is Nothing Then Return Servlets.Failure(lstrError)
+        PlaceOrder(lobjOrder, pobjRequest.Session)
+        Return Servlets.Success("Order " & lobjOrder.Id & " placed")
+    End Function
+
+    ''' <summary>
+    ''' The order the entry fields describe, not placed yet; Nothing, with the refusal text in
+    ''' pstrError, when they do not make one.
+    ''' </summary>
+    Public Function NewOrder(ByVal pobjRequest As ServletRequest, ByRef pstrError As String) As Order
         Dim lobjScrip As Scrip = Market.FindScrip(pobjRequest(OrderBean.f_Token), pobjRequest(OrderBean.f_Destination), pobjRequest(OrderBean.f_Market))
-        If lobjScrip Is Nothing Then Return Servlets.Failure("Scrip " & pobjRequest(OrderBean.f_Token) & " is not traded on exchange " & pobjRequest(OrderBean.f_Destination))
-        If pobjRequest(OrderBean.f_BuySellIndicator) <> General.BUY_VALUE AndAlso pobjRequest(OrderBean.f_BuySellIndicator) <> General.SELL_VALUE Then Return Servlets.Failure("Please select Buy or Sell")
+        pstrError = "Scrip " & pobjRequest(OrderBean.f_Token) & " is not traded on exchange " & pobjRequest(OrderBean.f_Destination)
+        If lobjScrip Is Nothing Then Return Nothing
+        pstrError = "Please select Buy or Sell"
+        If pobjRequest(OrderBean.f_BuySellIndicator) <> General.BUY_VALUE AndAlso pobjRequest(OrderBean.f_BuySellIndicator) <> General.SELL_VALUE Then Return Nothing
         Dim lobjOrder As New Order With {.Id = Store.NextId, .Scrip = lobjScrip, .BuySell = pobjRequest(OrderBean.f_BuySellIndicator), _
             .BookType = If(pobjRequest(OrderBean.f_BookType) = "", General.ORDER_TYPE_RL_VALUE, pobjRequest(OrderBean.f_BookType)), _
             .ProClient = If(pobjRequest(OrderBean.f_ProClientIndicator) = "", "1", pobjRequest(OrderBean.f_ProClientIndicator)), _
@@ -88,10 +117,9 @@ Public Module Trading
         For Each lobjField As KeyValuePair(Of String, String) In pobjRequest.Fields
             lobjOrder.Values(lobjField.Key) = lobjField.Value
         Next
-        Dim lstrError As String = SetTerms(lobjOrder, pobjRequest(OrderBean.f_Volume), pobjRequest(OrderBean.f_Price), pobjRequest(OrderBean.f_TriggerPrice), pobjRequest(OrderBean.f_DisclosedVolume))
-        If lstrError <> "" Then Return Servlets.Failure(lstrError)
-        PlaceOrder(lobjOrder, pobjRequest.Session)
-        Return Servlets.Success("Order " & lobjOrder.Id & " placed")
+        pstrError = SetTerms(lobjOrder, pobjRequest(OrderBean.f_Volume), pobjRequest(OrderBean.f_Price), pobjRequest(OrderBean.f_TriggerPrice), pobjRequest(OrderBean.f_DisclosedVolume))
+        If pstrError <> "" Then Return Nothing
+        Return lobjOrder
     End Function
 
     ''' <summary>
@@ -114,7 +142,8 @@ Public Module Trading
         Dim llngVolume As Long = Servlets.ToLong(pstrVolume)
         Dim ldblPrice As Double = Servlets.ToDouble(pstrPrice)
         Dim ldblTrigger As Double = Servlets.ToDouble(pstrTrigger)
-        If llngVolume <= 0 OrElse llngVolume Mod lobjScrip.Lot <> 0 Then Return "Please enter a valid Qty which is multiple of " & lobjScrip.Lot
+        If llngVolume <= 0 Then Return "Please enter a valid Qty"
+        If Not InLots(lobjScrip) AndAlso llngVolume Mod lobjScrip.Lot <> 0 Then Return "Please enter a valid Qty which is multiple of " & lobjScrip.Lot
         If ldblPrice < 0 OrElse Math.Abs(lobjScrip.RoundToTick(ldblPrice) - ldblPrice) > 0.000001 Then Return "Price " & pstrPrice & " is not a multiple of the tick size " & lobjScrip.Text(lobjScrip.Tick)
         If ldblTrigger < 0 OrElse Math.Abs(lobjScrip.RoundToTick(ldblTrigger) - ldblTrigger) > 0.000001 Then Return "Trigger price " & pstrTrigger & " is not a multiple of the tick size " & lobjScrip.Text(lobjScrip.Tick)
         pobjOrder.Volume = pobjOrder.Traded + llngVolume
@@ -124,7 +153,15 @@ Public Module Trading
         Return ""
     End Function
 
-    Private Sub PlaceOrder(ByVal pobjOrder As Order, ByVal pobjSession As Session)
+    ''' <summary>
+    ''' MCX, GBOT and currency quantities are a number of lots (005 DerivativesOrderEntry checks
+    ''' the lot multiple on the other exchanges only, and offers 1 there).
+    ''' </summary>
+    Private Function InLots(ByVal pobjScrip As Scrip) As Boolean
+        Return pobjScrip.Exchange = General.EX_MCX_VALUE OrElse pobjScrip.Exchange = General.EX_GBOT_VALUE OrElse pobjScrip.IsCurrency
+    End Function
+
+    Public Sub PlaceOrder(ByVal pobjOrder As Order, ByVal pobjSession As Session)
         SyncLock Store.Lock
             pobjOrder.TransactionCode = StockConstants.ORDER_ENTRY_CONFIRMATION
             Store.PlacedOrders.Add(pobjOrder)
@@ -146,6 +183,8 @@ Public Module Trading
         If pobjOrder.Price > 0 AndAlso If(lblnBuy, pobjOrder.Price < lobjScrip.Ltp, pobjOrder.Price > lobjScrip.Ltp) Then Exit Sub
         Dim lobjTrade As New Trade With {.Number = Store.NextId, .Order = pobjOrder, .Quantity = pobjOrder.Pending, .Price = lobjScrip.Ltp, .Time = Now}
         Store.Trades.Add(lobjTrade)
+        TradeAccounts(lobjTrade) = New TradeAccount With {.User = pobjOrder.User, .BackOfficeId = pobjOrder.BackOfficeId, .Delivery = pobjOrder.Delivery, _
+            .Permission = If(IsInstitutional(pobjOrder), "P", "")}
         pobjOrder.Traded += lobjTrade.Quantity
         pobjOrder.Status = STATUS_TRADED
         pobjOrder.TransactionCode = StockConstants.TRADE_CONFIRMATION
@@ -158,6 +197,15 @@ Public Module Trading
             StreamServer.PushToUser(pobjOrder.User, PositionLine(lobjPosition), pobjSession)
         Next
     End Sub
+
+    ''' <summary>
+    ''' An order for an institutional client: a client type (ORInstitutionalClient) other than
+    ''' Client and Own (Institution, Others, Bank, FII, MF, ...).
+    ''' </summary>
+    Public Function IsInstitutional(ByVal pobjOrder As Order) As Boolean
+        Dim lstrType As String = If(pobjOrder.Values.ContainsKey(OrderBean.f_IntuitionalClient), pobjOrder.Values(OrderBean.f_IntuitionalClient).Trim, "")
+        Return lstrType <> "" AndAlso Not lstrType.Equals(General.CLIENT, StringComparison.OrdinalIgnoreCase) AndAlso Not lstrType.Equals(General.OWN, StringComparison.OrdinalIgnoreCase)
+    End Function
 
     ''' <summary>
     ''' The order line and the text line for a confirmation (entry, modification, cancellation).
@@ -275,35 +323,47 @@ Public Module Trading
     End Function
 
     ''' <summary>
-    ''' The order book. Filters (SearchConstants names): exchange, token, ordernumber, account,
-    ''' buysellindicator, and the ORStatus code. The last row holds the
+    ''' The order book. Filters (SearchConstants names): exchange, market, segment, symbol, token,
+    ''' ordernumber, account, buysellindicator, and the ORStatus code. The last row holds the
     ''' totals: quantities, and in Price the value (quantity x price) the book shows as its total.
     ''' </summary>
     Public Function ListOrders(ByVal pobjRequest As ServletRequest) As String
-        Dim lobjList As New ListReply("Order No:" & ListReply.NUMBER, "Status", "Exchange", "Segment", "Token:" & ListReply.NUMBER, "Symbol", "Series/Expiry", _
-            "Buy/Sell", "Quantity:" & ListReply.NUMBER, "Pending Qty:" & ListReply.NUMBER, "Traded Qty:" & ListReply.NUMBER, "Price:" & ListReply.NUMBER, _
-            "Trigger Price:" & ListReply.NUMBER, "Account", "Del/Intra", "Time", Orders.OE_ID & ":" & ListReply.HIDDEN)
+        Return OrderList(pobjRequest, Store.PlacedOrders, New ListReply(ORDER_COLUMNS))
+    End Function
+
+    Public ReadOnly ORDER_COLUMNS As String() = {"Order No:" & ListReply.NUMBER, "Status", "Exchange", "Segment", "Token:" & ListReply.NUMBER, "Symbol", "Series/Expiry", _
+        "Buy/Sell", "Quantity:" & ListReply.NUMBER, "Pending Qty:" & ListReply.NUMBER, "Traded Qty:" & ListReply.NUMBER, "Price:" & ListReply.NUMBER, _
+        "Trigger Price:" & ListReply.NUMBER, "Account", "Del/Intra", "Time", Orders.OE_ID & ":" & ListReply.HIDDEN}
+
+    ''' <summary>
+    ''' The orders of pobjOrders that the viewer sees and the book's filters keep, one row each in
+    ''' pobjList (cells by column name: the order book's, Executed Qty and Avg Traded Price), the
+    ''' totals last.
+    ''' </summary>
+    Public Function OrderList(ByVal pobjRequest As ServletRequest, ByVal pobjOrders As IEnumerable(Of Order), ByVal pobjList As ListReply) As String
         Dim llngQuantity, llngPending, llngTraded As Long
         Dim ldblValue As Double
         SyncLock Store.Lock
-            For Each lobjOrder As Order In Store.PlacedOrders.Where(Function(o) Store.Sees(pobjRequest.User, o.User) AndAlso Wanted(pobjRequest, o.Scrip, o.BackOfficeId, o.BuySell) _
+            For Each lobjOrder As Order In pobjOrders.Where(Function(o) Store.Sees(pobjRequest.User, o.User) AndAlso Wanted(pobjRequest, o.Scrip, o.BackOfficeId, o.BuySell) _
                     AndAlso (pobjRequest(SearchConstants.PARAMORDERNUMBER) = "" OrElse CStr(o.Id) = pobjRequest(SearchConstants.PARAMORDERNUMBER).Trim) _
                     AndAlso (Not mobjStatusCodes.ContainsKey(pobjRequest(OrderBean.f_Status).Trim) OrElse o.Status = mobjStatusCodes(pobjRequest(OrderBean.f_Status).Trim)))
                 With lobjOrder
                     Dim ldblPrice As Double = If(.Price > 0, .Price, AveragePrice(lobjOrder))
-                    lobjList.AddRow(New Dictionary(Of String, String) From {{"Order No", CStr(.Id)}, {"Status", .Status}, {"Exchange", Market.ExchangeName(.Scrip.Exchange)}, _
+                    pobjList.AddRow(New Dictionary(Of String, String) From {{"Order No", CStr(.Id)}, {"Status", .Status}, {"Exchange", Market.ExchangeName(.Scrip.Exchange)}, _
                         {"Segment", Market.SegmentName(.Scrip.Segment)}, {"Token", .Scrip.Token}, {"Symbol", .Scrip.Symbol}, {"Series/Expiry", If(.Scrip.Series <> "", .Scrip.Series, .Scrip.DisplayExpiry)}, _
                         {"Buy/Sell", If(.BuySell = General.BUY_VALUE, General.BUY, General.SELL)}, {"Quantity", CStr(.Volume)}, {"Pending Qty", CStr(.Pending)}, _
-                        {"Traded Qty", CStr(.Traded)}, {"Price", .Scrip.Text(ldblPrice)}, {"Trigger Price", .Scrip.Text(.TriggerPrice)}, {"Account", .BackOfficeId}, _
-                        {"Del/Intra", If(.Delivery = General.YESNO_Y, "Delv", "Intra")}, {"Time", .Time.ToString("HH:mm:ss")}, {Orders.OE_ID, CStr(.Id)}})
+                        {"Traded Qty", CStr(.Traded)}, {"Executed Qty", CStr(.Traded)}, {"Price", .Scrip.Text(ldblPrice)}, {"Avg Traded Price", .Scrip.Text(AveragePrice(lobjOrder))}, _
+                        {"Trigger Price", .Scrip.Text(.TriggerPrice)}, {"Account", .BackOfficeId}, {"Del/Intra", If(.Delivery = General.YESNO_Y, "Delv", "Intra")}, _
+                        {"Time", .Time.ToString("HH:mm:ss")}, {Orders.OE_ID, CStr(.Id)}})
                     llngQuantity += .Volume : llngPending += .Pending : llngTraded += .Traded : ldblValue += .Volume * ldblPrice
                 End With
             Next
         End SyncLock
-        If lobjList.Count > 0 Then
-            lobjList.AddRow(New Dictionary(Of String, String) From {{"Quantity", CStr(llngQuantity)}, {"Pending Qty", CStr(llngPending)}, {"Traded Qty", CStr(llngTraded)}, {"Price", Servlets.Number(ldblValue)}})
+        If pobjList.Count > 0 Then
+            pobjList.AddRow(New Dictionary(Of String, String) From {{"Quantity", CStr(llngQuantity)}, {"Pending Qty", CStr(llngPending)}, {"Traded Qty", CStr(llngTraded)}, _
+                {"Executed Qty", CStr(llngTraded)}, {"Price", Servlets.Number(ldblValue)}})
         End If
-        Return lobjList.Reply(True)
+        Return pobjList.Reply(True)
     End Function
 
     Private Function AveragePrice(ByVal pobjOrder As Order) As Double
@@ -314,15 +374,19 @@ Public Module Trading
 
     ''' <summary>
     ''' The search filters the books share: exchange (id or name; "" and "0" = all), token,
-    ''' account (back-office id) and buysellindicator.
+    ''' market and segment ids ("", "0", "-1" = all), symbol (its start), account (back-office id)
+    ''' and buysellindicator.
     ''' </summary>
-    Private Function Wanted(ByVal pobjRequest As ServletRequest, ByVal pobjScrip As Scrip, ByVal pstrBackOfficeId As String, ByVal pstrBuySell As String) As Boolean
+    Public Function Wanted(ByVal pobjRequest As ServletRequest, ByVal pobjScrip As Scrip, ByVal pstrBackOfficeId As String, ByVal pstrBuySell As String) As Boolean
         Dim lstrExchange As String = pobjRequest(SearchConstants.PARAMEXCHANGE).Trim
         Dim lstrBuySell As String = pobjRequest(SearchConstants.PARAMBUYSELLINDICATOR).Trim
         Dim lstrAccount As String = pobjRequest(SearchConstants.PARAMACCOUNT).Trim
         If lstrAccount = "" Then lstrAccount = pobjRequest(UserBean.f_BackOfficeId).Trim
         If lstrExchange <> "" AndAlso lstrExchange <> "0" AndAlso Market.IdOf(Market.ExchangeNames, lstrExchange) <> pobjScrip.Exchange Then Return False
         If pobjRequest(SearchConstants.PARAMTOKEN).Trim <> "" AndAlso pobjRequest(SearchConstants.PARAMTOKEN).Trim <> pobjScrip.Token Then Return False
+        If Not {"", "0", "-1", pobjScrip.Market}.Contains(pobjRequest(SearchConstants.PARAMMARKET).Trim) Then Return False
+        If Not {"", "0", "-1", pobjScrip.Segment}.Contains(pobjRequest(SearchConstants.PARAMSEGMENT).Trim) Then Return False
+        If Not pobjScrip.Symbol.StartsWith(pobjRequest(SearchConstants.PARAMSYMBOL).Trim, StringComparison.OrdinalIgnoreCase) Then Return False
         If lstrAccount <> "" AndAlso Not String.Equals(lstrAccount, pstrBackOfficeId, StringComparison.OrdinalIgnoreCase) Then Return False
         If (lstrBuySell = General.BUY_VALUE OrElse lstrBuySell = General.SELL_VALUE) AndAlso lstrBuySell <> pstrBuySell Then Return False
         Return True
@@ -348,38 +412,53 @@ Public Module Trading
     ''' row holds the total quantity and, in Price, the traded value.
     ''' </summary>
     Public Function ListTrades(ByVal pobjRequest As ServletRequest) As String
-        Dim lobjList As New ListReply("Trade No:" & ListReply.NUMBER, "Order No:" & ListReply.NUMBER, "Exchange", "Segment", "Token:" & ListReply.NUMBER, "Symbol", _
-            "Series/Expiry", "Buy/Sell", "Quantity:" & ListReply.NUMBER, "Price:" & ListReply.NUMBER, "Market Lot:" & ListReply.NUMBER, "Account", "Del/Intra", "Time")
+        Return TradeList(pobjRequest, Function(t) True, New ListReply(TRADE_COLUMNS))
+    End Function
+
+    ''' <summary>The trade book's columns; TRID (hidden) is the column the trade book's Modify needs.</summary>
+    Public ReadOnly TRADE_COLUMNS As String() = {"Trade No:" & ListReply.NUMBER, "Order No:" & ListReply.NUMBER, "Exchange", "Segment", "Token:" & ListReply.NUMBER, "Symbol", _
+        "Series/Expiry", "Buy/Sell", "Quantity:" & ListReply.NUMBER, "Price:" & ListReply.NUMBER, "Market Lot:" & ListReply.NUMBER, "Account", "Del/Intra", "Time", _
+        TradeBean.f_Id & ":" & ListReply.HIDDEN}
+
+    ''' <summary>
+    ''' The trades the viewer sees that the book's filters and pobjWanted keep, one row each in
+    ''' pobjList (cells by column name: the trade book's and Permission), the totals last.
+    ''' </summary>
+    Public Function TradeList(ByVal pobjRequest As ServletRequest, ByVal pobjWanted As Func(Of Trade, Boolean), ByVal pobjList As ListReply) As String
         Dim llngQuantity As Long
         Dim ldblValue As Double
         SyncLock Store.Lock
-            For Each lobjTrade As Trade In Store.Trades.Where(Function(t) Store.Sees(pobjRequest.User, t.Order.User) AndAlso Wanted(pobjRequest, t.Order.Scrip, t.Order.BackOfficeId, t.Order.BuySell) _
+            For Each lobjTrade As Trade In Store.Trades.Where(Function(t) Store.Sees(pobjRequest.User, TradeAccounts(t).User) AndAlso Wanted(pobjRequest, t.Order.Scrip, TradeAccounts(t).BackOfficeId, t.Order.BuySell) _
                     AndAlso (pobjRequest(SearchConstants.PARAMORDERNUMBER) = "" OrElse CStr(t.Order.Id) = pobjRequest(SearchConstants.PARAMORDERNUMBER).Trim) _
-                    AndAlso (pobjRequest(TradeBean.f_Number) = "" OrElse CStr(t.Number) = pobjRequest(TradeBean.f_Number).Trim))
+                    AndAlso (pobjRequest(TradeBean.f_Number) = "" OrElse CStr(t.Number) = pobjRequest(TradeBean.f_Number).Trim) AndAlso pobjWanted(t))
+                Dim lobjAccount As TradeAccount = TradeAccounts(lobjTrade)
                 With lobjTrade
-                    lobjList.AddRow(New Dictionary(Of String, String) From {{"Trade No", CStr(.Number)}, {"Order No", CStr(.Order.Id)}, {"Exchange", Market.ExchangeName(.Order.Scrip.Exchange)}, _
+                    pobjList.AddRow(New Dictionary(Of String, String) From {{"Trade No", CStr(.Number)}, {"Order No", CStr(.Order.Id)}, {"Exchange", Market.ExchangeName(.Order.Scrip.Exchange)}, _
                         {"Segment", Market.SegmentName(.Order.Scrip.Segment)}, {"Token", .Order.Scrip.Token}, {"Symbol", .Order.Scrip.Symbol}, _
                         {"Series/Expiry", If(.Order.Scrip.Series <> "", .Order.Scrip.Series, .Order.Scrip.DisplayExpiry)}, {"Buy/Sell", If(.Order.BuySell = General.BUY_VALUE, General.BUY, General.SELL)}, _
-                        {"Quantity", CStr(.Quantity)}, {"Price", .Order.Scrip.Text(.Price)}, {"Market Lot", CStr(.Order.Scrip.Lot)}, {"Account", .Order.BackOfficeId}, _
-                        {"Del/Intra", If(.Order.Delivery = General.YESNO_Y, "Delv", "Intra")}, {"Time", .Time.ToString("HH:mm:ss")}})
+                        {"Quantity", CStr(.Quantity)}, {"Price", .Order.Scrip.Text(.Price)}, {"Market Lot", CStr(.Order.Scrip.Lot)}, {"Account", lobjAccount.BackOfficeId}, _
+                        {"Del/Intra", If(lobjAccount.Delivery = General.YESNO_Y, "Delv", "Intra")}, {"Time", .Time.ToString("HH:mm:ss")}, {TradeBean.f_Id, CStr(.Number)}, _
+                        {"Permission", lobjAccount.Permission}})
                     llngQuantity += .Quantity : ldblValue += .Quantity * .Price
                 End With
             Next
         End SyncLock
-        If lobjList.Count > 0 Then lobjList.AddRow(New Dictionary(Of String, String) From {{"Quantity", CStr(llngQuantity)}, {"Price", Servlets.Number(ldblValue)}})
-        Return lobjList.Reply(True)
+        If pobjList.Count > 0 Then pobjList.AddRow(New Dictionary(Of String, String) From {{"Quantity", CStr(llngQuantity)}, {"Price", Servlets.Number(ldblValue)}})
+        Return pobjList.Reply(True)
     End Function
 
     ''' <summary>
-    ''' The trades the viewer sees, summed per user, scrip and delivery flag.
+    ''' The trades the viewer sees, summed per user, scrip and delivery flag (the trade's account
+    ''' and product).
     ''' </summary>
-    Private Function Positions(ByVal pobjViewer As User) As List(Of Position)
+    Public Function Positions(ByVal pobjViewer As User) As List(Of Position)
         Dim lobjPositions As New List(Of Position)
-        For Each lobjTrade As Trade In Store.Trades.Where(Function(t) Store.Sees(pobjViewer, t.Order.User))
+        For Each lobjTrade As Trade In Store.Trades.Where(Function(t) Store.Sees(pobjViewer, TradeAccounts(t).User))
             Dim lobjOrder As Order = lobjTrade.Order
-            Dim lobjPosition As Position = lobjPositions.FirstOrDefault(Function(p) p.User Is lobjOrder.User AndAlso p.Scrip Is lobjOrder.Scrip AndAlso p.Delivery = lobjOrder.Delivery)
+            Dim lobjAccount As TradeAccount = TradeAccounts(lobjTrade)
+            Dim lobjPosition As Position = lobjPositions.FirstOrDefault(Function(p) p.User Is lobjAccount.User AndAlso p.Scrip Is lobjOrder.Scrip AndAlso p.Delivery = lobjAccount.Delivery)
             If lobjPosition Is Nothing Then
-                lobjPosition = New Position With {.User = lobjOrder.User, .Scrip = lobjOrder.Scrip, .Delivery = lobjOrder.Delivery}
+                lobjPosition = New Position With {.User = lobjAccount.User, .Scrip = lobjOrder.Scrip, .Delivery = lobjAccount.Delivery}
                 lobjPositions.Add(lobjPosition)
             End If
             If lobjOrder.BuySell = General.BUY_VALUE Then
@@ -571,11 +650,11 @@ Public Module Trading
             lstrFields(15) = .OptionType
             lstrFields(26) = .Wire(pobjTrade.Price)
         End With
-        lstrFields(16) = If(lobjOrder.Delivery = General.YESNO_Y, "2", "1")
+        lstrFields(16) = If(TradeAccounts(pobjTrade).Delivery = General.YESNO_Y, "2", "1")
         lstrFields(17) = Seconds(pobjTrade.Time)
         lstrFields(19) = CStr(StockConstants.TRADE_CONFIRMATION)
-        lstrFields(21) = CStr(lobjOrder.User.Id)
-        lstrFields(22) = lobjOrder.BackOfficeId
+        lstrFields(21) = CStr(TradeAccounts(pobjTrade).User.Id)
+        lstrFields(22) = TradeAccounts(pobjTrade).BackOfficeId
         lstrFields(23) = CStr(pobjTrade.Number)
         lstrFields(24) = lobjOrder.BuySell
         lstrFields(25) = CStr(pobjTrade.Quantity)
