@@ -5,7 +5,8 @@
 -- its own default for a missing row.
 
 -- Key/value settings: 005 UserSettings.vb (GetGlobalSettings at start, GetUserSettings after login).
-CREATE TABLE UserSettings (UStKey VARCHAR(100), UStValue VARCHAR(500));
+-- The insert upper-cases the key (018 GetSQLStringValue) while the reads name it in mixed case.
+CREATE TABLE UserSettings (UStKey VARCHAR(100) COLLATE NOCASE, UStValue VARCHAR(500));
 
 -- Per-user column choices: 021 LocalDb/Screen.vb and 005/021 UploadUserScreenFields.vb; the
 -- statement is the one in 005 LocalDb/UploadUserScreenFields.vb.
@@ -19,6 +20,13 @@ CREATE TABLE ColorInfo (
     ShowInfo VARCHAR(5), IsListView VARCHAR(5));
 
 CREATE TABLE FormMaster (Id INTEGER, Name VARCHAR(50), Description VARCHAR(100));
+-- frmUserSettings closes itself when FormMaster is empty; the books colour buy and sell rows.
+INSERT INTO FormMaster VALUES (2, 'frmListOrders', 'Order Book');
+INSERT INTO FormMaster VALUES (3, 'frmListTrades', 'Trade Book');
+INSERT INTO ColorInfo VALUES (1, 2, 'Buy Orders', 'Buy/Sell', 'Buy', '=', -1, -16776961, 'Arial,12,0', '', 1, 'False', 'True', 'True');
+INSERT INTO ColorInfo VALUES (2, 2, 'Sell Orders', 'Buy/Sell', 'Sell', '=', -1, -65536, 'Arial,12,0', '', 2, 'False', 'True', 'True');
+INSERT INTO ColorInfo VALUES (3, 3, 'Buy Trades', 'Buy/Sell', 'Buy', '=', -1, -16776961, 'Arial,12,0', '', 1, 'False', 'True', 'True');
+INSERT INTO ColorInfo VALUES (4, 3, 'Sell Trades', 'Buy/Sell', 'Sell', '=', -1, -65536, 'Arial,12,0', '', 2, 'False', 'True', 'True');
 
 -- Local market watches (024 LDB.LocalMarketWatch; columns MarketWatchBean, MarketWatchTokenBean,
 -- MarketWatchFieldBean): the temporary watches (005 TemporaryMW) and LoadMWFromLocalDb. TemporaryMW

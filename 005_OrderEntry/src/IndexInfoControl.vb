@@ -307,9 +307,9 @@ Public Class IndexInfoControl
         End If
     End Sub
     ''' <summary>
-    ''' Sends the message to every open frmIndices MDI child showing the same index, with names
-    ''' compared trimmed and in upper case. From inside an MDI child the search moves to its MDI
-    ''' parent; any other form has no MDI children, so nothing happens.
+    ''' Sends the message to every open frmIndices showing the same index, with names compared
+    ''' trimmed and in upper case. The board opens frmIndices as a dialog (OpenIndiceFormByName),
+    ''' not as an MDI child, so the open forms are searched.
     ''' </summary>
     Public Sub UpdateIndexForms(ByVal pobjIndice As Indices, ByVal pstrBroadCastMsg As String)
         If pobjIndice Is Nothing Then Exit Sub
@@ -324,7 +324,7 @@ Public Class IndexInfoControl
         End If
 
         Dim objChildForm As Form
-        For Each objChildForm In objParentForm.MdiChildren
+        For Each objChildForm In Application.OpenForms
             ' Only an exact frmIndices type matches; derived forms are skipped.
             If objChildForm.GetType Is GetType(frmIndices) Then
                 objIndice = CType(objChildForm, frmIndices).Indice

@@ -62,7 +62,8 @@ Public Class frmListAuction
             EnabledDisableButton(False)
             Cursor = Cursors.WaitCursor
 
-            Dim objDelegate As New HTTPRequestHelper.HTTPHelper.ResponseReturned(AddressOf RefreshForm)
+            ' The reply comes on the HTTP thread; the list is filled on the UI thread.
+            Dim objDelegate As New HTTPRequestHelper.HTTPHelper.ResponseReturned(Sub(pstrResult As String) BeginInvoke(New HTTPRequestHelper.HTTPHelper.ResponseReturned(AddressOf RefreshForm), New Object() {pstrResult}))
             ' True only means the request was issued; the cursor resets at once, and RefreshForm
             ' sets it again while it fills the list.
             GetDataFromServer(Constants.OrderConstants.URL_LIST_AUCTION, mstrListAuctionParameters, mstrListAuctionValues, False, objDelegate, False, "")

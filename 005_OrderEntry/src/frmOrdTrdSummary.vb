@@ -506,7 +506,8 @@ Partial Class frmOrdTrdSummary
                             ctlInheritedList.BeginInvoke(lobjSetDelegatedMessage, New Object() {lobjRecordHelper})
                         End If
                     End If
-                    GetLablelNSetFocus()
+                    ' Queued behind the list's SetMessage, so the totals row is there when read.
+                    BeginInvoke(New MethodInvoker(AddressOf GetLablelNSetFocus))
                     lobjDelegate = Nothing
                 Catch ex As Exception
 

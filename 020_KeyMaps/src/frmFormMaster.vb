@@ -130,7 +130,7 @@ Public Class frmFormMaster
                     If mobjFKM.KeyCode.Trim.ToUpper = txtNewShortcutKey.Text.Trim.ToUpper Then
                         'Assigned to some other action.
                         Dim mstrFormName As String
-                        mstrFormName = mobjKeyMapController.FormMasterCollection.Item(mobjSelected.FormID).Description.ToString()
+                        mstrFormName = mobjKeyMapController.FormMasterCollection.FormMaster(mobjSelected.FormID).Description.ToString()
                         MessageBox.Show("The shortcut key is already assigned to the - " & """" & mobjFKM.ActionName & """" & " Action in the form " & mstrFormName & ". " & vbCrLf & " Please assign a different shortcut key.", "", MessageBoxButtons.OK, MessageBoxIcon.Warning)
                         Exit Sub 'ends the function
                     End If

@@ -27,7 +27,7 @@ Public Class clsReadColors
 			' The size is read in pixels, not points. Each read builds a new Font, which the
 			' caller owns and should dispose.
 			Dim objFont As System.Drawing.Font = New System.Drawing.Font(arrMyFont(0), _
-				Convert.ToInt16(arrMyFont(1)), CType(iFontStyle, System.Drawing.FontStyle), System.Drawing.GraphicsUnit.Pixel)
+				Convert.ToSingle(arrMyFont(1)), CType(iFontStyle, System.Drawing.FontStyle), System.Drawing.GraphicsUnit.Pixel)
 			Return objFont
 
 		End Get

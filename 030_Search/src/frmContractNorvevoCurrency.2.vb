@@ -260,9 +260,10 @@ Partial Public Class frmContractNorvevoCurrency
             ' contracts matched. Either way the text from index 2 on is shown as the message.
             If strData.Substring(0, 1) <> "1" And strData.Substring(2, 4).ToUpper <> "NULL" Then
                 ' The reply is split at its first "~", and a column-name record ("7" names from
-                ' NCCID to NCCOptionType) is inserted there so RecordHelper can look fields up by
-                ' name. The count 7 must match the number of names listed.
-                strNORVEVOCurrencyData = strData.Substring(0, strData.IndexOf("~")) & "~7|~NCCID|NCCToken|NCCInstrumentName|NCCSymbol|NCCExpiryDate|NCCStrikePrice|NCCOptionType" & strData.Substring(strData.IndexOf("~"))
+                ' NCNID to NCNOptionType, the NORVEVOContractBean names FillContractListBox reads)
+                ' is inserted there so RecordHelper can look fields up by name. The count 7 must
+                ' match the number of names listed.
+                strNORVEVOCurrencyData = strData.Substring(0, strData.IndexOf("~")) & "~7|~NCNID|NCNToken|NCNInstrumentName|NCNSymbol|NCNExpiryDate|NCNStrikePrice|NCNOptionType" & strData.Substring(strData.IndexOf("~"))
                 objRecordHelper = New RecordHelper(strNORVEVOCurrencyData)
                 ' The open button stays disabled until a search has returned rows.
                 btnGetSelectedContract.Enabled = True

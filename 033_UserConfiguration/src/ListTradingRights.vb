@@ -510,6 +510,7 @@ Public Class ListTradingRights
 
                     'Check to see if this form is already running
                     If mobjCalledForm.Handle.GetHashCode() = ChildForm.Handle.GetHashCode() Then
+                        ChildForm.Show()
                         ChildForm.Activate()
 
                         If Not mobjTradingRights Is Nothing Then
@@ -599,6 +600,7 @@ Public Class ListTradingRights
 
                     'Check to see if this form is already running
                     If mobjCalledForm.Handle.GetHashCode() = ChildForm.Handle.GetHashCode() Then
+                        ChildForm.Show()
                         ChildForm.Activate()
 
                         If Not mobjTradingRights Is Nothing Then

@@ -106,10 +106,11 @@ Partial Public Class ListUserConfiguration
                 If Not mobjCalledForm Is Nothing Then
                     If Not mobjCalledForm.MdiParent Is Nothing Then
                         ' If the called form is already an MDI child, find its window among the
-                        ' parent's MDI siblings and reload it in place instead of showing it
-                        ' again. This needs the parent form and its MdiParent to be set.
+                        ' parent's MDI siblings, show it again (a save or close only hid it) and
+                        ' reload it in place. This needs the parent form and its MdiParent to be set.
                         For Each objChild As System.Windows.Forms.Form In Me.mobjGetControlParent.MdiParent.MdiChildren
                             If mobjCalledForm.Handle.GetHashCode = objChild.Handle.GetHashCode Then
+                                objChild.Show()
                                 objChild.Activate()
                                 mobjUserConfiguration.CallingForm = mobjGetControlParent
                                 mobjUserConfiguration.Id = CInt(Me.ctlInheritedList.SelectedItems(0).Text)
@@ -148,6 +149,7 @@ Partial Public Class ListUserConfiguration
             If Not mobjCalledForm.MdiParent Is Nothing Then
                 For Each objChild As System.Windows.Forms.Form In Me.mobjGetControlParent.MdiParent.MdiChildren
                     If mobjCalledForm.Handle.GetHashCode = objChild.Handle.GetHashCode Then
+                        objChild.Show()
                         objChild.Activate()
                         mobjUserConfiguration.CallingForm = Me.mobjGetControlParent
                         ' A reused window is put into add mode with ADD_MODE, and its ProfileId

@@ -43,7 +43,7 @@ Public Module Accounts
             ' Field 26: "Y" shows the NORVEVO ticker (frmLogin; its rows come from MarketData.TickerData).
             lobjRecords.Add(General.SUCCESS_FLAG & "|" & New String("|"c, 25) & General.YESNO_Y)
             lobjRecords.Add(String.Join("|", lobjUser.Id, lobjSession.Key, lobjUser.FirstName, lobjUser.LastName, lobjUser.BackOfficeId, lobjUser.UserType, _
-                General.YESNO_Y, 0, 0, 0, 0, "", 0, General.YESNO_N, lobjUser.TransactionPassword))
+                General.YESNO_Y, 0, 0, 0, 0, "", If(Admin.HasFlag(lobjUser, Admin.INSTITUTIONAL_FLAG_BIT), 1, 0), General.YESNO_N, lobjUser.TransactionPassword))
             Dim lobjWatches As List(Of MarketWatch) = Store.MarketWatches.Where(Function(w) w.User Is lobjUser).ToList
             lobjRecords.Add(lobjWatches.Count & String.Concat(lobjWatches.Select(Function(w) "|" & w.Id & "|1|" & Servlets.Clean(w.Name))))
             lobjRecords.Add(CStr(lobjUser.DefaultMarketWatchId))
@@ -64,7 +64,7 @@ Public Module Accounts
         lobjRecords.AddRange(New String() {"1", General.EX_NORVEVO_VALUE, General.SGT_EQUITY_VALUE, "NVX50", "NVX50", "R", Servlets.Number(lobjIndex(0)), Servlets.Number(lobjIndex(0) - lobjIndex(1))})
         lobjRecords.Add("")
         lobjRecords.Add(lobjUser.LastLogin)
-        lobjRecords.Add(Admin.ExchangeLimitRecord)
+        lobjRecords.Add(Admin.ExchangeLimitRecord(lobjUser))
         lobjUser.LastLogin = Now.ToString("yyyy-MM-dd HH:mm:ss")
         Return String.Join("~", lobjRecords)
     End Function

@@ -285,6 +285,16 @@ Public Module Admin
 #End Region
 
 #Region "Users"
+    ''' <summary>USFlags bit of frmUser's Institutional box: the login reply's InstitutionalOrders.</summary>
+    Public Const INSTITUTIONAL_FLAG_BIT As Integer = 7
+
+    ''' <summary>Whether the USFlags that AddUser/EditUser kept for the user hold the bit (frmUser: box n is bit n).</summary>
+    Public Function HasFlag(ByVal pobjUser As User, ByVal pintBit As Integer) As Boolean
+        Dim lstrFlags As String = ""
+        UserValues(pobjUser).TryGetValue(UserBean.f_Flags, lstrFlags)
+        Return (Servlets.ToLong(lstrFlags) And (1L << pintBit)) <> 0
+    End Function
+
     ''' <summary>
     ''' A user's fields: what AddUser/EditUser kept, over the ones every user has.
     ''' </summary>
@@ -1026,7 +1036,7 @@ Public Module Admin
         lobjRow("ExchangeName") = ExchangeName(Value(pobjRow, pstrExchange))
         lobjRow("MarketName") = MarketName(Value(pobjRow, pstrMarket))
         lobjRow("SegmentName") = SegmentName(Value(pobjRow, pstrSegment))
-        lobjRow("For") = If(Value(pobjRow, UserBean.f_BackOfficeId) <> "", Value(pobjRow, UserBean.f_BackOfficeId), Value(pobjRow, "USProfileId"))
+        lobjRow("For") = If(Value(pobjRow, UserBean.f_BackOfficeId) <> "", Value(pobjRow, UserBean.f_BackOfficeId), If(Value(pobjRow, "profile") <> "", Value(pobjRow, "profile"), Value(pobjRow, "USProfileId")))
         For Each lstrAmount As String In pstrAmounts
             If Value(pobjRow, lstrAmount) <> "" Then lobjRow(lstrAmount) = Servlets.Number(Servlets.ToDouble(Value(pobjRow, lstrAmount)) / General.AMOUNT_FACTOR)
         Next
@@ -1138,19 +1148,21 @@ Public Module Admin
 
 #Region "Exchange limits"
     ''' <summary>
-    ''' The member type and trading code of the login reply's exchange-limit record: this server
-    ''' is a clearing member ("C"); no login id is "C" followed by the code, so no user is barred
-    ''' from entering or squaring off his own orders.
+    ''' The member type and trading code of the login reply's exchange-limit record: an administrator
+    ''' logs in as the clearing member ("C": limits, institutional approvals; the client refuses him
+    ''' order entry), every other user as a trading member ("T"). No login id is the type followed by
+    ''' the code, so no user is barred from squaring off his own orders.
     ''' </summary>
     Public Const EXCHANGE_MEMBER_TYPE As String = "C"
+    Public Const TRADING_MEMBER_TYPE As String = "T"
     Public Const EXCHANGE_TRADING_CODE As String = "CM01"
     ''' <summary>Limit code (the clearing member "C", a group code, a trading member's back-office id) to its limit in rupees.</summary>
     Private mobjExchangeLimits As New Dictionary(Of String, Double)(StringComparer.OrdinalIgnoreCase)
     ''' <summary>Every limit set: time, code, member type, value.</summary>
     Private mobjLimitLog As New List(Of String())
 
-    Public Function ExchangeLimitRecord() As String
-        Return EXCHANGE_MEMBER_TYPE & "|" & EXCHANGE_TRADING_CODE & "|" & General.YESNO_Y
+    Public Function ExchangeLimitRecord(ByVal pobjUser As User) As String
+        Return If(pobjUser.IsAdministrator, EXCHANGE_MEMBER_TYPE, TRADING_MEMBER_TYPE) & "|" & EXCHANGE_TRADING_CODE & "|" & General.YESNO_Y
     End Function
 
     Private Function LimitOf(ByVal pstrCode As String) As Double
@@ -1315,10 +1327,18 @@ Public Module Admin
             If pobjRequest("MTMPFILTERTYPE") = "2" AndAlso ldblPercent < ldblFilter Then Continue For
             lobjRows.Add(New Dictionary(Of String, String) From {{"KEY", CStr(lobjUser.Id)}, {"ID", CStr(lobjUser.Id)}, {"LOGIN", lobjUser.LoginId}, {"BO", lobjUser.BackOfficeId}, _
                 {"DEP", Servlets.Number(ldblDeposit)}, {"USED", Servlets.Number(ldblUsed)}, {"FREE", Servlets.Number(ldblDeposit - ldblUsed)}, _
-                {"MTM", Servlets.Number(lobjTotals.Unrealised)}, {"PCT", Servlets.Number(ldblPercent)}, {"PL", Servlets.Number(lobjTotals.Realised)}})
+                {"MTM", Servlets.Number(lobjTotals.Unrealised)}, {"PCT", Servlets.Number(ldblPercent)}, {"PL", Servlets.Number(lobjTotals.Realised)}, _
+                {"BI", Servlets.Number(lobjTotals.BuyIntraday)}, {"BD", Servlets.Number(lobjTotals.BuyDelivery)}, {"SI", Servlets.Number(lobjTotals.SellIntraday)}, _
+                {"SD", Servlets.Number(lobjTotals.SellDelivery)}, {"PB", Servlets.Number(lobjTotals.PendingBuy)}, {"PS", Servlets.Number(lobjTotals.PendingSell)}, _
+                {"EXP", Servlets.Number(lobjTotals.Exposure)}, {"TRD", CStr(lobjTotals.Trades)}})
         Next
+        ' Cancel, Cancel All and the square-offs read the user id from column 18
+        ' (frmAdminMarginSummary.SelectedNodes).
         Return List(lobjRows, "Key=KEY:" & ListReply.HIDDEN, "User Id=ID", "Login Id=LOGIN", "Backoffice Id=BO", "Deposit=DEP:" & ListReply.NUMBER, "Margin Used=USED:" & ListReply.NUMBER, _
-            "Margin Available=FREE:" & ListReply.NUMBER, "MTM=MTM:" & ListReply.NUMBER, "MTM %=PCT:" & ListReply.NUMBER, "Realised P/L=PL:" & ListReply.NUMBER)
+            "Margin Available=FREE:" & ListReply.NUMBER, "MTM=MTM:" & ListReply.NUMBER, "MTM %=PCT:" & ListReply.NUMBER, "Realised P/L=PL:" & ListReply.NUMBER, _
+            "Buy Intraday=BI:" & ListReply.NUMBER, "Buy Delivery=BD:" & ListReply.NUMBER, "Sell Intraday=SI:" & ListReply.NUMBER, "Sell Delivery=SD:" & ListReply.NUMBER, _
+            "Pending Buy=PB:" & ListReply.NUMBER, "Pending Sell=PS:" & ListReply.NUMBER, "Gross Exposure=EXP:" & ListReply.NUMBER, "Trades=TRD:" & ListReply.NUMBER, _
+            "UserId=ID:" & ListReply.HIDDEN)
     End Function
 
     Private Const MARGIN_PART As Double = 0.2
@@ -1332,7 +1352,7 @@ Public Module Admin
         SyncLock Store.Lock
             Return List(Store.PlacedOrders.Where(Function(o) o.User Is lobjUser).Select(Function(o) New Dictionary(Of String, String) From {{"NO", CStr(o.Id)}, {"SYM", o.Scrip.Symbol}, _
                 {"BS", If(o.BuySell = General.BUY_VALUE, "Buy", "Sell")}, {"QTY", CStr(o.Volume)}, {"TRD", CStr(o.Traded)}, {"PRICE", Servlets.Number(o.Price)}, {"ST", o.Status}, _
-                {"VAL", Servlets.Number(o.Traded * If(o.Price > 0, o.Price, o.Scrip.Ltp))}}).ToList, _
+                {"VAL", Servlets.Number(Store.Trades.Where(Function(t) t.Order Is o).Sum(Function(t) t.Quantity * t.Price))}}).ToList, _
                 "Order No=NO", "Symbol=SYM", "Buy/Sell=BS", "Quantity=QTY:" & ListReply.NUMBER, "Traded Qty=TRD:" & ListReply.NUMBER, "Price=PRICE:" & ListReply.NUMBER, "Status=ST", "Turnover=VAL:" & ListReply.NUMBER)
         End SyncLock
     End Function

@@ -19,6 +19,8 @@ Public Class ServletRequest
     Public ContentType As String = "text/plain; charset=utf-8"
     ''' <summary>Set by a handler that answers with a file's bytes instead of text.</summary>
     Public FileToSend As String
+    ''' <summary>404 for an address no servlet serves (a file the client downloads that is not here).</summary>
+    Public StatusCode As Integer = 200
 
     ''' <summary>
     ''' The field's value, or "" when it was not sent.
@@ -89,6 +91,7 @@ Public Module HttpServer
             ' Each reply closes its connection: the listener drops idle ones, and a client POST
             ' sent on a dropped one fails with "connection reset".
             lobjContext.Response.KeepAlive = False
+            lobjContext.Response.StatusCode = lobjRequest.StatusCode
             lobjContext.Response.ContentLength64 = lbytReply.Length
             lobjContext.Response.OutputStream.Write(lbytReply, 0, lbytReply.Length)
             lobjContext.Response.Close()

@@ -87,6 +87,8 @@ Public Module Market
         AddEquity("1003", "CORETECH", "CORE TECHNOLOGIES LTD", 2000)
         AddContract("35001", General.EX_NORVEVO_VALUE, General.MKT_DERIVATIVE_VALUE, General.SGT_FUTURES_VALUE, General.INSTRUMENT_TYPE_FUTURE_STOCK, "ACME", 1608940800, "26-Dec-2030", 500, 0.05, 1005)
         AddContract("35002", General.EX_NORVEVO_VALUE, General.MKT_DERIVATIVE_VALUE, General.SGT_FUTURES_VALUE, General.INSTRUMENT_TYPE_FUTURE_INDEX, "NVX50", 1608940800, "26-Dec-2030", 50, 0.05, 20000)
+        AddContract("35004", General.EX_NORVEVO_VALUE, General.MKT_DERIVATIVE_VALUE, General.SGT_OPTIONS_VALUE, General.INSTRUMENT_TYPE_OPTION_STOCK, "BLUEBANK", 1608940800, "26-Dec-2030", 1000, 0.05, 20, 500, General.OPTION_TYPE_CA)
+        AddContract("35005", General.EX_NORVEVO_VALUE, General.MKT_DERIVATIVE_VALUE, General.SGT_OPTIONS_VALUE, General.INSTRUMENT_TYPE_OPTION_STOCK, "BLUEBANK", 1608940800, "26-Dec-2030", 1000, 0.05, 18, 500, General.OPTION_TYPE_PA)
         AddContract("240001", General.EX_MCX_VALUE, General.MKT_COMMODITIES_VALUE, General.SGT_COMM_FUTURES_VALUE, General.INSTRUMENT_TYPE_COMMODITY_FUTURE, "GOLD", 1607126400, "05-Dec-2030", 1, 1, 60000)
         AddContract("240002", General.EX_MCX_VALUE, General.MKT_COMMODITIES_VALUE, General.SGT_COMM_FUTURES_VALUE, General.INSTRUMENT_TYPE_COMMODITY_FUTURE, "SILVER", 1607126400, "05-Dec-2030", 30, 1, 70000)
         AddContract("5001", General.EX_NORVEVO_VALUE, General.MKT_CURRENCY_VALUE, General.SGT_FUTURES_VALUE, General.INSTRUMENT_TYPE_FUTURE_CURRENCY, "USDINR", 1609027200, "27-Dec-2030", 1000, 0.0025, 83.25)
@@ -101,9 +103,9 @@ Public Module Market
             .Symbol = pstrSymbol, .Series = "EQ", .Name = pstrName, .Lot = 1, .Tick = 0.05}, pdblPrice)
     End Sub
 
-    Private Sub AddContract(ByVal pstrToken As String, ByVal pstrExchange As String, ByVal pstrMarket As String, ByVal pstrSegment As String, ByVal pstrInstrument As String, ByVal pstrSymbol As String, ByVal plngExpiry As Long, ByVal pstrDisplayExpiry As String, ByVal plngLot As Long, ByVal pdblTick As Double, ByVal pdblPrice As Double)
-        Add(New Scrip With {.Token = pstrToken, .Exchange = pstrExchange, .Market = pstrMarket, .Segment = pstrSegment, .InstrumentType = pstrInstrument, _
-            .Symbol = pstrSymbol, .Series = "", .Name = pstrSymbol & " " & pstrDisplayExpiry, .OptionType = General.OPTION_TYPE_FUT, .Expiry = plngExpiry, _
+    Private Sub AddContract(ByVal pstrToken As String, ByVal pstrExchange As String, ByVal pstrMarket As String, ByVal pstrSegment As String, ByVal pstrInstrument As String, ByVal pstrSymbol As String, ByVal plngExpiry As Long, ByVal pstrDisplayExpiry As String, ByVal plngLot As Long, ByVal pdblTick As Double, ByVal pdblPrice As Double, Optional ByVal pdblStrike As Double = -1, Optional ByVal pstrOptionType As String = General.OPTION_TYPE_FUT)
+        Add(New Scrip With {.Token = pstrToken, .Exchange = pstrExchange, .Market = pstrMarket, .Segment = pstrSegment, .InstrumentType = pstrInstrument, .Strike = pdblStrike, _
+            .Symbol = pstrSymbol, .Series = "", .Name = pstrSymbol & " " & pstrDisplayExpiry, .OptionType = pstrOptionType, .Expiry = plngExpiry, _
             .DisplayExpiry = pstrDisplayExpiry, .Lot = plngLot, .Tick = pdblTick}, pdblPrice)
     End Sub
 

@@ -450,13 +450,14 @@ Public Module MarketData
             With lobjScrip
                 If .Market = General.MKT_EQUITY_VALUE Then
                     mobjMasters("SC").Rows.Add(New Dictionary(Of String, String) From {{"SCID", .Token}, {"SCSymbol", .Symbol}, {"SCCompanyName", .Name}, {"SCSeries", .Series}, _
-                        {"NSCID", .Token}, {"BSCID", "-1"}, {"NSCBoardLotQuantity", CStr(.Lot)}, {"NSCTickSize", Servlets.Number(.Tick * 100)}, {"SCPermissions", "31"}, {"SCROWSTATE", "1"}})
+                        {"NSCID", .Token}, {"NSCToken", .Token}, {"NSCSymbol", .Symbol}, {"NSCSeries", .Series}, {"NSCName", .Name}, {"BSCID", "-1"}, {"NSCBoardLotQuantity", CStr(.Lot)}, {"NSCTickSize", Servlets.Number(.Tick * 100)}, {"SCPermissions", "31"}, {"SCROWSTATE", "1"}})
                 Else
                     Dim lstrPrefix As String = If(.Exchange = General.EX_MCX_VALUE, "MC", If(.Market = General.MKT_CURRENCY_VALUE, "NCC", "NCN"))
                     Dim lobjTable As MasterTable = mobjMasters(lstrPrefix)
                     lobjTable.Rows.Add(New Dictionary(Of String, String) From {{lobjTable.Columns(0), .Token}, {lobjTable.Columns(1), .Token}, {lobjTable.Columns(2), .InstrumentType}, _
                         {lobjTable.Columns(3), .Symbol}, {lobjTable.Columns(4), .DisplayExpiry}, {lobjTable.Columns(5), If(.Strike > 0, .Text(.Strike), "")}, {lobjTable.Columns(6), .OptionType}, _
-                        {lstrPrefix & "Name", .Name}, {lstrPrefix & "BoardLotQuantity", CStr(.Lot)}, {lstrPrefix & "TickSize", .Text(.Tick)}, {lstrPrefix & "ROWSTATE", "1"}})
+                        {lstrPrefix & "Name", .Name}, {lstrPrefix & "BoardLotQuantity", CStr(.Lot)}, {lstrPrefix & "TickSize", .Text(.Tick)}, {lstrPrefix & "ROWSTATE", "1"}, _
+                        {lstrPrefix & "ContractToken", .Token}, {lstrPrefix & "Instrument", .InstrumentType}, {lstrPrefix & "BoardLotQty", CStr(.Lot)}})
                 End If
             End With
         Next

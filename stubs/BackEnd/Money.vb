@@ -118,6 +118,7 @@ Public Module Money
 
         Servlets.Add(OrderConstants.URL_LIST_AUCTION, AddressOf ListAuctions)
         Servlets.Add(AuctionConstants.URL_PREADD_AUCTION_ORDER, AddressOf PreAddAuctionOrder)
+        Servlets.Add(OrderConstants.URL_ADD_ORDER, AddressOf AddAuctionOrder)
     End Sub
 
 #Region "Shared helpers"
@@ -261,7 +262,8 @@ Public Module Money
 
     ''' <summary>
     ''' Every deposit row of the user whose row UDID names: names in record 2, one value record
-    ''' per row from record 3; record 0 field 3 is his back-office id (frmUserDeposit.PopulateForm).
+    ''' per row from record 3, and an empty record last (frmUserDeposit.btnSave counts the old rows as the
+    ''' records less ROW_DATA_START less one); record 0 field 3 is his back-office id (PopulateForm).
     ''' </summary>
     Public Function PreEditDeposit(ByVal pobjRequest As ServletRequest) As String
         SyncLock Store.Lock
@@ -270,7 +272,7 @@ Public Module Money
             Dim lobjRows As List(Of MoneyRecord) = Deposits.Where(Function(d) d.User Is lobjDeposit.User).ToList
             Dim lobjNames As List(Of String) = lobjRows.SelectMany(Function(d) d.Values.Keys).Distinct(StringComparer.OrdinalIgnoreCase).ToList
             Return General.SUCCESS_FLAG & "||" & lobjRows.Count & "|" & Servlets.Clean(lobjDeposit.User.BackOfficeId) & "~" & lobjRows.Count & "|~" & _
-                String.Join("|", lobjNames.Select(AddressOf Servlets.Clean)) & String.Concat(lobjRows.Select(Function(d) "~" & String.Join("|", lobjNames.Select(Function(n) Servlets.Clean(d(n))))))
+                String.Join("|", lobjNames.Select(AddressOf Servlets.Clean)) & String.Concat(lobjRows.Select(Function(d) "~" & String.Join("|", lobjNames.Select(Function(n) Servlets.Clean(d(n)))))) & "~"
         End SyncLock
     End Function
 
@@ -860,10 +862,12 @@ Public Module Money
 
     ''' <summary>
     ''' AddExercise and EditExercise (frmExercise, frmExerciseNCDEX): the ExerciseBean fields of an
-    ''' option (or NCDEX delivery) the account holds; EXID names the one an edit replaces. The
-    ''' quantity must be whole lots of the contract and no more than the long position.
+    ''' option (or NCDEX delivery) the account holds; EXID, or the EXExplNumber an edit echoes from
+    ''' PreEditExercise, names the one an edit replaces. The quantity must be whole lots of the
+    ''' contract and no more than the long position.
     ''' </summary>
     Public Function SaveExercise(ByVal pobjRequest As ServletRequest) As String
+        Dim lstrId As String = If(pobjRequest(ExerciseBean.f_Id).Trim <> "", pobjRequest(ExerciseBean.f_Id).Trim, pobjRequest(ExerciseBean.f_ExpInumber).Trim)
         Dim lobjUser As User = Account(pobjRequest, pobjRequest(UserBean.f_BackOfficeId))
         If lobjUser Is Nothing OrElse pobjRequest(UserBean.f_BackOfficeId).Trim = "" Then Return Servlets.Failure("Please select a valid account for the order")
         Dim lobjScrip As Scrip = Market.FindScrip(pobjRequest(ExerciseBean.f_Token).Trim, pobjRequest(ExerciseBean.f_Destination).Trim, pobjRequest(ExerciseBean.f_Market).Trim)
@@ -871,13 +875,13 @@ Public Module Money
         Dim llngQuantity As Long = Servlets.ToLong(pobjRequest(ExerciseBean.f_Quantity))
         If llngQuantity <= 0 OrElse llngQuantity Mod lobjScrip.Lot <> 0 Then Return Servlets.Failure("Please enter a volume which is multiple of " & lobjScrip.Lot)
         SyncLock Store.Lock
-            Dim lobjExercise As MoneyRecord = Exercises.FirstOrDefault(Function(e) CStr(e.Id) = pobjRequest(ExerciseBean.f_Id).Trim AndAlso Store.Sees(pobjRequest.User, e.User))
+            Dim lobjExercise As MoneyRecord = Exercises.FirstOrDefault(Function(e) CStr(e.Id) = lstrId AndAlso Store.Sees(pobjRequest.User, e.User))
             Dim llngOpen As Long = Trading.Positions(lobjUser).Where(Function(p) p.User Is lobjUser AndAlso p.Scrip Is lobjScrip).Sum(Function(p) p.NetQuantity)
             Dim llngExercised As Long = Exercises.Where(Function(e) e.User Is lobjUser AndAlso e IsNot lobjExercise AndAlso e(ExerciseBean.f_Token) = lobjScrip.Token _
                 AndAlso e(ExerciseBean.f_Status) <> STATUS_CANCELLED).Sum(Function(e) Servlets.ToLong(e(ExerciseBean.f_Quantity)))
             If llngQuantity > llngOpen - llngExercised Then Return Servlets.Failure("Quantity " & llngQuantity & " is more than the open position of " & Math.Max(0, llngOpen - llngExercised))
             If lobjExercise Is Nothing Then
-                If pobjRequest(ExerciseBean.f_Id).Trim <> "" Then Return Servlets.Failure("Exercise " & pobjRequest(ExerciseBean.f_Id) & " does not exist")
+                If lstrId <> "" Then Return Servlets.Failure("Exercise " & lstrId & " does not exist")
                 lobjExercise = New MoneyRecord With {.Id = Store.NextId}
                 lobjExercise(ExerciseBean.f_EntryDatetime) = Now.ToString(DATE_FORMAT, CultureInfo.InvariantCulture)
                 Exercises.Add(lobjExercise)
@@ -885,6 +889,7 @@ Public Module Money
             lobjExercise.Take(pobjRequest)
             lobjExercise.User = lobjUser
             lobjExercise(ExerciseBean.f_Id) = CStr(lobjExercise.Id)
+            lobjExercise(ExerciseBean.f_ExpInumber) = CStr(lobjExercise.Id)
             lobjExercise(ExerciseBean.f_Status) = STATUS_PENDING
             lobjExercise(ExerciseBean.f_LogTime) = Now.ToString(DATE_FORMAT, CultureInfo.InvariantCulture)
             Return Servlets.Success("Exercise " & lobjExercise.Id & " saved")
@@ -974,6 +979,25 @@ Public Module Money
             If lobjPosition Is Nothing Then Return Servlets.Failure("Auction " & pobjRequest(AuctionBean.f_Id) & " is not open")
             Return General.SUCCESS_FLAG & "|~" & String.Join("|", AuctionId(lobjPosition), lobjPosition.Scrip.Exchange, lobjPosition.Scrip.Symbol, lobjPosition.Scrip.Series, lobjPosition.Scrip.Token)
         End SyncLock
+    End Function
+
+    ''' <summary>
+    ''' AddOrder: an order that names an auction (AUID, frmModifyAuction's Sell sends the symbol,
+    ''' series, quantity and price only) is a delivery sell in that auction's scrip; every other
+    ''' order goes to Trading.AddOrder as sent.
+    ''' </summary>
+    Public Function AddAuctionOrder(ByVal pobjRequest As ServletRequest) As String
+        If pobjRequest(AuctionBean.f_Id).Trim = "" Then Return Trading.AddOrder(pobjRequest)
+        SyncLock Store.Lock
+            Dim lobjPosition As Trading.Position = Auctions(pobjRequest.User).FirstOrDefault(Function(p) AuctionId(p) = pobjRequest(AuctionBean.f_Id).Trim)
+            If lobjPosition Is Nothing Then Return Servlets.Failure("Auction " & pobjRequest(AuctionBean.f_Id) & " is not open")
+            pobjRequest.Fields(OrderBean.f_Token) = lobjPosition.Scrip.Token
+            pobjRequest.Fields(OrderBean.f_Destination) = lobjPosition.Scrip.Exchange
+            pobjRequest.Fields(OrderBean.f_Market) = lobjPosition.Scrip.Market
+        End SyncLock
+        pobjRequest.Fields(OrderBean.f_BuySellIndicator) = General.SELL_VALUE
+        pobjRequest.Fields(OrderBean.f_Field3) = General.YESNO_Y
+        Return Trading.AddOrder(pobjRequest)
     End Function
 
 #End Region

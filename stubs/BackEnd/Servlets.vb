@@ -67,7 +67,10 @@ Public Module Servlets
         Dim lstrName As String = pobjRequest.Name
         If Not mobjHandlers.ContainsKey(lstrName) Then
             lstrName = mobjHandlers.Keys.FirstOrDefault(Function(n) n.EndsWith("*") AndAlso pobjRequest.Name.StartsWith(n.TrimEnd("*"c), StringComparison.OrdinalIgnoreCase))
-            If lstrName Is Nothing Then Return Failure("Servlet " & pobjRequest.Name & " is not served")
+            If lstrName Is Nothing Then
+                pobjRequest.StatusCode = 404
+                Return Failure("Servlet " & pobjRequest.Name & " is not served")
+            End If
         End If
         pobjRequest.Session = Store.FindSession(pobjRequest(LOGIN_KEY_NAME))
         If pobjRequest.Session Is Nothing AndAlso Not mobjOpenServlets.Contains(lstrName) Then Return Failure("Session expired. Please login again")

@@ -11,8 +11,6 @@ Public Module Trading
     ''' status it keeps; -1 (All) and any other code keep every order.
     ''' </summary>
     Private ReadOnly mobjStatusCodes As New Dictionary(Of String, String) From {{"5", STATUS_PENDING}, {"2", STATUS_TRADED}, {"3", STATUS_CANCELLED}}
-    ''' <summary>Margin blocked, as a part of the open position's value (ListMarginPositionNew).</summary>
-    Private Const MARGIN_PART As Double = 0.2
     Private ReadOnly mdteEpoch1980 As New Date(1980, 1, 1)
 
     Public Class Position
@@ -46,6 +44,19 @@ Public Module Trading
         Public ReadOnly Property NetAverage() As Double
             Get
                 Return If(NetQuantity > 0, AverageBuy, If(NetQuantity < 0, AverageSell, 0))
+            End Get
+        End Property
+
+        ''' <summary>Sell value less buy value, and the open quantity's price net of it (the price it breaks even at).</summary>
+        Public ReadOnly Property CarryValue() As Double
+            Get
+                Return SellValue - BuyValue
+            End Get
+        End Property
+
+        Public ReadOnly Property CarryAverage() As Double
+            Get
+                Return If(NetQuantity = 0, 0, Math.Abs(CarryValue / NetQuantity))
             End Get
         End Property
 
@@ -481,20 +492,20 @@ Public Module Trading
         Dim lobjList As New ListReply("UserId:" & ListReply.NUMBER, "Account", "Exchange", "Segment", "Symbol", "Series/Expiry", "Select:" & ListReply.NUMBER, _
             "Exch:" & ListReply.NUMBER, "Mkt:" & ListReply.NUMBER, "Seg:" & ListReply.HIDDEN, "Delv/Intra Day", "Buy Qty:" & ListReply.NUMBER, "Buy Value:" & ListReply.NUMBER, _
             "Sell Qty:" & ListReply.NUMBER, "Sell Value:" & ListReply.NUMBER, "BF Qty:" & ListReply.NUMBER, "BF Value:" & ListReply.NUMBER, "BF Avg Price:" & ListReply.NUMBER, _
-            "C/F Qty:" & ListReply.NUMBER, "Net Value:" & ListReply.NUMBER, "Net Avg Price:" & ListReply.NUMBER, "LTP:" & ListReply.NUMBER, "M2M:" & ListReply.NUMBER, _
-            "P/L:" & ListReply.NUMBER, "M2M+PL:" & ListReply.NUMBER)
+            "C/F Qty:" & ListReply.NUMBER, "C/F Val:" & ListReply.NUMBER, "C/F Av Pr:" & ListReply.NUMBER, "CMP:" & ListReply.NUMBER, "M2M:" & ListReply.NUMBER, _
+            "P/L:" & ListReply.NUMBER, "M2M+PL:" & ListReply.NUMBER, "Del/Intra Day:" & ListReply.HIDDEN)
         Dim lobjTotals As New Dictionary(Of String, Double)
         SyncLock Store.Lock
             For Each lobjPosition As Position In Positions(pobjRequest.User).Where(Function(p) Wanted(pobjRequest, p.Scrip, p.User.BackOfficeId, "") _
                     AndAlso (pobjRequest(SearchConstants.PARAMUSERID) = "" OrElse pobjRequest(SearchConstants.PARAMUSERID).Trim = CStr(p.User.Id)))
                 With lobjPosition
                     Dim lobjNumbers As New Dictionary(Of String, Double) From {{"Buy Qty", .BuyQuantity}, {"Buy Value", .BuyValue}, {"Sell Qty", .SellQuantity}, _
-                        {"Sell Value", .SellValue}, {"C/F Qty", .NetQuantity}, {"Net Value", .NetQuantity * .NetAverage}, {"M2M", .MarkToMarket}, {"P/L", .Realised}, _
+                        {"Sell Value", .SellValue}, {"C/F Qty", .NetQuantity}, {"C/F Val", Math.Abs(.CarryValue)}, {"M2M", .MarkToMarket}, {"P/L", .Realised}, _
                         {"M2M+PL", .MarkToMarket + .Realised}}
                     Dim lobjRow As New Dictionary(Of String, String) From {{"UserId", CStr(.User.Id)}, {"Account", .User.BackOfficeId}, {"Exchange", Market.ExchangeName(.Scrip.Exchange)}, _
                         {"Segment", Market.SegmentName(.Scrip.Segment)}, {"Symbol", .Scrip.Symbol}, {"Series/Expiry", If(.Scrip.Series <> "", .Scrip.Series, .Scrip.DisplayExpiry)}, _
                         {"Select", .Scrip.Token}, {"Exch", .Scrip.Exchange}, {"Mkt", .Scrip.Market}, {"Seg", .Scrip.Segment}, {"Delv/Intra Day", .DeliveryText}, {"BF Qty", "0"}, _
-                        {"BF Value", .Scrip.Text(0)}, {"BF Avg Price", .Scrip.Text(0)}, {"Net Avg Price", .Scrip.Text(.NetAverage)}, {"LTP", .Scrip.Text(.Scrip.Ltp)}}
+                        {"BF Value", .Scrip.Text(0)}, {"BF Avg Price", .Scrip.Text(0)}, {"C/F Av Pr", .Scrip.Text(.CarryAverage)}, {"CMP", .Scrip.Text(.Scrip.Ltp)}, {"Del/Intra Day", .DeliveryText}}
                     For Each lobjNumber As KeyValuePair(Of String, Double) In lobjNumbers
                         lobjRow(lobjNumber.Key) = If(lobjNumber.Key.EndsWith("Qty"), CStr(CLng(lobjNumber.Value)), .Scrip.Text(lobjNumber.Value))
                         lobjTotals(lobjNumber.Key) = If(lobjTotals.ContainsKey(lobjNumber.Key), lobjTotals(lobjNumber.Key), 0) + lobjNumber.Value
@@ -538,31 +549,6 @@ Public Module Trading
         End SyncLock
         If lintPlaced = 0 Then Return Servlets.Failure("There is no open position to Squareoff")
         Return Servlets.Success(lintPlaced & " Square off order(s) placed")
-    End Function
-
-    ''' <summary>
-    ''' Two lists in one reply (005 frmUserMarginDetail.RefreshForm): the deposits (none are
-    ''' kept yet) and then the margin blocked per open position (MARGIN_PART of its value at the
-    ''' last price).
-    ''' </summary>
-    Public Function ListMargins(ByVal pobjRequest As ServletRequest) As String
-        Dim lobjDeposits As New ListReply("Date", "Amount:" & ListReply.NUMBER, "Remarks")
-        Dim lobjMargins As New ListReply("Account", "Exchange", "Segment", "Symbol", "Series/Expiry", "Net Qty:" & ListReply.NUMBER, "LTP:" & ListReply.NUMBER, _
-            "Exposure:" & ListReply.NUMBER, "Margin:" & ListReply.NUMBER)
-        Dim ldblMargin As Double
-        SyncLock Store.Lock
-            For Each lobjPosition As Position In Positions(pobjRequest.User).Where(Function(p) p.NetQuantity <> 0 AndAlso Wanted(pobjRequest, p.Scrip, p.User.BackOfficeId, ""))
-                With lobjPosition
-                    Dim ldblExposure As Double = Math.Abs(.NetQuantity * .Scrip.Ltp)
-                    lobjMargins.AddRow(New Dictionary(Of String, String) From {{"Account", .User.BackOfficeId}, {"Exchange", Market.ExchangeName(.Scrip.Exchange)}, _
-                        {"Segment", Market.SegmentName(.Scrip.Segment)}, {"Symbol", .Scrip.Symbol}, {"Series/Expiry", If(.Scrip.Series <> "", .Scrip.Series, .Scrip.DisplayExpiry)}, _
-                        {"Net Qty", CStr(.NetQuantity)}, {"LTP", .Scrip.Text(.Scrip.Ltp)}, {"Exposure", Servlets.Number(ldblExposure)}, {"Margin", Servlets.Number(ldblExposure * MARGIN_PART)}})
-                    ldblMargin += ldblExposure * MARGIN_PART
-                End With
-            Next
-        End SyncLock
-        If lobjMargins.Count > 0 Then lobjMargins.AddRow(New Dictionary(Of String, String) From {{"Margin", Servlets.Number(ldblMargin)}})
-        Return lobjDeposits.Reply() & "~" & lobjMargins.Reply(True)
     End Function
 
 #End Region
@@ -676,14 +662,16 @@ Public Module Trading
     End Function
 
     ''' <summary>
-    ''' The position line "82|...~N" (frmListNetPosition PopulateNetPosColMap positions: 3 exchange,
-    ''' 4 user id, 5 client, 6 market, 7 token, 8 segment, 9 exchange name, 10/11 average buy and
-    ''' sell, 20 and 25 delivery, 21..24 buy and sell quantity and value, 29..31 open quantity,
-    ''' price and value, 33 P/L, 42/43 buy and sell value, 47..53 segment and scrip); record 1 "N"
-    ''' makes the client refresh that position.
+    ''' The position line "82|...~N" in 024 MarginPosition.MarginPositionMessage order: 3 exchange,
+    ''' 4 user id, 5 back-office id, 6 market, 7 token, 8 kind (3 delivery, its buys and sells in
+    ''' 21..24; 2 intraday, in 17..20: quantity, value, quantity, value), 33 realised P/L, 47
+    ''' segment, 48..53 instrument, symbol, series, expiry, strike, option type, 54 board lot 1
+    ''' (quantities are units). Values are x10000, as frmListNetPosition and frmMTMPL scale them
+    ''' back. Record 1 "N" makes the client refresh that position.
     ''' </summary>
     Private Function PositionLine(ByVal pobjPosition As Position) As String
-        Dim lstrFields() As String = Blank(54)
+        Dim lstrFields() As String = Enumerable.Repeat("0", 57).ToArray
+        Dim lintFirst As Integer = If(pobjPosition.Delivery = General.YESNO_Y, 21, 17)
         With pobjPosition
             lstrFields(0) = MessageIdentifiers.MESSAGE_MARGIN_POSITION
             lstrFields(3) = .Scrip.Exchange
@@ -691,29 +679,22 @@ Public Module Trading
             lstrFields(5) = .User.BackOfficeId
             lstrFields(6) = .Scrip.Market
             lstrFields(7) = .Scrip.Token
-            lstrFields(8) = .Scrip.Segment
-            lstrFields(9) = Market.ExchangeName(.Scrip.Exchange)
-            lstrFields(10) = .Scrip.Text(.AverageBuy)
-            lstrFields(11) = .Scrip.Text(.AverageSell)
-            lstrFields(20) = .DeliveryText
-            lstrFields(21) = CStr(.BuyQuantity)
-            lstrFields(22) = .Scrip.Text(.BuyValue)
-            lstrFields(23) = CStr(.SellQuantity)
-            lstrFields(24) = .Scrip.Text(.SellValue)
-            lstrFields(25) = .DeliveryText
-            lstrFields(29) = CStr(.NetQuantity)
-            lstrFields(30) = .Scrip.Text(.NetAverage)
-            lstrFields(31) = .Scrip.Text(.NetQuantity * .NetAverage)
-            lstrFields(33) = .Scrip.Text(.Realised)
-            lstrFields(42) = .Scrip.Text(.BuyValue)
-            lstrFields(43) = .Scrip.Text(.SellValue)
-            lstrFields(47) = Market.SegmentName(.Scrip.Segment)
+            lstrFields(8) = If(.Delivery = General.YESNO_Y, "3", "2")
+            lstrFields(lintFirst) = CStr(.BuyQuantity)
+            lstrFields(lintFirst + 1) = Servlets.Number(.BuyValue * 10000, 0)
+            lstrFields(lintFirst + 2) = CStr(.SellQuantity)
+            lstrFields(lintFirst + 3) = Servlets.Number(.SellValue * 10000, 0)
+            lstrFields(33) = Servlets.Number(.Realised * 10000, 0)
+            lstrFields(47) = .Scrip.Segment
             lstrFields(48) = .Scrip.InstrumentType
             lstrFields(49) = .Scrip.Symbol
             lstrFields(50) = .Scrip.Series
             lstrFields(51) = .Scrip.DisplayExpiry
             lstrFields(52) = If(.Scrip.Strike > 0, .Scrip.Text(.Scrip.Strike), "")
             lstrFields(53) = .Scrip.OptionType
+            lstrFields(54) = "1"
+            lstrFields(55) = CStr(.Scrip.Expiry)
+            lstrFields(56) = .Scrip.Description
         End With
         Return String.Join("|", lstrFields) & "~N"
     End Function

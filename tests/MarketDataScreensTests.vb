@@ -1,0 +1,133 @@
+Imports System.Linq
+Imports System.Net
+Imports System.Net.Sockets
+Imports System.Windows.Forms
+Imports RecordSplitter
+Imports Utilities.UtilitiesHelper
+
+' The market data screens of 005 as the menus open them: the options calculator (frmCalculator
+' over BlackScholes, CoxRubinstien and Futures) and the index window (frmIndices) that the
+' indices board (IndexInfoControl) opens and keeps moving with the 72 lines, against the
+' back-end stand-in started here on free ports.
+Public Class MarketDataScreensTests
+
+    Private Shared Function FreePort() As Integer
+        Dim lobjListener As New TcpListener(IPAddress.Loopback, 0)
+        lobjListener.Start()
+        FreePort = CType(lobjListener.LocalEndpoint, IPEndPoint).Port
+        lobjListener.Stop()
+    End Function
+
+    <Fact>
+    Public Sub CalculatorPricesACallBothWaysAndAFutureAsTheFormulasGive()
+        Dim lobjForm As New frmCalculator
+        lobjForm.Show()
+        Try
+            Dim lobjCalculate As Button = CType(lobjForm.Controls.Find("btnCalculate", True)(0), Button)
+            ' Call, S = K = 1000, 30 days, r 10 %, no dividend, volatility 20 %: Black-Scholes
+            ' (T = 30/365) gives 27.1042 and delta 0.5683.
+            lobjForm.ContractType = "Call"
+            lobjForm.UnderlyingPrice = 1000
+            lobjForm.StrikePrice = 1000
+            lobjForm.DaysToExpiry = 30
+            lobjForm.RiskFreeInterest = 10
+            lobjForm.Volatility = 20
+            lobjCalculate.PerformClick()
+            Assert.Equal(27.1042, CDbl(lobjForm.ContractFairValue), 3)
+            Assert.Equal(0.5683, CDbl(lobjForm.Delta), 3)
+            ' A European Cox-Ross-Rubinstein tree of 100 steps: 27.0468.
+            lobjForm.Method = COX_ROSS
+            lobjForm.NumberOfSteps = 100
+            lobjCalculate.PerformClick()
+            Assert.Equal(27.0468, CDbl(lobjForm.ContractFairValue), 3)
+            ' Futures: 1000 * e^(0.10 * 30 / 365) = 1008.25.
+            lobjForm.ContractType = "Futures"
+            lobjCalculate.PerformClick()
+            Assert.Equal(1008.25, CDbl(lobjForm.ContractFairValue), 2)
+        Finally
+            lobjForm.Close()
+        End Try
+    End Sub
+
+    ''' <summary>
+    ''' Starts the stand-in, points the settings at it and logs in as TRADER1 as frmLogin does
+    ''' (user id, login key, then the exchange and market records into UtilityEMS), runs the test.
+    ''' </summary>
+    Private Shared Sub WithBackEnd(pobjTest As System.Action)
+        Dim lstrBin As String = AppDomain.CurrentDomain.BaseDirectory
+        Dim lintPort As Integer = FreePort()
+        Dim lobjBackEnd As Process = Process.Start(New ProcessStartInfo("mono", """" & Path.Combine(lstrBin, "RenmeRioBackEnd.exe") & """ --http-port " & lintPort & " --tcp-port " & FreePort()) With {.UseShellExecute = False, .RedirectStandardOutput = True})
+        Try
+            lobjBackEnd.StandardOutput.ReadLine()
+            File.WriteAllText(Path.Combine(lstrBin, "MarketDataScreensTests.ini"), "SERVER=127.0.0.1:" & lintPort & vbLf)
+            gobjUtilityConnParameters = UtilityConnParameters.GetInstance()
+            gstrCurrSettingsFile = "MarketDataScreensTests"
+            ReadSettingsInGlobalVars()
+            Dim lobjLogin As New RecordHelper(GetDataFromServer("/LoginServlet", {Constants.UserBean.f_LoginId, Constants.UserBean.f_Password, "", ""}, {"TRADER1", "pass123", "", ""}))
+            gobjUtilityLoginDetails = UtilityLoginDetails.GETInstance
+            gobjUtilityLoginDetails.UserId = Long.Parse(lobjLogin.getField(frmLogin.LOGIN_RESPONSE.LOGIN_DETAILS, frmLogin.LOGIN_DETAILS_RECD.UserId))
+            gobjUtilityConnParameters.LoginKeyValue = lobjLogin.getField(frmLogin.LOGIN_RESPONSE.LOGIN_DETAILS, frmLogin.LOGIN_DETAILS_RECD.LoginKeyValue)
+            Dim lintExchanges As Integer = CInt(lobjLogin.getField(5, 0))
+            gobjUtilityEMS = UtilityEMS.GetInstance
+            gobjUtilityEMS.InitializeEMS(New Integer(CInt(lobjLogin.getField(5, 1))) {}, New Integer(CInt(lobjLogin.getField(5, 1)), CInt(lobjLogin.getField(5, 2))) {}, New Integer(CInt(lobjLogin.getField(5, 1)), CInt(lobjLogin.getField(5, 2)), CInt(lobjLogin.getField(5, 3))) {}, CInt(lobjLogin.getField(5, 2)), CInt(lobjLogin.getField(5, 3)))
+            For lintRecord As Integer = 6 To 5 + lintExchanges
+                gobjUtilityEMS.ValidExhangeIDs(CInt(lobjLogin.getField(lintRecord, 0))) = CInt(lobjLogin.getField(lintRecord, 0))
+            Next
+            gobjUtilityEMS.EXCHANGES = {"ALL"}.Concat(Enumerable.Range(0, lobjLogin.numberOfFields(6 + lintExchanges)).Select(Function(i) lobjLogin.getField(6 + lintExchanges, i).Trim)).ToArray
+            gobjUtilityEMS.MARKETS = {"ALL"}.Concat(Enumerable.Range(0, lobjLogin.numberOfFields(7 + lintExchanges)).Select(Function(i) lobjLogin.getField(7 + lintExchanges, i).Trim)).ToArray
+            pobjTest()
+        Finally
+            lobjBackEnd.Kill()
+            UtilityConnParameters.GetInstance.LoginKeyValue = Nothing
+            File.Delete(Path.Combine(lstrBin, "MarketDataScreensTests.ini"))
+        End Try
+    End Sub
+
+    <Fact>
+    Public Sub TopGainersListTheRisingScripsByChangePercent()
+        WithBackEnd(
+            Sub()
+                ' View > Top 20 > Top Gainers: the form's own fill of the default exchange.
+                Dim lobjForm As New frmListTopGainers
+                lobjForm.ctlInheritedList.ScreenId = Constants.ScreenConstants.SCREEN_LIST_TOPGAINERS
+                Dim lobjChanges As Double() = {}
+                For lintTry As Integer = 1 To 30
+                    lobjForm.FillListView()
+                    Dim lintColumn As Integer = lobjForm.ctlInheritedList.Columns.Cast(Of ColumnHeader)().First(Function(c) c.Text = "Change %").Index
+                    lobjChanges = lobjForm.ctlInheritedList.Items.Cast(Of ListViewItem)().Where(Function(i) i.Text <> "").Select(Function(i) CDbl(i.SubItems(lintColumn).Text)).ToArray
+                    If lobjChanges.Length > 1 Then Exit For
+                    Threading.Thread.Sleep(500)
+                Next
+                Assert.True(lobjChanges.Length > 1)
+                Assert.All(lobjChanges, Sub(d) Assert.True(d >= 0))
+                Assert.Equal(lobjChanges.OrderByDescending(Function(d) d), lobjChanges)
+                lobjForm.Dispose()
+            End Sub)
+    End Sub
+
+    <Fact>
+    Public Sub IndexWindowOpenedFromTheBoardMovesWithTheIndexLines()
+        WithBackEnd(
+            Sub()
+                ' The board's index (as the login's index records give it) and the window that a
+                ' double-click on it opens: a form of its own, outside the MDI.
+                Dim lobjIndice As New Indices With {.Id = "1", .Source = Constants.General.EX_NORVEVO_VALUE, .Segment = Constants.General.SGT_EQUITY_VALUE, .Name = "NVX50", .Label = "NVX50"}
+                Dim lobjBoard As New Form
+                Dim lobjControl As New IndexInfoControl
+                lobjBoard.Controls.Add(lobjControl)
+                lobjBoard.Show()
+                Dim lobjWindow As New frmIndices With {.Indice = lobjIndice}
+                lobjWindow.Show()
+                Try
+                    Assert.Equal("NVX50", lobjWindow.ctlIndices.GetCellData(0, 0))
+                    ' A 72 line reaches the board (frmMDI.IndexMessageArrived) and the window shows it.
+                    lobjControl.UpdateIndexForms(lobjIndice, "72|10:00:00|2|1|NVX50|12345.67|12400|12300|12350|12333|12.67|0.1|15000|9000")
+                    Assert.Equal(12345.67, CDbl(lobjWindow.ctlIndices.GetCellData(0, 1)), 2)
+                Finally
+                    lobjWindow.Close()
+                    lobjBoard.Close()
+                End Try
+            End Sub)
+    End Sub
+
+End Class

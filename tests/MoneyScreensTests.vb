@@ -1,0 +1,226 @@
+Imports System.Linq
+Imports System.Net
+Imports System.Net.Sockets
+Imports System.Reflection
+Imports System.Windows.Forms
+Imports Finisar.SQLite
+Imports RecordSplitter
+Imports Utilities.UtilitiesHelper
+
+' The positions and money screens (issue 10) through the main program's own code (005) against the
+' back-end stand-in, started for each test on free ports and logged in to as OrderFlowTests does.
+Public Class MoneyScreensTests
+    Implements IDisposable
+
+    Private ReadOnly mstrBin As String = AppDomain.CurrentDomain.BaseDirectory
+    Private ReadOnly mobjBackEnd As Process
+    Private ReadOnly mobjMasters As SQLiteConnection
+    ''' <summary>The texts of the message boxes the code showed, each answered Yes/OK.</summary>
+    Private ReadOnly mobjMessages As New List(Of String)
+    Private ReadOnly mobjAnswer As New Timer With {.Interval = 50}
+
+    Private Shared Function FreePort() As Integer
+        Dim lobjListener As New TcpListener(IPAddress.Loopback, 0)
+        lobjListener.Start()
+        FreePort = CType(lobjListener.LocalEndpoint, IPEndPoint).Port
+        lobjListener.Stop()
+    End Function
+
+    Public Sub New()
+        Dim lintPort As Integer = FreePort()
+        mobjBackEnd = Process.Start(New ProcessStartInfo("mono", """" & Path.Combine(mstrBin, "RenmeRioBackEnd.exe") & """ --http-port " & lintPort & " --tcp-port " & FreePort()) With {.UseShellExecute = False, .RedirectStandardOutput = True})
+        mobjBackEnd.StandardOutput.ReadLine()
+        File.WriteAllText(Path.Combine(mstrBin, "MoneyScreensTests.ini"), "SERVER=127.0.0.1:" & lintPort & vbLf)
+        gobjUtilityConnParameters = UtilityConnParameters.GetInstance()
+        gstrCurrSettingsFile = "MoneyScreensTests"
+        ReadSettingsInGlobalVars()
+        mobjMasters = New SQLiteConnection("Data Source=" & Path.Combine(mstrBin, "Masters.db") & ";Version=3")
+        AddHandler mobjAnswer.Tick, Sub()
+                                        For Each lobjForm As Form In Application.OpenForms.Cast(Of Form)().Where(Function(f) f.GetType().Name = "MessageBoxForm" AndAlso f.Visible).ToArray()
+                                            mobjMessages.Add(CStr(lobjForm.GetType().GetField("msgbox_text", BindingFlags.NonPublic Or BindingFlags.Instance).GetValue(lobjForm)))
+                                            lobjForm.DialogResult = DialogResult.Yes
+                                        Next
+                                    End Sub
+        mobjAnswer.Start()
+    End Sub
+
+    Public Sub Dispose() Implements IDisposable.Dispose
+        mobjAnswer.Dispose()
+        mobjBackEnd.Kill()
+        UtilityConnParameters.GetInstance.LoginKeyValue = Nothing
+        UtilityScript.GetInstance.DisConnectSQLLiteMasters()
+        File.Delete(Path.Combine(mstrBin, "MoneyScreensTests.ini"))
+    End Sub
+
+    ''' <summary>frmLogin's /LoginServlet call and the globals it fills that these screens read.</summary>
+    Private Sub LogIn(pstrLoginId As String, pstrPassword As String)
+        Dim lobjLogin As New RecordHelper(GetDataFromServer("/LoginServlet", {Constants.UserBean.f_LoginId, Constants.UserBean.f_Password, "", ""}, {pstrLoginId, pstrPassword, "", ""}))
+        Assert.Equal(Constants.General.SUCCESS_FLAG, lobjLogin.getField(0, 0))
+        gobjUtilityLoginDetails = UtilityLoginDetails.GETInstance
+        gobjUtilityLoginDetails.UserId = Long.Parse(lobjLogin.getField(frmLogin.LOGIN_RESPONSE.LOGIN_DETAILS, frmLogin.LOGIN_DETAILS_RECD.UserId))
+        gobjUtilityConnParameters.LoginKeyValue = lobjLogin.getField(frmLogin.LOGIN_RESPONSE.LOGIN_DETAILS, frmLogin.LOGIN_DETAILS_RECD.LoginKeyValue)
+        gobjUtilityLoginDetails.UserType = lobjLogin.getField(frmLogin.LOGIN_RESPONSE.LOGIN_DETAILS, frmLogin.LOGIN_DETAILS_RECD.UserType)
+        gobjUtilityLoginDetails.UserBackOfficeId = lobjLogin.getField(frmLogin.LOGIN_RESPONSE.LOGIN_DETAILS, frmLogin.LOGIN_DETAILS_RECD.UserBackOfficeId).Trim.ToUpper
+        gstrTransactionPwd = "PASSWORD"
+        Dim lintExchanges As Integer = CInt(lobjLogin.getField(5, 0))
+        gobjUtilityEMS = UtilityEMS.GetInstance
+        gobjUtilityEMS.InitializeEMS(New Integer(CInt(lobjLogin.getField(5, 1))) {}, New Integer(CInt(lobjLogin.getField(5, 1)), CInt(lobjLogin.getField(5, 2))) {}, New Integer(CInt(lobjLogin.getField(5, 1)), CInt(lobjLogin.getField(5, 2)), CInt(lobjLogin.getField(5, 3))) {}, CInt(lobjLogin.getField(5, 2)), CInt(lobjLogin.getField(5, 3)))
+        For lintRecord As Integer = 6 To 5 + lintExchanges
+            gobjUtilityEMS.ValidExhangeIDs(CInt(lobjLogin.getField(lintRecord, 0))) = CInt(lobjLogin.getField(lintRecord, 0))
+        Next
+        gobjUtilityEMS.EXCHANGES = {"ALL"}.Concat(Enumerable.Range(0, lobjLogin.numberOfFields(6 + lintExchanges)).Select(Function(i) lobjLogin.getField(6 + lintExchanges, i).Trim)).ToArray
+        gobjUtilityEMS.MARKETS = {"ALL"}.Concat(Enumerable.Range(0, lobjLogin.numberOfFields(7 + lintExchanges)).Select(Function(i) lobjLogin.getField(7 + lintExchanges, i).Trim)).ToArray
+        UtilityScript.MastersConnection = mobjMasters
+        gobjUtilityScript = UtilityScript.GetInstance()
+        gobjUtilityScript.InitializeUtilityScrip()
+        gobjBusinessLogic.EMS = gobjUtilityEMS
+        gobjBusinessLogic.ScriptDetails = gobjUtilityScript
+    End Sub
+
+    ''' <summary>The order entry's delivery order in ACME EQ for TRD101 (CashOrderEntry.SaveOrder), traded at once.</summary>
+    Private Sub Trade(pstrBuySell As String, pstrVolume As String, pstrPrice As String)
+        Dim lobjOrder As New OrderEntry.CashOrderEntry(New OrderEntry.CashOrderInfo With {.Mode = OrderEntry.CashOrderEntry.MODES.Add,
+            .Exchange = "NORVEVO", .Market = Constants.General.MKT_EQUITY, .Symbol = "ACME", .Series = "EQ", .Volume = pstrVolume, .Price = pstrPrice,
+            .BuySellIndicator = pstrBuySell, .BookType = Constants.General.ORDER_TYPE_RL_VALUE, .BackOfficeId = "TRD101", .Delivery = True})
+        lobjOrder.BusinessLogic = gobjBusinessLogic
+        Dim lstrError As String = ""
+        Assert.True(lobjOrder.SaveOrder(lstrError), lstrError)
+    End Sub
+
+    Private Shared Sub WaitFor(pobjDone As Func(Of Boolean))
+        Dim ldteEnd As Date = Date.Now.AddSeconds(10)
+        While Not pobjDone() AndAlso Date.Now < ldteEnd
+            Application.DoEvents()
+            Threading.Thread.Sleep(50)
+        End While
+    End Sub
+
+    Private Shared Sub Click(pobjForm As Form, pstrButton As String)
+        CType(pobjForm.Controls.Find(pstrButton, True)(0), Button).PerformClick()
+    End Sub
+
+    <Fact>
+    Public Sub UserStocksSquaresOffTheTickedHoldingOnTheExchangePicked()
+        LogIn("TRADER1", "pass123")
+        Trade(Constants.General.BUY_VALUE, "10", "1100.00")
+        Using lobjStocks As New frmUserStocks
+            lobjStocks.Show()
+            Dim lobjList As ListView = CType(lobjStocks.Controls.Find("ctlInheritedList", True)(0), ListView)
+            WaitFor(Function()
+                        Click(lobjStocks, "btnFind")
+                        Return lobjList.Items.Count > 0
+                    End Function)
+            Click(lobjStocks, "btnSquareOff")
+            lobjList.Items(0).Checked = True
+            CType(lobjStocks.Controls.Find("cboExchange", True)(0), ComboBox).SelectedIndex = 1
+            Click(lobjStocks, "btnSquareOff")
+            Click(lobjStocks, "btnFind")
+            Assert.Equal(0, lobjList.Items.Count)
+        End Using
+        Assert.Equal("Please select a Stock to Squareoff", mobjMessages(0))
+    End Sub
+
+    <Fact>
+    Public Sub AuctionListShowsTheShortDeliveryAndItsSellOrderIsPlaced()
+        LogIn("TRADER1", "pass123")
+        Trade(Constants.General.SELL_VALUE, "5", "900.00")
+        Using lobjAuctions As New frmListAuction With {.ExchangeId = Constants.General.EX_NORVEVO_VALUE}
+            lobjAuctions.Show()
+            Dim lobjList As ListView = CType(lobjAuctions.Controls.Find("ctlInheritedList", True)(0), ListView)
+            WaitFor(Function()
+                        If lobjAuctions.Controls.Find("cboFind", True)(0).Enabled Then Click(lobjAuctions, "cboFind")
+                        Return lobjList.Items.Count > 0
+                    End Function)
+            ' As its Sell (btnModify) does for the auction ticked.
+            Using lobjSell As New frmModifyAuction
+                Assert.True(lobjSell.EditAuction(CLng(lobjList.Items(0).Text)))
+                lobjSell.Show()
+                lobjSell.Controls.Find("txtQtyDisplay", True)(0).Text = "2"
+                lobjSell.Controls.Find("txtPriceDisplay", True)(0).Text = "900.00"
+                Click(lobjSell, "btnSave")
+            End Using
+        End Using
+        Assert.StartsWith("Order ", mobjMessages.Single)
+        Dim lobjAuctionList As New RecordHelper(GetDataFromServer(Constants.OrderConstants.URL_LIST_AUCTION, {Constants.SearchConstants.PARAMEXCHANGE, "", ""}, {Constants.General.EX_NORVEVO_VALUE, "", ""}))
+        Assert.Equal("7", lobjAuctionList.getFieldByName(5, "Short Qty", 1))
+    End Sub
+
+    <Fact>
+    Public Sub UserBankDetailsAddedIsListed()
+        LogIn("ADMIN", "admin123")
+        Using lobjList As New frmUserBankDetails
+            lobjList.Show()
+            Click(lobjList, "btnAdd")
+            Dim lobjAdd As frmAddEditUserBankDetails = Application.OpenForms.OfType(Of frmAddEditUserBankDetails).Single
+            Click(lobjAdd, "btnSave")
+            lobjAdd.Controls.Find("ctlBackOfficeId", True)(0).Controls.Find("txtBackOfficeId", True)(0).Text = "TRD101"
+            lobjAdd.Controls.Find("txtAccountName", True)(0).Text = "99887766"
+            lobjAdd.Controls.Find("txtBranchName", True)(0).Text = "Fort"
+            CType(lobjAdd.Controls.Find("cboBankName", True)(0), ComboBox).SelectedItem = "STATE BANK"
+            CType(lobjAdd.Controls.Find("cboAccountStatus", True)(0), ComboBox).SelectedIndex = 0
+            Click(lobjAdd, "btnSave")
+            Dim lobjRows As ListView = CType(lobjList.Controls.Find("lvwUserBankDetails", True)(0), ListView)
+            WaitFor(Function() lobjRows.Items.Count > 0)
+            Assert.Equal({"Please enter a User", "Account 99887766 with STATE BANK saved for TRD101"}, mobjMessages)
+            Assert.Contains("99887766", lobjRows.Items(0).SubItems.Cast(Of ListViewItem.ListViewSubItem).Select(Function(s) s.Text))
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub DPTransferOpensTheReportOfTheAccount()
+        LogIn("TRADER1", "pass123")
+        Using lobjTransfer As New frmDPTransfer
+            lobjTransfer.Show()
+            GetType(Form).GetMethod("OnActivated", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(lobjTransfer, {EventArgs.Empty})
+            Dim lobjBrowser As AxSHDocVw.AxWebBrowser = lobjTransfer.Controls.OfType(Of AxSHDocVw.AxWebBrowser).Single
+            ' The report's names come from RenmeRio.exe.config (GUI.Constants), which the tests lack.
+            Assert.StartsWith("http://" & HTTPRequestHelper.HTTPHelper.ServerCurrent & "/", lobjBrowser.LocationURL)
+            Assert.Contains("TRD101", lobjBrowser.LocationURL)
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub ExerciseOfAnOptionHeldIsAddedModifiedAndCancelledFromItsList()
+        LogIn("TRADER1", "pass123")
+        gobjUtilityScript.Initialize(Constants.General.EX_NORVEVO_VALUE, Constants.General.MKT_DERIVATIVE_VALUE)
+        ' Two lots of the BLUEBANK 500 call (Masters.sql 35004) bought at market.
+        Assert.StartsWith(Constants.General.SUCCESS_FLAG & "|", GetDataFromServer(Constants.OrderConstants.URL_ADD_ORDER,
+            {Constants.OrderBean.f_Token, Constants.OrderBean.f_Destination, Constants.OrderBean.f_Market, Constants.OrderBean.f_Volume, Constants.OrderBean.f_BuySellIndicator, Constants.OrderBean.f_BookType, Constants.UserBean.f_BackOfficeId},
+            {"35004", Constants.General.EX_NORVEVO_VALUE, Constants.General.MKT_DERIVATIVE_VALUE, "2000", Constants.General.BUY_VALUE, Constants.General.ORDER_TYPE_RL_VALUE, "TRD101"}))
+        ' As frmMDI.OpenExercise opens it for the contract picked in the market watch.
+        Dim lobjExercise As New frmExercise With {.Modify = False}
+        lobjExercise.Token = 35004
+        lobjExercise.Show()
+        lobjExercise.Controls.Find("txtEXQuantity", True)(0).Text = "1500"
+        Click(lobjExercise, "btnSubmit")
+        lobjExercise.Controls.Find("txtEXQuantity", True)(0).Text = "1000"
+        Click(lobjExercise, "btnSubmit")
+        Assert.True(lobjExercise.IsDisposed)
+        Using lobjList As New frmListExercise
+            lobjList.Show()
+            Dim lobjRows As ListView = CType(lobjList.Controls.Find("ctlListExercise", True)(0), ListView)
+            Dim lfncColumn As Func(Of String, String) = Function(pstrHeader) lobjRows.Items(0).SubItems(lobjRows.Columns.Cast(Of ColumnHeader).First(Function(c) c.Text = pstrHeader).Index).Text
+            ' Its buttons sit in a docked panel that a form outside the main window does not show.
+            Dim lsubPress As Action(Of String) = Sub(pstrButton) GetType(Control).GetMethod("OnClick", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(lobjList.Controls.Find(pstrButton, True)(0), {EventArgs.Empty})
+            WaitFor(Function() lobjRows.Items.Count > 0)
+            Assert.Equal("1000", lfncColumn("Quantity"))
+            ' As its Modify (InitializeExerciseBasedOnToken) opens the exercise ticked; that looks for an
+            ' open one among the main window's children, which the test has not.
+            Dim lobjModify As New frmExercise With {.Modify = True, .RecordHelper = New RecordHelper(GetDataFromServer(Constants.Exercise.SERVLET_NAME_PRE_EDIT_EXERCISE, {Constants.Exercise.EX_ID, "", ""}, {lobjRows.Items(0).Text, "", ""}))}
+            lobjModify.Token = CLng(lobjModify.RecordHelper.getFieldByName(Constants.General.ROW_DATA_START, Constants.ExerciseBean.f_Token))
+            lobjModify.Show()
+            lobjModify.Controls.Find("txtEXQuantity", True)(0).Text = "2000"
+            Click(lobjModify, "btnSubmit")
+            lsubPress("cmdFind")
+            ' The modify replaced the exercise it was opened for.
+            Assert.Equal(1, lobjRows.Items.Cast(Of ListViewItem).Count(Function(i) i.Text <> ""))
+            Assert.Equal("2000", lfncColumn("Quantity"))
+            lobjRows.Items(0).Checked = True
+            lsubPress("btnDelete")
+            lsubPress("cmdFind")
+            Assert.Equal("Cancelled", lfncColumn("Status"))
+        End Using
+        Assert.Equal({"Please enter a volume which is multiple of 1000", "Are you Sure you want to Cancel selected Order?"}, mobjMessages)
+    End Sub
+
+End Class

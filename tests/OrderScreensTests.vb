@@ -1,0 +1,225 @@
+Imports System.Linq
+Imports System.Net
+Imports System.Net.Sockets
+Imports System.Reflection
+Imports System.Windows.Forms
+Imports Finisar.SQLite
+Imports RecordSplitter
+Imports Utilities.UtilitiesHelper
+
+' The order and trade screens (issue 9) through the main program's own code (005) against the
+' back-end stand-in, started for each test on free ports and logged in to as OrderFlowTests does.
+Public Class OrderScreensTests
+    Implements IDisposable
+
+    Private ReadOnly mstrBin As String = AppDomain.CurrentDomain.BaseDirectory
+    Private ReadOnly mobjBackEnd As Process
+    Private ReadOnly mobjMasters As SQLiteConnection
+    ''' <summary>The texts of the message boxes the code showed, each answered Yes/OK.</summary>
+    Private ReadOnly mobjMessages As New List(Of String)
+    Private ReadOnly mobjAnswer As New Timer With {.Interval = 50}
+
+    Private Shared Function FreePort() As Integer
+        Dim lobjListener As New TcpListener(IPAddress.Loopback, 0)
+        lobjListener.Start()
+        FreePort = CType(lobjListener.LocalEndpoint, IPEndPoint).Port
+        lobjListener.Stop()
+    End Function
+
+    Public Sub New()
+        Dim lintPort As Integer = FreePort()
+        mobjBackEnd = Process.Start(New ProcessStartInfo("mono", """" & Path.Combine(mstrBin, "RenmeRioBackEnd.exe") & """ --http-port " & lintPort & " --tcp-port " & FreePort()) With {.UseShellExecute = False, .RedirectStandardOutput = True})
+        mobjBackEnd.StandardOutput.ReadLine()
+        File.WriteAllText(Path.Combine(mstrBin, "OrderScreensTests.ini"), "SERVER=127.0.0.1:" & lintPort & vbLf)
+        gobjUtilityConnParameters = UtilityConnParameters.GetInstance()
+        gstrCurrSettingsFile = "OrderScreensTests"
+        ReadSettingsInGlobalVars()
+        mobjMasters = New SQLiteConnection("Data Source=" & Path.Combine(mstrBin, "Masters.db") & ";Version=3")
+        AddHandler mobjAnswer.Tick, Sub()
+                                        For Each lobjForm As Form In Application.OpenForms.Cast(Of Form)().Where(Function(f) f.GetType().Name = "MessageBoxForm" AndAlso f.Visible).ToArray()
+                                            mobjMessages.Add(CStr(lobjForm.GetType().GetField("msgbox_text", BindingFlags.NonPublic Or BindingFlags.Instance).GetValue(lobjForm)))
+                                            lobjForm.DialogResult = DialogResult.Yes
+                                        Next
+                                    End Sub
+        mobjAnswer.Start()
+    End Sub
+
+    Public Sub Dispose() Implements IDisposable.Dispose
+        mobjAnswer.Dispose()
+        mobjBackEnd.Kill()
+        UtilityConnParameters.GetInstance.LoginKeyValue = Nothing
+        UtilityScript.GetInstance.DisConnectSQLLiteMasters()
+        File.Delete(Path.Combine(mstrBin, "OrderScreensTests.ini"))
+    End Sub
+
+    ''' <summary>frmLogin's /LoginServlet call and the globals it fills that these screens read.</summary>
+    Private Sub LogIn(pstrLoginId As String, pstrPassword As String)
+        Dim lobjLogin As New RecordHelper(GetDataFromServer("/LoginServlet", {Constants.UserBean.f_LoginId, Constants.UserBean.f_Password, "", ""}, {pstrLoginId, pstrPassword, "", ""}))
+        Assert.Equal(Constants.General.SUCCESS_FLAG, lobjLogin.getField(0, 0))
+        gobjUtilityLoginDetails = UtilityLoginDetails.GETInstance
+        gobjUtilityLoginDetails.UserId = Long.Parse(lobjLogin.getField(frmLogin.LOGIN_RESPONSE.LOGIN_DETAILS, frmLogin.LOGIN_DETAILS_RECD.UserId))
+        gobjUtilityConnParameters.LoginKeyValue = lobjLogin.getField(frmLogin.LOGIN_RESPONSE.LOGIN_DETAILS, frmLogin.LOGIN_DETAILS_RECD.LoginKeyValue)
+        gobjUtilityLoginDetails.UserType = lobjLogin.getField(frmLogin.LOGIN_RESPONSE.LOGIN_DETAILS, frmLogin.LOGIN_DETAILS_RECD.UserType)
+        gobjUtilityLoginDetails.UserBackOfficeId = lobjLogin.getField(frmLogin.LOGIN_RESPONSE.LOGIN_DETAILS, frmLogin.LOGIN_DETAILS_RECD.UserBackOfficeId).Trim.ToUpper
+        gstrTransactionPwd = "PASSWORD"
+        Dim lintExchanges As Integer = CInt(lobjLogin.getField(5, 0))
+        gobjUtilityEMS = UtilityEMS.GetInstance
+        gobjUtilityEMS.InitializeEMS(New Integer(CInt(lobjLogin.getField(5, 1))) {}, New Integer(CInt(lobjLogin.getField(5, 1)), CInt(lobjLogin.getField(5, 2))) {}, New Integer(CInt(lobjLogin.getField(5, 1)), CInt(lobjLogin.getField(5, 2)), CInt(lobjLogin.getField(5, 3))) {}, CInt(lobjLogin.getField(5, 2)), CInt(lobjLogin.getField(5, 3)))
+        For lintRecord As Integer = 6 To 5 + lintExchanges
+            gobjUtilityEMS.ValidExhangeIDs(CInt(lobjLogin.getField(lintRecord, 0))) = CInt(lobjLogin.getField(lintRecord, 0))
+        Next
+        gobjUtilityEMS.EXCHANGES = {"ALL"}.Concat(Enumerable.Range(0, lobjLogin.numberOfFields(6 + lintExchanges)).Select(Function(i) lobjLogin.getField(6 + lintExchanges, i).Trim)).ToArray
+        gobjUtilityEMS.MARKETS = {"ALL"}.Concat(Enumerable.Range(0, lobjLogin.numberOfFields(7 + lintExchanges)).Select(Function(i) lobjLogin.getField(7 + lintExchanges, i).Trim)).ToArray
+        UtilityScript.MastersConnection = mobjMasters
+        gobjUtilityScript = UtilityScript.GetInstance()
+        gobjUtilityScript.InitializeUtilityScrip()
+        gobjBusinessLogic.EMS = gobjUtilityEMS
+        gobjBusinessLogic.ScriptDetails = gobjUtilityScript
+    End Sub
+
+    ''' <summary>The order entry's buy of ACME EQ for the account (CashOrderEntry.SaveOrder).</summary>
+    Private Sub Buy(pstrVolume As String, pstrPrice As String, pstrAccount As String, Optional pstrClientType As String = "")
+        Dim lobjOrder As New OrderEntry.CashOrderEntry(New OrderEntry.CashOrderInfo With {.Mode = OrderEntry.CashOrderEntry.MODES.Add,
+            .Exchange = "NORVEVO", .Market = Constants.General.MKT_EQUITY, .Symbol = "ACME", .Series = "EQ", .Volume = pstrVolume, .Price = pstrPrice,
+            .BuySellIndicator = Constants.General.BUY_VALUE, .BookType = Constants.General.ORDER_TYPE_RL_VALUE, .BackOfficeId = pstrAccount, .InstitutionalClient = pstrClientType})
+        lobjOrder.BusinessLogic = gobjBusinessLogic
+        Dim lstrError As String = ""
+        Assert.True(lobjOrder.SaveOrder(lstrError), lstrError)
+    End Sub
+
+    ''' <summary>The trade book's list (frmListTrades): rows from record 5, the totals last.</summary>
+    Private Shared Function Trades() As RecordHelper
+        Return New RecordHelper(GetDataFromServer(Constants.OrderConstants.URL_LIST_TRADE, {Constants.TradeBean.f_Number, "", ""}, {"", "", ""}))
+    End Function
+
+    Private Shared Sub WaitFor(pobjDone As Func(Of Boolean))
+        Dim ldteEnd As Date = Date.Now.AddSeconds(10)
+        While Not pobjDone() AndAlso Date.Now < ldteEnd
+            Application.DoEvents()
+            Threading.Thread.Sleep(50)
+        End While
+    End Sub
+
+    <Fact>
+    Public Sub OrderTradeSummaryShowsTheTotalsOfTheListItShows()
+        LogIn("TRADER1", "pass123")
+        Buy("1", "1100.00", "TRD101")
+        Buy("3", "900.05", "TRD101")
+        Using lobjSummary As New frmOrdTrdSummary
+            lobjSummary.Show()
+            lobjSummary.OpenOrdTrdSummary(Nothing)
+            Dim lobjPanels As StatusBar.StatusBarPanelCollection = CType(lobjSummary.Controls.Find("sbarStatusBar", True)(0), StatusBar).Panels
+            WaitFor(Function() lobjPanels.Cast(Of StatusBarPanel).Any(Function(p) p.Text.StartsWith("Total Pending Qty")))
+            ' The first reply's totals: one order traded, one of 3 pending.
+            Assert.Equal({"Total Executed Qty = 1", "Total Pending Qty = 3"}, lobjPanels.Cast(Of StatusBarPanel).Select(Function(p) p.Text).Where(Function(t) t.StartsWith("Total ")).ToArray)
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub ModifyTradeMovesTheTradeToTheBackOfficeIdGiven()
+        LogIn("ADMIN", "admin123")
+        Buy("1", "1100.00", "TRD101")
+        Dim lobjTrades As RecordHelper = Nothing
+        WaitFor(Function()
+                    lobjTrades = Trades()
+                    Return lobjTrades.numberOfRecords > 6
+                End Function)
+        Using lobjModify As New frmModifyTrade
+            lobjModify.EditTrade(Long.Parse(lobjTrades.getFieldByName(5, "Trade No", 1)))
+            lobjModify.Show()
+            ' The box starts with the trade's account; emptied, Save refuses.
+            Dim lobjAccount As Control = lobjModify.Controls.Find("txtBackOfficeId", True)(0)
+            Assert.Equal("TRD101", lobjAccount.Text)
+            lobjAccount.Text = " "
+            CType(lobjModify.Controls.Find("btnSave", True)(0), Button).PerformClick()
+            lobjAccount.Text = "ADM001"
+            CType(lobjModify.Controls.Find("btnSave", True)(0), Button).PerformClick()
+        End Using
+        Assert.Equal({"Please enter the new Backoffice Id", "Record modified Successfully"}, mobjMessages)
+        Assert.Equal("ADM001", Trades().getFieldByName(5, "Account", 1))
+    End Sub
+
+    <Fact>
+    Public Sub TransferInstitutionalPositionMovesTheBuyTradesToTheOtherAccount()
+        LogIn("ADMIN", "admin123")
+        Buy("1", "1100.00", "TRD101", Constants.General.INSTITUTION)
+        WaitFor(Function() Trades().numberOfRecords > 6)
+        Using lobjTransfer As New frmTransferInstitutionalPosition(CInt(Constants.General.BUY_VALUE))
+            lobjTransfer.Show()
+            Dim lobjFrom As Control = lobjTransfer.Controls.Find("ctlFromBackOffice", True)(0).Controls.Find("txtBackOfficeId", True)(0)
+            Dim lobjTo As Control = lobjTransfer.Controls.Find("ctlToBackOffice", True)(0).Controls.Find("txtBackOfficeId", True)(0)
+            lobjFrom.Text = "TRD101"
+            lobjTo.Text = "trd101"
+            CType(lobjTransfer.Controls.Find("btnTransfer", True)(0), Button).PerformClick()
+            lobjTo.Text = "ADM001"
+            CType(lobjTransfer.Controls.Find("btnTransfer", True)(0), Button).PerformClick()
+        End Using
+        Assert.Equal({"The positions cannot be transferred to the same account", "1 Trade(s) transferred to ADM001"}, mobjMessages)
+        Assert.Equal("ADM001", Trades().getFieldByName(5, "Account", 1))
+    End Sub
+
+    <Fact>
+    Public Sub UploadBulkOrdersHoldsTheFilesOrdersAsUnsent()
+        LogIn("TRADER1", "pass123")
+        Dim lstrFile As String = Path.Combine(Path.GetTempPath(), "OrderScreensTests.csv")
+        Using lobjUpload As New frmUploadBulkOrders
+            lobjUpload.Show()
+            ' As Browse loads the chosen file: a short line rejects the file, then two orders.
+            Dim lobjLoad As MethodInfo = GetType(frmUploadBulkOrders).GetMethod("LoadOrders", BindingFlags.NonPublic Or BindingFlags.Instance)
+            File.WriteAllLines(lstrFile, {"ORToken,ORDestination,ORMarket,ORBuySellIndicator,ORVolume,ORPrice,USBackOfficeId", "1001,2,1,1,2,950.00,TRD101", "240001,5,3"})
+            lobjLoad.Invoke(lobjUpload, {lstrFile})
+            File.WriteAllLines(lstrFile, {"ORToken,ORDestination,ORMarket,ORBuySellIndicator,ORVolume,ORPrice,USBackOfficeId", "1001,2,1,1,2,950.00,TRD101", "240001,5,3,2,1,59000,TRD101"})
+            lobjLoad.Invoke(lobjUpload, {lstrFile})
+            CType(lobjUpload.Controls.Find("btnUpload", True)(0), Button).PerformClick()
+        End Using
+        File.Delete(lstrFile)
+        Assert.Equal("Line 3 has 3 values, the first line names 7 fields.", mobjMessages(0))
+        Assert.StartsWith("2 Order(s) uploaded", mobjMessages(1))
+        ' The order book's Unsent Orders list holds them.
+        Dim lobjUnsent As New RecordHelper(GetDataFromServer(Constants.OrderConstants.URL_LIST_UNSENT_ORDERS, {Constants.OrderBean.f_Status, "", ""}, {"-1", "", ""}))
+        Assert.Equal({"ACME", "GOLD"}, {5, 6}.Select(Function(r) lobjUnsent.getFieldByName(r, "Symbol", 1)).ToArray)
+    End Sub
+
+    <Fact>
+    Public Sub FuturesOrderEntryChecksTheLotAndSellsAtMarket()
+        LogIn("TRADER1", "pass123")
+        ' As the program does after login for each exchange and market.
+        gobjUtilityScript.Initialize(Constants.General.EX_NORVEVO_VALUE, Constants.General.MKT_DERIVATIVE_VALUE)
+        Dim lobjInfo As New OrderEntry.DerivativesOrderInfo With {.Mode = OrderEntry.DerivativesOrderEntry.MODES.Add, .Exchange = "NORVEVO", .Market = Constants.General.MKT_DERIVATIVE,
+            .InstrumentName = "FUTSTK", .Symbol = "ACME", .ExpiryDate = "26-Dec-2030", .StrikePrice = "", .OptionType = "XX", .Volume = "1", .Price = "",
+            .BuySellIndicator = Constants.General.SELL_VALUE, .BookType = Constants.General.ORDER_TYPE_RL_VALUE, .OrderType = Constants.General.ORDER_TYPE_RL_VALUE, .BackOfficeId = "TRD101"}
+        Dim lobjOrder As New OrderEntry.DerivativesOrderEntry(lobjInfo) With {.BusinessLogic = gobjBusinessLogic}
+        Dim lstrError As String = ""
+        Assert.False(lobjOrder.SaveOrder(lstrError))
+        Assert.Equal("Please enter a valid Qty which is multiple of 500", lstrError)
+        ' The contract as the screen's contract selector sets it.
+        lobjOrder = New OrderEntry.DerivativesOrderEntry(lobjInfo) With {.BusinessLogic = gobjBusinessLogic, .Volume = "500",
+            .ContractInfo = gobjUtilityScript.GetScript(Constants.General.EX_NORVEVO_VALUE, Constants.General.MKT_DERIVATIVE_VALUE, "ACME", "FUTSTK", "1608940800", "", "XX")}
+        Assert.True(lobjOrder.SaveOrder(lstrError), lstrError)
+        Dim lobjTrades As RecordHelper = Nothing
+        WaitFor(Function()
+                    lobjTrades = Trades()
+                    Return lobjTrades.numberOfRecords > 6
+                End Function)
+        Assert.Equal({"FUTURES", "Sell", "500"}, {"Segment", "Buy/Sell", "Quantity"}.Select(Function(n) lobjTrades.getFieldByName(5, n, 1)).ToArray)
+    End Sub
+
+    <Fact>
+    Public Sub CancelUnsentOrdersDropsTheCheckedOrder()
+        LogIn("TRADER1", "pass123")
+        GetDataFromServer(Constants.OrderConstants.URL_UPLOAD_BULK_ORDERS, {Constants.UserConstants.PARAMROWCOUNT, "ORToken0", "ORDestination0", "ORMarket0", "ORBuySellIndicator0", "ORVolume0", "ORPrice0", "USBackOfficeId0", "", ""},
+                          {"1", "1001", "2", "1", "1", "2", "950.00", "TRD101", "", ""})
+        Using lobjCancel As New frmCancelUnsentOrders
+            lobjCancel.Show()
+            CType(lobjCancel.Controls.Find("btnDelete", True)(0), Button).PerformClick()
+            CType(lobjCancel.Controls.Find("cmdFind", True)(0), Button).PerformClick()
+            Dim lobjList As ListView = CType(lobjCancel.Controls.Find("ctlInheritedList", True)(0), ListView)
+            WaitFor(Function() lobjList.Items.Count > 1)
+            lobjList.Items(0).Checked = True
+            CType(lobjCancel.Controls.Find("btnDelete", True)(0), Button).PerformClick()
+        End Using
+        Assert.Equal({"Select Order to Cancel", "Are you Sure you want to Cancel selected Order?"}, mobjMessages)
+        Assert.Equal(5, New RecordHelper(GetDataFromServer(Constants.OrderConstants.URL_LIST_UNSENT_ORDERS, {Constants.OrderBean.f_Status, "", ""}, {"-1", "", ""})).numberOfRecords)
+    End Sub
+
+End Class

@@ -1,0 +1,117 @@
+Imports System.Net
+Imports System.Net.Sockets
+Imports System.Reflection
+Imports System.Windows.Forms
+Imports Finisar.SQLite
+Imports RecordSplitter
+Imports Utilities.UtilitiesHelper
+
+' Issue 13: the session, tools and settings screens through the main program's own code: the
+' start's connection check, a password change against the back-end stand-in (started here on free
+' ports), a web report's address, the user settings kept in the user's UserScreenFields.db and the
+' market watch colours frmUserSettings writes.
+Public Class SessionScreensTests
+
+    Private Shared Function FreePort() As Integer
+        Dim lobjListener As New TcpListener(IPAddress.Loopback, 0)
+        lobjListener.Start()
+        FreePort = CType(lobjListener.LocalEndpoint, IPEndPoint).Port
+        lobjListener.Stop()
+    End Function
+
+    ''' <summary>frmLogin's /LoginServlet call; on success the login key and user id are kept as the login keeps them.</summary>
+    Private Shared Function Login(pstrPassword As String) As String
+        Dim lobjLogin As New RecordHelper(GetDataFromServer("/LoginServlet", {Constants.UserBean.f_LoginId, Constants.UserBean.f_Password, "", ""}, {"TRADER1", pstrPassword, "", ""}))
+        If lobjLogin.getField(0, 0) = Constants.General.SUCCESS_FLAG Then
+            gobjUtilityLoginDetails = UtilityLoginDetails.GETInstance
+            gobjUtilityLoginDetails.UserId = Long.Parse(lobjLogin.getField(frmLogin.LOGIN_RESPONSE.LOGIN_DETAILS, frmLogin.LOGIN_DETAILS_RECD.UserId))
+            gobjUtilityConnParameters.LoginKeyValue = lobjLogin.getField(frmLogin.LOGIN_RESPONSE.LOGIN_DETAILS, frmLogin.LOGIN_DETAILS_RECD.LoginKeyValue)
+        End If
+        Return lobjLogin.getField(0, 1)
+    End Function
+
+    ' Job 1: ports.txt with both addresses but no connection type; the check used to start False
+    ' and so never reached the type.
+    <Fact>
+    Public Sub ConnectionCheckAsksForTheTypeWhenOnlyTheAddressesAreSet()
+        gstrInteractiveIP = "127.0.0.1:8086"
+        gstrBroadcastServerIP = "127.0.0.1:8086"
+        gstrConnectionMode = ""
+        Assert.Equal("Connection Mode is required.", AllConnectionValuesAvaiable())
+        gstrConnectionMode = "DIALUP"
+        Assert.Equal("", AllConnectionValuesAvaiable())
+        Assert.Equal("TCP", gstrBroadcastMode)
+    End Sub
+
+    ' Job 3: frmChangePwd's call (six slots, the last two GetDataFromServer's); then the new password logs in and the old one no longer does.
+    <Fact>
+    Public Sub ChangedPasswordLogsInAndTheOldOneIsRefused()
+        Dim lstrBin As String = AppDomain.CurrentDomain.BaseDirectory
+        Dim lintPort As Integer = FreePort()
+        Dim lobjBackEnd As Process = Process.Start(New ProcessStartInfo("mono", """" & Path.Combine(lstrBin, "RenmeRioBackEnd.exe") & """ --http-port " & lintPort & " --tcp-port " & FreePort()) With {.UseShellExecute = False, .RedirectStandardOutput = True})
+        Try
+            lobjBackEnd.StandardOutput.ReadLine()
+            File.WriteAllText(Path.Combine(lstrBin, "SessionScreensTests.ini"), "SERVER=127.0.0.1:" & lintPort & vbLf)
+            gobjUtilityConnParameters = UtilityConnParameters.GetInstance()
+            gstrCurrSettingsFile = "SessionScreensTests"
+            ReadSettingsInGlobalVars()
+            Login("pass123")
+
+            Dim lstrReply As String = GetDataFromServer(Constants.ChangePassword.SERVLET_NAME_PASSWORD, {Constants.ChangePassword.OLD_PASSWORD, Constants.ChangePassword.NEW_PASSWORD, Constants.ChangePassword.CONFIRM_PASSWORD, "", "", ""}, {"pass123", "newpass1", "newpass1", "1", "", ""}, False, Nothing, False, "")
+            Assert.Equal(Constants.General.SUCCESS_FLAG, lstrReply.Split("|"c)(0))
+            Assert.Equal("Invalid Login Id or Password", Login("pass123"))
+            Login("newpass1")
+            Assert.Equal("Old Password is not correct", GetDataFromServer(Constants.ChangePassword.SERVLET_NAME_PASSWORD, {Constants.ChangePassword.OLD_PASSWORD, Constants.ChangePassword.NEW_PASSWORD, Constants.ChangePassword.CONFIRM_PASSWORD, "", "", ""}, {"pass123", "other12", "other12", "1", "", ""}, False, Nothing, False, "").Split("|"c)(1))
+        Finally
+            lobjBackEnd.Kill()
+            File.Delete(Path.Combine(lstrBin, "SessionScreensTests.ini"))
+        End Try
+    End Sub
+
+    ' Job 27: Tools > My History; the address is built on load and sent to the browser when the
+    ' window is activated (here by the call a window manager's activation makes).
+    <Fact>
+    Public Sub HistoryReportOpensTheAddressBuiltFromTheSettingsAndTheLogin()
+        GUI.Constants.WEB_HISTORY_REPORT = "http://127.0.0.1:8085/HistoryReport"
+        GUI.Constants.WEB_HISTORY_REPORT_PARAM1_VALUES = ""
+        GUI.Constants.WEB_HISTORY_REPORT_PARAM2 = "?LK="
+        GUI.Constants.WEB_HISTORY_REPORT_PARAM3 = "&USID="
+        GUI.Constants.WEB_HISTORY_REPORT_PARAM4 = ""
+        gobjUtilityLoginDetails = UtilityLoginDetails.GETInstance
+        gobjUtilityLoginDetails.UserId = 101
+        gobjUtilityLoginDetails.LoginKeyValue = "key13"
+        Using lfrmReport As New frmReportHistory
+            lfrmReport.Show()
+            GetType(Form).GetMethod("OnActivated", BindingFlags.Instance Or BindingFlags.NonPublic).Invoke(lfrmReport, {EventArgs.Empty})
+            Assert.Equal("http://127.0.0.1:8085/HistoryReport?LK=key13&USID=101", CType(lfrmReport.Controls(0), AxSHDocVw.AxWebBrowser).LocationURL)
+        End Using
+    End Sub
+
+    ' Job 29: a setting saved (the insert upper-cases the key) is read back after a restart by
+    ' the key as the code names it.
+    <Fact>
+    Public Sub UserSettingSavedIsReadBackByItsName()
+        Dim lstrCopy As String = Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "SessionScreensTests.db")
+        File.Copy(Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "UserScreenFields.db"), lstrCopy, True)
+        ' The user's copy of the template, open as UserSettings.OpenTable leaves it.
+        Dim lobjConnection As New SQLiteConnection("Data Source=" & lstrCopy & ";Version=3")
+        Try
+            lobjConnection.Open()
+            Assert.True(UserSettings.SetValueForKey(lobjConnection, 990013, UserSettings.MaxOrderQuantity, "1000"))
+            Assert.True(UserSettings.SetValueForKey(lobjConnection, 990013, UserSettings.MaxOrderQuantity, "2000"))
+            Assert.Equal("2000", UserSettings.GetValueFromKey(lobjConnection, UserSettings.MaxOrderQuantity, ""))
+        Finally
+            lobjConnection.Close()
+            File.Delete(lstrCopy)
+        End Try
+    End Sub
+
+    ' Job 29: the market watch reads back the font frmUserSettings writes ("Arial,14.25,0,0").
+    <Fact>
+    Public Sub MarketWatchReadsTheFontTheUserSettingsWrite()
+        Dim lobjColors As New MultiLegMW.clsReadColors("0||~0|~||CellSelectBGColor|GridFont|MWTickStyle~False|True|-256|Arial,14.25,-1,0|2")
+        Assert.Equal(14.25F, lobjColors.GridFont.Size)
+        Assert.True(lobjColors.GridFont.Bold)
+    End Sub
+
+End Class
