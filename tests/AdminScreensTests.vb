@@ -191,4 +191,24 @@ Public Class AdminScreensTests
         Assert.Equal(0, PendingOrders())
     End Sub
 
+    <Fact>
+    Public Sub ProfileLoadedForEditTakesANewNameIntoTheList()
+        Using lobjProfiles As New frmProfile
+            lobjProfiles.Show()
+            Click(lobjProfiles, "btnAddProfile")
+            Click(lobjProfiles, "btnSaveProfile")
+            Find(Of TextBox)(lobjProfiles, "txtPFName").Text = "BASIC"
+            Find(Of TextBox)(lobjProfiles, "txtPFDescription").Text = "Basic rights"
+            Click(lobjProfiles, "btnSaveProfile")
+            Dim lobjList As ListView = Find(Of ListView)(lobjProfiles, "lstProfiles")
+            lobjList.Items(0).Selected = True
+            Click(lobjProfiles, "btnGetProfileDetails")
+            Assert.True(Find(Of TextBox)(lobjProfiles, "txtPFName").Enabled)
+            Find(Of TextBox)(lobjProfiles, "txtPFName").Text = "BASICPLUS"
+            Click(lobjProfiles, "btnSaveProfile")
+            Assert.Equal("BASICPLUS", lobjList.Items(0).SubItems(1).Text)
+        End Using
+        Assert.Equal({"Please fill all the Requirements", "Profile BASIC Successfully Added", "Profile BASICPLUS Successfully Updated"}, mobjMessages)
+    End Sub
+
 End Class

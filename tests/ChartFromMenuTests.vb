@@ -34,10 +34,11 @@ Public Class ChartFromMenuTests
             End Sub) With {.IsBackground = True}
         lobjServe.Start()
 
-        ' The masters as after login, and the two templates Chart.exe copies into ChartsData.
+        ' The masters as after login, and the two templates Chart.exe copies into ChartsData (the
+        ' build puts them beside the programs; made here where they are missing).
         Dim lstrMasters As String = Path.Combine(Path.GetTempPath(), "ChartFromMenu_" & Guid.NewGuid().ToString("N") & ".db")
         Dim lstrTemplates() As String = {"IntraDayData", "ChartBaseDB"}
-        For Each lstrDatabase As String In lstrTemplates.Concat({"Masters"})
+        For Each lstrDatabase As String In lstrTemplates.Where(Function(d) Not File.Exists(Path.Combine(Application.StartupPath, d & ".db"))).Concat({"Masters"})
             Using lobjConnection As New SQLiteConnection("Data Source=" & If(lstrDatabase = "Masters", lstrMasters, Path.Combine(Application.StartupPath, lstrDatabase & ".db")) & ";New=True")
                 lobjConnection.Open()
                 Using lobjCommand As SQLiteCommand = lobjConnection.CreateCommand()

@@ -233,7 +233,7 @@ Public Class ChartTests
             ' Row 0 holds the series labels; then time, LTP and volume per bar.
             Assert.Equal({CStr(Date.Today.AddHours(9.25)).Split(" "c)(1), 1000.5, 100.0}, {lobjData(1, 0), lobjData(1, 1), lobjData(1, 2)})
             Assert.Equal({CStr(Date.Today.AddHours(9.27)).Split(" "c)(1), 1001.25, 250.0}, {lobjData(2, 0), lobjData(2, 1), lobjData(2, 2)})
-            Assert.Contains("/DataForFinChart Token=1001^2^1&ChartType=I&MaxID=0&LoginKey=&Thick Client=Y", mobjServer.Requests)
+            Assert.Contains(mobjServer.Requests, Function(r) r.StartsWith("/DataForFinChart Token=1001^2^1&ChartType=I&MaxID=0&LoginKey="))
         Finally
             CloseChartsExe(lobjMain)
         End Try

@@ -72,6 +72,10 @@ Public Class MarketDataScreensTests
             gobjUtilityEMS.InitializeEMS(New Integer(CInt(lobjLogin.getField(5, 1))) {}, New Integer(CInt(lobjLogin.getField(5, 1)), CInt(lobjLogin.getField(5, 2))) {}, New Integer(CInt(lobjLogin.getField(5, 1)), CInt(lobjLogin.getField(5, 2)), CInt(lobjLogin.getField(5, 3))) {}, CInt(lobjLogin.getField(5, 2)), CInt(lobjLogin.getField(5, 3)))
             For lintRecord As Integer = 6 To 5 + lintExchanges
                 gobjUtilityEMS.ValidExhangeIDs(CInt(lobjLogin.getField(lintRecord, 0))) = CInt(lobjLogin.getField(lintRecord, 0))
+                For lintMarket As Integer = 1 To lobjLogin.numberOfFields(lintRecord) - 1
+                    Dim lintMarketId As Integer = CInt(lobjLogin.getField(lintRecord, lintMarket).Split("^"c)(0))
+                    gobjUtilityEMS.ValidMarketIDs(CInt(lobjLogin.getField(lintRecord, 0)), lintMarketId) = lintMarketId
+                Next
             Next
             gobjUtilityEMS.EXCHANGES = {"ALL"}.Concat(Enumerable.Range(0, lobjLogin.numberOfFields(6 + lintExchanges)).Select(Function(i) lobjLogin.getField(6 + lintExchanges, i).Trim)).ToArray
             gobjUtilityEMS.MARKETS = {"ALL"}.Concat(Enumerable.Range(0, lobjLogin.numberOfFields(7 + lintExchanges)).Select(Function(i) lobjLogin.getField(7 + lintExchanges, i).Trim)).ToArray
@@ -126,6 +130,55 @@ Public Class MarketDataScreensTests
                 Finally
                     lobjWindow.Close()
                     lobjBoard.Close()
+                End Try
+            End Sub)
+    End Sub
+
+    <Fact>
+    Public Sub SecurityGroupAddedWithTwoScripsIsFoundWithThem()
+        WithBackEnd(
+            Sub()
+                ' Admin > Security Group Details: Add, find and assign ACME and BLUEBANK, Save,
+                ' then Find the group and Get Group Details, answering the messages as a user would.
+                DataForStocks.GetDataForStocks.GetInstance.ConnectionParameters = gobjUtilityConnParameters
+                Dim lobjMessages As New List(Of String)
+                Dim lobjAnswer As New Timer With {.Interval = 50}
+                AddHandler lobjAnswer.Tick, Sub()
+                                                For Each lobjBox As Form In Application.OpenForms.Cast(Of Form)().Where(Function(f) f.GetType().Name = "MessageBoxForm" AndAlso f.Visible).ToArray()
+                                                    lobjMessages.Add(CStr(lobjBox.GetType().GetField("msgbox_text", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).GetValue(lobjBox)))
+                                                    lobjBox.DialogResult = DialogResult.OK
+                                                Next
+                                            End Sub
+                lobjAnswer.Start()
+                Dim lobjForm As New Search.frmSecurityGroupDetails
+                lobjForm.Show()
+                Try
+                    Dim lobjControl = Function(pstrName As String) lobjForm.Controls.Find(pstrName, True)(0)
+                    Dim lobjMarket As ComboBox = CType(lobjControl("cboMarket"), ComboBox)
+                    Dim lobjFound As ListView = CType(lobjControl("lvwSecurities"), ListView)
+                    CType(lobjControl("btnAddSecurityGroup"), Button).PerformClick()
+                    lobjControl("txtSGName").Text = "H11TEST"
+                    CType(lobjControl("btnFindSecurities"), Button).PerformClick()
+                    Assert.Equal("Please select a Market", lobjMessages.Last)
+                    For Each lstrSymbol As String In {"ACME", "BLUEBANK"}
+                        lobjMarket.SelectedIndex = lobjMarket.FindStringExact(Constants.General.MKT_EQUITY)
+                        lobjControl("txtSelectSecurityName").Text = lstrSymbol.Substring(0, 1)
+                        CType(lobjControl("btnFindSecurities"), Button).PerformClick()
+                        lobjFound.Items(0).Selected = True
+                        CType(lobjControl("btnAssignSelectedSecurities"), Button).PerformClick()
+                    Next
+                    CType(lobjControl("btnSaveSecurityGroupDetails"), Button).PerformClick()
+                    Assert.Equal("Security group H11TEST saved", lobjMessages.Last)
+                    lobjControl("txtSecurityGroupName").Text = "H11"
+                    CType(lobjControl("btnFindSecurityGroups"), Button).PerformClick()
+                    Dim lobjGroups As ListView = CType(lobjControl("lvwSecurityGroup"), ListView)
+                    Assert.Equal({"H11TEST"}, lobjGroups.Items.Cast(Of ListViewItem)().Select(Function(i) i.Text).ToArray)
+                    lobjGroups.Items(0).Selected = True
+                    CType(lobjControl("btnGetSecurityGroupDetails"), Button).PerformClick()
+                    Assert.Equal({"ACME EQ", "BLUEBANK EQ"}, CType(lobjControl("lbxAssignedSecurities"), ListBox).Items.Cast(Of ListViewItem)().Select(Function(i) i.Text).OrderBy(Function(t) t).ToArray)
+                Finally
+                    lobjAnswer.Dispose()
+                    lobjForm.Close()
                 End Try
             End Sub)
     End Sub

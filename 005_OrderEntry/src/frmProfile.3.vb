@@ -298,6 +298,8 @@ Partial Public Class frmProfile
         btnSaveProfile.Enabled = True
         btnDeleteProfile.Enabled = True
         btnCancelProfile.Enabled = True
+        txtPFName.Enabled = True
+        txtPFDescription.Enabled = True
 
         Me.Cursor = Cursors.Default
 
