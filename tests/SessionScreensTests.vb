@@ -1,3 +1,4 @@
+Imports System.Linq
 Imports System.Net
 Imports System.Net.Sockets
 Imports System.Reflection
@@ -112,6 +113,54 @@ Public Class SessionScreensTests
         Dim lobjColors As New MultiLegMW.clsReadColors("0||~0|~||CellSelectBGColor|GridFont|MWTickStyle~False|True|-256|Arial,14.25,-1,0|2")
         Assert.Equal(14.25F, lobjColors.GridFont.Size)
         Assert.True(lobjColors.GridFont.Bold)
+    End Sub
+
+    ' Column setup (021's Select Columns on List Login Info, screen 92 in the shipped ScreenId.txt):
+    ' a column unchecked and saved is shown unchecked, after the others, when the dialog opens again.
+    <Fact>
+    Public Sub SelectedColumnsAreShownAgainWhenTheDialogReopens()
+        Dim lstrBin As String = AppDomain.CurrentDomain.BaseDirectory
+        Dim lstrScreenIds As String = Path.Combine(Application.StartupPath, "ScreenId.txt")
+        Dim lblnOwnScreenIds As Boolean = Not File.Exists(lstrScreenIds)
+        If lblnOwnScreenIds Then File.Copy(Path.Combine(lstrBin, "ScreenId.txt"), lstrScreenIds)
+        Dim lintPort As Integer = FreePort()
+        Dim lobjBackEnd As Process = Process.Start(New ProcessStartInfo("mono", """" & Path.Combine(lstrBin, "RenmeRioBackEnd.exe") & """ --http-port " & lintPort & " --tcp-port " & FreePort()) With {.UseShellExecute = False, .RedirectStandardOutput = True})
+        ' btnSave ends in a MessageBox: answer it as the user would.
+        Dim lobjAnswer As New Timer With {.Interval = 200}
+        AddHandler lobjAnswer.Tick, Sub()
+                                        For Each lobjForm As Form In Application.OpenForms.Cast(Of Form)().Where(Function(f) f.GetType().Name = "MessageBoxForm" AndAlso f.Visible).ToArray()
+                                            lobjForm.DialogResult = DialogResult.OK
+                                        Next
+                                    End Sub
+        Try
+            lobjBackEnd.StandardOutput.ReadLine()
+            File.WriteAllText(Path.Combine(lstrBin, "SessionScreensTests.ini"), "SERVER=127.0.0.1:" & lintPort & vbLf)
+            gobjUtilityConnParameters = UtilityConnParameters.GetInstance()
+            gstrCurrSettingsFile = "SessionScreensTests"
+            ReadSettingsInGlobalVars()
+            Login("pass123")
+            DataForStocks.GetDataForStocks.GetInstance().InitializeGetDataForStock(gobjUtilityConnParameters, Nothing)
+            lobjAnswer.Start()
+            Using lfrmColumns As New InheritedList.frmScreenFields With {.ScreenId = 92, .DataForStocks = DataForStocks.GetDataForStocks.GetInstance()}
+                lfrmColumns.Show()
+                Dim lobjFields As ListView = CType(lfrmColumns.Controls.Find("lvwScreenFields", True)(0), ListView)
+                Assert.Equal({"Login Id", "Backoffice Id", "Name", "Logged In At"}, lobjFields.Items.Cast(Of ListViewItem).Select(Function(i) i.SubItems(1).Text))
+                lobjFields.Items(2).Checked = False
+                CType(lfrmColumns.Controls.Find("btnSave", True)(0), Button).PerformClick()
+            End Using
+            Using lfrmColumns As New InheritedList.frmScreenFields With {.ScreenId = 92, .DataForStocks = DataForStocks.GetDataForStocks.GetInstance()}
+                lfrmColumns.Show()
+                Dim lobjFields As ListView = CType(lfrmColumns.Controls.Find("lvwScreenFields", True)(0), ListView)
+                Assert.Equal({"Login Id", "Backoffice Id", "Logged In At", "Name"}, lobjFields.Items.Cast(Of ListViewItem).Select(Function(i) i.SubItems(1).Text))
+                Assert.Equal({True, True, True, False}, lobjFields.Items.Cast(Of ListViewItem).Select(Function(i) i.Checked))
+            End Using
+        Finally
+            lobjAnswer.Dispose()
+            lobjBackEnd.Kill()
+            UtilityConnParameters.GetInstance.LoginKeyValue = Nothing
+            File.Delete(Path.Combine(lstrBin, "SessionScreensTests.ini"))
+            If lblnOwnScreenIds Then File.Delete(lstrScreenIds)
+        End Try
     End Sub
 
 End Class

@@ -61,6 +61,8 @@ Public Module SessionServlets
         Servlets.Add("SetUserMail", AddressOf SaveMailSettings)
         Servlets.Add(OrderConstants.URL_DOWNLOAD_TRADES, AddressOf DownloadTrades)
         Servlets.Add(OrderConstants.URL_DOWNLOAD_ORDERS, AddressOf DownloadOrders)
+        Servlets.Add(ScreenConstants.URL_PRE_EDIT_USER_SCREEN_FIELD, AddressOf PreEditUserScreenFields)
+        Servlets.Add(ScreenConstants.URL_EDIT_USER_SCREEN_FIELDS, AddressOf EditUserScreenFields)
         Dim lobjWatcher As New Thread(AddressOf Watch)
         lobjWatcher.IsBackground = True
         lobjWatcher.Start()
@@ -471,6 +473,69 @@ Public Module SessionServlets
         If Date.TryParseExact(pobjRequest(SearchConstants.PARAMSTARTDATE), "yyyy-MM-dd HH:mm", CultureInfo.InvariantCulture, DateTimeStyles.None, ldteFrom) AndAlso pdteTime < ldteFrom Then Return False
         If Date.TryParseExact(pobjRequest(SearchConstants.PARAMENDDATE), "yyyy-MM-dd HH:mm", CultureInfo.InvariantCulture, DateTimeStyles.None, ldteTo) AndAlso pdteTime >= ldteTo.AddMinutes(1) Then Return False
         Return True
+    End Function
+
+#End Region
+
+#Region "Column setup (021 frmScreenFields)"
+
+    ''' <summary>The list screens' fields on this server (SFId = place + 1): screen 92, List Login Info, as Admin.vb lists it.</summary>
+    Private ReadOnly mobjScreenFields As New Dictionary(Of String, String()) From {{"92", {"Login Id", "Backoffice Id", "Name", "Logged In At"}}}
+    ''' <summary>The rows (UserScreenFieldBean values in their order) a user saved for a screen, by "user|screen", in the order sent.</summary>
+    Private ReadOnly mobjUserScreenFields As New Dictionary(Of String, List(Of String()))
+
+    ''' <summary>
+    ''' USFUSID, USFModeId, USFSCRID, SETDEFAULT: one row per field of the screen, the user's saved
+    ''' ones first (IsDefault Y), the rest after (N); with SETDEFAULT=Y every field as shipped.
+    ''' Fields: the 15 UserScreenFieldBean values, then display name, IsRemovable, IsDefault.
+    ''' </summary>
+    Public Function PreEditUserScreenFields(ByVal pobjRequest As ServletRequest) As String
+        Dim lstrScreen As String = pobjRequest(UserScreenFieldBean.f_ScrId).Trim
+        If Not mobjScreenFields.ContainsKey(lstrScreen) Then Return Servlets.Failure("Screen " & lstrScreen & " has no fields to select")
+        Dim lstrNames() As String = mobjScreenFields(lstrScreen)
+        Dim lobjRows As New List(Of String)
+        SyncLock Store.Lock
+            Dim lstrKey As String = pobjRequest.User.Id & "|" & lstrScreen
+            Dim lobjSaved As List(Of String()) = If(pobjRequest("SETDEFAULT") <> "Y" AndAlso mobjUserScreenFields.ContainsKey(lstrKey), mobjUserScreenFields(lstrKey), Nothing)
+            If lobjSaved IsNot Nothing Then
+                For Each lstrValues() As String In lobjSaved
+                    lobjRows.Add(String.Join("|", lstrValues.Select(AddressOf Servlets.Clean)) & "|" & Servlets.Clean(lstrNames(CInt(lstrValues(4)) - 1)) & "|Y|Y")
+                Next
+            End If
+            For lintIndex As Integer = 0 To lstrNames.Length - 1
+                Dim lstrSfId As String = CStr(lintIndex + 1)
+                If lobjSaved IsNot Nothing AndAlso lobjSaved.Any(Function(v) v(4) = lstrSfId) Then Continue For
+                lobjRows.Add(String.Join("|", "", pobjRequest.User.Id, pobjRequest(UserScreenFieldBean.f_ModeId), lstrScreen, lstrSfId, lintIndex, "", "", "", "", "", "", "80", "", "1", _
+                    Servlets.Clean(lstrNames(lintIndex)), "Y", If(lobjSaved Is Nothing, "Y", "N")))
+            Next
+        End SyncLock
+        Return General.SUCCESS_FLAG & "||" & lobjRows.Count & String.Concat(lobjRows.Select(Function(r) "~" & r))
+    End Function
+
+    ''' <summary>
+    ''' rowcount rows of UserScreenFieldBean values, names ending in the row number; the rows with
+    ''' a field id are the user's columns for the screen, replacing what was saved before.
+    ''' </summary>
+    Public Function EditUserScreenFields(ByVal pobjRequest As ServletRequest) As String
+        Dim lstrNames() As String = {UserScreenFieldBean.f_Id, UserScreenFieldBean.f_UsId, UserScreenFieldBean.f_ModeId, UserScreenFieldBean.f_ScrId, UserScreenFieldBean.f_SfId, _
+            UserScreenFieldBean.f_Position, UserScreenFieldBean.f_CreatedBy, UserScreenFieldBean.f_CreatedAt, UserScreenFieldBean.f_LastUpdatedBy, UserScreenFieldBean.f_LastUpdatedAt, _
+            UserScreenFieldBean.f_Field1, UserScreenFieldBean.f_Field2, UserScreenFieldBean.f_Field3, UserScreenFieldBean.f_Field4, UserScreenFieldBean.f_RowState}
+        Dim lobjRows As New List(Of String())
+        Dim lstrScreen As String = ""
+        SyncLock Store.Lock
+            For lintRow As Integer = 0 To CInt(Servlets.ToLong(pobjRequest(ScreenConstants.PARAMROWCOUNT))) - 1
+                Dim lintRowNumber As Integer = lintRow
+                Dim lstrValues() As String = lstrNames.Select(Function(n) pobjRequest(n & lintRowNumber).Trim).ToArray
+                If lstrValues(4) = "" Then Continue For
+                lstrScreen = lstrValues(3)
+                If Not mobjScreenFields.ContainsKey(lstrScreen) OrElse Servlets.ToLong(lstrValues(4)) < 1 OrElse Servlets.ToLong(lstrValues(4)) > mobjScreenFields(lstrScreen).Length Then Return Servlets.Failure("Screen " & lstrScreen & " has no field " & lstrValues(4))
+                If lstrValues(0) = "" Then lstrValues(0) = CStr(Store.NextId())
+                lobjRows.Add(lstrValues)
+            Next
+            If lstrScreen = "" Then Return Servlets.Failure("Please select at least one column")
+            mobjUserScreenFields(pobjRequest.User.Id & "|" & lstrScreen) = lobjRows
+        End SyncLock
+        Return Servlets.Success("Column Settings Successfully Saved")
     End Function
 
 #End Region
