@@ -1,8 +1,6 @@
-Imports System.Linq
 Imports System.Net
 Imports System.Net.Sockets
 Imports System.Text
-Imports System.Windows.Forms
 Imports Finisar.SQLite
 Imports Utilities.UtilitiesHelper
 

@@ -1,10 +1,7 @@
-Imports System.Drawing
-Imports System.Linq
 Imports System.Net
 Imports System.Net.Sockets
 Imports System.Reflection
 Imports System.Text
-Imports System.Windows.Forms
 Imports Finisar.SQLite
 Imports Utilities
 Imports Utilities.UtilitiesHelper

@@ -1,4 +1,3 @@
-Imports System.Windows.Forms
 Imports Finisar.SQLite
 Imports Utilities.UtilitiesHelper
 

@@ -1,4 +1,3 @@
-Imports System.Linq
 Imports System.Net
 Imports System.Net.Sockets
 Imports System.Text

@@ -1,8 +1,6 @@
-Imports System.Linq
 Imports System.Net
 Imports System.Net.Sockets
 Imports System.Text
-Imports System.Windows.Forms
 Imports Finisar.SQLite
 
 ' The masters downloads (004): the partial download asks the back end's /DeltaDownload for what is

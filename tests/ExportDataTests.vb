@@ -1,5 +1,3 @@
-Imports System.Linq
-Imports System.Windows.Forms
 
 ' The export dialog (017) as the toolbar's Export button opens it: a list's rows go into Excel or
 ' Word, reached through CreateObject, whose stand-ins (stubs/OfficeAutomation) keep what is written.

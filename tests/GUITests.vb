@@ -1,7 +1,3 @@
-Imports System.Collections
-Imports System.Drawing
-Imports System.Linq
-Imports System.Windows.Forms
 Imports GUI
 
 Public Class GUITests

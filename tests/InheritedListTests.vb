@@ -1,8 +1,6 @@
 Imports System.Collections.Specialized
-Imports System.Linq
 Imports System.Net
 Imports System.Threading
-Imports System.Windows.Forms
 Imports Finisar.SQLite
 
 ' The list control of the list screens (021): it shows a list reply, sorts on a column click,

@@ -1,6 +1,4 @@
-Imports System.Linq
 Imports System.Reflection
-Imports System.Windows.Forms
 Imports Finisar.SQLite
 Imports LoginBackOfficeIdControl
 Imports Utilities.UtilitiesHelper

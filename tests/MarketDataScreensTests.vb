@@ -1,7 +1,5 @@
-Imports System.Linq
 Imports System.Net
 Imports System.Net.Sockets
-Imports System.Windows.Forms
 Imports RecordSplitter
 Imports Utilities.UtilitiesHelper
 

@@ -1,5 +1,3 @@
-Imports System.Linq
-Imports System.Windows.Forms
 
 ' The multi-leg market watch (027) as frmMultiLegMW uses it: the watch reply goes to a
 ' MarketWatchHelper over the MultiLegMW grid (SetMessage), quote lines go through

@@ -1,4 +1,3 @@
-Imports System.Drawing
 Imports MyRichTextBoxControl
 
 Public Class MyRichTextBoxControlTests

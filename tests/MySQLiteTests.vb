@@ -1,5 +1,3 @@
-Imports System.Collections
-Imports System.Linq
 Imports System.Reflection
 Imports MySQLite.SQLite
 Imports MySQLite.SQLite.Database.Table.Field

@@ -1,5 +1,3 @@
-Imports System.Linq
-Imports System.Windows.Forms
 Imports Finisar.SQLite
 Imports MyToolTip
 

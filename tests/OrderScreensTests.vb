@@ -1,8 +1,6 @@
-Imports System.Linq
 Imports System.Net
 Imports System.Net.Sockets
 Imports System.Reflection
-Imports System.Windows.Forms
 Imports Finisar.SQLite
 Imports RecordSplitter
 Imports Utilities.UtilitiesHelper

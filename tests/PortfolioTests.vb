@@ -1,8 +1,6 @@
 Imports System.Collections.Specialized
-Imports System.Linq
 Imports System.Net
 Imports System.Threading
-Imports System.Windows.Forms
 Imports Portfolio
 
 Public Class PortfolioTests

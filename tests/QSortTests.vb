@@ -1,7 +1,6 @@
 Imports ApplicationFileCache
 Imports CacheBuilder
 Imports QSort
-Imports System.Linq
 
 ''' <summary>
 ''' FileCache makes its records by the type "assembly.class" named in FilesForCache.txt. The four

@@ -1,5 +1,3 @@
-Imports System.Collections
-Imports System.Linq
 Imports System.Net
 Imports System.Net.Sockets
 Imports System.Text

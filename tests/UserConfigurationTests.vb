@@ -1,8 +1,6 @@
 Imports System.Collections.Specialized
-Imports System.Linq
 Imports System.Net
 Imports System.Threading
-Imports System.Windows.Forms
 
 ' The admin list controls of 033 and the search control (013) of the list screens, against a
 ' server that answers each servlet with a fixed reply in the form the code parses.

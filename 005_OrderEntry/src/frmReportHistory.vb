@@ -1,6 +1,5 @@
 Imports System
 Imports System.Configuration
-Imports System.Diagnostics
 
 Public Class frmReportHistory
 

@@ -1,7 +1,5 @@
 ' Part of the Excel stand-in: the plain grid window that shows the active sheet of a visible Excel
 ' (values, fill and font colours, bold), filled again whenever the sheet changes.
-Imports System.Drawing
-Imports System.Windows.Forms
 
 Namespace Global.Excel
 

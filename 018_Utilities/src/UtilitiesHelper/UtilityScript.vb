@@ -2,9 +2,7 @@ Option Strict Off
 Option Explicit On
 
 Imports System
-Imports System.Data
 Imports Finisar.SQLite
-Imports System.Collections
 Imports System.Text
 Imports System.Globalization
 
