@@ -1,7 +1,3 @@
-Imports System.Net
-Imports System.Net.Sockets
-Imports System.Reflection
-Imports Finisar.SQLite
 Imports RecordSplitter
 Imports Utilities.UtilitiesHelper
 
@@ -9,81 +5,10 @@ Imports Utilities.UtilitiesHelper
 ' hosts) against the back-end stand-in, started for each test on free ports and logged in to as
 ' ADMIN the way OrderFlowTests logs in.
 Public Class AdminScreensTests
-    Implements IDisposable
-
-    Private ReadOnly mstrBin As String = AppDomain.CurrentDomain.BaseDirectory
-    Private ReadOnly mobjBackEnd As Process
-    Private ReadOnly mobjMasters As SQLiteConnection
-    ''' <summary>The texts of the message boxes the code showed, each answered Yes/OK.</summary>
-    Private ReadOnly mobjMessages As New List(Of String)
-    Private ReadOnly mobjAnswer As New Timer With {.Interval = 50}
-
-    Private Shared Function FreePort() As Integer
-        Dim lobjListener As New TcpListener(IPAddress.Loopback, 0)
-        lobjListener.Start()
-        FreePort = CType(lobjListener.LocalEndpoint, IPEndPoint).Port
-        lobjListener.Stop()
-    End Function
+    Inherits LoggedInScreenTests
 
     Public Sub New()
-        Dim lintPort As Integer = FreePort()
-        mobjBackEnd = Process.Start(New ProcessStartInfo("mono", """" & Path.Combine(mstrBin, "RenmeRioBackEnd.exe") & """ --http-port " & lintPort & " --tcp-port " & FreePort()) With {.UseShellExecute = False, .RedirectStandardOutput = True})
-        mobjBackEnd.StandardOutput.ReadLine()
-        File.WriteAllText(Path.Combine(mstrBin, "AdminScreensTests.ini"), "SERVER=127.0.0.1:" & lintPort & vbLf)
-        gobjUtilityConnParameters = UtilityConnParameters.GetInstance()
-        gstrCurrSettingsFile = "AdminScreensTests"
-        ReadSettingsInGlobalVars()
-        mobjMasters = New SQLiteConnection("Data Source=" & Path.Combine(mstrBin, "Masters.db") & ";Version=3")
-        AddHandler mobjAnswer.Tick, Sub()
-                                        For Each lobjForm As Form In Application.OpenForms.Cast(Of Form)().Where(Function(f) f.GetType().Name = "MessageBoxForm" AndAlso f.Visible).ToArray()
-                                            mobjMessages.Add(CStr(lobjForm.GetType().GetField("msgbox_text", BindingFlags.NonPublic Or BindingFlags.Instance).GetValue(lobjForm)))
-                                            lobjForm.DialogResult = DialogResult.Yes
-                                        Next
-                                    End Sub
-        mobjAnswer.Start()
-        LogIn()
-    End Sub
-
-    Public Sub Dispose() Implements IDisposable.Dispose
-        mobjAnswer.Dispose()
-        mobjBackEnd.Kill()
-        UtilityConnParameters.GetInstance.LoginKeyValue = Nothing
-        UtilityScript.GetInstance.DisConnectSQLLiteMasters()
-        File.Delete(Path.Combine(mstrBin, "AdminScreensTests.ini"))
-    End Sub
-
-    ''' <summary>frmLogin's /LoginServlet call for ADMIN and the globals it fills that these screens read.</summary>
-    Private Sub LogIn()
-        Dim lobjLogin As New RecordHelper(GetDataFromServer("/LoginServlet", {Constants.UserBean.f_LoginId, Constants.UserBean.f_Password, "", ""}, {"ADMIN", "admin123", "", ""}))
-        Assert.Equal(Constants.General.SUCCESS_FLAG, lobjLogin.getField(0, 0))
-        gobjUtilityLoginDetails = UtilityLoginDetails.GETInstance
-        gobjUtilityLoginDetails.UserId = Long.Parse(lobjLogin.getField(frmLogin.LOGIN_RESPONSE.LOGIN_DETAILS, frmLogin.LOGIN_DETAILS_RECD.UserId))
-        gobjUtilityConnParameters.LoginKeyValue = lobjLogin.getField(frmLogin.LOGIN_RESPONSE.LOGIN_DETAILS, frmLogin.LOGIN_DETAILS_RECD.LoginKeyValue)
-        gobjUtilityLoginDetails.UserType = lobjLogin.getField(frmLogin.LOGIN_RESPONSE.LOGIN_DETAILS, frmLogin.LOGIN_DETAILS_RECD.UserType)
-        gobjUtilityLoginDetails.UserBackOfficeId = lobjLogin.getField(frmLogin.LOGIN_RESPONSE.LOGIN_DETAILS, frmLogin.LOGIN_DETAILS_RECD.UserBackOfficeId).Trim.ToUpper
-        gstrTransactionPwd = "PASSWORD"
-        Dim lintExchanges As Integer = CInt(lobjLogin.getField(5, 0))
-        gobjUtilityEMS = UtilityEMS.GetInstance
-        gobjUtilityEMS.InitializeEMS(New Integer(CInt(lobjLogin.getField(5, 1))) {}, New Integer(CInt(lobjLogin.getField(5, 1)), CInt(lobjLogin.getField(5, 2))) {}, New Integer(CInt(lobjLogin.getField(5, 1)), CInt(lobjLogin.getField(5, 2)), CInt(lobjLogin.getField(5, 3))) {}, CInt(lobjLogin.getField(5, 2)), CInt(lobjLogin.getField(5, 3)))
-        For lintRecord As Integer = 6 To 5 + lintExchanges
-            Dim lintExchange As Integer = CInt(lobjLogin.getField(lintRecord, 0))
-            gobjUtilityEMS.ValidExhangeIDs(lintExchange) = lintExchange
-            ' "market^segment^segment..." per field, as frmLogin reads them.
-            For lintField As Integer = 1 To lobjLogin.numberOfFields(lintRecord) - 1
-                Dim lintIds() As Integer = lobjLogin.getField(lintRecord, lintField).Split("^"c).Select(AddressOf Integer.Parse).ToArray
-                gobjUtilityEMS.ValidMarketIDs(lintExchange, lintIds(0)) = lintIds(0)
-                For Each lintSegment As Integer In lintIds.Skip(1)
-                    gobjUtilityEMS.ValidSegmentIDs(lintExchange, lintIds(0), lintSegment) = lintSegment
-                Next
-            Next
-        Next
-        gobjUtilityEMS.EXCHANGES = {"ALL"}.Concat(Enumerable.Range(0, lobjLogin.numberOfFields(6 + lintExchanges)).Select(Function(i) lobjLogin.getField(6 + lintExchanges, i).Trim)).ToArray
-        gobjUtilityEMS.MARKETS = {"ALL"}.Concat(Enumerable.Range(0, lobjLogin.numberOfFields(7 + lintExchanges)).Select(Function(i) lobjLogin.getField(7 + lintExchanges, i).Trim)).ToArray
-        UtilityScript.MastersConnection = mobjMasters
-        gobjUtilityScript = UtilityScript.GetInstance()
-        gobjUtilityScript.InitializeUtilityScrip()
-        gobjBusinessLogic.EMS = gobjUtilityEMS
-        gobjBusinessLogic.ScriptDetails = gobjUtilityScript
+        LogIn("ADMIN", "admin123")
         gobjGetDataForStocks = DataForStocks.GetDataForStocks.GetInstance()
         gobjGetDataForStocks.InitializeGetDataForStock(gobjUtilityConnParameters, Nothing)
     End Sub

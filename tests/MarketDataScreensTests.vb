@@ -1,5 +1,3 @@
-Imports System.Net
-Imports System.Net.Sockets
 Imports RecordSplitter
 Imports Utilities.UtilitiesHelper
 
@@ -8,13 +6,6 @@ Imports Utilities.UtilitiesHelper
 ' indices board (IndexInfoControl) opens and keeps moving with the 72 lines, against the
 ' back-end stand-in started here on free ports.
 Public Class MarketDataScreensTests
-
-    Private Shared Function FreePort() As Integer
-        Dim lobjListener As New TcpListener(IPAddress.Loopback, 0)
-        lobjListener.Start()
-        FreePort = CType(lobjListener.LocalEndpoint, IPEndPoint).Port
-        lobjListener.Stop()
-    End Function
 
     <Fact>
     Public Sub CalculatorPricesACallBothWaysAndAFutureAsTheFormulasGive()
@@ -52,15 +43,8 @@ Public Class MarketDataScreensTests
     ''' (user id, login key, then the exchange and market records into UtilityEMS), runs the test.
     ''' </summary>
     Private Shared Sub WithBackEnd(pobjTest As System.Action)
-        Dim lstrBin As String = AppDomain.CurrentDomain.BaseDirectory
-        Dim lintPort As Integer = FreePort()
-        Dim lobjBackEnd As Process = Process.Start(New ProcessStartInfo("mono", """" & Path.Combine(lstrBin, "RenmeRioBackEnd.exe") & """ --http-port " & lintPort & " --tcp-port " & FreePort()) With {.UseShellExecute = False, .RedirectStandardOutput = True})
+        Dim lobjBackEnd As Process = StartBackEnd("MarketDataScreensTests")
         Try
-            lobjBackEnd.StandardOutput.ReadLine()
-            File.WriteAllText(Path.Combine(lstrBin, "MarketDataScreensTests.ini"), "SERVER=127.0.0.1:" & lintPort & vbLf)
-            gobjUtilityConnParameters = UtilityConnParameters.GetInstance()
-            gstrCurrSettingsFile = "MarketDataScreensTests"
-            ReadSettingsInGlobalVars()
             Dim lobjLogin As New RecordHelper(GetDataFromServer("/LoginServlet", {Constants.UserBean.f_LoginId, Constants.UserBean.f_Password, "", ""}, {"TRADER1", "pass123", "", ""}))
             gobjUtilityLoginDetails = UtilityLoginDetails.GETInstance
             gobjUtilityLoginDetails.UserId = Long.Parse(lobjLogin.getField(frmLogin.LOGIN_RESPONSE.LOGIN_DETAILS, frmLogin.LOGIN_DETAILS_RECD.UserId))
@@ -79,9 +63,8 @@ Public Class MarketDataScreensTests
             gobjUtilityEMS.MARKETS = {"ALL"}.Concat(Enumerable.Range(0, lobjLogin.numberOfFields(7 + lintExchanges)).Select(Function(i) lobjLogin.getField(7 + lintExchanges, i).Trim)).ToArray
             pobjTest()
         Finally
-            lobjBackEnd.Kill()
+            StopBackEnd(lobjBackEnd, "MarketDataScreensTests")
             UtilityConnParameters.GetInstance.LoginKeyValue = Nothing
-            File.Delete(Path.Combine(lstrBin, "MarketDataScreensTests.ini"))
         End Try
     End Sub
 

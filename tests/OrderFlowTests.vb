@@ -1,5 +1,3 @@
-Imports System.Net
-Imports System.Net.Sockets
 Imports Finisar.SQLite
 Imports RecordSplitter
 Imports Utilities.UtilitiesHelper
@@ -10,13 +8,6 @@ Imports Utilities.UtilitiesHelper
 ' order and the order book's list servlet then holds it, traded.
 Public Class OrderFlowTests
 
-    Private Shared Function FreePort() As Integer
-        Dim lobjListener As New TcpListener(IPAddress.Loopback, 0)
-        lobjListener.Start()
-        FreePort = CType(lobjListener.LocalEndpoint, IPEndPoint).Port
-        lobjListener.Stop()
-    End Function
-
     ''' <summary>frmLogin's /LoginServlet call; GetDataFromServer fills the last two slots.</summary>
     Private Shared Function Login(pstrPassword As String) As RecordHelper
         Return New RecordHelper(GetDataFromServer("/LoginServlet", {Constants.UserBean.f_LoginId, Constants.UserBean.f_Password, "", ""}, {"TRADER1", pstrPassword, "", ""}))
@@ -25,17 +16,9 @@ Public Class OrderFlowTests
     <Fact>
     Public Sub LogsInAndPlacesAnOrderThatTheOrderBookListsTraded()
         Dim lstrBin As String = AppDomain.CurrentDomain.BaseDirectory
-        Dim lintPort As Integer = FreePort()
-        Dim lobjBackEnd As Process = Process.Start(New ProcessStartInfo("mono", """" & Path.Combine(lstrBin, "RenmeRioBackEnd.exe") & """ --http-port " & lintPort & " --tcp-port " & FreePort()) With {.UseShellExecute = False, .RedirectStandardOutput = True})
+        Dim lobjBackEnd As Process = StartBackEnd("OrderFlowTests")
         Dim lobjMasters As New SQLiteConnection("Data Source=" & Path.Combine(lstrBin, "Masters.db") & ";Version=3")
         Try
-            lobjBackEnd.StandardOutput.ReadLine()
-            File.WriteAllText(Path.Combine(lstrBin, "OrderFlowTests.ini"), "SERVER=127.0.0.1:" & lintPort & vbLf)
-            ' As the start does with the settings that CurrentConnSettings.txt names.
-            gobjUtilityConnParameters = UtilityConnParameters.GetInstance()
-            gstrCurrSettingsFile = "OrderFlowTests"
-            ReadSettingsInGlobalVars()
-
             Assert.Equal("Invalid Login Id or Password", Login("wrong").getField(0, 1))
             Dim lobjLogin As RecordHelper = Login("pass123")
             Assert.Equal(Constants.General.SUCCESS_FLAG, lobjLogin.getField(0, 0))
@@ -79,10 +62,9 @@ Public Class OrderFlowTests
             Assert.Equal(7, lobjBook.numberOfRecords)
             Assert.Equal({"ACME", "Buy", "1", "Traded"}, {"Symbol", "Buy/Sell", "Quantity", "Status"}.Select(Function(n) lobjBook.getFieldByName(5, n, 1)).ToArray)
         Finally
-            lobjBackEnd.Kill()
+            StopBackEnd(lobjBackEnd, "OrderFlowTests")
             UtilityConnParameters.GetInstance.LoginKeyValue = Nothing
             UtilityScript.GetInstance.DisConnectSQLLiteMasters()
-            File.Delete(Path.Combine(lstrBin, "OrderFlowTests.ini"))
         End Try
     End Sub
 

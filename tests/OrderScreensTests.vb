@@ -1,79 +1,11 @@
-Imports System.Net
-Imports System.Net.Sockets
 Imports System.Reflection
-Imports Finisar.SQLite
 Imports RecordSplitter
 Imports Utilities.UtilitiesHelper
 
 ' The order and trade screens (issue 9) through the main program's own code (005) against the
 ' back-end stand-in, started for each test on free ports and logged in to as OrderFlowTests does.
 Public Class OrderScreensTests
-    Implements IDisposable
-
-    Private ReadOnly mstrBin As String = AppDomain.CurrentDomain.BaseDirectory
-    Private ReadOnly mobjBackEnd As Process
-    Private ReadOnly mobjMasters As SQLiteConnection
-    ''' <summary>The texts of the message boxes the code showed, each answered Yes/OK.</summary>
-    Private ReadOnly mobjMessages As New List(Of String)
-    Private ReadOnly mobjAnswer As New Timer With {.Interval = 50}
-
-    Private Shared Function FreePort() As Integer
-        Dim lobjListener As New TcpListener(IPAddress.Loopback, 0)
-        lobjListener.Start()
-        FreePort = CType(lobjListener.LocalEndpoint, IPEndPoint).Port
-        lobjListener.Stop()
-    End Function
-
-    Public Sub New()
-        Dim lintPort As Integer = FreePort()
-        mobjBackEnd = Process.Start(New ProcessStartInfo("mono", """" & Path.Combine(mstrBin, "RenmeRioBackEnd.exe") & """ --http-port " & lintPort & " --tcp-port " & FreePort()) With {.UseShellExecute = False, .RedirectStandardOutput = True})
-        mobjBackEnd.StandardOutput.ReadLine()
-        File.WriteAllText(Path.Combine(mstrBin, "OrderScreensTests.ini"), "SERVER=127.0.0.1:" & lintPort & vbLf)
-        gobjUtilityConnParameters = UtilityConnParameters.GetInstance()
-        gstrCurrSettingsFile = "OrderScreensTests"
-        ReadSettingsInGlobalVars()
-        mobjMasters = New SQLiteConnection("Data Source=" & Path.Combine(mstrBin, "Masters.db") & ";Version=3")
-        AddHandler mobjAnswer.Tick, Sub()
-                                        For Each lobjForm As Form In Application.OpenForms.Cast(Of Form)().Where(Function(f) f.GetType().Name = "MessageBoxForm" AndAlso f.Visible).ToArray()
-                                            mobjMessages.Add(CStr(lobjForm.GetType().GetField("msgbox_text", BindingFlags.NonPublic Or BindingFlags.Instance).GetValue(lobjForm)))
-                                            lobjForm.DialogResult = DialogResult.Yes
-                                        Next
-                                    End Sub
-        mobjAnswer.Start()
-    End Sub
-
-    Public Sub Dispose() Implements IDisposable.Dispose
-        mobjAnswer.Dispose()
-        mobjBackEnd.Kill()
-        UtilityConnParameters.GetInstance.LoginKeyValue = Nothing
-        UtilityScript.GetInstance.DisConnectSQLLiteMasters()
-        File.Delete(Path.Combine(mstrBin, "OrderScreensTests.ini"))
-    End Sub
-
-    ''' <summary>frmLogin's /LoginServlet call and the globals it fills that these screens read.</summary>
-    Private Sub LogIn(pstrLoginId As String, pstrPassword As String)
-        Dim lobjLogin As New RecordHelper(GetDataFromServer("/LoginServlet", {Constants.UserBean.f_LoginId, Constants.UserBean.f_Password, "", ""}, {pstrLoginId, pstrPassword, "", ""}))
-        Assert.Equal(Constants.General.SUCCESS_FLAG, lobjLogin.getField(0, 0))
-        gobjUtilityLoginDetails = UtilityLoginDetails.GETInstance
-        gobjUtilityLoginDetails.UserId = Long.Parse(lobjLogin.getField(frmLogin.LOGIN_RESPONSE.LOGIN_DETAILS, frmLogin.LOGIN_DETAILS_RECD.UserId))
-        gobjUtilityConnParameters.LoginKeyValue = lobjLogin.getField(frmLogin.LOGIN_RESPONSE.LOGIN_DETAILS, frmLogin.LOGIN_DETAILS_RECD.LoginKeyValue)
-        gobjUtilityLoginDetails.UserType = lobjLogin.getField(frmLogin.LOGIN_RESPONSE.LOGIN_DETAILS, frmLogin.LOGIN_DETAILS_RECD.UserType)
-        gobjUtilityLoginDetails.UserBackOfficeId = lobjLogin.getField(frmLogin.LOGIN_RESPONSE.LOGIN_DETAILS, frmLogin.LOGIN_DETAILS_RECD.UserBackOfficeId).Trim.ToUpper
-        gstrTransactionPwd = "PASSWORD"
-        Dim lintExchanges As Integer = CInt(lobjLogin.getField(5, 0))
-        gobjUtilityEMS = UtilityEMS.GetInstance
-        gobjUtilityEMS.InitializeEMS(New Integer(CInt(lobjLogin.getField(5, 1))) {}, New Integer(CInt(lobjLogin.getField(5, 1)), CInt(lobjLogin.getField(5, 2))) {}, New Integer(CInt(lobjLogin.getField(5, 1)), CInt(lobjLogin.getField(5, 2)), CInt(lobjLogin.getField(5, 3))) {}, CInt(lobjLogin.getField(5, 2)), CInt(lobjLogin.getField(5, 3)))
-        For lintRecord As Integer = 6 To 5 + lintExchanges
-            gobjUtilityEMS.ValidExhangeIDs(CInt(lobjLogin.getField(lintRecord, 0))) = CInt(lobjLogin.getField(lintRecord, 0))
-        Next
-        gobjUtilityEMS.EXCHANGES = {"ALL"}.Concat(Enumerable.Range(0, lobjLogin.numberOfFields(6 + lintExchanges)).Select(Function(i) lobjLogin.getField(6 + lintExchanges, i).Trim)).ToArray
-        gobjUtilityEMS.MARKETS = {"ALL"}.Concat(Enumerable.Range(0, lobjLogin.numberOfFields(7 + lintExchanges)).Select(Function(i) lobjLogin.getField(7 + lintExchanges, i).Trim)).ToArray
-        UtilityScript.MastersConnection = mobjMasters
-        gobjUtilityScript = UtilityScript.GetInstance()
-        gobjUtilityScript.InitializeUtilityScrip()
-        gobjBusinessLogic.EMS = gobjUtilityEMS
-        gobjBusinessLogic.ScriptDetails = gobjUtilityScript
-    End Sub
+    Inherits LoggedInScreenTests
 
     ''' <summary>The order entry's buy of ACME EQ for the account (CashOrderEntry.SaveOrder).</summary>
     Private Sub Buy(pstrVolume As String, pstrPrice As String, pstrAccount As String, Optional pstrClientType As String = "")
@@ -89,14 +21,6 @@ Public Class OrderScreensTests
     Private Shared Function Trades() As RecordHelper
         Return New RecordHelper(GetDataFromServer(Constants.OrderConstants.URL_LIST_TRADE, {Constants.TradeBean.f_Number, "", ""}, {"", "", ""}))
     End Function
-
-    Private Shared Sub WaitFor(pobjDone As Func(Of Boolean))
-        Dim ldteEnd As Date = Date.Now.AddSeconds(10)
-        While Not pobjDone() AndAlso Date.Now < ldteEnd
-            Application.DoEvents()
-            Threading.Thread.Sleep(50)
-        End While
-    End Sub
 
     <Fact>
     Public Sub OrderTradeSummaryShowsTheTotalsOfTheListItShows()

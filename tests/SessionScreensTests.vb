@@ -1,5 +1,3 @@
-Imports System.Net
-Imports System.Net.Sockets
 Imports System.Reflection
 Imports Finisar.SQLite
 Imports RecordSplitter
@@ -10,13 +8,6 @@ Imports Utilities.UtilitiesHelper
 ' ports), a web report's address, the user settings kept in the user's UserScreenFields.db and the
 ' market watch colours frmUserSettings writes.
 Public Class SessionScreensTests
-
-    Private Shared Function FreePort() As Integer
-        Dim lobjListener As New TcpListener(IPAddress.Loopback, 0)
-        lobjListener.Start()
-        FreePort = CType(lobjListener.LocalEndpoint, IPEndPoint).Port
-        lobjListener.Stop()
-    End Function
 
     ''' <summary>frmLogin's /LoginServlet call; on success the login key and user id are kept as the login keeps them.</summary>
     Private Shared Function Login(pstrPassword As String) As String
@@ -45,15 +36,8 @@ Public Class SessionScreensTests
     ' Job 3: frmChangePwd's call (six slots, the last two GetDataFromServer's); then the new password logs in and the old one no longer does.
     <Fact>
     Public Sub ChangedPasswordLogsInAndTheOldOneIsRefused()
-        Dim lstrBin As String = AppDomain.CurrentDomain.BaseDirectory
-        Dim lintPort As Integer = FreePort()
-        Dim lobjBackEnd As Process = Process.Start(New ProcessStartInfo("mono", """" & Path.Combine(lstrBin, "RenmeRioBackEnd.exe") & """ --http-port " & lintPort & " --tcp-port " & FreePort()) With {.UseShellExecute = False, .RedirectStandardOutput = True})
+        Dim lobjBackEnd As Process = StartBackEnd("SessionScreensTests")
         Try
-            lobjBackEnd.StandardOutput.ReadLine()
-            File.WriteAllText(Path.Combine(lstrBin, "SessionScreensTests.ini"), "SERVER=127.0.0.1:" & lintPort & vbLf)
-            gobjUtilityConnParameters = UtilityConnParameters.GetInstance()
-            gstrCurrSettingsFile = "SessionScreensTests"
-            ReadSettingsInGlobalVars()
             Login("pass123")
 
             Dim lstrReply As String = GetDataFromServer(Constants.ChangePassword.SERVLET_NAME_PASSWORD, {Constants.ChangePassword.OLD_PASSWORD, Constants.ChangePassword.NEW_PASSWORD, Constants.ChangePassword.CONFIRM_PASSWORD, "", "", ""}, {"pass123", "newpass1", "newpass1", "1", "", ""}, False, Nothing, False, "")
@@ -62,8 +46,7 @@ Public Class SessionScreensTests
             Login("newpass1")
             Assert.Equal("Old Password is not correct", GetDataFromServer(Constants.ChangePassword.SERVLET_NAME_PASSWORD, {Constants.ChangePassword.OLD_PASSWORD, Constants.ChangePassword.NEW_PASSWORD, Constants.ChangePassword.CONFIRM_PASSWORD, "", "", ""}, {"pass123", "other12", "other12", "1", "", ""}, False, Nothing, False, "").Split("|"c)(1))
         Finally
-            lobjBackEnd.Kill()
-            File.Delete(Path.Combine(lstrBin, "SessionScreensTests.ini"))
+            StopBackEnd(lobjBackEnd, "SessionScreensTests")
         End Try
     End Sub
 
@@ -121,8 +104,7 @@ Public Class SessionScreensTests
         Dim lstrScreenIds As String = Path.Combine(Application.StartupPath, "ScreenId.txt")
         Dim lblnOwnScreenIds As Boolean = Not File.Exists(lstrScreenIds)
         If lblnOwnScreenIds Then File.Copy(Path.Combine(lstrBin, "ScreenId.txt"), lstrScreenIds)
-        Dim lintPort As Integer = FreePort()
-        Dim lobjBackEnd As Process = Process.Start(New ProcessStartInfo("mono", """" & Path.Combine(lstrBin, "RenmeRioBackEnd.exe") & """ --http-port " & lintPort & " --tcp-port " & FreePort()) With {.UseShellExecute = False, .RedirectStandardOutput = True})
+        Dim lobjBackEnd As Process = StartBackEnd("SessionScreensTests")
         ' btnSave ends in a MessageBox: answer it as the user would.
         Dim lobjAnswer As New Timer With {.Interval = 200}
         AddHandler lobjAnswer.Tick, Sub()
@@ -131,11 +113,6 @@ Public Class SessionScreensTests
                                         Next
                                     End Sub
         Try
-            lobjBackEnd.StandardOutput.ReadLine()
-            File.WriteAllText(Path.Combine(lstrBin, "SessionScreensTests.ini"), "SERVER=127.0.0.1:" & lintPort & vbLf)
-            gobjUtilityConnParameters = UtilityConnParameters.GetInstance()
-            gstrCurrSettingsFile = "SessionScreensTests"
-            ReadSettingsInGlobalVars()
             Login("pass123")
             DataForStocks.GetDataForStocks.GetInstance().InitializeGetDataForStock(gobjUtilityConnParameters, Nothing)
             lobjAnswer.Start()
@@ -154,9 +131,8 @@ Public Class SessionScreensTests
             End Using
         Finally
             lobjAnswer.Dispose()
-            lobjBackEnd.Kill()
+            StopBackEnd(lobjBackEnd, "SessionScreensTests")
             UtilityConnParameters.GetInstance.LoginKeyValue = Nothing
-            File.Delete(Path.Combine(lstrBin, "SessionScreensTests.ini"))
             If lblnOwnScreenIds Then File.Delete(lstrScreenIds)
         End Try
     End Sub
