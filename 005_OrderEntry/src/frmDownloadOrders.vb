@@ -3,10 +3,14 @@ Imports System.IO
 ''' <summary>
 ''' Asks the server for the orders of an account between two optional dates and writes the rows it
 ''' returns, one line each, to a text file in the Downloads folder (like frmDownloadBankTransaction).
+''' frmDownloadTrades is this form for trades.
 ''' </summary>
 Partial Public Class frmDownloadOrders
 
     Private Const DOWNLOAD_DATE_FORMAT As String = "yyyy-MM-dd HH:mm"
+    ''' <summary>What is downloaded, as the file name and the messages name it, and the servlet that lists it.</summary>
+    Protected mstrWhat As String = "Orders"
+    Protected mstrServlet As String = Constants.OrderConstants.URL_DOWNLOAD_ORDERS
 
     Private Sub btnDownload_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnDownload.Click
         Dim strFilePath As String = Path.Combine(Application.StartupPath, "Downloads")
@@ -47,7 +51,7 @@ Partial Public Class frmDownloadOrders
             If dtpEndDateTime.Checked Then strValues(2) = dtpEndDateTime.Value.ToString(DOWNLOAD_DATE_FORMAT)
 
             ' <account>_<from ddMMyyyy>_<to ddMMyyyy>.txt; an unticked date counts as today.
-            strFileName = "Orders_" & strBackOfficeId & "_"
+            strFileName = mstrWhat & "_" & strBackOfficeId & "_"
             If dtpStartDateTime.Checked Then
                 strFileName &= dtpStartDateTime.Value.ToString("ddMMyyyy") & "_"
             Else
@@ -61,7 +65,7 @@ Partial Public Class frmDownloadOrders
             strFileName = Path.Combine(strFilePath, strFileName & ".txt")
 
             Me.Cursor = Cursors.WaitCursor
-            strServerResponse = GetDataFromServer(Constants.OrderConstants.URL_DOWNLOAD_ORDERS, strParameters, strValues, False, Nothing, False, "")
+            strServerResponse = GetDataFromServer(mstrServlet, strParameters, strValues, False, Nothing, False, "")
 
             ' "1|message|0" is an error; otherwise every record after the first is one row.
             Dim strRecords() As String = strServerResponse.Split("~"c)
@@ -75,7 +79,7 @@ Partial Public Class frmDownloadOrders
                 End If
             ElseIf strRecords.Length < 2 Then
                 Me.Cursor = Cursors.Default
-                MessageBox.Show("There are no orders to download", gstrMyTitle, MessageBoxButtons.OK, MessageBoxIcon.Information)
+                MessageBox.Show("There are no " & mstrWhat.ToLower & " to download", gstrMyTitle, MessageBoxButtons.OK, MessageBoxIcon.Information)
             Else
                 objStreamWriter = New StreamWriter(strFileName)
                 For intIndex As Integer = 1 To strRecords.Length - 1
@@ -92,7 +96,7 @@ Partial Public Class frmDownloadOrders
             If objStreamWriter IsNot Nothing Then
                 objStreamWriter.Close()
             End If
-            MessageBox.Show("Error in Download Orders : " & objExp.Message, gstrMyTitle, MessageBoxButtons.OK, MessageBoxIcon.Stop)
+            MessageBox.Show("Error in Download " & mstrWhat & " : " & objExp.Message, gstrMyTitle, MessageBoxButtons.OK, MessageBoxIcon.Stop)
         Finally
             Me.Cursor = Cursors.Default
         End Try
