@@ -9,9 +9,6 @@ Imports MagicLibrary
 Imports System.Collections
 Imports Portfolio.clsPortfolio
 Imports Constants
-Imports Constants.General
-Imports Constants.MessageIdentifiers
-Imports Constants.StockConstants
 Imports Utilities.UtilitiesHelper
 
 #End Region

@@ -1,6 +1,5 @@
 Imports System.Collections.Generic
 Imports Constants
-Imports Constants.General
 Imports System.Text
 
 Partial Public Class frmMultiLegMW

@@ -6,7 +6,6 @@ Imports LoginBackOfficeIdControl
 Imports Utilities.UtilitiesHelper
 Imports RecordSplitter
 Imports Constants
-Imports Constants.General
 Imports ExportData
 
 Public Class frmUserBankDetails

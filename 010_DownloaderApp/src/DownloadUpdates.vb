@@ -1,5 +1,4 @@
-Imports DataForStocks
-Imports RecordSplitter
+Imports DownloaderApp.GetDataForStocks
 Imports VersionLister
 Imports System.Diagnostics
 Imports System.Windows.Forms
