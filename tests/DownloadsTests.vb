@@ -199,3 +199,41 @@ Public Class DownloadsTests
     End Sub
 
 End Class
+
+' The partial masters download against the back-end stand-in, whose masters (read from Masters.db at
+' its start) hold a security and a contract that the client's Masters.db then lacks.
+Public Class MastersDownloadTests
+    Inherits LoggedInScreenTests
+
+    <Fact>
+    Public Sub PartialDownloadBringsTheRowsTheServerHasAndMastersLacks()
+        LogIn("TRADER1", "pass123")
+        Dim lstrDatabase As String = Path.Combine(mstrBin, "Masters.db")
+        File.Copy(lstrDatabase, lstrDatabase & ".saved", True)
+        Try
+            Using lobjConnection As New SQLiteConnection("Data Source=" & lstrDatabase)
+                lobjConnection.Open()
+                Dim lobjCommand As SQLiteCommand = lobjConnection.CreateCommand()
+                lobjCommand.CommandText = "DELETE FROM Securities WHERE SCID = 1003; DELETE FROM Contracts WHERE NCNID = 35005"
+                lobjCommand.ExecuteNonQuery()
+            End Using
+            Dim lobjDataForStocks As DataForStocks.GetDataForStocks = DataForStocks.GetDataForStocks.GetInstance()
+            lobjDataForStocks.InitializeGetDataForStock(gobjUtilityConnParameters, Nothing)
+            ' The second run finds nothing newer.
+            For lintRun As Integer = 1 To 2
+                Call New Downloads.Downloader().DownloadScripts(lobjDataForStocks, True, False, Downloads.Downloader.DOWNLOAD_TYPE.Partial)
+            Next
+            Assert.Equal({"1  Securities , 1  NORVEVOContracts ,  to be downloaded." & vbCrLf & "Do you want to download it now?", "Successfully Downloaded", "No Records to download "}, mobjMessages)
+            Using lobjConnection As New SQLiteConnection("Data Source=" & lstrDatabase)
+                lobjConnection.Open()
+                Dim lobjCommand As SQLiteCommand = lobjConnection.CreateCommand()
+                lobjCommand.CommandText = "SELECT (SELECT SCSymbol FROM Securities WHERE SCID = 1003) || ' ' || (SELECT NCNName FROM Contracts WHERE NCNID = 35005)"
+                Assert.Equal("CORETECH BLUEBANK 26DEC2030 500 PA", lobjCommand.ExecuteScalar())
+            End Using
+        Finally
+            File.Copy(lstrDatabase & ".saved", lstrDatabase, True)
+            File.Delete(lstrDatabase & ".saved")
+        End Try
+    End Sub
+
+End Class

@@ -21,7 +21,8 @@ Public Module Accounts
     End Function
 
     ''' <summary>
-    ''' Records: 0 status (a refusal is the error form); 1 login details; 2 market watch count and
+    ''' Records: 0 status (a refusal is the error form); 1 login details (DownloadScripts Y when the
+    ''' client's masters are behind this server's, Masters.ClientIsBehind); 2 market watch count and
     ''' (id, type, name) triples; 3 default market watch; 4 sub-user flag; 5 the exchange header
     ''' (records that follow, largest exchange, market and segment ids); one record per exchange
     ''' and market ("exchange|market^segment"); the exchange, market and segment names in id
@@ -43,7 +44,7 @@ Public Module Accounts
             ' Field 26: "Y" shows the NORVEVO ticker (frmLogin; its rows come from MarketData.TickerData).
             lobjRecords.Add(General.SUCCESS_FLAG & "|" & New String("|"c, 25) & General.YESNO_Y)
             lobjRecords.Add(String.Join("|", lobjUser.Id, lobjSession.Key, lobjUser.FirstName, lobjUser.LastName, lobjUser.BackOfficeId, lobjUser.UserType, _
-                General.YESNO_Y, 0, 0, 0, 0, "", If(Admin.HasFlag(lobjUser, Admin.INSTITUTIONAL_FLAG_BIT), 1, 0), General.YESNO_N, lobjUser.TransactionPassword))
+                General.YESNO_Y, 0, 0, 0, 0, "", If(Admin.HasFlag(lobjUser, Admin.INSTITUTIONAL_FLAG_BIT), 1, 0), If(Masters.ClientIsBehind(pobjRequest), General.YESNO_Y, General.YESNO_N), lobjUser.TransactionPassword))
             Dim lobjWatches As List(Of MarketWatch) = Store.MarketWatches.Where(Function(w) w.User Is lobjUser).ToList
             lobjRecords.Add(lobjWatches.Count & String.Concat(lobjWatches.Select(Function(w) "|" & w.Id & "|1|" & Servlets.Clean(w.Name))))
             lobjRecords.Add(CStr(lobjUser.DefaultMarketWatchId))

@@ -15,6 +15,7 @@ Public Module Servlets
     Public Sub Register()
         Add("/ParametersServlet", AddressOf Accounts.Parameters, False)
         Add("/LoginServlet", AddressOf Accounts.Login, False)
+        Masters.Register()
         Add("/GetActionsForUser", AddressOf Accounts.ActionsForUser)
         Add(AlertsConstants.URL_LIST_USER_LOGIN_MESSAGE, AddressOf Accounts.LoginMessages)
         Add("Logout", AddressOf Accounts.Logout)
