@@ -127,6 +127,9 @@ Partial Public Class frmMypf
         End If
 
         btnDisable()
+        ' The panel saves with Modify, not Add (btnAdd_Click shows Add and hides Modify).
+        btnScriptadd.Visible = False
+        btnScrpitmodify.Visible = True
         ' Only quantity and price stay editable, matching the edit request, which sends only
         ' quantity, price and portfolio id.
         btnSecuritySearch.Enabled = False
@@ -245,7 +248,8 @@ Partial Public Class frmMypf
         Dim strSymbol As String
         strFieldNames = New String(2) {}
         strFieldData = New String(2) {}
-        todate.Text = CType(Date.Today, String)
+        ' Value, not Text: Mono reads a Text set in the picker's own format only.
+        todate.Value = Date.Today
         cmbPFType.SelectedIndex = 0
         strFieldNames(0) = Constants.UserConstants.PARAMCPFID2
         Me.Cursor = Cursors.WaitCursor
@@ -302,7 +306,7 @@ Partial Public Class frmMypf
         Dim strFieldData As String() = New String(8) {}
         ' Every refresh runs with the to-date reset to today and the portfolio type reset to the
         ' first item, whatever the user had picked.
-        todate.Text = CType(Date.Today, String)
+        todate.Value = Date.Today
         cmbPFType.SelectedIndex = 0
         strFieldNames(0) = "exchange"
         strFieldNames(1) = "Market"

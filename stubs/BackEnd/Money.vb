@@ -131,7 +131,7 @@ Public Module Money
     ''' The user a back-office id (or login id) names, when the caller may act for him: an
     ''' administrator for anyone, a user for himself. Blank names the caller.
     ''' </summary>
-    Private Function Account(ByVal pobjRequest As ServletRequest, ByVal pstrName As String) As User
+    Public Function Account(ByVal pobjRequest As ServletRequest, ByVal pstrName As String) As User
         If pstrName.Trim = "" Then Return pobjRequest.User
         Dim lobjUser As User = Store.Users.FirstOrDefault(Function(u) String.Equals(u.BackOfficeId, pstrName.Trim, StringComparison.OrdinalIgnoreCase) _
             OrElse String.Equals(u.LoginId, pstrName.Trim, StringComparison.OrdinalIgnoreCase))

@@ -51,6 +51,7 @@ Public Module Servlets
         SessionServlets.Register()
         Admin.Register()
         OrderScreens.Register()
+        Portfolios.Register()
     End Sub
 
     ''' <summary>

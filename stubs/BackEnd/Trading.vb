@@ -115,6 +115,9 @@ Public Module Trading
     ''' </summary>
     Public Function NewOrder(ByVal pobjRequest As ServletRequest, ByRef pstrError As String) As Order
         Dim lobjScrip As Scrip = Market.FindScrip(pobjRequest(OrderBean.f_Token), pobjRequest(OrderBean.f_Destination), pobjRequest(OrderBean.f_Market))
+        ' The portfolio mapping (028) names a contract by symbol, instrument, expiry and option type, without its token.
+        If pobjRequest(OrderBean.f_Token) = "" Then lobjScrip = Market.Scrips.FirstOrDefault(Function(s) s.Exchange = pobjRequest(OrderBean.f_Destination) AndAlso s.Market = pobjRequest(OrderBean.f_Market) _
+            AndAlso s.Symbol = pobjRequest(OrderBean.f_Symbol) AndAlso s.InstrumentType = pobjRequest(OrderBean.f_InstrumentType) AndAlso s.DisplayExpiry = pobjRequest(OrderBean.f_ExpiryDate) AndAlso s.OptionType = pobjRequest(OrderBean.f_OptionType))
         pstrError = "Scrip " & pobjRequest(OrderBean.f_Token) & " is not traded on exchange " & pobjRequest(OrderBean.f_Destination)
         If lobjScrip Is Nothing Then Return Nothing
         pstrError = "Please select Buy or Sell"
