@@ -52,6 +52,7 @@ Public Module Servlets
         SessionServlets.Register()
         Admin.Register()
         OrderScreens.Register()
+        Portfolios.Register()
     End Sub
 
     ''' <summary>
