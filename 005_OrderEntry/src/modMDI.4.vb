@@ -423,7 +423,8 @@ Partial Module modMDI
             Debug.WriteLine("UnHandledException : ")
             Debug.WriteLine("Source : " & e.Exception.Source)
             Debug.WriteLine("Message : " & e.Exception.Message)
-            Debug.WriteLine("TargetSite.Name : " & e.Exception.TargetSite.Name)
+            ' TargetSite is Nothing under Mono for a thread aborted while it sleeps (CloseThreads).
+            Debug.WriteLine("TargetSite.Name : " & e.Exception.TargetSite?.Name)
             Debug.WriteLine("StackTrace : " & e.Exception.StackTrace)
             Debug.WriteLine("**************************************")
         End If
