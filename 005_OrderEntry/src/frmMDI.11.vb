@@ -241,8 +241,17 @@ Partial Public Class frmMDI
 
     End Sub
 
+    ''' <summary>
+    ''' Sets the default exchange and keeps it as Tools > User Settings does.
+    ''' </summary>
     Private Shared Sub SetDefaultExchange(ByVal pstrDefaultExchange As String)
-
+        gstrDefaultExchange = pstrDefaultExchange
+        OrderEntry.BuySellControl.DEFAULT_EXCHANGE = gstrDefaultExchange
+        If gblnLDBSelf = True OrElse gblnLDBAll = True Then
+            SaveUserSettingsSQL()
+        Else
+            SaveUserSettings()
+        End If
     End Sub
 
 #End Region

@@ -315,12 +315,29 @@ Partial Public Class frmMDI
 
     End Sub
 
+    ''' <summary>
+    ''' Ticks the chosen item alone, as the dynamic menu does, and sets its exchange as the default.
+    ''' </summary>
     Private Sub SetDefaultExchange(ByRef pmntdefaultExchange As MenuItem)
-
+        For Each lmntExchange As MenuItem In mtnDefaultExchange.MenuItems
+            lmntExchange.Checked = lmntExchange Is pmntdefaultExchange
+        Next
+        SetDefaultExchange(pmntdefaultExchange.Text)
     End Sub
 
+    ''' <summary>
+    ''' Shows the exchanges of the login only and ticks the default exchange among them.
+    ''' </summary>
     Private Sub SetVisibilityOfDefaultExchanges()
-
+        mntDefaultNORVEVO.Visible = gobjUtilityEMS.IsValidExchange(Constants.General.EX_NORVEVO_VALUE)
+        mntDefaultBSE.Visible = gobjUtilityEMS.IsValidExchange(Constants.General.EX_BSE_VALUE)
+        mntDefaultNCDEX.Visible = gobjUtilityEMS.IsValidExchange(Constants.General.EX_NCDEX_VALUE)
+        mntDefaultNMCE.Visible = gobjUtilityEMS.IsValidExchange(Constants.General.EX_NMCE_VALUE)
+        mntDefaultMCX.Visible = gobjUtilityEMS.IsValidExchange(Constants.General.EX_MCX_VALUE)
+        mntDefaultGBOT.Visible = gobjUtilityEMS.IsValidExchange(Constants.General.EX_GBOT_VALUE)
+        For Each lmntExchange As MenuItem In mtnDefaultExchange.MenuItems
+            lmntExchange.Checked = lmntExchange.Visible AndAlso lmntExchange.Text.Trim.ToUpper = gstrDefaultExchange.Trim.ToUpper
+        Next
     End Sub
 
     ''' <summary>
