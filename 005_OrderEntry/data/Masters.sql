@@ -42,6 +42,9 @@ CREATE TABLE NCDEXContracts (
     NCDPriceDenominator INTEGER, NCDPriceUnit VARCHAR(20), NCDQuantityUnit VARCHAR(20),
     NCDDeliveryUnit VARCHAR(20), NCDDeliveryLotQuantity INTEGER, NCDSequenceId INTEGER);
 
+-- NCDEX commodity futures (exchange 3, market 3, segment 5 COMMFUTURES).
+INSERT INTO NCDEXContracts VALUES (300001, 300001, 'FUTCOM', 'SOYBEAN', 1608422400, '20-Dec-2030', -1, 'XX', 10, 100, 'SOYBEAN 20DEC2030', '', '', 1, 1, 'Qtl', 'MT', 'MT', 10, 1);
+
 CREATE TABLE NMCEContracts (
     NMID INTEGER, NMToken INTEGER, NMInstrumentType VARCHAR(10), NMProductType VARCHAR(10),
     NMAssetCode VARCHAR(20), NMExpiryDate INTEGER, NMDisplayExpiryDate VARCHAR(20), NMContractMonth VARCHAR(10),
@@ -74,6 +77,9 @@ CREATE TABLE BSECurrencyContracts (
     BCCMarketLot INTEGER, BCCCeilingDepth INTEGER, BCCSeriesName VARCHAR(50), BCCSeriesCode VARCHAR(50),
     BCCPQFactor VARCHAR(10), BCCExpirationTime VARCHAR(20), BCCTickSize INTEGER, BCCSequenceId INTEGER);
 
+-- BSE currency futures, as the code reads them under USE (exchange 7, market 4); prices x10000.
+INSERT INTO BSECurrencyContracts VALUES (700001, 700001, 'FUTCUR', 'FUT', 'EURINR', 1609027200, '27-Dec-2030', 'DEC2030', -1, '', 'XX', 0, 1000, 0, 'EURINR 27DEC2030', 'EURINR', '1', '', 25, 1);
+
 -- NORVEVO currency futures (exchange 2, market 4, segment 2 FUTURES); prices x10000.
 CREATE TABLE NORVEVOCurrencyContracts (
     NCCID INTEGER, NCCSequenceId INTEGER, NCCContractToken INTEGER, NCCInstrument VARCHAR(10),
@@ -96,6 +102,9 @@ CREATE TABLE MCXCurrencyContracts (
     MCCDisplayExpiryDate VARCHAR(20), MCCContractDescription VARCHAR(50), MCCQuotationUnit VARCHAR(20),
     MCCQuotationMetric VARCHAR(20), MCCBoardLot INTEGER, MCCPriceTick INTEGER, MCCPQFactor VARCHAR(10),
     MCCSequenceId INTEGER);
+
+-- MCX currency futures (exchange 5, market 4, segment 2 FUTURES); prices x10000.
+INSERT INTO MCXCurrencyContracts VALUES (260001, 260001, 'FUTCUR', 0, 'USDINR', -1, 'XX', 1609027200, '27-Dec-2030', 'USDINR 27DEC2030', '1', 'USD', 1000, 25, '1', 1);
 
 -- Servlets to be called over https (UtilityScritSql.GetSecureServletList); none, the stand-in is http.
 CREATE TABLE SecureServlets (ServletNames VARCHAR(100));

@@ -309,6 +309,8 @@ Public Module Admin
         lobjValues(UserBean.f_Status) = USER_STATUS_ACTIVE
         lobjValues(UserBean.f_Password) = pobjUser.Password
         lobjValues(UserBean.f_TransactionPassword) = pobjUser.TransactionPassword
+        ' The seeded users belong to the administrator, as the users he adds do (frmUser sends its id).
+        lobjValues(UserBean.f_OwnerId) = CStr(Store.FindUser("ADMIN").Id)
         SyncLock Store.Lock
             If mobjUserValues.ContainsKey(pobjUser) Then
                 For Each lobjField As KeyValuePair(Of String, String) In mobjUserValues(pobjUser)

@@ -92,6 +92,9 @@ Public Module Market
         AddContract("240001", General.EX_MCX_VALUE, General.MKT_COMMODITIES_VALUE, General.SGT_COMM_FUTURES_VALUE, General.INSTRUMENT_TYPE_COMMODITY_FUTURE, "GOLD", 1607126400, "05-Dec-2030", 1, 1, 60000)
         AddContract("240002", General.EX_MCX_VALUE, General.MKT_COMMODITIES_VALUE, General.SGT_COMM_FUTURES_VALUE, General.INSTRUMENT_TYPE_COMMODITY_FUTURE, "SILVER", 1607126400, "05-Dec-2030", 30, 1, 70000)
         AddContract("5001", General.EX_NORVEVO_VALUE, General.MKT_CURRENCY_VALUE, General.SGT_FUTURES_VALUE, General.INSTRUMENT_TYPE_FUTURE_CURRENCY, "USDINR", 1609027200, "27-Dec-2030", 1000, 0.0025, 83.25)
+        AddContract("260001", General.EX_MCX_VALUE, General.MKT_CURRENCY_VALUE, General.SGT_FUTURES_VALUE, General.INSTRUMENT_TYPE_FUTURE_CURRENCY, "USDINR", 1609027200, "27-Dec-2030", 1000, 0.0025, 83.25)
+        AddContract("300001", General.EX_NCDEX_VALUE, General.MKT_COMMODITIES_VALUE, General.SGT_COMM_FUTURES_VALUE, General.INSTRUMENT_TYPE_COMMODITY_FUTURE, "SOYBEAN", 1608422400, "20-Dec-2030", 10, 1, 4500)
+        AddContract("700001", General.EX_USE_VALUE, General.MKT_CURRENCY_VALUE, General.SGT_FUTURES_VALUE, General.INSTRUMENT_TYPE_FUTURE_CURRENCY, "EURINR", 1609027200, "27-Dec-2030", 1000, 0.0025, 90.5)
         For Each lstrName As String In New String() {"NVX50"}.Concat(AsianIndices).Concat(USIndices)
             Indices(lstrName) = New Double() {20000 + mobjRandom.Next(20000), 0}
             Indices(lstrName)(1) = Indices(lstrName)(0)

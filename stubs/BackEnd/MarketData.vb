@@ -452,12 +452,21 @@ Public Module MarketData
                     mobjMasters("SC").Rows.Add(New Dictionary(Of String, String) From {{"SCID", .Token}, {"SCSymbol", .Symbol}, {"SCCompanyName", .Name}, {"SCSeries", .Series}, _
                         {"NSCID", .Token}, {"NSCToken", .Token}, {"NSCSymbol", .Symbol}, {"NSCSeries", .Series}, {"NSCName", .Name}, {"BSCID", "-1"}, {"NSCBoardLotQuantity", CStr(.Lot)}, {"NSCTickSize", Servlets.Number(.Tick * 100)}, {"SCPermissions", "31"}, {"SCROWSTATE", "1"}})
                 Else
-                    Dim lstrPrefix As String = If(.Exchange = General.EX_MCX_VALUE, "MC", If(.Market = General.MKT_CURRENCY_VALUE, "NCC", "NCN"))
+                    Dim lstrPrefix As String = If(.IsCurrency, "NCC", "NCN")
+                    Select Case .Exchange
+                        Case General.EX_MCX_VALUE : lstrPrefix = If(.IsCurrency, "MCC", "MC")
+                        Case General.EX_NCDEX_VALUE : lstrPrefix = "NCD"
+                        Case General.EX_USE_VALUE : lstrPrefix = "BCC"
+                    End Select
                     Dim lobjTable As MasterTable = mobjMasters(lstrPrefix)
-                    lobjTable.Rows.Add(New Dictionary(Of String, String) From {{lobjTable.Columns(0), .Token}, {lobjTable.Columns(1), .Token}, {lobjTable.Columns(2), .InstrumentType}, _
+                    Dim lobjRow As New Dictionary(Of String, String) From {{lobjTable.Columns(0), .Token}, {lobjTable.Columns(1), .Token}, {lobjTable.Columns(2), .InstrumentType}, _
                         {lobjTable.Columns(3), .Symbol}, {lobjTable.Columns(4), .DisplayExpiry}, {lobjTable.Columns(5), If(.Strike > 0, .Text(.Strike), "")}, {lobjTable.Columns(6), .OptionType}, _
                         {lstrPrefix & "Name", .Name}, {lstrPrefix & "BoardLotQuantity", CStr(.Lot)}, {lstrPrefix & "TickSize", .Text(.Tick)}, {lstrPrefix & "ROWSTATE", "1"}, _
-                        {lstrPrefix & "ContractToken", .Token}, {lstrPrefix & "Instrument", .InstrumentType}, {lstrPrefix & "BoardLotQty", CStr(.Lot)}})
+                        {lstrPrefix & "ContractToken", .Token}, {lstrPrefix & "Instrument", .InstrumentType}, {lstrPrefix & "BoardLotQty", CStr(.Lot)}, _
+                        {lstrPrefix & "BoardLot", CStr(.Lot)}, {lstrPrefix & "PriceTick", .Text(.Tick)}, {lstrPrefix & "MarketLot", CStr(.Lot)}}
+                    ' frmContractMCXCurrency shows its details in the MCX screen's fields (MC names).
+                    If lstrPrefix = "MCC" Then lobjRow = lobjRow.Concat(lobjRow.Select(Function(f) New KeyValuePair(Of String, String)("MC" & f.Key.Substring(3), f.Value))).ToDictionary(Function(f) f.Key, Function(f) f.Value)
+                    lobjTable.Rows.Add(lobjRow)
                 End If
             End With
         Next
@@ -487,8 +496,8 @@ Public Module MarketData
     ''' <summary>
     ''' Rows whose symbol (column 1 for securities, 3 for contracts) starts with symbol, and that
     ''' match series, companyname, instrumenttype, optiontype and contractId when given:
-    ''' "0|count~row~..." (the screen puts its header record in after record 0), or the error
-    ''' form when none match.
+    ''' "0|count~row~..." (the screen puts its header record in after record 0), or "1|message"
+    ''' when none match (the screens show the reply from its third character).
     ''' </summary>
     Private Function SearchMaster(ByVal pobjRequest As ServletRequest, ByVal pobjTable As MasterTable) As String
         Dim lblnSecurity As Boolean = pobjTable.Prefix = "SC"
@@ -510,7 +519,7 @@ Public Module MarketData
                 End If
             Next
         End SyncLock
-        If lobjRows.Count = 0 Then Return Servlets.Failure("No records found for " & pobjRequest(SearchConstants.PARAMSYMBOL))
+        If lobjRows.Count = 0 Then Return "1|" & Servlets.Clean("No records found for " & pobjRequest(SearchConstants.PARAMSYMBOL))
         Return General.SUCCESS_FLAG & "|" & lobjRows.Count & String.Concat(lobjRows.Select(Function(r) "~" & r))
     End Function
 

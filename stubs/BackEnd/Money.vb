@@ -414,7 +414,8 @@ Public Module Money
     ''' frmUserMarginDetail (USBackOfficeId, USLOGINID): two lists in one reply. The deposits (ID,
     ''' the key mask and key that pick their margin rows, free balance) and then the margin each
     ''' open position blocks, its first column exchange^market^segment^ (the screen drops the
-    ''' last character before matching a deposit's key).
+    ''' last character before matching a deposit's key, so every margin row carries one: no
+    ''' totals row).
     ''' </summary>
     Public Function ListMargins(ByVal pobjRequest As ServletRequest) As String
         Dim lobjUser As User = Account(pobjRequest, pobjRequest(UserBean.f_BackOfficeId))
@@ -423,7 +424,6 @@ Public Module Money
             "Margin Blocked:" & ListReply.NUMBER, "Free Balance:" & ListReply.NUMBER)
         Dim lobjMargins As New ListReply("Key:" & ListReply.HIDDEN, "Account", "Exchange", "Segment", "Symbol", "Series/Expiry", "Net Qty:" & ListReply.NUMBER, "LTP:" & ListReply.NUMBER, _
             "Exposure:" & ListReply.NUMBER, "Margin %:" & ListReply.NUMBER, "Margin:" & ListReply.NUMBER)
-        Dim ldblMargin, ldblExposure As Double
         SyncLock Store.Lock
             For Each lobjDeposit As MoneyRecord In Deposits.Where(Function(d) d.User Is lobjUser)
                 Dim lstrMask As String = String.Concat(DepositKey(lobjDeposit).Split("^"c).Select(Function(p) If(p = "", General.YESNO_N, General.YESNO_Y)))
@@ -438,13 +438,10 @@ Public Module Money
                         {"Exchange", Market.ExchangeName(.Scrip.Exchange)}, {"Segment", Market.SegmentName(.Scrip.Segment)}, {"Symbol", .Scrip.Symbol}, {"Series/Expiry", ScripName(.Scrip)}, _
                         {"Net Qty", CStr(.NetQuantity)}, {"LTP", .Scrip.Text(.Scrip.Ltp)}, {"Exposure", Servlets.Number(ldblValue)}, _
                         {"Margin %", Servlets.Number(MarginPart(.User, .Scrip, .Delivery) * 100)}, {"Margin", Servlets.Number(Margin(lobjPosition))}})
-                    ldblMargin += Margin(lobjPosition)
-                    ldblExposure += ldblValue
                 End With
             Next
         End SyncLock
-        If lobjMargins.Count > 0 Then lobjMargins.AddRow(New Dictionary(Of String, String) From {{"Exposure", Servlets.Number(ldblExposure)}, {"Margin", Servlets.Number(ldblMargin)}})
-        Return lobjDeposits.Reply() & "~" & lobjMargins.Reply(True)
+        Return lobjDeposits.Reply() & "~" & lobjMargins.Reply()
     End Function
 
 #End Region
