@@ -134,4 +134,18 @@ Public Class AdminScreensTests
         Assert.Equal({"Please fill all the Requirements", "Profile BASIC Successfully Added", "Profile BASICPLUS Successfully Updated"}, mobjMessages)
     End Sub
 
+    <Fact>
+    Public Sub SeededUserSavesWithItsOwner()
+        Using lobjUsers As New frmUser
+            lobjUsers.Show()
+            Find(Of TextBox)(lobjUsers, "txtLoginId").Text = "TRADER1"
+            ' Its own Find, not the one of the contract margin list it hosts.
+            CType(lobjUsers.Controls.Find("btnFind", True).First(Function(c) c.Visible), Button).PerformClick()
+            Click(lobjUsers, "btnGetSelectedUser")
+            Click(lobjUsers, "btnEditUser")
+            Click(lobjUsers, "btnSaveUser")
+        End Using
+        Assert.Equal({"User Successfully Updated"}, mobjMessages)
+    End Sub
+
 End Class
