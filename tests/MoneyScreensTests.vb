@@ -91,9 +91,9 @@ Public Class MoneyScreensTests
     <Fact>
     Public Sub DPTransferOpensTheReportOfTheAccount()
         LogIn("TRADER1", "pass123")
+        ' As View > DP Transfer (frmMDI.OpenDPTransfer) opens it.
         Using lobjTransfer As New frmDPTransfer
             lobjTransfer.Show()
-            GetType(Form).GetMethod("OnActivated", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(lobjTransfer, {EventArgs.Empty})
             Dim lobjBrowser As AxSHDocVw.AxWebBrowser = lobjTransfer.Controls.OfType(Of AxSHDocVw.AxWebBrowser).Single
             ' The report's names come from RenmeRio.exe.config (GUI.Constants), which the tests lack.
             Assert.StartsWith("http://" & HTTPRequestHelper.HTTPHelper.ServerCurrent & "/", lobjBrowser.LocationURL)

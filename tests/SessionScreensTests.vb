@@ -1,4 +1,3 @@
-Imports System.Reflection
 Imports Finisar.SQLite
 Imports RecordSplitter
 Imports Utilities.UtilitiesHelper
@@ -51,7 +50,7 @@ Public Class SessionScreensTests
     End Sub
 
     ' Job 27: Tools > My History; the address is built on load and sent to the browser when the
-    ' window is activated (here by the call a window manager's activation makes).
+    ' window is shown as the menu (frmMDI.OpenMyHistory) shows it.
     <Fact>
     Public Sub HistoryReportOpensTheAddressBuiltFromTheSettingsAndTheLogin()
         GUI.Constants.WEB_HISTORY_REPORT = "http://127.0.0.1:8085/HistoryReport"
@@ -64,7 +63,6 @@ Public Class SessionScreensTests
         gobjUtilityLoginDetails.LoginKeyValue = "key13"
         Using lfrmReport As New frmReportHistory
             lfrmReport.Show()
-            GetType(Form).GetMethod("OnActivated", BindingFlags.Instance Or BindingFlags.NonPublic).Invoke(lfrmReport, {EventArgs.Empty})
             Assert.Equal("http://127.0.0.1:8085/HistoryReport?LK=key13&USID=101", CType(lfrmReport.Controls(0), AxSHDocVw.AxWebBrowser).LocationURL)
         End Using
     End Sub

@@ -39,6 +39,7 @@ Public Class frmDPTransfer
         ' The address is built only once, here. Later changes to the login details are not picked
         ' up while the form stays loaded.
         GenerateUrl()
+        ActivatedWhenShown(Me, AddressOf frmDPTransfer_Activated)
     End Sub
 
     ''' <summary>

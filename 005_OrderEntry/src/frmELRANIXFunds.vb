@@ -40,6 +40,7 @@ Public Class frmELRANIXFunds
             System.Diagnostics.Debug.WriteLine("There was some error fetching OpenReportsInBrowser from config file from frmELRANIXFunds", Ex.Message)
         End Try
         GenerateUrl()
+        ActivatedWhenShown(Me, AddressOf frmELRANIXFunds_Activated)
 
     End Sub
 

@@ -25,6 +25,7 @@ Public Class frmReportBankTransaction
         End Try
 
         GenerateUrl()
+        ActivatedWhenShown(Me, AddressOf frmReportBankTransaction_Activated)
     End Sub
 
     Private Sub frmReportBankTransaction_Activated(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Activated

@@ -25,6 +25,7 @@ Public Class frmReportDaily
         End Try
 
         GenerateUrl()
+        ActivatedWhenShown(Me, AddressOf frmReportDaily_Activated)
     End Sub
 
     Private Sub frmReportDaily_Activated(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Activated

@@ -25,6 +25,7 @@ Public Class frmReportHistory
         End Try
 
         GenerateUrl()
+        ActivatedWhenShown(Me, AddressOf frmReportHistory_Activated)
     End Sub
 
     Private Sub frmReportHistory_Activated(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Activated

@@ -33,6 +33,7 @@ Public Class frmReportPayOut
         End Try
 
         GenerateUrl()
+        ActivatedWhenShown(Me, AddressOf frmReportPayOut_Activated)
     End Sub
 
     ''' <summary>

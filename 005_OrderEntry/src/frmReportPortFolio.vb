@@ -36,6 +36,7 @@ Public Class frmReportPortFolio
         End Try
 
         GenerateUrl()
+        ActivatedWhenShown(Me, AddressOf frmReportPortFolio_Activated)
     End Sub
 
     ''' <summary>

@@ -33,6 +33,7 @@ Public Class frmReportsAdmin
         End Try
 
         GenerateUrl()
+        ActivatedWhenShown(Me, AddressOf frmReportsAdmin_Activated)
     End Sub
 
     ''' <summary>

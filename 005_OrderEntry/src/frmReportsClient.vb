@@ -34,6 +34,7 @@ Public Class frmReportsClient
         End Try
 
         GenerateUrl()
+        ActivatedWhenShown(Me, AddressOf frmReportsClient_Activated)
     End Sub
 
     ''' <summary>

@@ -131,6 +131,17 @@ Partial Module modMDI
     End Function
 
     ''' <summary>
+    ''' Mono does not raise Activated when a top-level window is shown here, so a window that does
+    ''' its work in Activated has pobjActivated run once when it is first shown, unless Activated
+    ''' came first (as on Windows). Called from the window's Load.
+    ''' </summary>
+    Public Sub ActivatedWhenShown(ByVal pfrmForm As Form, ByVal pobjActivated As EventHandler)
+        Dim lblnActivated As Boolean
+        AddHandler pfrmForm.Activated, Sub() lblnActivated = True
+        AddHandler pfrmForm.Shown, Sub(sender, e) If Not lblnActivated Then pobjActivated(sender, e)
+    End Sub
+
+    ''' <summary>
     ''' Gets the comma separated list of ports from a comma separated list of IP:Port entries
     ''' </summary>
     ''' <param name="pstrIPPorts">Comma separated IP:Port entries</param>
