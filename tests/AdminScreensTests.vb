@@ -114,6 +114,41 @@ Public Class AdminScreensTests
         Assert.Equal(0, PendingOrders())
     End Sub
 
+    ' Admin > Download Bank Transaction, without dates, after a trade of TRD101: the message names the file written.
+    <Fact>
+    Public Sub BankTransactionDownloadNamesTheFileItWrote()
+        Dim lobjOrder As New OrderEntry.CashOrderEntry(New OrderEntry.CashOrderInfo With {.Mode = OrderEntry.CashOrderEntry.MODES.Add,
+            .Exchange = "NORVEVO", .Market = Constants.General.MKT_EQUITY, .Symbol = "ACME", .Series = "EQ", .Volume = "3", .Price = "1100.00",
+            .BuySellIndicator = Constants.General.BUY_VALUE, .BookType = Constants.General.ORDER_TYPE_RL_VALUE, .BackOfficeId = "TRD101"})
+        lobjOrder.BusinessLogic = gobjBusinessLogic
+        Assert.True(lobjOrder.SaveOrder(""))
+        Using lobjDownload As New frmDownloadBankTransaction
+            lobjDownload.Show()
+            Find(Of DateTimePicker)(lobjDownload, "dtpStartDateTime").Checked = False
+            Find(Of DateTimePicker)(lobjDownload, "dtpEndDateTime").Checked = False
+            Click(lobjDownload, "btnDownload")
+        End Using
+        Assert.StartsWith("Download Complete : ", mobjMessages.Single)
+        Assert.True(File.Exists(mobjMessages.Single.Substring(20)), mobjMessages.Single)
+    End Sub
+
+    ' File > Open Admin Messages (slot 0, as frmMDI.OpenAdminMessages makes it) lists each admin
+    ' message (63, as the stand-in pushes it) that the main window receives.
+    <Fact>
+    Public Sub OpenAdminMessagesListsTheMessagesReceived()
+        gblnShowAdminPopUp = False
+        gfrmMessages(0) = New frmMessages With {.Text = "Admin Messages"}
+        Using lobjMain As New frmMDI
+            gfrmMessages(0).Show()
+            lobjMain.InteractiveMessageReceived(Nothing, New SocketConnection.MessageArrivedEventArgs("63|1|ADMIN|10:15:00|Market closes at 3"))
+            Dim lobjList As ListBox = Find(Of ListBox)(gfrmMessages(0), "lstMessages")
+            WaitFor(Function() lobjList.Items.Count > 0)
+            Assert.Equal({"10:15:00   ADMIN(10:15:00) :Market closes at 3"}, lobjList.Items.Cast(Of String))
+            gfrmMessages(0).Dispose()
+        End Using
+        gblnShowAdminPopUp = True
+    End Sub
+
     <Fact>
     Public Sub ProfileLoadedForEditTakesANewNameIntoTheList()
         Using lobjProfiles As New frmProfile

@@ -118,7 +118,7 @@ Partial Public Class frmDownloadBankTransaction
                 objStreamWriter.Close()
 
                 Me.Cursor = Cursors.Default
-                MessageBox.Show("Download Complete : " & strFileName, gstrMyTitle, MessageBoxButtons.OK, MessageBoxIcon.Information)
+                MessageBox.Show("Download Complete : " & strTextFileName, gstrMyTitle, MessageBoxButtons.OK, MessageBoxIcon.Information)
             End If
         Catch Exp As Exception
             Me.Cursor = Cursors.Default

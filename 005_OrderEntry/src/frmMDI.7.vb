@@ -217,6 +217,10 @@ Partial Public Class frmMDI
                         If Not gfrmClientMessages Is Nothing Then
                             gfrmClientMessages.AddMessages(strMessage)
                         End If
+                        ' File > Open Admin Messages (slot 0) lists it in the 59 layout it reads: id, time, exchange, segment, text.
+                        If Not gfrmMessages(0) Is Nothing AndAlso Not gfrmMessages(0).IsDisposed Then
+                            gfrmMessages(0).BeginInvoke(New MessageArrivedDelegate(AddressOf gfrmMessages(0).MessageArrived), New Object() {"63|" & objRecordHelper.getField(0, 3) & "|||" & strMessage})
+                        End If
                         If UCase(strMessage).IndexOf("LIMIT SET SUCCESSFULLY") >= 0 Or UCase(strMessage).IndexOf("LIMITS SET SUCCESSFULLY") >= 0 Then
                             Dim objConfirmationDialogue As frmCMExchangeLimit = GetHandleFormAlreadyOpen(GetType(frmCMExchangeLimit))
                             If Not objConfirmationDialogue Is Nothing Then
