@@ -40,6 +40,7 @@ Public Class frmELRANIXStocks
             System.Diagnostics.Debug.WriteLine("There was some error fetching OpenReportsInBrowser from config file from frmELRANIXStocks", Ex.Message)
         End Try
         GenerateUrl()
+        ActivatedWhenShown(Me, AddressOf frmELRANIXStocks_Activated)
     End Sub
 
     Private Sub GenerateUrl()

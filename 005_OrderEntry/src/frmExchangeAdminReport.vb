@@ -37,6 +37,7 @@ Partial Public Class frmExchangeAdminReport
             Debug.WriteLine("There was some error fetching OpenReportsInBrowser from config file from frmReportOtherServices", ex.Message)
         End Try
         GenerateUrl()
+        ActivatedWhenShown(Me, AddressOf frmReportsClient_Activated)
     End Sub
 
     ''' <summary>

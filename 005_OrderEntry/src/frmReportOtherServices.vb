@@ -35,6 +35,7 @@ Public Class frmReportOtherServices
         End Try
 
         GenerateUrl()
+        ActivatedWhenShown(Me, AddressOf frmReportOtherServices_Activated)
     End Sub
 
     ''' <summary>

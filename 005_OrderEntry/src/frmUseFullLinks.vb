@@ -10,6 +10,7 @@ Public Class frmUseFullLinks
         InitializeComponent()
         mstrURL = pstrURL
         Me.Text = pstrTitle
+        ActivatedWhenShown(Me, AddressOf frmUseFullLinks_Activated)
     End Sub
 
     ''' <summary>

@@ -33,6 +33,7 @@ Public Class frmWebSite
         End Try
 
         GenerateUrl()
+        ActivatedWhenShown(Me, AddressOf frmWebSite_Activated)
 
     End Sub
     ''' <summary>
