@@ -237,6 +237,26 @@ Public Class ChartTests
     End Sub
 
     <Fact>
+    Public Sub ANewBarSizeRedrawsTheActiveChartFromItsOwnBars()
+        mobjServer.Replies("I") = Reply("1001^2^1", Enumerable.Range(0, 7).Select(Function(m) New Object() {Date.Today.AddHours(9.25).AddMinutes(m), 1000 + m, 100}).ToArray())
+        Dim lobjMain As Chart.frmChartsExe = OpenChartsExe("1001^2^1")
+        Using New DialogWatcher(Function(pobjForm As Form) False)
+            Try
+                WaitForChart(lobjMain, 7).Activate()
+                ' Nothing newer on the server: the five-minute bars come from the seven kept ones,
+                ' the first bar taking six of them (dividedata).
+                mobjServer.Replies("I") = Reply("1001^2^1")
+                Find(Of ComboBox)(lobjMain, "CboIntraData").SelectedIndex = 1
+                Dim lobjData(,) As Object = CType(Find(Of AxMSChart20Lib.AxMSChart)(WaitForChart(lobjMain, 2)).ChartData, Object(,))
+                Assert.Equal({1005.0, 600.0, 1006.0, 100.0}, {lobjData(1, 1), lobjData(1, 2), lobjData(2, 1), lobjData(2, 2)})
+                Assert.Contains(mobjServer.Requests, Function(r) r.StartsWith("/DataForFinChart Token=1001^2^1&ChartType=I&MaxID=7&"))
+            Finally
+                CloseChartsExe(lobjMain)
+            End Try
+        End Using
+    End Sub
+
+    <Fact>
     Public Sub HistoricalChartComesFromTheFilterAfterTheMissingDatesAreDownloaded()
         Dim ldteTo As Date = Date.Today.AddDays(-1)
         mobjServer.Replies("H") = Reply("1002^2^1", {ldteTo.AddDays(-2), 498.5, 7000}, {ldteTo, 502.25, 9000})

@@ -369,6 +369,7 @@ Public Class frmChartsExe
     Private Sub fetchChartData(ByVal pstrToken As String, ByVal pintchartType As Short)
         Dim larrSymbols As ArrayList
         Try
+            mstrKey = pstrToken
 
             If pintchartType = 1 Then
                 larrSymbols = New ArrayList
@@ -642,8 +643,8 @@ Public Class frmChartsExe
         Catch ex As Exception
 
         Finally
-            ' mstrKey is cleared after every chart is shown, so anything that needs the key
-            ' afterwards must rebuild it the way DisplayChart does.
+            ' mstrKey is cleared after every chart is shown; fetchChartData sets it again from the
+            ' key it is given (a new bar size passes the active chart's key).
             mstrKey = ""
             Me.Invoke(ShowStatus, "", False)
         End Try
