@@ -674,7 +674,8 @@ Public Class frmChartsExe
 
             Me.FrmDt.Focus()
         Else
-            Me.CboIntraData.Visible = False
+            ' The bar size (1 to 60 minutes or custom) stands where the historical dates stand.
+            Me.CboIntraData.Visible = True
             ' Changing this index raises CboIntraData_SelectedIndexChanged, which can refresh the
             ' active intraday chart.
             Me.CboIntraData.SelectedIndex = 0
