@@ -499,7 +499,9 @@ Partial Public Class frmMDI
 
 
         If tabIndicesBoard.SelectedIndex = 1 Then
-
+            ' The Other Markets tab fetches the indices of its selected sub-tab, as a change of
+            ' sub-tab does.
+            tabOtherIndicesBoard_SelectedIndexChanged(sender, e)
         End If
 
     End Sub
