@@ -35,7 +35,6 @@ Public Class frmMarketByPrice
     Private Const FLD_TOKEN As Integer = 4
     Private Const FLD_VOLUME As Integer = 7
     Private Const FLD_LTP As Integer = 8
-    Private Const FLD_CHANGE_SIGN As Integer = 9
     Private Const FLD_CHANGE As Integer = 10
     Private Const FLD_CHANGE_PERCENT As Integer = 11
     Private Const FLD_LTQ As Integer = 12
@@ -347,7 +346,7 @@ Public Class frmMarketByPrice
                     .EndUpdate()
                 End With
                 mlblDetails(lintPane).Text = "LTP " & Field(lstrFields, FLD_LTP) & "   LTQ " & Field(lstrFields, FLD_LTQ) & _
-                    "   LTT " & Field(lstrFields, FLD_LTT) & "   Chg " & Field(lstrFields, FLD_CHANGE_SIGN) & Field(lstrFields, FLD_CHANGE) & _
+                    "   LTT " & Field(lstrFields, FLD_LTT) & "   Chg " & Field(lstrFields, FLD_CHANGE) & _
                     " (" & Field(lstrFields, FLD_CHANGE_PERCENT) & "%)" & vbCrLf & _
                     "Open " & Field(lstrFields, FLD_OPEN) & "   High " & Field(lstrFields, FLD_HIGH) & "   Low " & Field(lstrFields, FLD_LOW) & _
                     "   Close " & Field(lstrFields, FLD_CLOSE) & vbCrLf & _
