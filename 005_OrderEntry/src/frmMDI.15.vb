@@ -93,6 +93,11 @@ Partial Public Class frmMDI
                             If gblnLDBSelf OrElse gblnLDBAll Then
                                 mstrInsertData.Enqueue(pobjMessageArrivedEventArgs.MessageString)
                             End If
+                            ' A trade goes to the trade ticker, which draws on the status bar, so on
+                            ' the UI thread.
+                            If strMsgId = Constants.MessageIdentifiers.MESSAGE_TRADE_STREAM Then
+                                Me.BeginInvoke(New MessageArrivedDelegate(AddressOf mobjTradeTickerController.SetMessageOnTicker), New Object() {pobjMessageArrivedEventArgs.MessageString})
+                            End If
                         Else
                             'MsgIDs           : 82, net position
                             If Not blnNetPositionEnqueued Then
