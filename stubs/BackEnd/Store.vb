@@ -136,7 +136,9 @@ Public Module Store
         Dim lobjUser As New User With {.Id = plngId, .LoginId = pstrLoginId, .Password = pstrPassword, .TransactionPassword = pstrTransactionPassword, _
             .BackOfficeId = pstrBackOfficeId, .FirstName = pstrFirstName, .LastName = pstrLastName, .UserType = pintUserType}
         Users.Add(lobjUser)
-        lobjUser.DefaultMarketWatchId = MarketWatchServlets.CreateMarketWatch(lobjUser, "Default", 1, "^" & General.EX_NORVEVO_VALUE & "^" & General.MKT_EQUITY_VALUE, Nothing).Id
+        ' Exchange and market 0 are "All" (UtilityEMS's first entry), so the Default watch takes scrips and
+        ' contracts of every market.
+        lobjUser.DefaultMarketWatchId = MarketWatchServlets.CreateMarketWatch(lobjUser, "Default", 1, "^0^0", Nothing).Id
     End Sub
 
     ''' <summary>
