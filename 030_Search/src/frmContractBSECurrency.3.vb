@@ -400,6 +400,17 @@ Partial Public Class frmContractBSECurrency
         GetSelectedBSECurrencyContractDetails()
     End Sub
 
+    Protected Overrides Function ProcessDialogKey(ByVal keyData As System.Windows.Forms.Keys) As Boolean
+        ' Enter in the contract list gets the selected contract, as double-click does: a ListView
+        ' does not take Enter, which would press the AcceptButton (Find), as it still does
+        ' elsewhere. Before a search the button is disabled and Enter there does nothing.
+        If keyData = Keys.Enter AndAlso lstContract.Focused Then
+            btnGetSelectedContract.PerformClick()
+            Return True
+        End If
+        Return MyBase.ProcessDialogKey(keyData)
+    End Function
+
     Private Sub txtSymbol_LostFocus(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles txtSymbol.LostFocus
         If Not mobjUtilityScrip Is Nothing Then
             ' On leaving the symbol box, the expiry list is narrowed to that symbol and

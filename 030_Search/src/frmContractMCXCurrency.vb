@@ -336,10 +336,16 @@ Partial Public Class frmContractMCXCurrency
         GetSelectedContractDetails()
     End Sub
 
-    Private Sub lstContract_KeyDown(ByVal sender As System.Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles lstContract.KeyDown
-        ' Enter does nothing while the button is disabled, i.e. before a search.
-        If e.KeyCode = Keys.Enter Then Me.btnGetSelectedContract.PerformClick()
-    End Sub
+    Protected Overrides Function ProcessDialogKey(ByVal keyData As System.Windows.Forms.Keys) As Boolean
+        ' Enter in the contract list gets the selected contract, as double-click does: a ListView
+        ' does not take Enter, which would press the AcceptButton (Find), as it still does
+        ' elsewhere. Before a search the button is disabled and Enter there does nothing.
+        If keyData = Keys.Enter AndAlso lstContract.Focused Then
+            btnGetSelectedContract.PerformClick()
+            Return True
+        End If
+        Return MyBase.ProcessDialogKey(keyData)
+    End Function
 
     Private Sub txtSymbol_LostFocus(ByVal sender As Object, ByVal e As System.EventArgs) Handles txtSymbol.LostFocus
         ' Focus can leave before Load has set the helper.
