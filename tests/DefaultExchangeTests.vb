@@ -15,7 +15,7 @@ Public Class DefaultExchangeTests
             GetType(frmMDI).GetMethod("SetVisibilityOfDefaultExchanges", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(lobjMain, Nothing)
             Dim lobjItems As List(Of MenuItem) = lobjMain.Menu.MenuItems.Cast(Of MenuItem).SelectMany(Function(m) m.MenuItems.Cast(Of MenuItem)).
                 Single(Function(m) m.Text = "Default Exchange").MenuItems.Cast(Of MenuItem).ToList
-            Assert.Equal({"NORVEVO", "MCX"}, lobjItems.Where(Function(m) m.Visible).Select(Function(m) m.Text))
+            Assert.Equal({"NORVEVO", "NCDEX", "MCX"}, lobjItems.Where(Function(m) m.Visible).Select(Function(m) m.Text))
             lobjItems.Single(Function(m) m.Text = "MCX").PerformClick()
             Assert.Equal({"MCX"}, lobjItems.Where(Function(m) m.Checked).Select(Function(m) m.Text))
             gstrDefaultExchange = ""
