@@ -20,8 +20,8 @@ Public Module MarketData
         Public Volume As Long
     End Class
 
-    ''' <summary>A formula of the formula builder (FM fields), kept per back-office id.</summary>
-    Private Class FormulaRecord
+    ''' <summary>A formula of the formula builder (FM fields), kept per back-office id; a market watch's formula column holds it.</summary>
+    Public Class FormulaRecord
         Public Id As Long
         Public BackOfficeId As String
         Public Name As String
@@ -393,6 +393,13 @@ Public Module MarketData
             Next
         End SyncLock
         Return lobjList.Reply
+    End Function
+
+    ''' <summary>The formulas the user saved (the ones List Formula shows a user that is not an administrator).</summary>
+    Public Function FormulasOf(ByVal pobjUser As User) As List(Of FormulaRecord)
+        SyncLock Store.Lock
+            Return mobjFormulas.Where(Function(f) f.BackOfficeId = pobjUser.BackOfficeId).ToList
+        End SyncLock
     End Function
 
     Private Function DeleteFormula(ByVal pobjRequest As ServletRequest) As String

@@ -116,9 +116,14 @@ Public Module MarketWatchServlets
 
     ''' <summary>
     ''' Id|FieldId|LegId|Position|DisplayName|Formula|Width|Alignment|0|DataType|PositionInQuote|
-    ''' SortOrder|SortSequence|RowState, as frmMultiLegMW.GetColumnInfo writes it.
+    ''' SortOrder|SortSequence|RowState, as frmMultiLegMW.GetColumnInfo writes it. A formula column
+    ''' has field id 0, its formula's name and text, and no place in the quote: 027 evaluates it.
     ''' </summary>
     Private Function ColumnRecord(ByVal pobjColumn As MarketWatchColumn, ByVal pintPosition As Integer) As String
+        If pobjColumn.Formula IsNot Nothing Then
+            Return String.Join("|", pobjColumn.Id, "0", "0", pintPosition, Servlets.Clean(pobjColumn.Formula.Name), Servlets.Clean(pobjColumn.Formula.Text), pobjColumn.Width, _
+                "2", "0", CInt(GridConstants.DataType.DOUBLE), "", pobjColumn.SortOrder, pobjColumn.SortSequence, ROW_STATE)
+        End If
         Dim lobjField As FieldDefinition = mobjFields.First(Function(f) f.Id = pobjColumn.FieldId)
         Return String.Join("|", pobjColumn.Id, lobjField.Id, pobjColumn.LegId, pintPosition, lobjField.Name, "", pobjColumn.Width, _
             If(lobjField.Alignment = GridConstants.TextAlignment.RIGHT, 2, 0), "0", CInt(lobjField.DataType), lobjField.Position, pobjColumn.SortOrder, pobjColumn.SortSequence, ROW_STATE)
@@ -241,10 +246,19 @@ Public Module MarketWatchServlets
 
     ''' <summary>
     ''' Record 0 is the status and the header of the field block ("0||fields"), then one record
-    ''' per field (FieldId|Name|LegId|DisplayName|Default), then the formula block "0||0".
+    ''' per field (FieldId|Name|LegId|DisplayName|Default), then the formula block.
     ''' </summary>
     Public Function PreAdd(ByVal pobjRequest As ServletRequest) As String
-        Return General.SUCCESS_FLAG & "||" & FieldBlock() & "~" & General.SUCCESS_FLAG & "||0"
+        Return General.SUCCESS_FLAG & "||" & FieldBlock() & "~" & FormulaBlock(pobjRequest.User)
+    End Function
+
+    ''' <summary>
+    ''' "0||formulas", then one record per formula the user saved (View > List Formula):
+    ''' FMId|Name|Formula|NoOfLegs, as FillFormulaColumns lists them (name shown, legs in field 3).
+    ''' </summary>
+    Private Function FormulaBlock(ByVal pobjUser As User) As String
+        Dim lobjFormulas As List(Of MarketData.FormulaRecord) = MarketData.FormulasOf(pobjUser)
+        Return General.SUCCESS_FLAG & "||" & lobjFormulas.Count & String.Concat(lobjFormulas.Select(Function(f) "~" & String.Join("|", f.Id, Servlets.Clean(f.Name), Servlets.Clean(f.Text), f.NoOfLegs)))
     End Function
 
     Private Function FieldBlock() As String
@@ -266,11 +280,16 @@ Public Module MarketWatchServlets
             lobjRecords.Add(General.SUCCESS_FLAG & "||" & lobjWatch.Columns.Count)
             For lintIndex As Integer = 0 To lobjWatch.Columns.Count - 1
                 Dim lobjColumn As MarketWatchColumn = lobjWatch.Columns(lintIndex)
+                If lobjColumn.Formula IsNot Nothing Then
+                    Dim lstrFormula As String = Servlets.Clean(lobjColumn.Formula.Name)
+                    lobjRecords.Add(String.Join("|", lobjColumn.Id, ROW_STATE, "0", lintIndex, "0", lstrFormula, "1", lobjColumn.Formula.Id, lstrFormula, Servlets.Clean(lobjColumn.Formula.Text), lobjColumn.Formula.NoOfLegs))
+                    Continue For
+                End If
                 Dim lstrName As String = mobjFields.First(Function(f) f.Id = lobjColumn.FieldId).Name
                 lobjRecords.Add(String.Join("|", lobjColumn.Id, ROW_STATE, lobjColumn.LegId, lintIndex, lobjColumn.FieldId, lstrName, "1", "0", lstrName, "", lobjWatch.Legs))
             Next
             lobjRecords.Add(General.SUCCESS_FLAG & "||" & FieldBlock())
-            lobjRecords.Add(General.SUCCESS_FLAG & "||0")
+            lobjRecords.Add(FormulaBlock(pobjRequest.User))
             Return String.Join("~", lobjRecords)
         End SyncLock
     End Function
@@ -278,8 +297,9 @@ Public Module MarketWatchServlets
     ''' <summary>
     ''' Add and edit from the maintain form (MWName, MWNoOfLegs, MWFIELD4 and per column i
     ''' MWFFieldIdi, MWFLegIdi, MWFPositioni, MWFFIELD3i the width) and the column settings of an
-    ''' open watch (MWID and per column MWFIDi with its new MWFPositioni and width). Formula
-    ''' columns (MWFFMIdi without a field id) are not kept. The reply is the whole watch.
+    ''' open watch (MWID and per column MWFIDi with its new MWFPositioni and width). A formula
+    ''' column is MWFFMIdi, the id of one of the user's formulas, with field id 0; a column sent
+    ''' without it keeps the formula it had. The reply is the whole watch.
     ''' </summary>
     Public Function Save(ByVal pobjRequest As ServletRequest) As String
         SyncLock Store.Lock
@@ -300,7 +320,10 @@ Public Module MarketWatchServlets
                     .Width = If(Servlets.ToLong(pobjRequest(MarketWatchFieldBean.f_Field3 & lintIndex)) > 0, CInt(Servlets.ToLong(pobjRequest(MarketWatchFieldBean.f_Field3 & lintIndex))), 80)}
                 If pobjRequest(MarketWatchFieldBean.f_SortOrder & lintIndex) <> "" Then lobjColumn.SortOrder = pobjRequest(MarketWatchFieldBean.f_SortOrder & lintIndex)
                 If pobjRequest(MarketWatchFieldBean.f_SortSequence & lintIndex) <> "" Then lobjColumn.SortSequence = pobjRequest(MarketWatchFieldBean.f_SortSequence & lintIndex)
-                If mobjFields.Any(Function(f) f.Id = lobjColumn.FieldId) Then
+                Dim lstrFormulaId As String = pobjRequest(MarketWatchFieldBean.f_FMId & lintIndex).Trim
+                lobjColumn.Formula = MarketData.FormulasOf(pobjRequest.User).FirstOrDefault(Function(f) CStr(f.Id) = lstrFormulaId)
+                If lobjColumn.Formula Is Nothing AndAlso lobjOld IsNot Nothing Then lobjColumn.Formula = lobjOld.Formula
+                If lobjColumn.Formula IsNot Nothing OrElse mobjFields.Any(Function(f) f.Id = lobjColumn.FieldId) Then
                     lobjColumns.Add(New KeyValuePair(Of Integer, MarketWatchColumn)(CInt(Servlets.ToLong(pobjRequest(MarketWatchFieldBean.f_Position & lintIndex))), lobjColumn))
                 End If
             Next

@@ -81,6 +81,8 @@ Public Class MarketWatchColumn
     Public Width As Integer
     Public SortOrder As String = "0"
     Public SortSequence As String = "0"
+    ''' <summary>A formula column's formula (its field id is 0); Nothing for a field of a leg.</summary>
+    Public Formula As MarketData.FormulaRecord
 End Class
 
 Public Class MarketWatchToken
