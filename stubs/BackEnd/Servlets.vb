@@ -74,7 +74,14 @@ Public Module Servlets
         End If
         pobjRequest.Session = Store.FindSession(pobjRequest(LOGIN_KEY_NAME))
         If pobjRequest.Session Is Nothing AndAlso Not mobjOpenServlets.Contains(lstrName) Then Return Failure("Session expired. Please login again")
-        Return mobjHandlers(lstrName)(pobjRequest)
+        Return SessionServlets.ChosenColumns(pobjRequest, mobjHandlers(lstrName)(pobjRequest))
+    End Function
+
+    ''' <summary>
+    ''' The reply of a servlet's own handler, as it is before Call gives a list the user's columns.
+    ''' </summary>
+    Public Function HandlerReply(ByVal pstrName As String, ByVal pobjRequest As ServletRequest) As String
+        Return mobjHandlers(pstrName.TrimStart("/"c))(pobjRequest)
     End Function
 
     ''' <summary>

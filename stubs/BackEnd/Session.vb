@@ -1,7 +1,8 @@
 ' Plain stand-in for the trading server: the session and tools screens. Passwords (change, forgot
 ' with the new one "mailed" on the console and changed at the next login), the messages users send
 ' one another (stream line 63), the alerts users set on prices and indices (64 when one is met),
-' the exchange's market messages (59, 71), mail and SMS settings, and the order and trade downloads.
+' the exchange's market messages (59, 71), mail and SMS settings, the order and trade downloads, and
+' the columns each user chooses for the list screens, which every list reply of those screens gives.
 Imports System.Globalization
 Imports System.Threading
 Imports Constants
@@ -479,8 +480,30 @@ Public Module SessionServlets
 
 #Region "Column setup (021 frmScreenFields)"
 
-    ''' <summary>The list screens' fields on this server (SFId = place + 1): screen 92, List Login Info, as Admin.vb lists it.</summary>
-    Private ReadOnly mobjScreenFields As New Dictionary(Of String, String()) From {{"92", {"Login Id", "Backoffice Id", "Name", "Logged In At"}}}
+    ''' <summary>
+    ''' The list screens of ScreenId.txt that this server's lists fill, each with its list servlet
+    ''' ("?name=value" after it where one servlet fills two screens and the request tells which).
+    ''' A screen's fields are the shown columns of that list (SFId = place + 1). Not here: the
+    ''' watches (61, 141), the net position (86: the client keeps its columns in a file), screen 7
+    ''' (its reply holds two lists) and 145 (no list shows it).
+    ''' </summary>
+    Private ReadOnly mobjListScreens As New Dictionary(Of String, String) From {
+        {ScreenConstants.SCREEN_LIST_TRADES, OrderConstants.URL_LIST_TRADE}, {ScreenConstants.SCREEN_IPADDRESS, UserConstants.URL_LIST_I_P_ADDRESS},
+        {ScreenConstants.SCREEN_LIST_ACTIVITYLOG, OrderConstants.URL_LIST_ACTIVITYLOG}, {ScreenConstants.SCREEN_LIST_ORDER, OrderConstants.URL_LIST_ORDER},
+        {ScreenConstants.SCREEN_USER_STOCKS, UserConstants.URL_LIST_USER_STOCKS}, {ScreenConstants.SCREEN_TURNOVER_SUMMARY, RmsConstants.URL_TURNOVER_SUMMARY},
+        {ScreenConstants.SCREEN_MARGIN_SUMMARY, RmsConstants.URL_MARGIN_SUMMARY}, {ScreenConstants.SCREEN_TURNOVER_DETAILS, RmsConstants.URL_TURNOVER_DETAILS},
+        {ScreenConstants.SCREEN_MARGIN_DETAILS, RmsConstants.URL_MARGIN_DETAILS}, {ScreenConstants.SCREEN_LIMIT_SUMMARY, RmsConstants.URL_VIEW_LIMITSSUMMARY},
+        {ScreenConstants.SCREEN_LIST_CONTRACTMARGIN, ContractMarginBean.SERVLET_NAME_LIST_CONTRACT_MARGIN}, {ScreenConstants.SCREEN_LIST_RIGHTLIMITS, "ListRightLimit"},
+        {ScreenConstants.SCREEN_LIST_USERDEPOSIT, UserDepositBean.SERVLET_NAME_LIST_USER_DEPOSIT}, {ScreenConstants.SCREEN_LIST_TRADINGRIGHTS, TradingRights.SERVLET_NAME_LIST_TRADING_RIGHT},
+        {ScreenConstants.SCREEN_LIST_TOPGAINERS, TopGainerBean.SERVLET_NAME_LIST_TOP_GAINERS}, {ScreenConstants.SCREEN_LIST_TOPLOSERS, TopLoserBean.SERVLET_NAME_LIST_TOP_LOSERS},
+        {ScreenConstants.SCREEN_LIST_MOSTACTIVEBYVALUE, MostActiveByValueBean.SERVLET_NAME_LIST_MOSTACTIVE_BY_VALUE},
+        {ScreenConstants.SCREEN_LIST_MOSTACTIVEBYVOLUME, MostActiveByVolumeBean.SERVLET_NAME_LIST_MOSTACTIVE_BY_VOLUME},
+        {ScreenConstants.SCREEN_LIST_MARKETMOVEMENT, SecurityByQuarterBean.SERVELET_NAME_LIST_SECURITY_BY_QUARTER}, {"92", "CurrentlyLoggedInUser"},
+        {ScreenConstants.SCREEN_LIST_INDEXMOVEMENT, MarketConstants.URL_LIST_INDICES_BY_QUARTER}, {ScreenConstants.SCREEN_LIST_USEREXCHANGEIDENTIFIER, UserConstants.URL_LIST_EXCHANGEIDENTIFIER},
+        {ScreenConstants.SCREEN_LIST_AUCTIONS_BSE, OrderConstants.URL_LIST_AUCTION & "?" & SearchConstants.PARAMEXCHANGE & "=" & General.EX_BSE_VALUE},
+        {ScreenConstants.SCREEN_LIST_AUCTIONS_NORVEVO, OrderConstants.URL_LIST_AUCTION & "?" & SearchConstants.PARAMEXCHANGE & "=" & General.EX_NORVEVO_VALUE},
+        {ScreenConstants.SCREEN_LIST_FORMULA, UserConstants.URL_LIST_Formula}, {ScreenConstants.SCREEN_LIST_BhavCopy, OrderConstants.URL_LIST_BHAVCOPY},
+        {ScreenConstants.SCREEN_ORDER_TRADE_SUMMARY, OrderConstants.URL_ORDER_TRADE_SUMMARY}}
     ''' <summary>The rows (UserScreenFieldBean values in their order) a user saved for a screen, by "user|screen", in the order sent.</summary>
     Private ReadOnly mobjUserScreenFields As New Dictionary(Of String, List(Of String()))
 
@@ -491,8 +514,8 @@ Public Module SessionServlets
     ''' </summary>
     Public Function PreEditUserScreenFields(ByVal pobjRequest As ServletRequest) As String
         Dim lstrScreen As String = pobjRequest(UserScreenFieldBean.f_ScrId).Trim
-        If Not mobjScreenFields.ContainsKey(lstrScreen) Then Return Servlets.Failure("Screen " & lstrScreen & " has no fields to select")
-        Dim lstrNames() As String = mobjScreenFields(lstrScreen)
+        Dim lstrNames() As String = ScreenFields(pobjRequest, lstrScreen)
+        If lstrNames Is Nothing Then Return Servlets.Failure("Screen " & lstrScreen & " has no fields to select")
         Dim lobjRows As New List(Of String)
         SyncLock Store.Lock
             Dim lstrKey As String = pobjRequest.User.Id & "|" & lstrScreen
@@ -522,13 +545,15 @@ Public Module SessionServlets
             UserScreenFieldBean.f_Field1, UserScreenFieldBean.f_Field2, UserScreenFieldBean.f_Field3, UserScreenFieldBean.f_Field4, UserScreenFieldBean.f_RowState}
         Dim lobjRows As New List(Of String())
         Dim lstrScreen As String = ""
+        Dim lstrFields() As String = Nothing
         SyncLock Store.Lock
             For lintRow As Integer = 0 To CInt(Servlets.ToLong(pobjRequest(ScreenConstants.PARAMROWCOUNT))) - 1
                 Dim lintRowNumber As Integer = lintRow
                 Dim lstrValues() As String = lstrNames.Select(Function(n) pobjRequest(n & lintRowNumber).Trim).ToArray
                 If lstrValues(4) = "" Then Continue For
                 lstrScreen = lstrValues(3)
-                If Not mobjScreenFields.ContainsKey(lstrScreen) OrElse Servlets.ToLong(lstrValues(4)) < 1 OrElse Servlets.ToLong(lstrValues(4)) > mobjScreenFields(lstrScreen).Length Then Return Servlets.Failure("Screen " & lstrScreen & " has no field " & lstrValues(4))
+                If lstrFields Is Nothing Then lstrFields = ScreenFields(pobjRequest, lstrScreen)
+                If lstrFields Is Nothing OrElse Servlets.ToLong(lstrValues(4)) < 1 OrElse Servlets.ToLong(lstrValues(4)) > lstrFields.Length Then Return Servlets.Failure("Screen " & lstrScreen & " has no field " & lstrValues(4))
                 If lstrValues(0) = "" Then lstrValues(0) = CStr(Store.NextId())
                 lobjRows.Add(lstrValues)
             Next
@@ -536,6 +561,57 @@ Public Module SessionServlets
             mobjUserScreenFields(pobjRequest.User.Id & "|" & lstrScreen) = lobjRows
         End SyncLock
         Return Servlets.Success("Column Settings Successfully Saved")
+    End Function
+
+    ''' <summary>
+    ''' The shown columns of the screen's list as its servlet gives them to the user; Nothing for a
+    ''' screen this server has no list of.
+    ''' </summary>
+    Private Function ScreenFields(ByVal pobjRequest As ServletRequest, ByVal pstrScreen As String) As String()
+        If Not mobjListScreens.ContainsKey(pstrScreen) Then Return Nothing
+        Dim lstrRecords() As String = Servlets.HandlerReply(mobjListScreens(pstrScreen).Split("?"c)(0), New ServletRequest With {.Session = pobjRequest.Session}).Split("~"c)
+        If lstrRecords.Length < 5 Then Return Nothing
+        Dim lstrTypes() As String = lstrRecords(2).Split("|"c)
+        Return lstrRecords(1).Split("|"c).Where(Function(n, i) Not lstrTypes(i).StartsWith("H")).ToArray
+    End Function
+
+    ''' <summary>
+    ''' Every reply passes here (Servlets.Call). A list reply of a screen the user chose columns
+    ''' for comes back with the shown columns left out of the choice hidden (type H, width 0: the
+    ''' list keeps them off) and the chosen ones at their saved widths.
+    ''' </summary>
+    Public Function ChosenColumns(ByVal pobjRequest As ServletRequest, ByVal pstrReply As String) As String
+        Dim lstrScreen As String = mobjListScreens.Keys.FirstOrDefault(Function(k) IsListOf(pobjRequest, mobjListScreens(k)))
+        Dim lobjSaved As List(Of String()) = Nothing
+        SyncLock Store.Lock
+            If lstrScreen Is Nothing OrElse Not mobjUserScreenFields.TryGetValue(pobjRequest.User.Id & "|" & lstrScreen, lobjSaved) Then Return pstrReply
+        End SyncLock
+        Dim lstrRecords() As String = pstrReply.Split("~"c)
+        If lstrRecords.Length < 5 OrElse lstrRecords(0).Split("|"c)(0) <> General.SUCCESS_FLAG Then Return pstrReply
+        Dim lstrTypes() As String = lstrRecords(2).Split("|"c)
+        Dim lstrWidths() As String = lstrRecords(3).Split("|"c)
+        Dim lintSfId As Integer = 0
+        For lintColumn As Integer = 0 To lstrTypes.Length - 1
+            If lstrTypes(lintColumn).StartsWith("H") Then Continue For
+            lintSfId += 1
+            Dim lstrSfId As String = CStr(lintSfId)
+            Dim lstrRow() As String = lobjSaved.FirstOrDefault(Function(v) v(4) = lstrSfId)
+            If lstrRow Is Nothing Then
+                lstrTypes(lintColumn) = "H" & lstrTypes(lintColumn).Substring(1)
+                lstrWidths(lintColumn) = "0"
+            ElseIf Servlets.ToLong(lstrRow(12)) > 0 Then
+                lstrWidths(lintColumn) = lstrRow(12)
+            End If
+        Next
+        lstrRecords(2) = String.Join("|", lstrTypes)
+        lstrRecords(3) = String.Join("|", lstrWidths)
+        Return String.Join("~", lstrRecords)
+    End Function
+
+    ''' <summary>Whether the request is to the list given as "servlet" or "servlet?name=value".</summary>
+    Private Function IsListOf(ByVal pobjRequest As ServletRequest, ByVal pstrList As String) As Boolean
+        Dim lstrParts() As String = pstrList.Split("?"c, "="c)
+        Return String.Equals(lstrParts(0).TrimStart("/"c), pobjRequest.Name, StringComparison.OrdinalIgnoreCase) AndAlso (lstrParts.Length = 1 OrElse pobjRequest(lstrParts(1)).Trim = lstrParts(2))
     End Function
 
 #End Region

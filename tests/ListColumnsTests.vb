@@ -1,0 +1,83 @@
+' Issue 24, against the back-end stand-in: a formula column chosen for a new market watch, and the
+' columns a user chooses for a list (021 frmScreenFields), each kept by the server for the user.
+Public Class ListColumnsTests
+    Inherits LoggedInScreenTests
+
+    Public Sub New()
+        LogIn("TRADER1", "pass123")
+        gobjGetDataForStocks = DataForStocks.GetDataForStocks.GetInstance()
+        gobjGetDataForStocks.InitializeGetDataForStock(gobjUtilityConnParameters, Nothing)
+    End Sub
+
+    Private Shared Function Find(Of T As Control)(pobjParent As Control, pstrName As String) As T
+        Return CType(pobjParent.Controls.Find(pstrName, True)(0), T)
+    End Function
+
+    ' Job 1: the formula saved in the builder is offered by New Market Watch; the watch saved with
+    ' it comes back from the server with the column, which 027 computes from the two legs' prices.
+    <Fact>
+    Public Sub AFormulaChosenForANewWatchIsComputedFromItsTwoLegs()
+        Using lobjBuilder As New MultiLegMW.frmFormulaBuilder With {.FormulaID = -1}
+            lobjBuilder.Show()
+            Find(Of TextBox)(lobjBuilder, "txtFormulaName").Text = "LegDiff"
+            Find(Of TextBox)(lobjBuilder, "txtFormula").Text = "(0.LastTradePrice-1.LastTradePrice)/2"
+            Find(Of Button)(lobjBuilder, "btnSave").PerformClick()
+        End Using
+        gobjMarketWatchColl = New LDB.LocalMarketWatch.MarketWatchCollection
+        Dim llngWatch As Long
+        Using lobjNew As New frmMaintainArbritrageMarketWatch
+            Find(Of TextBox)(lobjNew, "txtMWName").Text = "Spread"
+            Find(Of TextBox)(lobjNew, "txtNoOfLegs").Text = "2"
+            lobjNew.Show()
+            Dim lobjFormulas As ListView = Find(Of ListView)(lobjNew, "lvwFormulaColumns")
+            Assert.Equal({"LegDiff"}, lobjFormulas.Items.Cast(Of ListViewItem).Select(Function(i) i.SubItems(1).Text))
+            lobjFormulas.Items(0).Checked = True
+            For lintLeg As Integer = 0 To 1
+                Find(Of TextBox)(lobjNew, "ltxtName" & lintLeg).Text = "L" & lintLeg
+                Find(Of ComboBox)(lobjNew, "cboExchange" & lintLeg).Text = "NORVEVO"
+                Find(Of ComboBox)(lobjNew, "cboMarket" & lintLeg).Text = "Equity"
+            Next
+            Find(Of Button)(lobjNew, "cmdSave").PerformClick()
+            llngWatch = lobjNew.MarketWatchId
+        End Using
+
+        ' Saving opened the watch (answered Yes). A row of ACME and BLUEBANK as the add-scrip
+        ' control sends it, then the watch opened again as after a restart.
+        Application.OpenForms.OfType(Of frmMultiLegMW).Single.Close()
+        Dim lstrNames As New List(Of String) From {"rowcount"}
+        Dim lstrValues As New List(Of String) From {"2"}
+        For Each lobjLeg In {New With {.Id = 0, .Token = "1001"}, New With {.Id = 1, .Token = "1002"}}
+            lstrNames.AddRange({"MWTMWID", "MWTEXID", "MWTSegmentId", "MWTToken", "MWTRowNo", "MWTLegId"}.Select(Function(n) n & lobjLeg.Id))
+            lstrValues.AddRange({CStr(llngWatch), Constants.General.EX_NORVEVO_VALUE, Constants.General.MKT_EQUITY_VALUE, lobjLeg.Token, "0", CStr(lobjLeg.Id)})
+        Next
+        GetDataFromServer("/AddArbitrageMarketWatchTokens", lstrNames.Concat({"", ""}).ToArray, lstrValues.Concat({"", ""}).ToArray)
+        Using lobjWatch As New frmMultiLegMW With {.MarketWatchId = llngWatch}
+            lobjWatch.Show()
+            Dim lobjGrid As MultiLegMW.MultiLegMW = Find(Of MultiLegMW.MultiLegMW)(lobjWatch, "ctlMarketWatchControl")
+            Dim lobjCell = Function(pstrColumn As String) lobjGrid.MWData_2D_Array(0)(lobjGrid.MW_Columns_Array.Single(Function(c) c.Name = pstrColumn).Position).Value
+            Assert.Equal(((CDbl(lobjCell("L0.LTP")) - CDbl(lobjCell("L1.LTP"))) / 2).ToString("0.00"), lobjCell("L0.LegDiff"))
+        End Using
+    End Sub
+
+    ' Job 2: two columns left out in Select Columns of the order book and of List Login Info are
+    ' hidden in those lists as the server gives them, also at the user's next login.
+    <Fact>
+    Public Sub ColumnsLeftOutInSelectColumnsAreHiddenInTheList()
+        For Each lobjList In {New With {.Screen = Constants.ScreenConstants.SCREEN_LIST_ORDER, .Servlet = Constants.OrderConstants.URL_LIST_ORDER, .Hidden = {"Status", "Exchange", "OEID"}},
+                              New With {.Screen = "92", .Servlet = "CurrentlyLoggedInUser", .Hidden = {"Id", "Backoffice Id", "Name"}}}
+            Using lobjColumns As New InheritedList.frmScreenFields With {.ScreenId = CLng(lobjList.Screen), .DataForStocks = gobjGetDataForStocks}
+                lobjColumns.Show()
+                Dim lobjFields As ListView = Find(Of ListView)(lobjColumns, "lvwScreenFields")
+                lobjFields.Items(1).Checked = False
+                lobjFields.Items(2).Checked = False
+                Find(Of Button)(lobjColumns, "btnSave").PerformClick()
+            End Using
+            LogIn("TRADER1", "pass123")
+            Using lobjShown As New InheritedList.InheritedList With {.ScreenId = lobjList.Screen}
+                lobjShown.SetMessage(GetDataFromServer(lobjList.Servlet, {"", ""}, {"", ""}))
+                Assert.Equal(lobjList.Hidden, lobjShown.Columns.Cast(Of ColumnHeader).Where(Function(c) c.Width = 0).Select(Function(c) c.Text))
+            End Using
+        Next
+    End Sub
+
+End Class
