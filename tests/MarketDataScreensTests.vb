@@ -1,11 +1,11 @@
-Imports RecordSplitter
 Imports Utilities.UtilitiesHelper
 
 ' The market data screens of 005 as the menus open them: the options calculator (frmCalculator
 ' over BlackScholes, CoxRubinstien and Futures) and the index window (frmIndices) that the
 ' indices board (IndexInfoControl) opens and keeps moving with the 72 lines, against the
-' back-end stand-in started here on free ports.
+' back-end stand-in.
 Public Class MarketDataScreensTests
+    Inherits LoggedInScreenTests
 
     <Fact>
     Public Sub CalculatorPricesACallBothWaysAndAFutureAsTheFormulasGive()
@@ -38,130 +38,83 @@ Public Class MarketDataScreensTests
         End Try
     End Sub
 
-    ''' <summary>
-    ''' Starts the stand-in, points the settings at it and logs in as TRADER1 as frmLogin does
-    ''' (user id, login key, then the exchange and market records into UtilityEMS), runs the test.
-    ''' </summary>
-    Private Shared Sub WithBackEnd(pobjTest As System.Action)
-        Dim lobjBackEnd As Process = StartBackEnd("MarketDataScreensTests")
-        Try
-            Dim lobjLogin As New RecordHelper(GetDataFromServer("/LoginServlet", {Constants.UserBean.f_LoginId, Constants.UserBean.f_Password, "", ""}, {"TRADER1", "pass123", "", ""}))
-            gobjUtilityLoginDetails = UtilityLoginDetails.GETInstance
-            gobjUtilityLoginDetails.UserId = Long.Parse(lobjLogin.getField(frmLogin.LOGIN_RESPONSE.LOGIN_DETAILS, frmLogin.LOGIN_DETAILS_RECD.UserId))
-            gobjUtilityConnParameters.LoginKeyValue = lobjLogin.getField(frmLogin.LOGIN_RESPONSE.LOGIN_DETAILS, frmLogin.LOGIN_DETAILS_RECD.LoginKeyValue)
-            Dim lintExchanges As Integer = CInt(lobjLogin.getField(5, 0))
-            gobjUtilityEMS = UtilityEMS.GetInstance
-            gobjUtilityEMS.InitializeEMS(New Integer(CInt(lobjLogin.getField(5, 1))) {}, New Integer(CInt(lobjLogin.getField(5, 1)), CInt(lobjLogin.getField(5, 2))) {}, New Integer(CInt(lobjLogin.getField(5, 1)), CInt(lobjLogin.getField(5, 2)), CInt(lobjLogin.getField(5, 3))) {}, CInt(lobjLogin.getField(5, 2)), CInt(lobjLogin.getField(5, 3)))
-            For lintRecord As Integer = 6 To 5 + lintExchanges
-                gobjUtilityEMS.ValidExhangeIDs(CInt(lobjLogin.getField(lintRecord, 0))) = CInt(lobjLogin.getField(lintRecord, 0))
-                For lintMarket As Integer = 1 To lobjLogin.numberOfFields(lintRecord) - 1
-                    Dim lintMarketId As Integer = CInt(lobjLogin.getField(lintRecord, lintMarket).Split("^"c)(0))
-                    gobjUtilityEMS.ValidMarketIDs(CInt(lobjLogin.getField(lintRecord, 0)), lintMarketId) = lintMarketId
-                Next
-            Next
-            gobjUtilityEMS.EXCHANGES = {"ALL"}.Concat(Enumerable.Range(0, lobjLogin.numberOfFields(6 + lintExchanges)).Select(Function(i) lobjLogin.getField(6 + lintExchanges, i).Trim)).ToArray
-            gobjUtilityEMS.MARKETS = {"ALL"}.Concat(Enumerable.Range(0, lobjLogin.numberOfFields(7 + lintExchanges)).Select(Function(i) lobjLogin.getField(7 + lintExchanges, i).Trim)).ToArray
-            pobjTest()
-        Finally
-            StopBackEnd(lobjBackEnd, "MarketDataScreensTests")
-            UtilityConnParameters.GetInstance.LoginKeyValue = Nothing
-        End Try
-    End Sub
-
     <Fact>
     Public Sub TopGainersListTheRisingScripsByChangePercent()
-        WithBackEnd(
-            Sub()
-                ' View > Top 20 > Top Gainers: the form's own fill of the default exchange.
-                Dim lobjForm As New frmListTopGainers
-                lobjForm.ctlInheritedList.ScreenId = Constants.ScreenConstants.SCREEN_LIST_TOPGAINERS
-                Dim lobjChanges As Double() = {}
-                For lintTry As Integer = 1 To 30
-                    lobjForm.FillListView()
-                    Dim lintColumn As Integer = lobjForm.ctlInheritedList.Columns.Cast(Of ColumnHeader)().First(Function(c) c.Text = "Change %").Index
-                    lobjChanges = lobjForm.ctlInheritedList.Items.Cast(Of ListViewItem)().Where(Function(i) i.Text <> "").Select(Function(i) CDbl(i.SubItems(lintColumn).Text)).ToArray
-                    If lobjChanges.Length > 1 Then Exit For
-                    Threading.Thread.Sleep(500)
-                Next
-                Assert.True(lobjChanges.Length > 1)
-                Assert.All(lobjChanges, Sub(d) Assert.True(d >= 0))
-                Assert.Equal(lobjChanges.OrderByDescending(Function(d) d), lobjChanges)
-                lobjForm.Dispose()
-            End Sub)
+        LogIn("TRADER1", "pass123")
+        ' View > Top 20 > Top Gainers: the form's own fill of the default exchange.
+        Dim lobjForm As New frmListTopGainers
+        lobjForm.ctlInheritedList.ScreenId = Constants.ScreenConstants.SCREEN_LIST_TOPGAINERS
+        Dim lobjChanges As Double() = {}
+        For lintTry As Integer = 1 To 30
+            lobjForm.FillListView()
+            Dim lintColumn As Integer = lobjForm.ctlInheritedList.Columns.Cast(Of ColumnHeader)().First(Function(c) c.Text = "Change %").Index
+            lobjChanges = lobjForm.ctlInheritedList.Items.Cast(Of ListViewItem)().Where(Function(i) i.Text <> "").Select(Function(i) CDbl(i.SubItems(lintColumn).Text)).ToArray
+            If lobjChanges.Length > 1 Then Exit For
+            Threading.Thread.Sleep(500)
+        Next
+        Assert.True(lobjChanges.Length > 1)
+        Assert.All(lobjChanges, Sub(d) Assert.True(d >= 0))
+        Assert.Equal(lobjChanges.OrderByDescending(Function(d) d), lobjChanges)
+        lobjForm.Dispose()
     End Sub
 
     <Fact>
     Public Sub IndexWindowOpenedFromTheBoardMovesWithTheIndexLines()
-        WithBackEnd(
-            Sub()
-                ' The board's index (as the login's index records give it) and the window that a
-                ' double-click on it opens: a form of its own, outside the MDI.
-                Dim lobjIndice As New Indices With {.Id = "1", .Source = Constants.General.EX_NORVEVO_VALUE, .Segment = Constants.General.SGT_EQUITY_VALUE, .Name = "NVX50", .Label = "NVX50"}
-                Dim lobjBoard As New Form
-                Dim lobjControl As New IndexInfoControl
-                lobjBoard.Controls.Add(lobjControl)
-                lobjBoard.Show()
-                Dim lobjWindow As New frmIndices With {.Indice = lobjIndice}
-                lobjWindow.Show()
-                Try
-                    Assert.Equal("NVX50", lobjWindow.ctlIndices.GetCellData(0, 0))
-                    ' A 72 line reaches the board (frmMDI.IndexMessageArrived) and the window shows it.
-                    lobjControl.UpdateIndexForms(lobjIndice, "72|10:00:00|2|1|NVX50|12345.67|12400|12300|12350|12333|12.67|0.1|15000|9000")
-                    Assert.Equal(12345.67, CDbl(lobjWindow.ctlIndices.GetCellData(0, 1)), 2)
-                Finally
-                    lobjWindow.Close()
-                    lobjBoard.Close()
-                End Try
-            End Sub)
+        LogIn("TRADER1", "pass123")
+        ' The board's index (as the login's index records give it) and the window that a
+        ' double-click on it opens: a form of its own, outside the MDI.
+        Dim lobjIndice As New Indices With {.Id = "1", .Source = Constants.General.EX_NORVEVO_VALUE, .Segment = Constants.General.SGT_EQUITY_VALUE, .Name = "NVX50", .Label = "NVX50"}
+        Dim lobjBoard As New Form
+        Dim lobjControl As New IndexInfoControl
+        lobjBoard.Controls.Add(lobjControl)
+        lobjBoard.Show()
+        Dim lobjWindow As New frmIndices With {.Indice = lobjIndice}
+        lobjWindow.Show()
+        Try
+            Assert.Equal("NVX50", lobjWindow.ctlIndices.GetCellData(0, 0))
+            ' A 72 line reaches the board (frmMDI.IndexMessageArrived) and the window shows it.
+            lobjControl.UpdateIndexForms(lobjIndice, "72|10:00:00|2|1|NVX50|12345.67|12400|12300|12350|12333|12.67|0.1|15000|9000")
+            Assert.Equal(12345.67, CDbl(lobjWindow.ctlIndices.GetCellData(0, 1)), 2)
+        Finally
+            lobjWindow.Close()
+            lobjBoard.Close()
+        End Try
     End Sub
 
     <Fact>
     Public Sub SecurityGroupAddedWithTwoScripsIsFoundWithThem()
-        WithBackEnd(
-            Sub()
-                ' Admin > Security Group Details: Add, find and assign ACME and BLUEBANK, Save,
-                ' then Find the group and Get Group Details, answering the messages as a user would.
-                DataForStocks.GetDataForStocks.GetInstance.ConnectionParameters = gobjUtilityConnParameters
-                Dim lobjMessages As New List(Of String)
-                Dim lobjAnswer As New Timer With {.Interval = 50}
-                AddHandler lobjAnswer.Tick, Sub()
-                                                For Each lobjBox As Form In Application.OpenForms.Cast(Of Form)().Where(Function(f) f.GetType().Name = "MessageBoxForm" AndAlso f.Visible).ToArray()
-                                                    lobjMessages.Add(CStr(lobjBox.GetType().GetField("msgbox_text", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).GetValue(lobjBox)))
-                                                    lobjBox.DialogResult = DialogResult.OK
-                                                Next
-                                            End Sub
-                lobjAnswer.Start()
-                Dim lobjForm As New Search.frmSecurityGroupDetails
-                lobjForm.Show()
-                Try
-                    Dim lobjControl = Function(pstrName As String) lobjForm.Controls.Find(pstrName, True)(0)
-                    Dim lobjMarket As ComboBox = CType(lobjControl("cboMarket"), ComboBox)
-                    Dim lobjFound As ListView = CType(lobjControl("lvwSecurities"), ListView)
-                    CType(lobjControl("btnAddSecurityGroup"), Button).PerformClick()
-                    lobjControl("txtSGName").Text = "H11TEST"
-                    CType(lobjControl("btnFindSecurities"), Button).PerformClick()
-                    Assert.Equal("Please select a Market", lobjMessages.Last)
-                    For Each lstrSymbol As String In {"ACME", "BLUEBANK"}
-                        lobjMarket.SelectedIndex = lobjMarket.FindStringExact(Constants.General.MKT_EQUITY)
-                        lobjControl("txtSelectSecurityName").Text = lstrSymbol.Substring(0, 1)
-                        CType(lobjControl("btnFindSecurities"), Button).PerformClick()
-                        lobjFound.Items(0).Selected = True
-                        CType(lobjControl("btnAssignSelectedSecurities"), Button).PerformClick()
-                    Next
-                    CType(lobjControl("btnSaveSecurityGroupDetails"), Button).PerformClick()
-                    Assert.Equal("Security group H11TEST saved", lobjMessages.Last)
-                    lobjControl("txtSecurityGroupName").Text = "H11"
-                    CType(lobjControl("btnFindSecurityGroups"), Button).PerformClick()
-                    Dim lobjGroups As ListView = CType(lobjControl("lvwSecurityGroup"), ListView)
-                    Assert.Equal({"H11TEST"}, lobjGroups.Items.Cast(Of ListViewItem)().Select(Function(i) i.Text).ToArray)
-                    lobjGroups.Items(0).Selected = True
-                    CType(lobjControl("btnGetSecurityGroupDetails"), Button).PerformClick()
-                    Assert.Equal({"ACME EQ", "BLUEBANK EQ"}, CType(lobjControl("lbxAssignedSecurities"), ListBox).Items.Cast(Of ListViewItem)().Select(Function(i) i.Text).OrderBy(Function(t) t).ToArray)
-                Finally
-                    lobjAnswer.Dispose()
-                    lobjForm.Close()
-                End Try
-            End Sub)
+        LogIn("TRADER1", "pass123")
+        ' Admin > Security Group Details: Add, find and assign ACME and BLUEBANK, Save,
+        ' then Find the group and Get Group Details, answering the messages as a user would.
+        Dim lobjForm As New Search.frmSecurityGroupDetails
+        lobjForm.Show()
+        Try
+            Dim lobjControl = Function(pstrName As String) lobjForm.Controls.Find(pstrName, True)(0)
+            Dim lobjMarket As ComboBox = CType(lobjControl("cboMarket"), ComboBox)
+            Dim lobjFound As ListView = CType(lobjControl("lvwSecurities"), ListView)
+            CType(lobjControl("btnAddSecurityGroup"), Button).PerformClick()
+            lobjControl("txtSGName").Text = "H11TEST"
+            CType(lobjControl("btnFindSecurities"), Button).PerformClick()
+            Assert.Equal("Please select a Market", mobjMessages.Last)
+            For Each lstrSymbol As String In {"ACME", "BLUEBANK"}
+                lobjMarket.SelectedIndex = lobjMarket.FindStringExact(Constants.General.MKT_EQUITY)
+                lobjControl("txtSelectSecurityName").Text = lstrSymbol.Substring(0, 1)
+                CType(lobjControl("btnFindSecurities"), Button).PerformClick()
+                lobjFound.Items(0).Selected = True
+                CType(lobjControl("btnAssignSelectedSecurities"), Button).PerformClick()
+            Next
+            CType(lobjControl("btnSaveSecurityGroupDetails"), Button).PerformClick()
+            Assert.Equal("Security group H11TEST saved", mobjMessages.Last)
+            lobjControl("txtSecurityGroupName").Text = "H11"
+            CType(lobjControl("btnFindSecurityGroups"), Button).PerformClick()
+            Dim lobjGroups As ListView = CType(lobjControl("lvwSecurityGroup"), ListView)
+            Assert.Equal({"H11TEST"}, lobjGroups.Items.Cast(Of ListViewItem)().Select(Function(i) i.Text).ToArray)
+            lobjGroups.Items(0).Selected = True
+            CType(lobjControl("btnGetSecurityGroupDetails"), Button).PerformClick()
+            Assert.Equal({"ACME EQ", "BLUEBANK EQ"}, CType(lobjControl("lbxAssignedSecurities"), ListBox).Items.Cast(Of ListViewItem)().Select(Function(i) i.Text).OrderBy(Function(t) t).ToArray)
+        Finally
+            lobjForm.Close()
+        End Try
     End Sub
 
 End Class

@@ -1,6 +1,5 @@
 Imports System.Reflection
 Imports Finisar.SQLite
-Imports RecordSplitter
 Imports Utilities.UtilitiesHelper
 
 ' Issue 13: the session, tools and settings screens through the main program's own code: the
@@ -8,17 +7,7 @@ Imports Utilities.UtilitiesHelper
 ' ports), a web report's address, the user settings kept in the user's UserScreenFields.db and the
 ' market watch colours frmUserSettings writes.
 Public Class SessionScreensTests
-
-    ''' <summary>frmLogin's /LoginServlet call; on success the login key and user id are kept as the login keeps them.</summary>
-    Private Shared Function Login(pstrPassword As String) As String
-        Dim lobjLogin As New RecordHelper(GetDataFromServer("/LoginServlet", {Constants.UserBean.f_LoginId, Constants.UserBean.f_Password, "", ""}, {"TRADER1", pstrPassword, "", ""}))
-        If lobjLogin.getField(0, 0) = Constants.General.SUCCESS_FLAG Then
-            gobjUtilityLoginDetails = UtilityLoginDetails.GETInstance
-            gobjUtilityLoginDetails.UserId = Long.Parse(lobjLogin.getField(frmLogin.LOGIN_RESPONSE.LOGIN_DETAILS, frmLogin.LOGIN_DETAILS_RECD.UserId))
-            gobjUtilityConnParameters.LoginKeyValue = lobjLogin.getField(frmLogin.LOGIN_RESPONSE.LOGIN_DETAILS, frmLogin.LOGIN_DETAILS_RECD.LoginKeyValue)
-        End If
-        Return lobjLogin.getField(0, 1)
-    End Function
+    Inherits LoggedInScreenTests
 
     ' Job 1: ports.txt with both addresses but no connection type; the check used to start False
     ' and so never reached the type.
@@ -36,18 +25,12 @@ Public Class SessionScreensTests
     ' Job 3: frmChangePwd's call (six slots, the last two GetDataFromServer's); then the new password logs in and the old one no longer does.
     <Fact>
     Public Sub ChangedPasswordLogsInAndTheOldOneIsRefused()
-        Dim lobjBackEnd As Process = StartBackEnd("SessionScreensTests")
-        Try
-            Login("pass123")
-
-            Dim lstrReply As String = GetDataFromServer(Constants.ChangePassword.SERVLET_NAME_PASSWORD, {Constants.ChangePassword.OLD_PASSWORD, Constants.ChangePassword.NEW_PASSWORD, Constants.ChangePassword.CONFIRM_PASSWORD, "", "", ""}, {"pass123", "newpass1", "newpass1", "1", "", ""}, False, Nothing, False, "")
-            Assert.Equal(Constants.General.SUCCESS_FLAG, lstrReply.Split("|"c)(0))
-            Assert.Equal("Invalid Login Id or Password", Login("pass123"))
-            Login("newpass1")
-            Assert.Equal("Old Password is not correct", GetDataFromServer(Constants.ChangePassword.SERVLET_NAME_PASSWORD, {Constants.ChangePassword.OLD_PASSWORD, Constants.ChangePassword.NEW_PASSWORD, Constants.ChangePassword.CONFIRM_PASSWORD, "", "", ""}, {"pass123", "other12", "other12", "1", "", ""}, False, Nothing, False, "").Split("|"c)(1))
-        Finally
-            StopBackEnd(lobjBackEnd, "SessionScreensTests")
-        End Try
+        LogIn("TRADER1", "pass123")
+        Dim lstrReply As String = GetDataFromServer(Constants.ChangePassword.SERVLET_NAME_PASSWORD, {Constants.ChangePassword.OLD_PASSWORD, Constants.ChangePassword.NEW_PASSWORD, Constants.ChangePassword.CONFIRM_PASSWORD, "", "", ""}, {"pass123", "newpass1", "newpass1", "1", "", ""}, False, Nothing, False, "")
+        Assert.Equal(Constants.General.SUCCESS_FLAG, lstrReply.Split("|"c)(0))
+        LogIn("TRADER1", {"pass123", "newpass1"})
+        Assert.Equal({"Invalid Login Id or Password"}, mobjMessages)
+        Assert.Equal("Old Password is not correct", GetDataFromServer(Constants.ChangePassword.SERVLET_NAME_PASSWORD, {Constants.ChangePassword.OLD_PASSWORD, Constants.ChangePassword.NEW_PASSWORD, Constants.ChangePassword.CONFIRM_PASSWORD, "", "", ""}, {"pass123", "other12", "other12", "1", "", ""}, False, Nothing, False, "").Split("|"c)(1))
     End Sub
 
     ' Job 27: Tools > My History; the address is built on load and sent to the browser when the
@@ -104,18 +87,8 @@ Public Class SessionScreensTests
         Dim lstrScreenIds As String = Path.Combine(Application.StartupPath, "ScreenId.txt")
         Dim lblnOwnScreenIds As Boolean = Not File.Exists(lstrScreenIds)
         If lblnOwnScreenIds Then File.Copy(Path.Combine(lstrBin, "ScreenId.txt"), lstrScreenIds)
-        Dim lobjBackEnd As Process = StartBackEnd("SessionScreensTests")
-        ' btnSave ends in a MessageBox: answer it as the user would.
-        Dim lobjAnswer As New Timer With {.Interval = 200}
-        AddHandler lobjAnswer.Tick, Sub()
-                                        For Each lobjForm As Form In Application.OpenForms.Cast(Of Form)().Where(Function(f) f.GetType().Name = "MessageBoxForm" AndAlso f.Visible).ToArray()
-                                            lobjForm.DialogResult = DialogResult.OK
-                                        Next
-                                    End Sub
         Try
-            Login("pass123")
-            DataForStocks.GetDataForStocks.GetInstance().InitializeGetDataForStock(gobjUtilityConnParameters, Nothing)
-            lobjAnswer.Start()
+            LogIn("TRADER1", "pass123")
             Using lfrmColumns As New InheritedList.frmScreenFields With {.ScreenId = 92, .DataForStocks = DataForStocks.GetDataForStocks.GetInstance()}
                 lfrmColumns.Show()
                 Dim lobjFields As ListView = CType(lfrmColumns.Controls.Find("lvwScreenFields", True)(0), ListView)
@@ -130,9 +103,6 @@ Public Class SessionScreensTests
                 Assert.Equal({True, True, True, False}, lobjFields.Items.Cast(Of ListViewItem).Select(Function(i) i.Checked))
             End Using
         Finally
-            lobjAnswer.Dispose()
-            StopBackEnd(lobjBackEnd, "SessionScreensTests")
-            UtilityConnParameters.GetInstance.LoginKeyValue = Nothing
             If lblnOwnScreenIds Then File.Delete(lstrScreenIds)
         End Try
     End Sub

@@ -423,7 +423,7 @@ Partial Module modMDI
             Debug.WriteLine("UnHandledException : ")
             Debug.WriteLine("Source : " & e.Exception.Source)
             Debug.WriteLine("Message : " & e.Exception.Message)
-            Debug.WriteLine("TargetSite.Name : " & e.Exception.TargetSite.Name)
+            Debug.WriteLine("TargetSite.Name : " & e.Exception.TargetSite?.Name)
             Debug.WriteLine("StackTrace : " & e.Exception.StackTrace)
             Debug.WriteLine("**************************************")
         End If
