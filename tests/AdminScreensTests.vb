@@ -9,13 +9,7 @@ Public Class AdminScreensTests
 
     Public Sub New()
         LogIn("ADMIN", "admin123")
-        gobjGetDataForStocks = DataForStocks.GetDataForStocks.GetInstance()
-        gobjGetDataForStocks.InitializeGetDataForStock(gobjUtilityConnParameters, Nothing)
     End Sub
-
-    Private Shared Function Find(Of T As Control)(pobjParent As Control, pstrName As String) As T
-        Return CType(pobjParent.Controls.Find(pstrName, True)(0), T)
-    End Function
 
     Private Shared Sub Click(pobjParent As Control, pstrButton As String)
         Find(Of Button)(pobjParent, pstrButton).PerformClick()

@@ -121,8 +121,16 @@ Public MustInherit Class LoggedInScreenTests
         mfrmMDI.CloseThreads()
         mfrmMDI.Close()
         mfrmMDI = Nothing
+        ' The closed window's controls leave Graphics that Mono's finalizer would otherwise
+        ' destroy (cairo) while the next window's ticker draws on its own thread: a crash.
+        GC.Collect()
+        GC.WaitForPendingFinalizers()
         Environment.CurrentDirectory = mstrFolder
     End Sub
+
+    Protected Shared Function Find(Of T As Control)(pobjParent As Control, pstrName As String) As T
+        Return CType(pobjParent.Controls.Find(pstrName, True)(0), T)
+    End Function
 
     Protected Shared Sub WaitFor(pobjDone As Func(Of Boolean))
         Dim ldteEnd As Date = Date.Now.AddSeconds(10)

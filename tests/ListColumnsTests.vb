@@ -5,13 +5,7 @@ Public Class ListColumnsTests
 
     Public Sub New()
         LogIn("TRADER1", "pass123")
-        gobjGetDataForStocks = DataForStocks.GetDataForStocks.GetInstance()
-        gobjGetDataForStocks.InitializeGetDataForStock(gobjUtilityConnParameters, Nothing)
     End Sub
-
-    Private Shared Function Find(Of T As Control)(pobjParent As Control, pstrName As String) As T
-        Return CType(pobjParent.Controls.Find(pstrName, True)(0), T)
-    End Function
 
     ' Job 1: the formula saved in the builder is offered by New Market Watch; the watch saved with
     ' it comes back from the server with the column, which 027 computes from the two legs' prices.
@@ -43,7 +37,7 @@ Public Class ListColumnsTests
 
         ' Saving opened the watch (answered Yes). A row of ACME and BLUEBANK as the add-scrip
         ' control sends it, then the watch opened again as after a restart.
-        Application.OpenForms.OfType(Of frmMultiLegMW).Single.Close()
+        Application.OpenForms.OfType(Of frmMultiLegMW).Single(Function(f) f.MarketWatchId = llngWatch).Close()
         Dim lstrNames As New List(Of String) From {"rowcount"}
         Dim lstrValues As New List(Of String) From {"2"}
         For Each lobjLeg In {New With {.Id = 0, .Token = "1001"}, New With {.Id = 1, .Token = "1002"}}

@@ -9,13 +9,7 @@ Public Class PortfolioTests
 
     Public Sub New()
         LogIn("TRADER1", "pass123")
-        gobjGetDataForStocks = DataForStocks.GetDataForStocks.GetInstance()
-        gobjGetDataForStocks.InitializeGetDataForStock(gobjUtilityConnParameters, Nothing)
     End Sub
-
-    Private Shared Function Find(Of T As Control)(pobjForm As Form, pstrName As String) As T
-        Return CType(pobjForm.Controls.Find(pstrName, True).Single(), T)
-    End Function
 
     Private Shared Sub Click(pobjForm As Form, pstrButton As String)
         Find(Of Button)(pobjForm, pstrButton).PerformClick()

@@ -5,12 +5,7 @@ Public Class SearchTests
 
     Public Sub New()
         LogIn("ADMIN", "admin123")
-        DataForStocks.GetDataForStocks.GetInstance().InitializeGetDataForStock(gobjUtilityConnParameters, Nothing)
     End Sub
-
-    Private Shared Function Find(Of T As Control)(pobjForm As Form, pstrName As String) As T
-        Return CType(pobjForm.Controls.Find(pstrName, True).Single(), T)
-    End Function
 
     ' A real Enter as the message loop hands it to the focused control: through its key path
     ' (ProcessCmdKey, IsInputKey, ProcessDialogKey up to the form).

@@ -145,12 +145,16 @@ Public Class frmLogin
                 .Step = 1
                 .Maximum = 100
                 While (True)
+                    Try
                     .PerformStep()
                     System.Threading.Thread.Sleep(10)
                     If .Value = .Maximum Then
                         .Value = 0
                         ForceDoEvent()
                     End If
+                    Catch ex As InvalidOperationException
+                        ' Mono only: this thread's redraw of the bar can meet the UI thread's own.
+                    End Try
                 End While
             End With
         End If
