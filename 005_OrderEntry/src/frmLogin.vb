@@ -152,8 +152,8 @@ Public Class frmLogin
                         .Value = 0
                         ForceDoEvent()
                     End If
-                    Catch ex As InvalidOperationException
-                        ' Mono only: this thread's redraw of the bar can meet the UI thread's own.
+                    Catch ex As Exception
+                        ' Mono only: this thread's redraw of the bar can meet the UI thread's own and throw (an abort still ends the thread).
                     End Try
                 End While
             End With
