@@ -149,9 +149,9 @@ Public Class MoneyScreensTests
     Public Sub MyMarginsDepositClickedListsItsPositionsMargin()
         LogIn("TRADER1", "pass123")
         Trade(Constants.General.BUY_VALUE, "10", "1100.00")
-        ' A NORVEVO equity deposit of Rs 1,00,000, as Admin > User Deposit saves it.
-        GetDataFromServer(Constants.UserDepositBean.SERVLET_NAME_USERDEPOSIT_ADD, {Constants.UserBean.f_BackOfficeId, Constants.UserConstants.PARAMROWCOUNT, "UDExchange0", "UDMARKET0", "UDSEGMENT0", "UDDeposit0", "", ""},
-            {"TRD101", "1", Constants.General.EX_NORVEVO_VALUE, Constants.General.MKT_EQUITY_VALUE, Constants.General.SGT_EQUITY_VALUE, "10000000", "", ""})
+        ' NORVEVO equity and derivative deposits of Rs 1,00,000, as Admin > User Deposit saves them.
+        GetDataFromServer(Constants.UserDepositBean.SERVLET_NAME_USERDEPOSIT_ADD, {Constants.UserBean.f_BackOfficeId, Constants.UserConstants.PARAMROWCOUNT, "UDExchange0", "UDMARKET0", "UDSEGMENT0", "UDDeposit0", "UDExchange1", "UDMARKET1", "UDDeposit1", "", ""},
+            {"TRD101", "2", Constants.General.EX_NORVEVO_VALUE, Constants.General.MKT_EQUITY_VALUE, Constants.General.SGT_EQUITY_VALUE, "10000000", Constants.General.EX_NORVEVO_VALUE, Constants.General.MKT_DERIVATIVE_VALUE, "10000000", "", ""})
         Using lobjMargins As New frmUserMarginDetail
             lobjMargins.Show()
             Dim lobjDeposits As ListView = CType(lobjMargins.Controls.Find("lvwDepositDetails", True)(0), ListView)
@@ -159,6 +159,11 @@ Public Class MoneyScreensTests
             WaitFor(Function() lobjDeposits.Items.Count > 0)
             lobjDeposits.Items(0).Selected = True
             Dim lobjRows As ListView = CType(lobjMargins.Controls.Find("lvwMarginDetails", True)(0), ListView)
+            Assert.Equal({"ACME"}, lobjRows.Items.Cast(Of ListViewItem).Select(Function(i) i.SubItems(4).Text))
+            ' The derivative deposit has no position; Show All lists every deposit's rows again.
+            lobjDeposits.Items(1).Selected = True
+            Assert.Equal(0, lobjRows.Items.Count)
+            Click(lobjMargins, "btnShowAllDetails")
             Assert.Equal({"ACME"}, lobjRows.Items.Cast(Of ListViewItem).Select(Function(i) i.SubItems(4).Text))
         End Using
     End Sub

@@ -3,7 +3,8 @@ Imports Utilities.UtilitiesHelper
 
 ' The login and an order through the main program's own code (005) against the back-end stand-in:
 ' the login form as the main window shows it, then the order entry's CashOrderEntry sends a buy
-' order and the order book's list servlet then holds it, traded.
+' order and the order book's list servlet then holds it, traded; the toolbar's Export hands the
+' order book to Excel.
 Public Class OrderFlowTests
     Inherits LoggedInScreenTests
 
@@ -23,8 +24,11 @@ Public Class OrderFlowTests
     End Sub
 
     <Fact>
-    Public Sub PlacesAnOrderThatTheOrderBookListsTraded()
+    Public Sub PlacesAnOrderThatTheOrderBookListsTradedAndTheToolbarExports()
+        ' A first start: the toolbar writes its default captions.
+        IO.File.Delete(IO.Path.Combine(mstrBin, "ToolBar.txt"))
         LogIn("TRADER1", "pass123")
+        Assert.True({"btnpf", "btnExport", "btnKeysColl"}.All(Function(n) Find(Of Button)(frmtb, n).Visible))
         ' The order entry's buy of one ACME at a limit above the market: it trades at once.
         Dim lobjOrder As New OrderEntry.CashOrderEntry(New OrderEntry.CashOrderInfo With {.Mode = OrderEntry.CashOrderEntry.MODES.Add,
             .Exchange = "NORVEVO", .Market = Constants.General.MKT_EQUITY, .Symbol = "ACME", .Series = "EQ", .Volume = "1", .Price = "1100.00",
@@ -43,6 +47,24 @@ Public Class OrderFlowTests
         Next
         Assert.Equal(7, lobjBook.numberOfRecords)
         Assert.Equal({"ACME", "Buy", "1", "Traded"}, {"Symbol", "Buy/Sell", "Quantity", "Status"}.Select(Function(n) lobjBook.getFieldByName(5, n, 1)).ToArray)
+
+        ' The toolbar's Ord opens the order book; its Export hands the rows to Excel.
+        Find(Of Button)(frmtb, "btnord").PerformClick()
+        Dim lobjList As ListView = Find(Of ListView)(Application.OpenForms.OfType(Of frmListOrders)().First(), "ctlInheritedList")
+        WaitFor(Function() lobjList.Items.Count > 0)
+        Dim lintExcels As Integer = Excel.Application.Instances.Length
+        Using lobjAnswer As New Timer With {.Interval = 100}
+            AddHandler lobjAnswer.Tick, Sub()
+                                            Dim lfrmExport As Form = Application.OpenForms.OfType(Of ExportData.frmExport)().FirstOrDefault(Function(f) f.Visible)
+                                            If lfrmExport IsNot Nothing Then Find(Of Button)(lfrmExport, "btnExport").PerformClick()
+                                        End Sub
+            lobjAnswer.Start()
+            Find(Of Button)(frmtb, "btnExport").PerformClick()
+        End Using
+        Dim lobjExcel As Excel.Application = Excel.Application.Instances.Skip(lintExcels).Single()
+        lobjExcel.Visible = False
+        Dim lobjSheet As Excel.Worksheet = lobjExcel.Workbooks(1).Worksheets(1)
+        Assert.Equal({"Order Book", "Symbol", "ACME"}, {lobjSheet.Cells(1, 1).Value, lobjSheet.Cells(2, 6).Value, lobjSheet.Cells(3, 6).Value})
     End Sub
 
 End Class

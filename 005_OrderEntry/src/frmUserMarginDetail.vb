@@ -397,7 +397,7 @@ Public Class frmUserMarginDetail
     ''' <param name="sender"></param>
     ''' <param name="e"></param>
     ''' <remarks></remarks>
-    Private Sub btnShowAllDetails_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub btnShowAllDetails_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnShowAllDetails.Click
         lvwMarginDetails.Items.Clear()
         If Not mstrMarginDetailsData Is Nothing AndAlso mstrMarginDetailsData.Length > 0 Then
             For mintArrValue As Integer = 0 To mstrMarginDetailsData.Length - 1

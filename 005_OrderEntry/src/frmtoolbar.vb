@@ -14,6 +14,8 @@ Partial Public Class frmtoolbar
         InitializeComponent()
 
         'Add any initialization after the InitializeComponent() call
+        ' Mono widens the 65-pixel buttons to its own font, past the row the layout below measures.
+        If Not Type.GetType("Mono.Runtime") Is Nothing Then Me.AutoScale = False
     End Sub
 
     Private formLoading As Boolean = True
@@ -444,9 +446,8 @@ Partial Public Class frmtoolbar
             If Not modMDI.gfrmMDIMain Is Nothing Then
                 If File.Exists(Application.StartupPath & "\" & ToolBarFileName) = False Then
                     objStreamW = New StreamWriter(Application.StartupPath & "\" & ToolBarFileName)
-                    ' This default line has only 12 fields, so a freshly written file hides btnpf,
-                    ' btnExport and btnKeysColl.
-                    objStreamW.WriteLine("Buy,Sell,Ord,MBP,Net,Trade,Margin,Report,DP,Bank,Help,DP Trf")
+                    ' The default line names all 15 captions, those of the empty-file branch below.
+                    objStreamW.WriteLine("Buy,Sell,Ord,MBP,Net,Trade,Margin,Report,DP,Bank,Help,DP Trf,Portfolio,Export,KeyMap")
                     objStreamW.Flush()
                     objStreamW.Close()
                     objStreamW = Nothing
