@@ -16,6 +16,8 @@ Public Class ExportDataTests
         lobjExport.UserName = "CL01"
         lobjExport.FormName = "Order Book"
         lobjExport.CtlListView1 = pobjList
+        ' The dialog's lists are shared: the toolbar sets both, and so does this.
+        lobjExport.CtlListView2 = Nothing
         Dim ldteStart As Date = Now
         Dim lblnPressed As Boolean
         Using lobjTimer As New Timer With {.Interval = 100}
