@@ -56,7 +56,9 @@ Public Class OrderFlowTests
         Using lobjAnswer As New Timer With {.Interval = 100}
             AddHandler lobjAnswer.Tick, Sub()
                                             Dim lfrmExport As Form = Application.OpenForms.OfType(Of ExportData.frmExport)().FirstOrDefault(Function(f) f.Visible)
-                                            If lfrmExport IsNot Nothing Then Find(Of Button)(lfrmExport, "btnExport").PerformClick()
+                                            If lfrmExport Is Nothing Then Return
+                                            lobjAnswer.Stop()
+                                            Find(Of Button)(lfrmExport, "btnExport").PerformClick()
                                         End Sub
             lobjAnswer.Start()
             Find(Of Button)(frmtb, "btnExport").PerformClick()
