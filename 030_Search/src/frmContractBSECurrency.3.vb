@@ -401,13 +401,7 @@ Partial Public Class frmContractBSECurrency
     End Sub
 
     Protected Overrides Function ProcessDialogKey(ByVal keyData As System.Windows.Forms.Keys) As Boolean
-        ' Enter in the contract list gets the selected contract, as double-click does: a ListView
-        ' does not take Enter, which would press the AcceptButton (Find), as it still does
-        ' elsewhere. Before a search the button is disabled and Enter there does nothing.
-        If keyData = Keys.Enter AndAlso lstContract.Focused Then
-            btnGetSelectedContract.PerformClick()
-            Return True
-        End If
+        If PressedOnEnterInList(keyData, lstContract, btnGetSelectedContract) Then Return True
         Return MyBase.ProcessDialogKey(keyData)
     End Function
 

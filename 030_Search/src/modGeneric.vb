@@ -258,4 +258,14 @@ Module modGeneric
             Debug.WriteLine("Error in ShowDockableMsgPnl : " & ex.Message)
         End Try
     End Sub
+    ''' <summary>
+    ''' Enter in a contract list gets the selected contract, as double-click does: a ListView does
+    ''' not take Enter, which would press the AcceptButton (Find), as it still does elsewhere.
+    ''' Before a search the button is disabled and Enter there does nothing.
+    ''' </summary>
+    Public Function PressedOnEnterInList(ByVal pKeyData As Keys, ByVal pobjList As Control, ByVal pobjButton As Button) As Boolean
+        If pKeyData <> Keys.Enter OrElse Not pobjList.Focused Then Return False
+        pobjButton.PerformClick()
+        Return True
+    End Function
 End Module
