@@ -18,6 +18,11 @@ Public Class ExportDataTests
         lobjExport.CtlListView1 = pobjList
         ' The dialog's lists are shared: the toolbar sets both, and so does this.
         lobjExport.CtlListView2 = Nothing
+        AnswerExport(pstrTarget, AddressOf lobjExport.ShowForm)
+    End Sub
+
+    ' Runs pobjOpen, which shows the export dialog, and in it picks the target and presses Export once.
+    Friend Shared Sub AnswerExport(pstrTarget As String, pobjOpen As System.Action)
         Dim ldteStart As Date = Now
         Dim lblnPressed As Boolean
         Using lobjTimer As New Timer With {.Interval = 100}
@@ -36,7 +41,7 @@ Public Class ExportDataTests
                     End If
                 End Sub
             lobjTimer.Start()
-            lobjExport.ShowForm()
+            pobjOpen()
         End Using
     End Sub
 

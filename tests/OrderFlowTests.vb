@@ -53,16 +53,7 @@ Public Class OrderFlowTests
         Dim lobjList As ListView = Find(Of ListView)(Application.OpenForms.OfType(Of frmListOrders)().First(), "ctlInheritedList")
         WaitFor(Function() lobjList.Items.Count > 0)
         Dim lintExcels As Integer = Excel.Application.Instances.Length
-        Using lobjAnswer As New Timer With {.Interval = 100}
-            AddHandler lobjAnswer.Tick, Sub()
-                                            Dim lfrmExport As Form = Application.OpenForms.OfType(Of ExportData.frmExport)().FirstOrDefault(Function(f) f.Visible)
-                                            If lfrmExport Is Nothing Then Return
-                                            lobjAnswer.Stop()
-                                            Find(Of Button)(lfrmExport, "btnExport").PerformClick()
-                                        End Sub
-            lobjAnswer.Start()
-            Find(Of Button)(frmtb, "btnExport").PerformClick()
-        End Using
+        ExportDataTests.AnswerExport("rbExcel", Sub() Find(Of Button)(frmtb, "btnExport").PerformClick())
         Dim lobjExcel As Excel.Application = Excel.Application.Instances.Skip(lintExcels).Single()
         lobjExcel.Visible = False
         Dim lobjSheet As Excel.Worksheet = lobjExcel.Workbooks(1).Worksheets(1)
