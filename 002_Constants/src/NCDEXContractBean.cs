@@ -104,7 +104,7 @@ namespace Constants
         public static string f_IssueStartDate = "NCDIssueStartDate";
         /** Interest Payment indicates the interest payment dates.
      */
-        public static string f_NorvevoInterestPayment = "NSDInterestPayment";
+        public static string f_NorvevoInterestPayment = "NCDInterestPayment";
         /** Issue Maturity date gives the date on which the issuer has arranged to fully redeem the issue.
      */
         public static string f_IssueMaturityDate = "NCDIssueMaturityDate";
