@@ -32,7 +32,7 @@ Public Class KeyCodeTests
 
     <Fact>
     Public Sub RefusesKeysThatCannotBeMapped()
-        For Each lenmKey As Keys In {Keys.A, Keys.Shift Or Keys.A, Keys.Control Or Keys.C, Keys.Control Or Keys.V, Keys.Control Or Keys.ControlKey}
+        For Each lenmKey As Keys In {Keys.A, Keys.Shift Or Keys.A, Keys.Control Or Keys.C, Keys.Control Or Keys.V, Keys.Control Or Keys.S, Keys.Alt Or Keys.F1, Keys.Control Or Keys.ControlKey}
             Using lobjBox As New KeyBox()
                 Assert.True(lobjBox.Press(lenmKey))
                 Assert.Equal(-1L, lobjBox.KeyData)
@@ -40,11 +40,6 @@ Public Class KeyCodeTests
                 Assert.Equal("", lobjBox.Text)
             End Using
         Next
-        ' Other Ctrl and Alt combinations are free.
-        Using lobjBox As New KeyBox()
-            lobjBox.Press(Keys.Control Or Keys.S)
-            Assert.Equal(CLng(Keys.Control Or Keys.S), lobjBox.KeyData)
-        End Using
     End Sub
 
 End Class

@@ -112,6 +112,11 @@ namespace KeyCode
 
                     }
                 }
+                else
+                {
+                    mblnValid = false;
+                    mMsg = "You can not set " + "\"" + e.Modifiers.ToString() + "\"" + ", " + "\"" + e.KeyCode.ToString() + "\"" + " Key.";
+                }
                 // This check runs after the Shift check, so for a combination that fails both,
                 // this message replaces the earlier one.
                 if ((e.Control == true & e.KeyCode == Keys.C) | (e.Control == true & e.KeyCode == Keys.V))
