@@ -160,6 +160,8 @@ namespace CacheBuilder
 					Console.WriteLine(ex);
 				}
 				Console.WriteLine(e);
+				if (lobjStream == null)
+					throw new CacheException("Unable to open file " + mName + ": " + e.Message);
 			}
 
 			// The header is the first line that has no '#'. It must read as
@@ -178,6 +180,8 @@ namespace CacheBuilder
 				if (mVersion != null)
 					if (mVersion != lstrSplit[1])
 					{
+						mVersionMismatch = true;
+						lobjStream.Close();
 						return;
 					}
 
@@ -232,8 +236,12 @@ namespace CacheBuilder
 				}
 
 				lobjStream.Close();
+				mNumberOfRecords = i;
 				for (i = 0; i < mIndices.Length; i++)
+				{
+					Array.Resize(ref lNArray[i], mNumberOfRecords);
 					mBinaryTrees[i] = new BinaryTree(lNArray[i], true);
+				}
 
 			}
 			else
