@@ -46,14 +46,14 @@ namespace QSort
 
 			// Rounds up so a partial last leaf still gets a slot, e.g. 10 nodes with 4 per leaf
 			// gives 3 leaves.
-			if(pSortNodes.Length % BinaryTreeNode.NUMBER_OF_NODES == 0)
+			if(pSortNodes.Length % BinaryTreeNode.NUMBER_OF_NODES == 0 && pSortNodes.Length > 0)
 				dimension = pSortNodes.Length / BinaryTreeNode.NUMBER_OF_NODES ;
 			else
 				dimension = pSortNodes.Length / BinaryTreeNode.NUMBER_OF_NODES + 1;
 
 			binaryTreeLeafNodes = new BinaryTreeNode[dimension];
 
-			// Allocated before the loop, so an empty input array has no slot here and fails.
+			// Allocated before the loop; an empty input array still gets one empty leaf slot.
 			binaryTreeLeafNodes[0] = new BinaryTreeNode();
 			treeIndex = 0;
 			leafIndex = 0;
