@@ -130,7 +130,7 @@ namespace QSort
         }
       else if (pSortNode2.StringKeyValue != null)
         {
-          return pSortNode1.StringKeyValue.CompareTo(pSortNode2.StringKeyValue) > 0;
+          return string.Compare(pSortNode1.StringKeyValue, pSortNode2.StringKeyValue) > 0;
         }
       // No key is set on either node.
       return false;
@@ -173,7 +173,7 @@ namespace QSort
         }
       else if (pSortNode2.StringKeyValue != null)
         {
-          return pSortNode1.StringKeyValue.CompareTo(pSortNode2.StringKeyValue) < 0;
+          return string.Compare(pSortNode1.StringKeyValue, pSortNode2.StringKeyValue) < 0;
         }
 
         return false;
