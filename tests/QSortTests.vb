@@ -92,6 +92,21 @@ Public Class QSortTests
         Assert.Equal(2, lobjCache.ValidRecords)
         Assert.Equal(70, CType(lobjCache.getData(IdNode(5), "ID"), Global.KeyMappings.KeyMappings).KeyValue)
         Assert.Equal(71, CType(lobjCache.getData(IdNode(6), "ID"), Global.KeyMappings.KeyMappings).KeyValue)
+        ' The count is that of the lines read, so the cache saves without the rejected line.
+        Assert.Equal(2, lobjCache.NumberOfRecords)
+        lobjCache.save()
+        Assert.Equal(2, New FileCache("Bad", "Bad.txt", "Tests", "KeyMappingRecord", Nothing, "1", {"ID"}).ValidRecords)
+
+        Assert.True(New FileCache("Bad", "Bad.txt", "Tests", "KeyMappingRecord", Nothing, "2", {"ID"}).VersionMismatch)
+        Assert.Throws(Of CacheException)(Function() New FileCache("Missing", "Missing.txt", "Tests", "KeyMappingRecord", Nothing, "1", {"ID"}))
+        File.WriteAllText("Empty.txt", "20240101000000|1|0" & vbLf)
+        Assert.Null(New FileCache("Empty", "Empty.txt", "Tests", "KeyMappingRecord", Nothing, "1", {"ID"}).getData(IdNode(5), "ID"))
+    End Sub
+
+    <Fact>
+    Public Sub NodeWithoutKeysSortsBeforeAStringKey()
+        Assert.True(New SortNode() < KeystrokeNode("N~N~N~112"))
+        Assert.False(New SortNode() > KeystrokeNode("N~N~N~112"))
     End Sub
 
     <Fact>
