@@ -1,7 +1,7 @@
 Imports RecordSplitter
 Imports Utilities.UtilitiesHelper
 
-' The admin screens (issue 12) through the main program's own code (005 and the 033 controls it
+' The admin screens through the main program's own code (005 and the 033 controls it
 ' hosts) against the back-end stand-in, started for each test on free ports and logged in to as
 ' ADMIN the way OrderFlowTests logs in.
 Public Class AdminScreensTests

@@ -1,6 +1,6 @@
 Imports System.Reflection
 
-' Tools > Default Exchange (issue 16) through the main program's own menu (frmMDI) after a login
+' Tools > Default Exchange through the main program's own menu (frmMDI) after a login
 ' to the back-end stand-in: the login's exchanges only, the chosen one ticked alone and kept as the
 ' user setting the next login reads.
 Public Class DefaultExchangeTests

@@ -1,4 +1,4 @@
-' Issue 24, against the back-end stand-in: a formula column chosen for a new market watch, and the
+' Against the back-end stand-in: a formula column chosen for a new market watch, and the
 ' columns a user chooses for a list (021 frmScreenFields), each kept by the server for the user.
 Public Class ListColumnsTests
     Inherits LoggedInScreenTests

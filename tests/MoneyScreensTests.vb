@@ -2,7 +2,7 @@ Imports System.Reflection
 Imports RecordSplitter
 Imports Utilities.UtilitiesHelper
 
-' The positions and money screens (issue 10) through the main program's own code (005) against the
+' The positions and money screens through the main program's own code (005) against the
 ' back-end stand-in, started for each test on free ports and logged in to as OrderFlowTests does.
 Public Class MoneyScreensTests
     Inherits LoggedInScreenTests

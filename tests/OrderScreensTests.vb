@@ -2,7 +2,7 @@ Imports System.Reflection
 Imports RecordSplitter
 Imports Utilities.UtilitiesHelper
 
-' The order and trade screens (issue 9) through the main program's own code (005) against the
+' The order and trade screens through the main program's own code (005) against the
 ' back-end stand-in, started for each test on free ports and logged in to as OrderFlowTests does.
 Public Class OrderScreensTests
     Inherits LoggedInScreenTests

@@ -1,7 +1,7 @@
 Imports Portfolio
 Imports RecordSplitter
 
-' The portfolio screens (issue 18) through their own code against the back-end stand-in: the
+' The portfolio screens through their own code against the back-end stand-in: the
 ' personal portfolio (005 frmMypf) and the arbitrage portfolios and their mapping (028), opened
 ' with the program's GetDataForStocks as frmMDI opens them.
 Public Class PortfolioTests

@@ -1,7 +1,7 @@
 Imports Finisar.SQLite
 Imports Utilities.UtilitiesHelper
 
-' Issue 13: the session, tools and settings screens through the main program's own code: the
+' The session, tools and settings screens through the main program's own code: the
 ' start's connection check, a password change against the back-end stand-in (started here on free
 ' ports), a web report's address, the user settings kept in the user's UserScreenFields.db and the
 ' market watch colours frmUserSettings writes.
