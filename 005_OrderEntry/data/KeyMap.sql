@@ -3,7 +3,7 @@
 -- 005 MenuDataAccess) and reads only that copy afterwards.
 -- Readers: 020 FormMaster.vb, ActionMasterCollection.vb, FormKeyMapping.vb, FormColumnMapCollection.vb,
 -- frmListShortCutKeys.vb; 005 MenuDataAccess.vb (MYMenuItem left join FormKeyMappings on ID=MenuId,
--- so only MYMenuItem and FormMaster carry a column named Id); frmMDI.22.vb CallKeyMappedFunction.
+-- so only MYMenuItem and FormMaster carry a column named Id); frmMDI.KeyMapping.vb CallKeyMappedFunction.
 
 -- Forms by class name (cmpForm looks them up by Me.GetType().Name, the MDI by Me.Name).
 CREATE TABLE FormMaster (Id INTEGER, Name VARCHAR(50), Description VARCHAR(100));

@@ -617,7 +617,7 @@ Public Module Trading
     ''' 15 option type, 16 product (2 delivery, 1 intraday), 19 transaction code, 21 user id,
     ''' 22 back-office id, 23 trade number, 24 buy/sell, 25 quantity, 26 price in paise, 27 order
     ''' number, 28 broker id (-1), 30 order quantity, 32 open quantity, 34 traded so far, 35 time.
-    ''' The transaction code is also in field 1 (024's trade id): 005 frmMDI.8 RefreshBookData,
+    ''' The transaction code is also in field 1 (024's trade id): 005 frmMDI.BookRefresh RefreshBookData,
     ''' which keeps the books with the local database off, reads it from there.
     ''' </summary>
     Private Function TradeLine(ByVal pobjTrade As Trade) As String
