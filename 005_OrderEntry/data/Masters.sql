@@ -2,7 +2,7 @@
 -- Tables and columns are those that 004 DownloadScript.vb writes, 018 MyContractFieldController
 -- (MyContractFieldNameMap) maps, 018 Contractsearchcontroller.vb (views MYCONTRACTS, MyExpiryDates),
 -- 018 UtilityScritSql.vb, 030 frmSearchContracts.vb and 001 frmDownLoadData.vb read; 005
--- modMDI.3.vb IsSQLiteWorking needs all ten scrip tables to exist.
+-- modMDI.LocalDatabases.vb IsSQLiteWorking needs all ten scrip tables to exist.
 -- The code uses the Id column (SCID, NCNID, MCID, NCCID ...) as the scrip's token in market-watch
 -- keys (token^exchange^market), so every row here has Id = exchange token.
 -- Expiry dates are seconds since 1980-01-01 00:00:00 (StockConstants.EXPIRY_DATE_OFFSET); the

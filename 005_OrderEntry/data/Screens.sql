@@ -1,5 +1,5 @@
 -- Screens.db: screen layouts for the local-database list screens (General.DATABASE_SCREENS),
--- built into bin/ by Data.targets. 005 modMDI.3.vb IsSQLiteWorking needs both tables to exist;
+-- built into bin/ by Data.targets. 005 modMDI.LocalDatabases.vb IsSQLiteWorking needs both tables to exist;
 -- the columns are those 021 LocalDb/Screen.vb reads. Outside LDB mode the list screens take their
 -- columns from the server's list reply (names~types~widths~positions), not from here; only the
 -- local market watches (screen 141, ScreenConstants.SCREEN_ARBITRAGE_MARKET_WATCH: temporary
