@@ -272,7 +272,7 @@ Partial Public Class frmContractGBOT
         End Try
     End Sub
     Public Sub GetSelectedContractDetails()
-        Dim lstxtcontractItem As ContractItem
+        Dim lobjContractItem As ContractItem
         Try
             If lstContract.SelectedItems.Count = 0 Then
                 MessageBox.Show("Please select some contract first.", Me.Text, MessageBoxButtons.OK, MessageBoxIcon.Information)
@@ -283,8 +283,8 @@ Partial Public Class frmContractGBOT
                 tapGBOTContract.Enabled = True
                 ' The cast holds because FillContractListBox adds only ContractItem objects to the
                 ' list.
-                lstxtcontractItem = lstContract.SelectedItems(0)
-                mlngGBOTContractId = lstxtcontractItem.Id
+                lobjContractItem = lstContract.SelectedItems(0)
+                mlngGBOTContractId = lobjContractItem.Id
                 If FetchAllData() Then
                     FillConrolsWithValues(tapGBOTContract.Controls, General.ROW_DATA_START, General.ROW_COLUMN_NAME, mobjRecordHelper, Me)
                 End If

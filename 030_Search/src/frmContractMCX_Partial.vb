@@ -343,7 +343,7 @@ Partial Public Class frmContractMCX
 
 		Try
 
-			Dim lobjTmpTrade As ContractItem
+			Dim lobjContractItem As ContractItem
 
 			If lstContract.SelectedItems.Count = 0 Then
 				MessageBox.Show("Please select some contract first.", Me.Text, MessageBoxButtons.OK, MessageBoxIcon.Information)
@@ -353,10 +353,10 @@ Partial Public Class frmContractMCX
 
 				' The tab page is enabled only once a contract is chosen.
 				Me.tapMCXContract.Enabled = True
-				lobjTmpTrade = CType(lstContract.SelectedItems(0), ContractItem)
+				lobjContractItem = CType(lstContract.SelectedItems(0), ContractItem)
 
 				' Stored so FetchAllData requests this contract.
-				mlngMCXContractId = CLng(lobjTmpTrade.Id)
+				mlngMCXContractId = CLng(lobjContractItem.Id)
 
 
 				If (FetchAllData() = True) Then

@@ -211,11 +211,11 @@ Partial Public Class frmContractNCDEX
                 ' The detail tab is enabled only once a contract is chosen. Load disables its
                 ' controls until then.
                 tapNCDEXContract.Enabled = True
-                Dim pobjARR As ContractItem
+                Dim lobjContractItem As ContractItem
                 ' Only the first selected row is used. Items in this list are always
                 ' ContractItem, as added in FillContractListBox.
-                pobjARR = lstContract.SelectedItems.Item(0)
-                mlngNCDEXContractId = CType(pobjARR.Id, Long)
+                lobjContractItem = lstContract.SelectedItems.Item(0)
+                mlngNCDEXContractId = CType(lobjContractItem.Id, Long)
                 If FetchAllData() Then
                     FillConrolsWithValues(tapNCDEXContract.Controls, Constants.General.ROW_DATA_START, Constants.General.ROW_COLUMN_NAME, mobjRecordHelper, Me)
                 End If

@@ -146,7 +146,7 @@ Partial Public Class frmContractNorvevoCurrency
 
     Private Sub FillContractListBox(ByRef pobjRecordHelper As RecordHelper)
         Dim lngTokenId As Integer
-        Dim LII As ContractItem
+        Dim lobjContractItem As ContractItem
         Dim strExpiryDate, strInstType, strId, strOptionType, strStrikePrice, strSymbol, strToken As String
 
         Me.lstContract.SuspendLayout()
@@ -168,8 +168,8 @@ Partial Public Class frmContractNorvevoCurrency
                     strStrikePrice = pobjRecordHelper.getFieldByName(lngTokenId, NORVEVOContractBean.f_StrikePrice)
                     strOptionType = pobjRecordHelper.getFieldByName(lngTokenId, NORVEVOContractBean.f_OptionType)
                     ' The argument order matches the column order set in FillUserHeader.
-                    LII = New ContractItem(strId, strSymbol, strInstType, strExpiryDate, strStrikePrice, strOptionType, strToken)
-                    lstContract.Items.Add(LII)
+                    lobjContractItem = New ContractItem(strId, strSymbol, strInstType, strExpiryDate, strStrikePrice, strOptionType, strToken)
+                    lstContract.Items.Add(lobjContractItem)
                 Next
             End If
             Me.lstContract.ResumeLayout()
