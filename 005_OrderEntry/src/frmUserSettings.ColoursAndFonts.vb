@@ -350,8 +350,8 @@ Partial Public Class frmUserSettings
     Private Sub ReadFromFile()
         'Creates a temp file if it does not exists on user's system
         If File.Exists(gstruserMWColorFile) = False Then
-            Dim lstrmLeadByLead As FileStream = File.Create(gstruserMWColorFile)
-            lstrmLeadByLead.Close()
+            Dim lstrmColorFile As FileStream = File.Create(gstruserMWColorFile)
+            lstrmColorFile.Close()
         End If
 
 
@@ -466,10 +466,10 @@ Partial Public Class frmUserSettings
 
     Private Sub DisplayCurrentColorInfoInPanel(ByRef pobjColorInfoCollection As MyColorConfiguration.ColorInfoCollection)
 
-        Dim loueForm As MyColorConfiguration.ColorInfo
+        Dim lobjColorInfo As MyColorConfiguration.ColorInfo
         Dim lobjEditColorSetting As ColorSettingInfo
         Dim lintCounter As Integer
-        Dim loblPage As TabPage
+        Dim lobjTabPage As TabPage
 
         ' The old tabs are removed before the new ones are built, so tabs from the previous form
         ' never mix with the current one.
@@ -482,7 +482,7 @@ Partial Public Class frmUserSettings
 
         ' Each ColorInfo gets its own tab hosting a filled ColorSettingInfo. SaveListViewSettings
         ' later walks these tabs to save them.
-        For Each loueForm In pobjColorInfoCollection
+        For Each lobjColorInfo In pobjColorInfoCollection
 
             lobjEditColorSetting = New MyColorConfiguration.ColorSettingInfo
 
@@ -490,27 +490,27 @@ Partial Public Class frmUserSettings
             lobjEditColorSetting.CollectionCount = pobjColorInfoCollection.Count
 
 
-            lobjEditColorSetting.ColorInfo = loueForm
+            lobjEditColorSetting.ColorInfo = lobjColorInfo
             lobjEditColorSetting.Dock = DockStyle.Fill
 
-            loblPage = New TabPage(loueForm.Description & Space(2))
-            Call loblPage.Controls.Add(lobjEditColorSetting)
+            lobjTabPage = New TabPage(lobjColorInfo.Description & Space(2))
+            Call lobjTabPage.Controls.Add(lobjEditColorSetting)
 
-            tabColorCustomization.TabPages.Add(loblPage)
+            tabColorCustomization.TabPages.Add(lobjTabPage)
 
             lintCounter = lintCounter + 1
 
-        Next loueForm
+        Next lobjColorInfo
 
         Me.ResumeLayout()
     End Sub
 
     Public Sub SaveListViewSettings()
         Dim lobjColorSettingInfo As ColorSettingInfo
-        For Each loblTabPage As TabPage In tabColorCustomization.TabPages
+        For Each lobjTabPage As TabPage In tabColorCustomization.TabPages
             ' This relies on each tab holding exactly one ColorSettingInfo at index 0, as
             ' DisplayCurrentColorInfoInPanel builds it.
-            lobjColorSettingInfo = CType(loblTabPage.Controls.Item(0), ColorSettingInfo)
+            lobjColorSettingInfo = CType(lobjTabPage.Controls.Item(0), ColorSettingInfo)
             lobjColorSettingInfo.SaveSettings()
         Next
 
@@ -532,7 +532,7 @@ Partial Public Class frmUserSettings
     Private Sub FillColorInfoInListView()
         Dim lobjColorController As ColorController
         Dim lobjFormMasterCollection As FormMasterCollection
-        Dim loueFormMaster As FormMaster
+        Dim lobjFormMaster As FormMaster
 
         Try
             lstFormName.Items.Clear()
@@ -549,8 +549,8 @@ Partial Public Class frmUserSettings
             ' The form list is filled only when a colour collection has been set. An empty list
             ' closes the dialog.
             If mobjColorInfoCollection IsNot Nothing Then
-                For Each loueFormMaster In lobjFormMasterCollection.Values
-                    lstFormName.Items.Add(loueFormMaster)
+                For Each lobjFormMaster In lobjFormMasterCollection.Values
+                    lstFormName.Items.Add(lobjFormMaster)
                 Next
             End If
 
