@@ -5,8 +5,8 @@ Imports System.ComponentModel
 Public Class InputBox
     Public IsNumeric As Boolean
     ''' <summary>
-    ''' Shared, so every dialog shares one result. Only the two buttons set it, and only
-    ''' ShowMissingDates reads it.
+    ''' Shared, so every dialog shares one result. ShowMissingDates clears it and the two
+    ''' buttons set it, and only ShowMissingDates reads it.
     ''' </summary>
     Private Shared retVal As Boolean = False
 
@@ -75,6 +75,7 @@ Public Class InputBox
         box.lblDescription.Text = Description
         box.ShowDialog()
         ShowInputBox = box.textBox1.Text
+        box.Dispose()
     End Function
 
     Public Shared Function ShowInputBox( _
@@ -89,6 +90,7 @@ Public Class InputBox
         box.lblDescription.Text = Description
         box.ShowDialog()
         ShowInputBox = box.textBox1.Text
+        box.Dispose()
     End Function
 
     Public Shared Function ShowInputBox( _
@@ -107,6 +109,7 @@ Public Class InputBox
         box.lblDescription.Text = Description
         box.ShowDialog()
         ShowInputBox = box.textBox1.Text
+        box.Dispose()
     End Function
 
     Public Shared Function ShowMissingDates(ByVal pstrDates As String) As Boolean
@@ -127,8 +130,10 @@ Public Class InputBox
         For i = 1 To CShort(f.Length - 1)
             box.listDates.Items.Add("  -  " + f(i))
         Next
+        retVal = False
         box.ShowDialog()
         ShowMissingDates = retVal
+        box.Dispose()
     End Function
 
     Private Sub cmdDownload_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmdDownload.Click
