@@ -233,7 +233,7 @@ Public Class LDB
                         Dim mobjReader As SQLiteDataReader
                         mobjSQliteCmd = mobjSQLLiteConn.CreateCommand
                         mobjSQliteCmd.CommandType = CommandType.Text
-                        strSQL = " SELECT distinct HistDate From tblhistoricalData WHERE HistDate BETWEEN " & GetSQLITEDateValue(mfrmDt) & " AND " & GetSQLITEDateValue(mTodt) & " AND Histtoken = '" & Replace(mStrtoken, "'", "''") & "'"
+                        strSQL = " SELECT distinct HistDate From tblhistoricalData WHERE HistDate BETWEEN " & GetSQLITEDateValue(pFrmDt.Date) & " AND " & GetSQLITEDateValue(pTodt.Date) & " AND Histtoken = '" & Replace(mStrtoken, "'", "''") & "'"
                         mobjSQliteCmd.CommandText = strSQL
                         mobjReader = mobjSQliteCmd.ExecuteReader
                         If mobjReader Is Nothing = False Then
@@ -258,6 +258,8 @@ Public Class LDB
                     Finally
                         ' Each token's file is closed before the next one is opened, so only one
                         ' instrument file is held open at a time.
+                        If mobjSQliteCmd Is Nothing = False Then mobjSQliteCmd.Dispose()
+                        mobjSQliteCmd = Nothing
                         If mobjSQLLiteConn.State = ConnectionState.Open Then mobjSQLLiteConn.Close()
                     End Try
                 Else
@@ -295,7 +297,7 @@ Public Class LDB
                     mobjSQliteCmd = mobjSQLLiteConn.CreateCommand
                     mobjSQliteCmd.CommandType = CommandType.Text
                     mstrSqlStr = "SELECT " & modStartUp.HistTblColName.HistDate & "," & modStartUp.HistTblColName.HistOpen & "," & modStartUp.HistTblColName.HistClose & "," & modStartUp.HistTblColName.HistHigh & " ," & modStartUp.HistTblColName.HistLow & "," & modStartUp.HistTblColName.HistVolume & "," & modStartUp.HistTblColName.HistLtp
-                    mstrSqlStr = mstrSqlStr & " From tblhistoricalData WHERE HistDate BETWEEN " & GetSQLITEDateValue(mfrmDt) & " AND " & GetSQLITEDateValue(mTodt) & " AND Histtoken = '" & Replace(pstrToken, "'", "''") & "'"
+                    mstrSqlStr = mstrSqlStr & " From tblhistoricalData WHERE HistDate BETWEEN " & GetSQLITEDateValue(pfrmDt.Date) & " AND " & GetSQLITEDateValue(ptoDt.Date) & " AND Histtoken = '" & Replace(pstrToken, "'", "''") & "'"
                     mobjSQliteCmd.CommandText = mstrSqlStr
                     mobjReader = mobjSQliteCmd.ExecuteReader
 
@@ -424,9 +426,9 @@ Public Class LDB
     Public Shared Function getIntraDayData(ByVal pstrToken As String) As ArrayList
         Dim arlstData As New ArrayList
         Dim mobjSQliteCmd As SQLiteCommand
+        Dim mobjReader As SQLiteDataReader
         Try
             Dim mbarData As BarData
-            Dim mobjReader As SQLiteDataReader
             Dim mstrSqlStr As String
             ' The shared intraday connection is left open after the read; only the command is
             ' disposed.
@@ -455,7 +457,8 @@ Public Class LDB
         Catch ex As Exception
             arlstData = Nothing
         Finally
-            mobjSQliteCmd.Dispose()
+            If mobjReader Is Nothing = False AndAlso mobjReader.IsClosed = False Then mobjReader.Close()
+            If mobjSQliteCmd Is Nothing = False Then mobjSQliteCmd.Dispose()
         End Try
         Return arlstData
     End Function
