@@ -51,6 +51,7 @@ Partial Public Class ScriptSearch
         Try
             Me.ctlContractSelector = New ContractSelector.ContractSelector
         Catch ex As System.Exception
+            Throw
 
         End Try
         Me.pnlGo = New cmpPanel(components)
