@@ -37,8 +37,8 @@ Public Class SocketHelper
        Public Sub initialize()
            Try
                tcpClient = New TcpClient()
-               ' connect to the local server
-               tcpClient.Connect("localhost", 6060)
+               ' connect to the configured server
+               tcpClient.Connect(If(String.IsNullOrEmpty(mstrServerIp), "localhost", mstrServerIp), If(String.IsNullOrEmpty(mstrServerPort), 6060, CInt(mstrServerPort)))
                tcpStream = tcpClient.GetStream()
                mblnConnected = True
            Catch ex As Exception
