@@ -18,7 +18,7 @@ Partial Public Class frmChart
 
                 If chkPrice.Checked Then
 
-                    If Not .chartType = VtChChartType.VtChChartType2dLine Or Not MSChart1.chartType = VtChChartType.VtChChartType3dLine Then
+                    If Not .chartType = VtChChartType.VtChChartType2dLine And Not MSChart1.chartType = VtChChartType.VtChChartType3dLine Then
                         If Not pblnGetColors Then
                             ' A stored colour needs at least three elements (R, G, B).
                             ' mblnUseDefaultColors overrides it with the default green.
@@ -49,7 +49,7 @@ Partial Public Class frmChart
 
                     ' Volume is series 2 only when price is also shown.
                     If ChkVolume.Checked Then
-                        If Not .chartType = VtChChartType.VtChChartType2dLine Or Not MSChart1.chartType = VtChChartType.VtChChartType3dLine Then
+                        If Not .chartType = VtChChartType.VtChChartType2dLine And Not MSChart1.chartType = VtChChartType.VtChChartType3dLine Then
                             If Not pblnGetColors Then
                                 If Not CurrentVolumeColor Is Nothing AndAlso Not mblnUseDefaultColors Then
                                     .Plot.SeriesCollection(2).DataPoints(-1).Brush.FillColor.Set(CurrentVolumeColor(0), CurrentVolumeColor(1), CurrentVolumeColor(2))
@@ -78,7 +78,7 @@ Partial Public Class frmChart
                 Else
                     ' With price hidden, series 1 holds volume, so the volume colour and default
                     ' blue apply to series 1.
-                    If Not .chartType = VtChChartType.VtChChartType2dLine Or Not MSChart1.chartType = VtChChartType.VtChChartType3dLine Then
+                    If Not .chartType = VtChChartType.VtChChartType2dLine And Not MSChart1.chartType = VtChChartType.VtChChartType3dLine Then
                         If Not pblnGetColors Then
                             If Not CurrentVolumeColor Is Nothing AndAlso Not mblnUseDefaultColors Then
                                 .Plot.SeriesCollection(1).DataPoints(-1).Brush.FillColor.Set(CurrentVolumeColor(0), CurrentVolumeColor(1), CurrentVolumeColor(2))
@@ -200,7 +200,7 @@ Partial Public Class frmChart
 
     Private Sub MSChart1_SeriesSelected(ByVal sender As Object, ByVal e As AxMSChart20Lib._DMSChartEvents_SeriesSelectedEvent) Handles MSChart1.SeriesSelected
         For i = 1 To MSChart1.Plot.SeriesCollection.Count
-            With Me.MSChart1.Plot.SeriesCollection(1).StatLine
+            With Me.MSChart1.Plot.SeriesCollection(i).StatLine
                 .VtColor.Set(128, 128, 255)
                 .Flag = VtChStats.VtChStatsRegression
                 .Style(VtChStats.VtChStatsMinimum) = VtPenStyle.VtPenStyleDotted
@@ -218,7 +218,7 @@ Partial Public Class frmChart
             Dim intGreen As Short = .Color.G
             Dim intBlue As Short = .Color.B
             '//for Future approch it will be more convinient if we store Green, Blue and red color part sepratedly in db, as our need in future might be totally different.
-            If Not MSChart1.chartType = VtChChartType.VtChChartType2dLine Or Not MSChart1.chartType = VtChChartType.VtChChartType3dLine Then
+            If Not MSChart1.chartType = VtChChartType.VtChChartType2dLine And Not MSChart1.chartType = VtChChartType.VtChChartType3dLine Then
                 MSChart1.Plot.SeriesCollection(e.series).DataPoints(-1).Brush.FillColor.Set(intRed, intGreen, intBlue)
             Else
                 MSChart1.Plot.SeriesCollection(e.series).Pen.VtColor.Set(intRed, intGreen, intBlue)
@@ -335,6 +335,7 @@ Partial Public Class frmChart
                         End If
 
                     End If
+                    Exit For
                 Else
                     Me.Cursor = Cursors.Default
                 End If
