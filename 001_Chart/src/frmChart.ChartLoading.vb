@@ -53,8 +53,8 @@ Partial Public Class frmChart
     End Sub
 
     ''' <summary>
-    ''' Returns -1 when szDate is not a date that DateTime.Parse accepts. Only that parse is
-    ''' guarded, so a Double.Parse failure is passed on to the caller.
+    ''' Returns -1 when szDate is not a date that DateTime.Parse accepts. Otherwise it returns
+    ''' the parsed date as an OLE Automation date value.
     ''' </summary>
     Public Function GetJDate(ByVal szDate As String) As Double
         Dim lHour As Integer = 0
@@ -71,15 +71,14 @@ Partial Public Class frmChart
         lMin = dtDate.Minute
         lSec = dtDate.Second
         If lHour = 0 Then lHour = 12
-        GetJDate = Double.Parse(szDate)
+        GetJDate = dtDate.ToOADate()
     End Function
 
     Private Sub LoadBasicChart()
         Dim tRowCount As Integer
         Dim BData As modStartUp.BarData
-        ' Short limits the loops to 32,767 rows. A larger count overflows, and the exception ends
-        ' the load silently.
-        Dim i As Short
+        ' Integer lets the loops cover row counts beyond 32,767.
+        Dim i As Integer
         Try
             tRowCount = mTechChartData.Count
             ' With an empty list, nothing is changed: the title, chart, menus and zoom stay as
