@@ -106,7 +106,7 @@ Partial Public Class frmChart
 					If HScroll1.Value >= 25 Then HScroll1.Value = HScroll1.Value - 25
 				Case "SCROLLRIGHT" 'For scrolling the chart data to the right
 					If mblnIsTechnicalChart = True Then Exit Sub
-					If HScroll1.Value < HScroll1.Maximum Then HScroll1.Value = HScroll1.Value + 25
+					If HScroll1.Value < HScroll1.Maximum Then HScroll1.Value = Math.Min(HScroll1.Value + 25, HScroll1.Maximum)
 				Case "2D BAR"
 					' 2D types stop both timers first. 3D types leave them as they are, and ROTATE
 					' accepts only 3D types.
@@ -353,8 +353,8 @@ Partial Public Class frmChart
 					End If
 				Case "SHOW/HIDE MEAN"
 					If MSChart1.Plot.SeriesCollection(1).SeriesType = VtChSeriesType.VtChSeriesType2dLine Then
-						' Only removes the mean bit when it is set; this case never adds it.
-						If mintMean <> 0 Then mintMean = mintMean - 4
+						' Removes the mean bit when it is set, and adds it otherwise.
+						If mintMean <> 0 Then mintMean = mintMean - 4 Else mintMean = 4
 						Dim statline1 As StatLine
 						statline1 = MSChart1.Plot.SeriesCollection(1).StatLine
 						statline1.VtColor.Set(128, 128, 255)
@@ -366,8 +366,8 @@ Partial Public Class frmChart
 					
 				Case "SHOW/HIDE REGRESSION"
 					If MSChart1.Plot.SeriesCollection(1).SeriesType = VtChSeriesType.VtChSeriesType2dLine Then
-						' Only removes the regression bit when it is set; this case never adds it.
-						If mintReg <> 0 Then mintReg = mintReg - 16
+						' Removes the regression bit when it is set, and adds it otherwise.
+						If mintReg <> 0 Then mintReg = mintReg - 16 Else mintReg = 16
 						Dim statline1 As StatLine
 						statline1 = MSChart1.Plot.SeriesCollection(1).StatLine
 						statline1.VtColor.Set(128, 128, 255)
@@ -378,7 +378,7 @@ Partial Public Class frmChart
 					End If
 				Case "SHOW/HIDE DEVIATION"
 					If MSChart1.Plot.SeriesCollection(1).SeriesType = VtChSeriesType.VtChSeriesType2dLine Then
-						mintSD = 8
+						If mintSD <> 0 Then mintSD = 0 Else mintSD = 8
 						Dim statline1 As StatLine
 						statline1 = MSChart1.Plot.SeriesCollection(1).StatLine
 						statline1.VtColor.Set(128, 128, 255)
