@@ -195,14 +195,13 @@ Partial Public Class frmChart
             Case UCase(CType(mntCntxtSD, System.Windows.Forms.MenuItem).Text.Trim())
 
                 intscaleDecimal = 0
-                ' An empty reply becomes "0". Text that is not a whole number makes Integer.Parse
-                ' throw.
+                ' An empty reply becomes "0". Text that is not a whole number falls back to 2.
                 strInput = InputBox.ShowInputBox(True, "Scale Decimals", "Y Scale decimals (0 to 4):", "1")
                 If strInput = "" Then
                     strInput = "0"
                 End If
 
-                intscaleDecimal = Integer.Parse(strInput)
+                If Not Integer.TryParse(strInput, intscaleDecimal) Then intscaleDecimal = 2
 
                 ' Out-of-range values fall back to 2, not to the offered default of 1. For
                 ' example, "7" gives 2, while an empty reply gives 0, which is in range and kept.
@@ -219,7 +218,7 @@ Partial Public Class frmChart
                 If strRightDzDiv = "" Then
                     strRightDzDiv = "0"
                 End If
-                intRightDrwdiv = Integer.Parse(strRightDzDiv)
+                If Not Integer.TryParse(strRightDzDiv, intRightDrwdiv) Then intRightDrwdiv = 75
                 ' An empty reply becomes 0, which is below 1 and so falls back to 75. "500" also
                 ' gives 75.
                 If intRightDrwdiv < 1 OrElse intRightDrwdiv > 300 Then
@@ -254,9 +253,9 @@ Partial Public Class frmChart
                 If strYScale = "" Then
                     strYScale = "0"
                 End If
-                ' Double.Parse reads the reply with the current culture's decimal and group
+                ' Double.TryParse reads the reply with the current culture's decimal and group
                 ' separators.
-                dblmax = Double.Parse(strYScale)
+                If Not Double.TryParse(strYScale, dblmax) Then dblmax = 0
 
 
                 strYScale = InputBox.ShowInputBox(True, "Scale", "Min price:")
@@ -264,7 +263,7 @@ Partial Public Class frmChart
                     strYScale = "0"
                 End If
 
-                dblmin = Double.Parse(strYScale)
+                If Not Double.TryParse(strYScale, dblmin) Then dblmin = 0
 
                 ' A zero in either bound, including an empty reply, selects the first branch.
                 If dblmax = 0 OrElse dblmin = 0 Then
@@ -301,7 +300,7 @@ Partial Public Class frmChart
     Public Sub DrawingMenusHandler(ByRef pobjMenu As GUI.cmpMenuItem)
 
         Dim strInput As String
-        Dim intInput As Short
+        Dim intInput As Double
         Dim strTempStr As String
 
         strTempStr = UCase(CType(pobjMenu, System.Windows.Forms.MenuItem).Text.Trim())
@@ -360,9 +359,9 @@ Partial Public Class frmChart
                 If strInput = "" Then
                     strInput = "0"
                 End If
-                ' The value must fit a Short (-32768 to 32767) and have no fraction. "40000" or
-                ' "12.5" makes Short.Parse throw.
-                intInput = Short.Parse(strInput)
+                ' The value is read as a Double, so fractions and large prices are accepted. Text
+                ' that is not a number gives 0.
+                If Not Double.TryParse(strInput, intInput) Then intInput = 0
 
 
             Case UCase(CType(mntCntxtSymObj, System.Windows.Forms.MenuItem).Text)
@@ -436,7 +435,7 @@ Partial Public Class frmChart
                     strInput = "0"
                 End If
 
-                intInput = Integer.Parse(strInput)
+                If Not Integer.TryParse(strInput, intInput) Then intInput = 0
 
             Case UCase(CType(mntCntxtGradientTop, System.Windows.Forms.MenuItem).Text)
 
@@ -497,7 +496,7 @@ Partial Public Class frmChart
                 If strInput = "" Then
                     strInput = "0"
                 End If
-                intInput = Integer.Parse(strInput)
+                If Not Integer.TryParse(strInput, intInput) Then intInput = 1
 
                 ' Widths outside 1 to 5 fall back to 1. An empty reply (0) or "9" both give 1.
                 If intInput < 1 OrElse intInput > 5 Then
