@@ -59,7 +59,7 @@ Partial Public Class frmChart
     ''' unlocks it, so every lock must be followed by a call with zero or the window stays
     ''' frozen.
     ''' </summary>
-    Private Declare Function LockWindowUpdate Lib "User32" (ByVal hWnd As Long) As Long
+    Private Declare Function LockWindowUpdate Lib "User32" (ByVal hWnd As Integer) As Integer
     ''' <summary>
     ''' Returns nonzero when mouse or keyboard messages are waiting in the calling thread's
     ''' queue, without removing them. A long loop can check it to see whether input is pending.
