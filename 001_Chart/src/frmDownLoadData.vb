@@ -179,22 +179,26 @@ Public Class frmDownLoadData
             Me.Invoke(New delShowStatus(AddressOf ShowHideDownLoadBtn), New Object() {"", False})
             ' Equity searches the Securities table; every other market searches its own contract
             ' table.
-            If lintMarketId = Constants.General.MKT_EQUITY_VALUE Then
-                'If Securties
-                SearchSecurities(CInt(lintExchangeId), CInt(lintMarketId), Me.txtSymbol.Text, Me.cboSeries.Text)
-            Else
-                'If Contract
-                SearchContract(CInt(lintExchangeId), CInt(lintMarketId), Me.cboInstType.Text, Me.cboOptionType.Text, Me.ctlExpiryDate.ExpiryDate, Me.txtSymbol.Text)
-            End If
+            Me.Invoke(New delSearch(AddressOf RunSearch), New Object() {lintExchangeId, lintMarketId})
         Catch expSearchException As Exception
             'do nothing
         Finally
             Me.Invoke(ShowStatus, New Object() {"", False})
             Me.Invoke(New delShowStatus(AddressOf ShowHideDownLoadBtn), New Object() {"", True})
-            ' Called last. mobjPrgBarThread normally refers to the thread running this method, so
-            ' the abort ends it at this point and nothing placed after it would run.
-            stopPrgThread()
+            ' Called last, and only while mobjPrgBarThread still refers to the thread running this
+            ' method, so the abort ends it at this point and nothing placed after it would run.
+            If mobjPrgBarThread Is Thread.CurrentThread Then stopPrgThread()
         End Try
+    End Sub
+
+    Private Sub RunSearch(ByVal pintExchangeId As Integer, ByVal pintMarketId As Integer)
+        If pintMarketId = Constants.General.MKT_EQUITY_VALUE Then
+            'If Securties
+            SearchSecurities(pintExchangeId, pintMarketId, Me.txtSymbol.Text, Me.cboSeries.Text)
+        Else
+            'If Contract
+            SearchContract(pintExchangeId, pintMarketId, Me.cboInstType.Text, Me.cboOptionType.Text, Me.ctlExpiryDate.ExpiryDate, Me.txtSymbol.Text)
+        End If
     End Sub
 
     ''' <summary>
@@ -274,6 +278,7 @@ Public Class frmDownLoadData
     Private Function GetSecurities(ByVal pintExchangeID As Integer, ByVal pstrSymbol As String, ByVal pstrSeries As String, Optional ByVal pstrBSEGroupName As String = "", Optional ByVal pstrCompanyName As String = "") As String
         Dim lstrSqlQuery As String
         Dim lstrWhereClause As New Text.StringBuilder
+        Dim lintScripCodePos As Integer
         Dim lobjStrBuilder As New System.Text.StringBuilder
         Try
             If mobjSQLLiteCon Is Nothing Then
@@ -301,12 +306,14 @@ Public Class frmDownLoadData
 
                 If pstrSymbol.Trim.Length > 0 Then
                     If (lstrWhereClause.ToString.Trim.Length > 0) Then lstrWhereClause.Append(" AND ")
-                    lstrWhereClause.Append(" ( ")
+                    lstrWhereClause.Append(" ( ( ")
                     lstrWhereClause.Append(Constants.SecurityBean.f_Symbol & " LIKE '" & EscapeQuotes(pstrSymbol) & "%'")
                     If (pstrBSEGroupName.Trim.Length > 0) Then
                         If (lstrWhereClause.ToString.Trim.Length > 0) Then lstrWhereClause.Append(" AND ")
                         lstrWhereClause.Append(Constants.BSESecurityBean.f_GroupName & " LIKE '" & EscapeQuotes(pstrBSEGroupName) & "%'")
                     End If
+                    lstrWhereClause.Append(" ) ")
+                    lintScripCodePos = lstrWhereClause.Length
                     lstrWhereClause.Append(" ) ")
                 End If
 
@@ -331,11 +338,12 @@ Public Class frmDownLoadData
                     End If
                 End If
 
-                ' Because this part is joined with OR after all the AND filters, and AND binds
-                ' tighter in SQL, a row whose BscScripCode starts with the symbol is returned
-                ' whatever the series or exchange filters say. For symbol "AB" the tail reads "...
-                ' AND <token filter> OR ( BscScripCode LIKE 'AB%' )".
+                ' This part is moved inside the symbol group, so a row whose BscScripCode starts
+                ' with the symbol is an alternative to a symbol match while the series and
+                ' exchange filters still apply. For symbol "AB" the group reads "( ( Symbol LIKE
+                ' 'AB%' ) OR ( BscScripCode LIKE 'AB%' ) )".
                 If pstrSymbol.Trim.Length > 0 Then
+                    Dim lintTailStart As Integer = lstrWhereClause.Length
                     If (lstrWhereClause.ToString.Trim.Length > 0) Then lstrWhereClause.Append(" OR ")
 
                     lstrWhereClause.Append(" ( ")
@@ -345,6 +353,9 @@ Public Class frmDownLoadData
                         lstrWhereClause.Append(Constants.BSESecurityBean.f_GroupName & " LIKE '" & EscapeQuotes(pstrBSEGroupName) & "%'")
                     End If
                     lstrWhereClause.Append(" ) ")
+                    Dim lstrTail As String = lstrWhereClause.ToString(lintTailStart, lstrWhereClause.Length - lintTailStart)
+                    lstrWhereClause.Remove(lintTailStart, lstrTail.Length)
+                    lstrWhereClause.Insert(lintScripCodePos, lstrTail)
 
                 End If
 
@@ -386,6 +397,7 @@ Public Class frmDownLoadData
         mobjSQLLiteCmd.CommandType = CommandType.Text
         mobjSQLLiteCmd.CommandText = pstrQuery
         Dim objSQLReader As SQLiteDataReader = mobjSQLLiteCmd.ExecuteReader()
+        Try
 
         Dim lobjListViewItem As System.Windows.Forms.ListViewItem
         While objSQLReader.Read
@@ -435,6 +447,10 @@ Public Class frmDownLoadData
 
             End If
         End While
+        Finally
+            objSQLReader.Close()
+            mobjSQLLiteCmd.Dispose()
+        End Try
     End Sub
 
     Private Sub SearchContract(ByVal pintExchangeID As Integer, ByVal pintMarketId As Integer, ByVal pstrInstrumentType As String, ByVal pstrOptionType As String, ByVal pstrExpiryDate As String, ByVal pstrSymbol As String)
@@ -525,6 +541,8 @@ Public Class frmDownLoadData
 
     End Function
     Private Sub AssignContractToListView(ByVal pintExchangeID As Integer, ByVal pstrQuery As String, ByVal pintMarketId As Integer)
+        Dim mobjSQLLiteCmd As SQLiteCommand = Nothing
+        Dim objSQLReader As SQLiteDataReader = Nothing
         Try
 
             Dim lobjContractFields As Utilities.MyContractFieldName
@@ -533,11 +551,11 @@ Public Class frmDownLoadData
             If mobjSQLLiteCon Is Nothing Then
                 ConnectToSQLLite()
             End If
-            Dim mobjSQLLiteCmd As New SQLiteCommand
+            mobjSQLLiteCmd = New SQLiteCommand
             mobjSQLLiteCmd.Connection = mobjSQLLiteCon
             mobjSQLLiteCmd.CommandText = pstrQuery.Trim
 
-            Dim objSQLReader As SQLiteDataReader = mobjSQLLiteCmd.ExecuteReader()
+            objSQLReader = mobjSQLLiteCmd.ExecuteReader()
             lobjContractFields = modStartUp.mobjBusinessLogic.ScriptDetails.MyContractFieldNameColl.Item(pintExchangeID, pintMarketId)
 
             While objSQLReader.Read
@@ -601,6 +619,9 @@ Public Class frmDownLoadData
             End While
         Catch e As Exception
 
+        Finally
+            If objSQLReader IsNot Nothing Then objSQLReader.Close()
+            If mobjSQLLiteCmd IsNot Nothing Then mobjSQLLiteCmd.Dispose()
         End Try
     End Sub
     Private Sub ConnectToSQLLite()
@@ -850,7 +871,11 @@ Public Class frmDownLoadData
     End Sub
     Private Sub onNoDataFound(Optional ByVal pstrMsg As String = "No Data Found")
         MessageBox.Show(pstrMsg, "Chart", MessageBoxButtons.OK, MessageBoxIcon.Error)
-        EnableDisableCntrls(True)
+        If Me.InvokeRequired Then
+            Me.Invoke(New delEnableControls(AddressOf EnableDisableCntrls), New Object() {True})
+        Else
+            EnableDisableCntrls(True)
+        End If
     End Sub
     ''' <summary>
     ''' pstr is not used. Hiding always happens; showing happens only when the list has at least one
@@ -872,5 +897,7 @@ Public Class frmDownLoadData
     ''' Displaymsg and ShowHideDownLoadBtn share this shape so both can be passed to Me.Invoke.
     ''' </summary>
     Private Delegate Sub delShowStatus(ByVal msg As String, ByVal pblnShoHd As Boolean)
+    Private Delegate Sub delSearch(ByVal pintExchangeId As Integer, ByVal pintMarketId As Integer)
+    Private Delegate Sub delEnableControls(ByVal pblnValue As Boolean)
 
 End Class
