@@ -205,10 +205,11 @@ Module modStartUp
         Try
 
             If File.Exists(Application.StartupPath & mstrDataFile) Then
-                Dim objStream As New FileStream(Application.StartupPath & mstrDataFile, FileMode.Open)
+                Using objStream As New FileStream(Application.StartupPath & mstrDataFile, FileMode.Open)
                 Dim binaryFrmtr As BinaryFormatter = New BinaryFormatter
                 mobjBusinessLogic = CType(binaryFrmtr.Deserialize(objStream), BusinessLogic)
                 objStream.Close()
+                End Using
             End If
 
             If args.Length > 0 Then mstrKeyValue = args(0)
