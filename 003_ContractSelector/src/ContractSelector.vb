@@ -656,6 +656,7 @@ Public Class ContractSelector
     ''' <remarks></remarks>
     Private Sub FillSmartSearchControl()
         txtSymbol.Text = ""
+        mstrOldSymbol = ""
         If mstrExchangeId.Trim.Length > 0 AndAlso mstrMarketId.Trim.Length > 0 Then txtSymbol.Choices = mobjUtilityScip.GetScriptSymbols(CInt(mstrExchangeId), CInt(mstrMarketId))
     End Sub
 
@@ -689,6 +690,7 @@ Public Class ContractSelector
         RaiseEvent InstrumentNameValueChanged(sender, e)
         Try
             txtSymbol.Text = ""
+            mstrOldSymbol = ""
             txtSymbol.Choices = mobjUtilityScip.GetScriptSymbols(CInt(mstrExchangeId), CInt(mstrMarketId), Convert.ToString(cmbInstrumentName.SelectedItem))
             PopulateCurrentToken()
         Catch ex As Exception
@@ -836,8 +838,8 @@ Public Class ContractSelector
     ''' <summary>
     ''' Looks up the contract only after Load has finished, so the many change events raised while
     ''' the control is being built and laid out cause no lookups. The token becomes 0 when the
-    ''' inputs are incomplete or no contract matches. If the lookup throws, the previous token is
-    ''' kept.
+    ''' inputs are incomplete or no contract matches. If the lookup throws, the token also
+    ''' becomes 0.
     ''' </summary>
     Private Sub PopulateCurrentToken()
         If mblnLoadingComplete Then
@@ -850,6 +852,7 @@ Public Class ContractSelector
                 End If
             Catch ex As Exception
                 ' Suppress Error;
+                mintToken = 0
                 Debug.WriteLine("Error in Current Token" + ex.Message)
             End Try
         End If
