@@ -167,10 +167,11 @@ Public Class clsFTP : Implements System.IDisposable
 
     ''' <summary>
     ''' Steps run in this order: unlock, connect, delete the local copy, read the size, start the
-    ''' async get, poll, then unzip. Exceptions in the inner block only reach Debug output and raise
-    ''' no status event.
+    ''' async get, poll, then unzip. Exceptions in the inner block, other than a thread abort, also
+    ''' raise a failed status event.
     ''' </summary>
     Private Sub AsyncStartDownload()
+        Dim lobjClient As Chilkat.Ftp2 = Nothing
         Try
             Dim lblnSuccess As Boolean = False
             Dim llngSize As Long
@@ -179,8 +180,10 @@ Public Class clsFTP : Implements System.IDisposable
             Dim lstrStr As String
             Try
                 lblnSuccess = False
-                lobjFtp = New Chilkat.Ftp2
+                lobjClient = New Chilkat.Ftp2
+                lobjFtp = lobjClient
                 lobjFtp.Hostname = RemoteHostFTPServer
+                lobjFtp.Port = RemotePort
                 lobjFtp.Username = RemoteUser
                 lobjFtp.Password = RemotePassword
                 lobjFtp.EnableEvents = True
@@ -233,7 +236,11 @@ Public Class clsFTP : Implements System.IDisposable
                 Do While Not lobjFtp.AsyncFinished
                     ' Percent is bytes received times 100 divided by the total size. For example,
                     ' 250,000 of 1,000,000 bytes gives 25.
-                    lintPrc = Convert.ToInt32(((Convert.ToInt64(lobjFtp.AsyncBytesReceived) * 100) / llngSize))
+                    If llngSize > 0 Then
+                        lintPrc = Convert.ToInt32(((Convert.ToInt64(lobjFtp.AsyncBytesReceived) * 100) / llngSize))
+                    Else
+                        lintPrc = 0
+                    End If
 
                     lstrStr = "(Bytes/Sec:" & Convert.ToString(lobjFtp.DownloadRate) & " Bytes Received: " & Convert.ToString(lobjFtp.AsyncBytesReceived) & ")"
                     RaiseEvent EShowDownLoadRate(lintPrc, lstrStr, RemoteFileName)
@@ -252,13 +259,18 @@ Public Class clsFTP : Implements System.IDisposable
 
                 End If
             Catch objException As Exception
+                If Not TypeOf objException Is Threading.ThreadAbortException Then
+                    RaiseEvent EShowDownLoadStatus(False, "Error While Downloading ", RemoteFileName)
+                End If
                 Debug.WriteLine("Error while Unzip " & RemoteFileName & " " & objException.Message.ToString)
             End Try
 
         Finally
-            lobjFtp.Disconnect()
-            lobjFtp.Dispose()
-            lobjFtp = Nothing
+            If Not lobjClient Is Nothing Then
+                lobjClient.Disconnect()
+                lobjClient.Dispose()
+            End If
+            If lobjFtp Is lobjClient Then lobjFtp = Nothing
         End Try
 
     End Sub
@@ -272,14 +284,14 @@ Public Class clsFTP : Implements System.IDisposable
             lblnSuccess = zip.UnlockComponent("<CHILKAT_ZIP_UNLOCK_CODE>")
             If Not lblnSuccess Then
                 RaiseEvent EShowDownLoadStatus(False, "Error While Downloading ", RemoteFileName)
-                Debug.WriteLine(RemoteFileName & "Download Error : Unable to Unlock Zip Component " & lobjFtp.LastErrorText)
+                Debug.WriteLine(RemoteFileName & "Download Error : Unable to Unlock Zip Component " & zip.LastErrorText)
                 Exit Try
             End If
 
             lblnSuccess = zip.OpenZip(RemoteFileName)
             If Not lblnSuccess Then
                 RaiseEvent EShowDownLoadStatus(False, "Error While Downloading ", RemoteFileName)
-                Debug.WriteLine(RemoteFileName & "Download Error : Unable to OpenZip " & lobjFtp.LastErrorText)
+                Debug.WriteLine(RemoteFileName & "Download Error : Unable to OpenZip " & zip.LastErrorText)
                 Exit Try
             End If
 
@@ -297,7 +309,7 @@ Public Class clsFTP : Implements System.IDisposable
             ' Unzip returns -1 on failure; otherwise it returns the number of files extracted.
             If (unz = -1) Then
                 RaiseEvent EShowDownLoadStatus(False, "Error While Downloading ", RemoteFileName)
-                Debug.WriteLine(RemoteFileName & "Download Error : Unable to UnZip File " & lobjFtp.LastErrorText)
+                Debug.WriteLine(RemoteFileName & "Download Error : Unable to UnZip File " & zip.LastErrorText)
                 Exit Try
             End If
 

@@ -89,7 +89,11 @@ Public Class clsDownLoadVersion
 
             '' Now wait... and display the progress to the user.
             While mobjFtp.AsyncFinished = False
-                intDowloadRateInPer = CInt(CInt(CLng(CInt(mobjFtp.AsyncBytesReceived) * 100) / CDbl(lngFTPFileSize)))
+                If lngFTPFileSize > 0 Then
+                    intDowloadRateInPer = CInt(CInt(CLng(CInt(mobjFtp.AsyncBytesReceived) * 100) / CDbl(lngFTPFileSize)))
+                Else
+                    intDowloadRateInPer = 0
+                End If
                 strdowloadRate = "(Bytes/Sec:" & CStr(mobjFtp.DownloadRate) & " Bytes Received: " & CStr(mobjFtp.AsyncBytesReceived) & ")"
                 RaiseEvent EShowDownLoadRate(intDowloadRateInPer, strdowloadRate)
                 System.Threading.Thread.Sleep(1000)

@@ -18,6 +18,7 @@ Public Class Ftp2
     Private mdblTransferSeconds As Double
 
     Public Property Hostname As String = ""
+    Public Property Port As Integer = 21
     Public Property Username As String = ""
     Public Property Password As String = ""
     Public Property EnableEvents As Boolean
@@ -39,7 +40,7 @@ Public Class Ftp2
 
     Private Function NewRequest(ByVal pstrRemotePath As String, ByVal pstrMethod As String) As FtpWebRequest
         Dim lstrPath As String = If(pstrRemotePath.StartsWith("/"), pstrRemotePath.TrimStart("/"c), mstrRemoteDir & pstrRemotePath)
-        Dim lobjRequest As FtpWebRequest = CType(WebRequest.Create("ftp://" & Hostname & "/" & lstrPath), FtpWebRequest)
+        Dim lobjRequest As FtpWebRequest = CType(WebRequest.Create("ftp://" & Hostname & If(Port = 21, "", ":" & Port) & "/" & lstrPath), FtpWebRequest)
         lobjRequest.Method = pstrMethod
         lobjRequest.Credentials = New NetworkCredential(Username, Password)
         lobjRequest.EnableSsl = AuthTls OrElse Ssl
