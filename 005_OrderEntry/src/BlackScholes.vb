@@ -298,23 +298,23 @@ Public Class BlackScholes
         If pDistribution2 < 0 Then
             pDistribution2 = CalculateDistribution2(pDistribution1, pVolatality, CLng(pTimeToExpiry))
         End If
-        ' Gamma = φ(d1) / (S·σ·√t).
-        mdblGamma = Formula.StandardNormalProbabilityDensity(pDistribution1) / (pUnderlyingAssetPrice * (pVolatality / 100) * Math.Sqrt(pTimeToExpiry / 365))
+        ' Gamma = e^(−qt)·φ(d1) / (S·σ·√t).
+        mdblGamma = Formula.StandardNormalProbabilityDensity(pDistribution1) * Math.Exp(-1 * (pDividendYield / 100) * (pTimeToExpiry / 365)) / (pUnderlyingAssetPrice * (pVolatality / 100) * Math.Sqrt(pTimeToExpiry / 365))
 
         dblTheta1 = (-1 * pUnderlyingAssetPrice * Formula.StandardNormalProbabilityDensity(pDistribution1) * (pVolatality / 100) * Math.Exp(-1 * (pDividendYield / 100) * (pTimeToExpiry / 365))) / (2 * Math.Sqrt(pTimeToExpiry / 365))
         If pCallPutFlag.Equals("Call") Then
-            mdblDelta = mobjFormula.StandardNormalCumulativeDistribution(pDistribution1)
+            mdblDelta = mobjFormula.StandardNormalCumulativeDistribution(pDistribution1) * Math.Exp(-1 * (pDividendYield / 100) * (pTimeToExpiry / 365))
             dblTheta2 = ((pDividendYield / 100) * pUnderlyingAssetPrice * mobjFormula.StandardNormalCumulativeDistribution(pDistribution1) * Math.Exp(-1 * (pDividendYield / 100) * (pTimeToExpiry / 365))) - (pRiskFreeInterest / 100 * pStrikePrice * Math.Exp(-1 * (pRiskFreeInterest / 100) * (pTimeToExpiry / 365)) * mobjFormula.StandardNormalCumulativeDistribution(pDistribution2))
             mdblTheta = dblTheta1 + dblTheta2
             mdblRho = pStrikePrice * (pTimeToExpiry / 365) * Math.Exp(pTimeToExpiry / 365) * mobjFormula.StandardNormalCumulativeDistribution(-pDistribution2)
-            mdblRho = pStrikePrice * (pTimeToExpiry / 365) * Math.Exp(-1 * (pRiskFreeInterest / 100) * (pTimeToExpiry / 365)) * mobjFormula.StandardNormalCumulativeDistribution(pDistribution2) * Math.Exp(-1 * (pDividendYield / 100) * (pTimeToExpiry / 365))
+            mdblRho = pStrikePrice * (pTimeToExpiry / 365) * Math.Exp(-1 * (pRiskFreeInterest / 100) * (pTimeToExpiry / 365)) * mobjFormula.StandardNormalCumulativeDistribution(pDistribution2)
 
         Else
-            mdblDelta = -1 * mobjFormula.StandardNormalCumulativeDistribution(-pDistribution1)
-            dblTheta2 = -(pDividendYield / 100) * pUnderlyingAssetPrice * mobjFormula.StandardNormalCumulativeDistribution(pDistribution1) * Math.Exp(-1 * (pDividendYield / 100) * (pTimeToExpiry / 365)) + (pRiskFreeInterest / 100) * pStrikePrice * Math.Exp(-1 * (pRiskFreeInterest / 100) * (pTimeToExpiry / 365)) * mobjFormula.StandardNormalCumulativeDistribution(-pDistribution2)
+            mdblDelta = -1 * mobjFormula.StandardNormalCumulativeDistribution(-pDistribution1) * Math.Exp(-1 * (pDividendYield / 100) * (pTimeToExpiry / 365))
+            dblTheta2 = -(pDividendYield / 100) * pUnderlyingAssetPrice * mobjFormula.StandardNormalCumulativeDistribution(-pDistribution1) * Math.Exp(-1 * (pDividendYield / 100) * (pTimeToExpiry / 365)) + (pRiskFreeInterest / 100) * pStrikePrice * Math.Exp(-1 * (pRiskFreeInterest / 100) * (pTimeToExpiry / 365)) * mobjFormula.StandardNormalCumulativeDistribution(-pDistribution2)
             mdblTheta = dblTheta1 + dblTheta2
             mdblRho = -1 * pStrikePrice * (pTimeToExpiry / 365) * Math.Exp(pTimeToExpiry / 365) * mobjFormula.StandardNormalCumulativeDistribution(-pDistribution2)
-            mdblRho = -1 * pStrikePrice * (pTimeToExpiry / 365) * Math.Exp(-1 * (pRiskFreeInterest / 100) * (pTimeToExpiry / 365)) * mobjFormula.StandardNormalCumulativeDistribution(-pDistribution2) * Math.Exp(-1 * (pDividendYield / 100) * (pTimeToExpiry / 365))
+            mdblRho = -1 * pStrikePrice * (pTimeToExpiry / 365) * Math.Exp(-1 * (pRiskFreeInterest / 100) * (pTimeToExpiry / 365)) * mobjFormula.StandardNormalCumulativeDistribution(-pDistribution2)
         End If
         ' Converts annual theta to a per-calendar-day figure.
         mdblTheta /= 365
