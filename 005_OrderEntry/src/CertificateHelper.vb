@@ -6,9 +6,9 @@ Public Class CertificateHelper
 	Public Shared Function GetBytesString(ByVal pBytes() As Byte) As String
 		Dim intCounter As Integer
 
-		Debug.WriteLine(pBytes.Length)
+		If (Not pBytes Is Nothing) Then Debug.WriteLine(pBytes.Length)
 
-		Dim strStringBuilder As New System.Text.StringBuilder(pBytes.Length)
+		Dim strStringBuilder As New System.Text.StringBuilder(If(pBytes Is Nothing, 0, pBytes.Length))
 
 		If (Not pBytes Is Nothing AndAlso pBytes.Length > 0) Then
 			For intCounter = 0 To pBytes.Length - 1
