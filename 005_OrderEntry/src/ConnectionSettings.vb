@@ -52,6 +52,9 @@ Public Class ConnectionSettings
         Dim mobjSocketCompressionTypes() As SocketConnection.SocketCompressionTypes
 
         ' These are the three boxes that ValidateData and SaveToConnSettings parse as numbers.
+        RemoveHandler txtHTTPTimeOut.KeyPress, AddressOf Utilities.UtilityKeyEvents.TextBox_Numeric_KeyPress
+        RemoveHandler txtLockDownTime.KeyPress, AddressOf Utilities.UtilityKeyEvents.TextBox_Numeric_KeyPress
+        RemoveHandler txtLogOutTime.KeyPress, AddressOf Utilities.UtilityKeyEvents.TextBox_Numeric_KeyPress
         AddHandler txtHTTPTimeOut.KeyPress, AddressOf Utilities.UtilityKeyEvents.TextBox_Numeric_KeyPress
         AddHandler txtLockDownTime.KeyPress, AddressOf Utilities.UtilityKeyEvents.TextBox_Numeric_KeyPress
         AddHandler txtLogOutTime.KeyPress, AddressOf Utilities.UtilityKeyEvents.TextBox_Numeric_KeyPress
@@ -99,6 +102,7 @@ Public Class ConnectionSettings
         ' Cancel reruns the whole initializer: new objects, a refilled combo and a reread profile,
         ' so all edits are discarded.
         InitializeConnectionParametes()
+        Me.cboConnType.Text = modMDI.gstrCurrSettingsFile
         EnableDisableControl(False)
     End Sub
 
@@ -117,16 +121,17 @@ Public Class ConnectionSettings
         If Not ValidateData() Then Exit Sub
         Try
             SaveSettings()
-            SaveToGlobalVars()
+            If modMDI.AllConnectionValuesAvaiable.Trim.Length = 0 Then SaveToGlobalVars()
             EnableDisableControl(False)
 
             gstrCurrSettingsFile = Me.cboConnType.Text
             setCurrSettingsFile()
         Catch ex As Exception
-            ' Errors only reach debug output. The user gets no message, and a failure before
+            ' Errors reach debug output and the user is shown a message. A failure before
             ' EnableDisableControl leaves the controls editable.
             Debug.WriteLine(" Error while saving Connection Settings " & ex.StackTrace)
             Debug.WriteLine(" Error while saving Connection Settings " & ex.Message)
+            MessageBox.Show("Error while saving Connection Settings: " & ex.Message, modMDI.gstrMyTitle, MessageBoxButtons.OK, MessageBoxIcon.Error)
         End Try
     End Sub
 
@@ -173,8 +178,8 @@ Public Class ConnectionSettings
     End Sub
 
     Private Sub EnableDisable()
-        txtReceiveIP1.Enabled = True
-        txtServerIP1.Enabled = True
+        txtReceiveIP1.Enabled = False
+        txtServerIP1.Enabled = False
         ' The Local LAN group is usable only while Local LAN is checked.
         grpForLocalLAN.Enabled = False
         If optVSAT.Checked Then
@@ -405,8 +410,8 @@ Public Class ConnectionSettings
         SaveToConnPorts()
 
         ' By this point both objects are already written to the profile. A non-empty message only
-        ' stops the global update here, and SaveConnectionSettings still calls SaveToGlobalVars
-        ' after this returns.
+        ' stops the global update here, and SaveConnectionSettings repeats the same check before
+        ' it calls SaveToGlobalVars.
         lstrAllConnectionValuesMessage = modMDI.AllConnectionValuesAvaiable
         If lstrAllConnectionValuesMessage.Trim.Length <> 0 Then
             MessageBox.Show(lstrAllConnectionValuesMessage, modMDI.gstrMyTitle, MessageBoxButtons.OK, MessageBoxIcon.Information)
@@ -555,7 +560,7 @@ Public Class ConnectionSettings
         Else
             ' See if what was passed is actually a number.
             pstrNumericString = pstrNumericString.Trim
-            If IsNumeric(pstrNumericString) Then
+            If IsNumeric(pstrNumericString) AndAlso Long.TryParse(pstrNumericString, llngValue) Then
                 ' See if it is within range.
                 llngValue = Convert.ToInt64(pstrNumericString)
                 If llngValue < plngMinimum Then
