@@ -37,7 +37,7 @@ Public Class DefaultOrderSettings
             Dim objSBCreateTable As New System.Text.StringBuilder
             objSBCreateTable.Append("create table ").Append(TABLE_NAME).Append(" ( ")
 
-            objSBCreateTable.Append("tokenkey varchar(10), ")
+            objSBCreateTable.Append("tokenkey varchar(50), ")
             objSBCreateTable.Append("symbol varchar(50), ")
             objSBCreateTable.Append("series varchar(10) null, ")
             objSBCreateTable.Append("scripname varchar(100) null, ")
@@ -70,9 +70,18 @@ Public Class DefaultOrderSettings
                                              ByVal pstrPrice As String, ByVal pstrProtPer As String) As Boolean
         ' checkForExists also writes the new values into the cached entry, so the cache changes
         ' before the UPDATE runs.
+        Dim strKey As String = getScripKey(pobjScript)
+        Dim objPrev As Object = Nothing
+        If strKey IsNot Nothing AndAlso mobjScripWiseOrdSett IsNot Nothing Then objPrev = mobjScripWiseOrdSett(strKey)
         If checkForExists(pobjScript, pstrDQ, pstrQTY, pstrPrice, pstrProtPer) = True Then
-            updateOrderSettings(pobjConnection, pobjScript, pstrDQ, pstrQTY, pstrPrice, pstrProtPer)
-            Exit Function
+            Try
+                updateOrderSettings(pobjConnection, pobjScript, pstrDQ, pstrQTY, pstrPrice, pstrProtPer)
+            Catch ex As System.Exception
+                Debug.WriteLine("Error while updating ScripWiseOrderValues " & ex.Message)
+                If objPrev IsNot Nothing Then mobjScripWiseOrdSett(strKey) = objPrev
+                Return False
+            End Try
+            Return True
         End If
 
         Dim objCmd As SqlCommand
@@ -152,12 +161,15 @@ Public Class DefaultOrderSettings
             End If
 
         Catch ex As System.Exception
+            Debug.WriteLine("Error while inserting into ScripWiseOrderValues " & ex.Message)
+            Return False
         Finally
             ' objCmd is still Nothing when the failure happens before CreateCommand.
             If Not objCmd Is Nothing Then
                 objCmd.Dispose()
             End If
         End Try
+        Return True
 
     End Function
     ''' <summary>
@@ -202,6 +214,7 @@ Public Class DefaultOrderSettings
 
 
         Catch ex As System.Exception
+            Throw
         Finally
             If Not objCmd Is Nothing Then
                 objCmd.Dispose()
@@ -244,6 +257,21 @@ Public Class DefaultOrderSettings
         If pstrValue Is Nothing Then pstrValue = ""
         pobjCmd.Parameters.AddWithValue(pstrName, pstrValue)
     End Sub
+
+    Private Shared Function getScripKey(ByVal pobjScript As IScript) As String
+        Try
+            If pobjScript.MarketId = Constants.General.MKT_EQUITY_VALUE Then
+                Dim objSec As Security
+                objSec = pobjScript
+                Return objSec.Token & "^" & objSec.ExchangeId & "^" & objSec.MarketId
+            End If
+            Dim objCon As Contract
+            objCon = pobjScript
+            Return objCon.Id & "^" & objCon.ExchangeId & "^" & objCon.MarketId
+        Catch ex As System.Exception
+            Return Nothing
+        End Try
+    End Function
 
     ''' <summary>
     ''' Returns True only for a cached key and, as a side effect, overwrites that entry's four
@@ -345,6 +373,7 @@ Public Class DefaultOrderSettings
             End If
 
         Catch ex As Exception
+            Debug.WriteLine("Error while reading ScripWiseOrderValues " & ex.Message)
         Finally
             If Not objReader Is Nothing Then
                 objReader.Close()
