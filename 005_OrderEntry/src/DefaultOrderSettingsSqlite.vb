@@ -89,8 +89,20 @@ Public Class DefaultOrderSettingsSqlite
     Public Shared Function saveOrderSettings(ByRef pobjConnection As SQLiteConnection, ByVal pobjScript As IScript, ByVal pstrDQ As [String], ByVal pstrQTY As [String], ByVal pstrPrice As [String], ByVal pstrProtPer As [String]) As Boolean
         ' checkForExists has already stored the new values in memory when it returns True, so the
         ' update only has to write them to the database.
+        Dim objPrevSett As Hashtable = Nothing
+        If Not mobjScripWiseOrdSett Is Nothing Then
+            objPrevSett = CType(mobjScripWiseOrdSett.Clone(), Hashtable)
+        End If
         If checkForExists(pobjScript, pstrDQ, pstrQTY, pstrPrice, pstrProtPer) Then
-            updateOrderSettings(pobjConnection, pobjScript, pstrDQ, pstrQTY, pstrPrice, pstrProtPer)
+            Try
+                updateOrderSettings(pobjConnection, pobjScript, pstrDQ, pstrQTY, pstrPrice, pstrProtPer)
+            Catch ex As Exception
+                For Each objKey As Object In objPrevSett.Keys
+                    mobjScripWiseOrdSett.Item(objKey) = objPrevSett.Item(objKey)
+                Next
+                Return False
+            End Try
+            Return True
         Else
             Dim objCmd As SQLiteCommand
             Try
@@ -168,6 +180,7 @@ Public Class DefaultOrderSettingsSqlite
                             mobjScripWiseOrdSett.Add(strtokenkey, structOrdValues)
                         End If
                     End If
+                    Return True
                 Catch ex As Exception
                 End Try
             Finally
@@ -216,6 +229,7 @@ Public Class DefaultOrderSettingsSqlite
                 objCmd.ExecuteNonQuery()
 
             Catch ex As Exception
+                Throw
             End Try
         Finally
             If Not objCmd Is Nothing Then
@@ -332,6 +346,9 @@ Public Class DefaultOrderSettingsSqlite
         Finally
             If Not objDataReader Is Nothing Then
                 objDataReader.Close()
+            End If
+            If Not objCmd Is Nothing Then
+                objCmd.Dispose()
             End If
         End Try
     End Sub
