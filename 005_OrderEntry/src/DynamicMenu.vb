@@ -323,8 +323,15 @@ Public Class DynamicMenu
         If lblnParameterFormTypeExists = True Then
             ' The literal parameters' declared types are read from the method of this name on the
             ' source object's type. At this point the source has not yet been swapped for the
-            ' invoke target.
-            lobjEnumParameter = mobjFuncInfo.ClassObject.GetType().GetMethod(mobjFuncInfo.FunctionName).GetParameters()
+            ' invoke target, so the named target form's type is tried when the source lacks it.
+            Dim lintFlags As System.Reflection.BindingFlags = System.Reflection.BindingFlags.DeclaredOnly Or System.Reflection.BindingFlags.Instance Or _
+                System.Reflection.BindingFlags.Static Or System.Reflection.BindingFlags.Public Or System.Reflection.BindingFlags.NonPublic
+            Dim lobjMethod As System.Reflection.MethodInfo = mobjFuncInfo.ClassObject.GetType().GetMethod(mobjFuncInfo.FunctionName, lintFlags)
+            If lobjMethod Is Nothing AndAlso Not mobjFuncInfo.FormNameForInvoke Is Nothing AndAlso mobjFuncInfo.FormNameForInvoke.Trim.Length > 0 Then
+                Dim lobjTargetType As System.Type = System.Reflection.Assembly.GetExecutingAssembly.GetType(mobjFuncInfo.FormNameForInvoke)
+                If Not lobjTargetType Is Nothing Then lobjMethod = lobjTargetType.GetMethod(mobjFuncInfo.FunctionName, lintFlags)
+            End If
+            If Not lobjMethod Is Nothing Then lobjEnumParameter = lobjMethod.GetParameters()
         End If
 
         If Not pobjFormObject Is Nothing AndAlso _
@@ -344,7 +351,7 @@ Public Class DynamicMenu
                     End If
                 Else
                     'This should be the form parameter
-                    If Not lpintParameterIndex > (lobjEnumParameter.Length - 1) Then
+                    If Not lobjEnumParameter Is Nothing AndAlso Not lpintParameterIndex > (lobjEnumParameter.Length - 1) Then
                         Dim lobjParameterInfo As System.Reflection.ParameterInfo
                         Dim lTypParameter As System.Type
                         lobjParameterInfo = CType(lobjEnumParameter.GetValue(lpintParameterIndex), System.Reflection.ParameterInfo)
@@ -549,7 +556,7 @@ Public Class MyMenuCollection
                     End If
                 Next
             End If
-            Return lpLoopMenuItem
+            Return Nothing
         End Get
     End Property
 
