@@ -57,14 +57,14 @@ Public Class FetchDataFromLDB
             Dim strFullData As String
             ' The lock serializes fetches that share one screen object, so the FullData read
             ' belongs to this call's ProcessHeaderData and not to another thread's.
-            SyncLock mobjScreen
-                If Not mobjScreen Is Nothing Then
+            If Not mobjScreen Is Nothing Then
+                SyncLock mobjScreen
                     mobjScreen.ProcessHeaderData(mstrWhereClause, mobjRecordHelper)
                     strFullData = mobjScreen.FullData
-                Else
-                    strFullData = ""
-                End If
-            End SyncLock
+                End SyncLock
+            Else
+                strFullData = ""
+            End If
             ' The event is raised after the lock is released, on the thread running GetData, so
             ' handlers do not hold the screen lock. An exception from a handler is caught below
             ' and only logged.
