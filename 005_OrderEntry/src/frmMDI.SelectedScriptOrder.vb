@@ -110,12 +110,11 @@ Partial Public Class frmMDI
                             If (gblnLDBSelf = True OrElse gblnLDBSelf = True) Then
                                 objSecurity = gobjUtilitySQLScript.GetScript(Integer.Parse(strExchange), CLng(strToken), Integer.Parse(strMarket))
                                 If Not objSecurity Is Nothing Then
-                                    ' Default settings are looked up by the whole pstrKeysTEM
-                                    ' string, with all legs joined by "~", not by this leg's own
-                                    ' key. Every leg therefore gets the same lookup result.
-                                    If DefaultOrderSettings.mobjScripWiseOrdSett.ContainsKey(pstrKeysTEM) = True Then
+                                    ' Default settings are looked up by this leg's own key, so
+                                    ' each leg gets its own lookup result.
+                                    If DefaultOrderSettings.mobjScripWiseOrdSett.ContainsKey(strKeys(intIndex)) = True Then
                                         objSecurity.IsDefaultOrdSettings = True
-                                        structObj = DefaultOrderSettings.mobjScripWiseOrdSett.Item(pstrKeysTEM)
+                                        structObj = DefaultOrderSettings.mobjScripWiseOrdSett.Item(strKeys(intIndex))
                                     Else
                                         objSecurity.IsDefaultOrdSettings = False
                                     End If
@@ -123,9 +122,9 @@ Partial Public Class frmMDI
                             Else
                                 objSecurity = gobjBusinessLogic.ScriptDetails.GetScript(Integer.Parse(strExchange), CLng(strToken), Integer.Parse(strMarket))
                                 If Not objSecurity Is Nothing Then
-                                    If DefaultOrderSettingsSqlite.mobjScripWiseOrdSett.ContainsKey(pstrKeysTEM) = True Then
+                                    If DefaultOrderSettingsSqlite.mobjScripWiseOrdSett.ContainsKey(strKeys(intIndex)) = True Then
                                         objSecurity.IsDefaultOrdSettings = True
-                                        structObj = DefaultOrderSettingsSqlite.mobjScripWiseOrdSett.Item(pstrKeysTEM)
+                                        structObj = DefaultOrderSettingsSqlite.mobjScripWiseOrdSett.Item(strKeys(intIndex))
                                     Else
                                         objSecurity.IsDefaultOrdSettings = False
                                     End If
@@ -154,9 +153,9 @@ Partial Public Class frmMDI
                             If (gblnLDBSelf = True OrElse gblnLDBSelf = True) Then
                                 objContract = gobjUtilitySQLScript.GetScript(Integer.Parse(strExchange), CLng(strToken), Integer.Parse(strMarket))
                                 If Not objContract Is Nothing Then
-                                    If DefaultOrderSettings.mobjScripWiseOrdSett.ContainsKey(pstrKeysTEM) = True Then
+                                    If DefaultOrderSettings.mobjScripWiseOrdSett.ContainsKey(strKeys(intIndex)) = True Then
                                         objContract.IsDefaultOrdSettings = True
-                                        structObj = DefaultOrderSettings.mobjScripWiseOrdSett.Item(pstrKeysTEM)
+                                        structObj = DefaultOrderSettings.mobjScripWiseOrdSett.Item(strKeys(intIndex))
                                     Else
                                         objContract.IsDefaultOrdSettings = False
                                     End If
@@ -164,9 +163,9 @@ Partial Public Class frmMDI
                             Else
                                 objContract = gobjBusinessLogic.ScriptDetails.GetScript(Integer.Parse(strExchange), CLng(strToken), Integer.Parse(strMarket))
                                 If Not objContract Is Nothing Then
-                                    If DefaultOrderSettingsSqlite.mobjScripWiseOrdSett.ContainsKey(pstrKeysTEM) = True Then
+                                    If DefaultOrderSettingsSqlite.mobjScripWiseOrdSett.ContainsKey(strKeys(intIndex)) = True Then
                                         objContract.IsDefaultOrdSettings = True
-                                        structObj = DefaultOrderSettingsSqlite.mobjScripWiseOrdSett.Item(pstrKeysTEM)
+                                        structObj = DefaultOrderSettingsSqlite.mobjScripWiseOrdSett.Item(strKeys(intIndex))
                                     Else
                                         objContract.IsDefaultOrdSettings = False
                                     End If
@@ -236,8 +235,8 @@ Partial Public Class frmMDI
                                 End If
                             End If
 
-                            ' Currency prices are formatted with four decimals.
-                            If gobjUtilityEMS.GetMarketId(objOrderInfo.Market) = Constants.General.MKT_CURRENCY_VALUE Then
+                            ' Numeric currency prices are formatted with four decimals.
+                            If gobjUtilityEMS.GetMarketId(objOrderInfo.Market) = Constants.General.MKT_CURRENCY_VALUE AndAlso IsNumeric(strValueKey) Then
                                 CType(objOrderInfo, OrderEntry.DerivativesOrderInfo).Price = FormatNumber(strValueKey, 4)
                             Else
                                 CType(objOrderInfo, OrderEntry.DerivativesOrderInfo).Price = strValueKey
@@ -317,19 +316,21 @@ Partial Public Class frmMDI
             strKey = pstrKey
         End If
         ' strKeys(1) is the exchange, used only when an entry in the list is Nothing.
-        strKeys = strKey.Split("^"c)
+        If strKey IsNot Nothing Then strKeys = strKey.Split("^"c)
         Dim objOrderInfo As OrderEntry.OrderInfo
 
         Dim objAL As ArrayList = GetCurrentlySelectedScriptPF(strKey, pintBuySellIndicator, pintMarketId, pstrQty, pstrPrice)
 
         ' When no entry comes back, a blank entry carrying only side and market is added so the
-        ' order panel still opens. Only equity, derivative and commodity markets are handled.
+        ' order panel still opens. Any market other than equity gets a derivatives entry.
         If objAL Is Nothing OrElse objAL.Count = 0 Then
             If pintMarketId = Constants.General.MKT_EQUITY_VALUE Then
                 objOrderInfo = New OrderEntry.CashOrderInfo
             ElseIf pintMarketId = Constants.General.MKT_DERIVATIVE_VALUE Then
                 objOrderInfo = New OrderEntry.DerivativesOrderInfo
             ElseIf pintMarketId = Constants.General.MKT_COMMODITIES_VALUE Then
+                objOrderInfo = New OrderEntry.DerivativesOrderInfo
+            Else
                 objOrderInfo = New OrderEntry.DerivativesOrderInfo
             End If
 
