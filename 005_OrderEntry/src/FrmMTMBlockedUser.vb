@@ -26,7 +26,7 @@ Partial Public Class FrmMTMBlockedUser
                 MessageBox.Show(rhBlockedUser.getField(0, 1), gstrMyTitle, MessageBoxButtons.OK, MessageBoxIcon.Error)
             End If
         Catch ex As Exception
-
+            MessageBox.Show("Unable to load blocked users: " & ex.Message, gstrMyTitle, MessageBoxButtons.OK, MessageBoxIcon.Error)
         Finally
             Me.Cursor = Cursors.Default
         End Try
@@ -73,6 +73,7 @@ Partial Public Class FrmMTMBlockedUser
             End If
         Catch ex As Exception
             Debug.WriteLine("Error in MTMBlock usres On unblocked option" & ex.Message.ToString & " " & DateTime.Now.ToString)
+            MessageBox.Show("Unable to unblock the selected users: " & ex.Message, GUI.Constants.MY_TITLE, MessageBoxButtons.OK, MessageBoxIcon.Error)
         Finally
             Me.Cursor = Cursors.Default
         End Try
