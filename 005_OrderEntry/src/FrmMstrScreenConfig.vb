@@ -7,6 +7,7 @@ Public Class frmMstrScreenConfig
     Private mstrPnl3Form As String
     Private mstrPnl4Form As String
     Private mstrPnl5Form As String
+    Private mblnSaveFailed As Boolean
 
     Const FORMSSEQFILE As String = "MyHomePageFormsSeq.txt"
 
@@ -105,24 +106,27 @@ Public Class frmMstrScreenConfig
 
         If MessageBox.Show("Do You Want Save Configuration? ", gstrMyTitle, MessageBoxButtons.YesNo, MessageBoxIcon.Question) = Windows.Forms.DialogResult.Yes Then
             SaveFormsSeqSettings()
+            If mblnSaveFailed Then Exit Sub
         End If
 
-        ' This is set whether or not the save prompt was answered Yes.
+        ' This is set whether or not the save prompt was answered Yes, unless the save failed.
         Me.DialogResult = Windows.Forms.DialogResult.Yes
 
     End Sub
 
     Private Sub SaveFormsSeqSettings()
         Dim strUserFilePath As Object = Application.StartupPath & "\" & gobjUtilityLoginDetails.UserId & "\" & FORMSSEQFILE
+        mblnSaveFailed = False
 
         Try
+            System.IO.Directory.CreateDirectory(System.IO.Path.GetDirectoryName(CStr(strUserFilePath)))
             ' Deleting first matters because the stream below opens in Append mode; without it,
             ' each save would add another header and row to the old file.
             If System.IO.File.Exists(strUserFilePath) Then System.IO.File.Delete(strUserFilePath)
 
             Dim sw As StreamWriter
-            ' Append mode creates the file if it is missing, but not the per-user folder. Any
-            ' failure here only reaches debug output.
+            ' Append mode creates the file if it is missing; the per-user folder is created above.
+            ' Any failure here is reported and keeps the dialog open.
             Dim fsw As New FileStream(strUserFilePath, FileMode.Append, FileAccess.Write)
             sw = New StreamWriter(fsw)
             sw.WriteLine("PANEL1,PANEL2,PANEL3,PANEL4,PANEL5")
@@ -137,6 +141,8 @@ Public Class frmMstrScreenConfig
 
         Catch ex As Exception
             Debug.WriteLine("Error while creating MyHomePageFormsSeq.txt file: " & ex.Message.ToString())
+            mblnSaveFailed = True
+            MessageBox.Show("Configuration could not be saved: " & ex.Message, gstrMyTitle, MessageBoxButtons.OK, MessageBoxIcon.Error)
         End Try
     End Sub
 
