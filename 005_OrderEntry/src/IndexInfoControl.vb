@@ -161,7 +161,7 @@ Public Class IndexInfoControl
     End Sub
     Private Sub lblIndexName_MouseDown(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles lblIndexName.MouseDown
         If e.Button() = MouseButtons.Right Then
-            ShowIndexPopUp(DirectCast(sender, Control), New Point(e.X, e.Y), lblIndexName.Text)
+            ShowIndexPopUp(DirectCast(sender, Control), New Point(e.X, e.Y), IndiceNameTag & "")
         End If
     End Sub
     Private Sub lblIndexValue_MouseHover(ByVal sender As Object, ByVal e As System.EventArgs) Handles lblIndexValue.MouseHover
@@ -173,10 +173,13 @@ Public Class IndexInfoControl
     Private Sub mntRemoveIndex_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles mntRemoveIndex.Click
         ' The panel is taken off its parent before the close message is built. The message carries
         ' the index Id, not the name: CLOSECONCISEINDEX|user|loginkey|id.
+        Dim objRemovedIndice As Indices = Nothing
+        If Not IndiceNameTag Is Nothing AndAlso Not gobjIndicesByName Is Nothing Then objRemovedIndice = CType(gobjIndicesByName.Item(IndiceNameTag.Trim.ToUpper), Indices)
         Me.Parent.Controls.Remove(Me)
+        If objRemovedIndice Is Nothing Then Exit Sub
 
         Dim strRemoveIndex As String = ""
-        Dim clsIndexName As String = CType(gobjIndicesByName.Item(IndiceNameTag.Trim.ToUpper), Indices).Id
+        Dim clsIndexName As String = objRemovedIndice.Id
         strRemoveIndex = "CLOSECONCISEINDEX|" & gobjUtilityLoginDetails.UserId & "|" & gobjUtilityLoginDetails.LoginKeyValue & "|" & clsIndexName
         ' HTTP is used when gblnConnectOnHTTP is set. Otherwise UDP and MULTICAST go over the
         ' heartbeat socket and any other mode over the receive socket. If that socket is Nothing,
@@ -244,7 +247,9 @@ Public Class IndexInfoControl
             If objPopupMenu.MenuItems.Count > 0 Then
                 ' Any earlier menu on the label is replaced before the new one is shown at the
                 ' click point.
+                Dim objOldMenu As ContextMenu = pobjControl.ContextMenu
                 pobjControl.ContextMenu = Nothing
+                If Not objOldMenu Is Nothing AndAlso objOldMenu.MenuItems.Count > 0 AndAlso TypeOf objOldMenu.MenuItems(0) Is IndiceContextMenuItem Then objOldMenu.Dispose()
                 pobjControl.ContextMenu = objPopupMenu
                 pobjControl.ContextMenu.Show(pobjControl, pobjPosition)
             End If
