@@ -702,6 +702,7 @@ Public Class ScreenSQL
 
         Catch Ex As Exception
             Debug.WriteLine(" Error in ProcessData() : " & Ex.Message)
+            mstrReturnString = ""
         End Try
     End Sub
 
@@ -907,6 +908,9 @@ Public Class ScreenSQL
                             End While
                         End If
 
+                    Else
+                        mobjDtResult.Rows.Clear()
+                        Trace.WriteLine("Error in GetDataString() : " & ex.Message)
                     End If
                 Finally
                     If lobjDataReader IsNot Nothing Then
@@ -961,7 +965,7 @@ Public Class ScreenSQL
                                     If llngTempArray.Contains(lintCount) Then
                                         lobjMemberFieldBean = CType(mobjUserScreenFieldsColl(lintCount), ScreenField)
                                         If lobjMemberFieldBean.Field3 <> 4 Then
-                                            lobjMemberFieldBean.Field3 = 2
+                                            lobjMemberFieldBean.Field3 = 4
                                         End If
                                     End If
                                 End If
@@ -1030,7 +1034,7 @@ Public Class ScreenSQL
 
                                         If lstrFunType = "AVG" OrElse lobjMemberFieldBean.Name.Trim.ToUpper = "$AVGPRICE$" Then
 
-                                            lintColAvg(lintCounter) = lintCounter
+                                            lintColAvg(lintCounter) = 1
                                             If ldblValue <> 0 Then
                                                 lintCols(lintCounter) = lintCols(lintCounter) + 1
                                             End If
@@ -1083,6 +1087,10 @@ Public Class ScreenSQL
                         lhstSBDiffValues.Clear()
                     End If
 
+                Next
+
+                For Each lintTempIndex As Integer In llngTempArray
+                    CType(mobjUserScreenFieldsColl(lintTempIndex), ScreenField).Field3 = "4"
                 Next
 
                 If lstrTotalValues IsNot Nothing Then
@@ -1590,7 +1598,7 @@ Public Class ScreenSQL
                                 pstrValue = CStr(CDbl(pstrValue) / 100)
                             End If
 
-                        ElseIf lintMarket = CDbl(Constants.General.MKT_EQUITY_VALUE) AndAlso lintMarket = CDbl(Constants.General.MKT_DERIVATIVE_VALUE) Then
+                        ElseIf lintMarket = CDbl(Constants.General.MKT_EQUITY_VALUE) OrElse lintMarket = CDbl(Constants.General.MKT_DERIVATIVE_VALUE) Then
                             pstrValue = CStr(llngValue / lintBoardLotQty_Cur)
 
                         End If
@@ -1760,7 +1768,7 @@ Public Class ScreenSQL
                                 pstrValue = CStr((llngValueOfMarketLot * llngValueOfNumerator * llngAvgPrice / (llngValueOfDenominator * lintTickValue_Cur)) + llngCloseTimePL)
                             End If
                         Else
-                            llngValueOfMarketLot = CLng(llngValueOfMarketLot * llngValueOfNumerator / llngValueOfDenominator + llngCloseTimePL)
+                            llngValueOfMarketLot = CLng(llngValueOfMarketLot * llngValueOfNumerator / llngValueOfDenominator)
                             pstrValue = CStr((llngAvgPrice - (llngLTP * llngValueOfMarketLot * lintMarketLot) + llngCloseTimePL) / lintBoardLotQty_Cur)
 
                         End If
@@ -1851,7 +1859,7 @@ Public Class ScreenSQL
 
             Return pstrValue
         Catch ex As Exception
-
+            Trace.WriteLine("Error in GetValue() : " & ex.Message)
         End Try
 
 
@@ -2014,6 +2022,7 @@ Public Class ScreenSQL
         Dim lintTotalRows As Integer
         Dim lobjCommand As SqlClient.SqlCommand
         Dim lobjCommand1 As SqlClient.SqlCommand
+        Dim lobjTransaction As SqlClient.SqlTransaction
 
         Dim lRecordHelper As RecordSplitter.RecordHelper
         Dim lstrRecord() As String
@@ -2038,7 +2047,7 @@ Public Class ScreenSQL
                                       " WHERE " & Constants.UserScreenFieldBean.f_ScrId & " = " & mintScreenId
             lobjCommand.ExecuteNonQuery()
 
-            lobjCommand.Transaction.Commit()
+            lobjTransaction = lobjCommand.Transaction
 
             ' Get the Max ID Before adding anything 
             ' Pick it up from the first row itself and then increment it.
@@ -2047,6 +2056,7 @@ Public Class ScreenSQL
                 lstrQuery = " SELECT Max(" & Constants.UserScreenFieldBean.f_Id & ") FROM " & Constants.General.TABLE_USER_SCREEN_FIELDS
 
                 lobjCommand = mobjUserScreenFieldsConn.CreateCommand
+                lobjCommand.Transaction = lobjTransaction
                 lobjCommand.CommandText = lstrQuery
 
                 mId = lobjCommand.ExecuteScalar
@@ -2059,7 +2069,7 @@ Public Class ScreenSQL
 
             End Try
 
-            lobjCommand.Transaction = mobjUserScreenFieldsConn.BeginTransaction()
+            lobjCommand.Transaction = lobjTransaction
             For lintCounter As Integer = 1 To lintTotalRows
                 lstrRecord = lRecordHelper.getRecord(lintCounter)
                 If lstrRecord(0).Trim.Length = 0 Then
@@ -2090,6 +2100,7 @@ Public Class ScreenSQL
             If Not (lobjCommand Is Nothing) AndAlso Not (lobjCommand.Transaction Is Nothing) Then
                 lobjCommand.Transaction.Rollback()
             End If
+            Throw
 
         End Try
     End Sub

@@ -796,7 +796,6 @@ Public Class Screen
       mobjUserScreenFieldsConn.BeginTransaction()
       lobjUpdateUserScreenFields.CommandText = " DELETE FROM " & Constants.General.TABLE_USER_SCREEN_FIELDS & " WHERE " & Constants.UserScreenFieldBean.f_ScrId & " = " & Me.mintScreenId
       lobjUpdateUserScreenFields.ExecuteNonQuery()
-      lobjUpdateUserScreenFields.Transaction.Commit()
       Try
         lstrHardDeleteUSF = " SELECT Max(" & Constants.UserScreenFieldBean.f_Id & ")" & " FROM " & Constants.General.TABLE_USER_SCREEN_FIELDS
         lobjUpdateUserScreenFields = mobjUserScreenFieldsConn.CreateCommand
@@ -809,7 +808,6 @@ Public Class Screen
 
       End Try
 
-      mobjUserScreenFieldsConn.BeginTransaction()
       For lintLoopCounter = 1 To lintRecordCount
         lstrRecord = lobjRecordHelper.getRecord(lintLoopCounter)
         ' for new rss
@@ -833,6 +831,7 @@ Public Class Screen
       If Not lobjUpdateUserScreenFields Is Nothing AndAlso Not lobjUpdateUserScreenFields.Transaction Is Nothing Then
         lobjUpdateUserScreenFields.Transaction.Rollback()
       End If
+      Throw
     End Try
   End Sub
 
