@@ -78,7 +78,7 @@ Public Class UploadUserScreenFields
 
         'First Open the DB Connection
         Try
-            LocalDbUtility.OpenUserSpecificDatabase(mobjUserScreenFieldsConn, mlngUserId, Constants.General.DATABASE_USER_SCREEN_FIELDS, CBool(Application.StartupPath))
+            LocalDbUtility.OpenUserSpecificDatabase(mobjUserScreenFieldsConn, mlngUserId, Constants.General.DATABASE_USER_SCREEN_FIELDS, mblnCreateNewFile)
         Catch ex As Exception
             RaiseEvent DisplayMessage(ex.Message)
         End Try
@@ -133,8 +133,8 @@ Public Class UploadUserScreenFields
 
     ''' <summary>
     ''' Inserts every fetched record except record 0 and commits after each tenth successful insert,
-    ''' so a later failure keeps earlier batches. Returns the summary message, or "" when anything
-    ''' outside the per-row and commit handlers throws.
+    ''' so a later failure keeps earlier batches. Returns the summary message, or "" when the fetch
+    ''' or the final commit fails or anything outside the per-row and batch commit handlers throws.
     ''' </summary>
     Private Function CreateUserScreenFieldsData(ByVal plngUsId As Long) As String
         Dim lintCount As Integer
@@ -153,6 +153,7 @@ Public Class UploadUserScreenFields
             Trace.WriteLine("----------------------------------------------")
             Trace.WriteLine("START SQL QUERY " & Now)
             Dim lstrDBData As String = GetUserScreenFieldsByCallingServlet(plngUsId)
+            If lstrDBData = "" Then Return ""
             Dim lobjRecordHelper As New RecordSplitter.RecordHelper(lstrDBData)
             ' In the fetched string the text before the first "~" is the "0||count" prefix, not a
             ' row, and the loop below starts at 1.
@@ -196,6 +197,7 @@ Public Class UploadUserScreenFields
                 lobjDataCommand.Transaction.Commit()
             Catch ex As Exception
                 Trace.WriteLine(lobjDataCommand.CommandText)
+                Throw
             End Try
 
             Trace.WriteLine("END SQLITE INSERT " & Now)

@@ -189,6 +189,7 @@ Public Class UploadUserScreenFields
 
             'Retrieve records using Servlet
             lstrCurrentRecord = GetUserScreenFieldsByCallingServlet(plngUsId)
+            If lstrCurrentRecord = "" Then Return ""
 
             lobjAllItems = New RecordSplitter.RecordHelper(lstrCurrentRecord)
             lnRows = lobjAllItems.numberOfRecords()
@@ -238,6 +239,7 @@ Public Class UploadUserScreenFields
                 lobjSqlCommand.Transaction.Commit()
             Catch ex As Exception
                 Trace.WriteLine(lobjSqlCommand.CommandText)
+                Throw
             End Try
             Trace.WriteLine("END SQLITE INSERT " & Now())
 
