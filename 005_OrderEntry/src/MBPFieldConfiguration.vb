@@ -102,15 +102,33 @@ Public Class MBPFieldDataCollection
             Return CType(MyBase.Item(pintKeyAsBroadcastPosition), MBPFieldData)
         End Get
         Set(ByVal Value As MBPFieldData)
+            Dim objOld As MBPFieldData = CType(MyBase.Item(pintKeyAsBroadcastPosition), MBPFieldData)
+            If Not objOld Is Nothing Then mobjDataInActualPosition.Remove(objOld.ActualPosition)
+            If Not Value Is Nothing Then mobjDataInActualPosition.Item(Value.ActualPosition) = Value
             MyBase.Item(pintKeyAsBroadcastPosition) = Value
+            RecalculateActualPositionRange()
         End Set
     End Property
+    Private Sub RecalculateActualPositionRange()
+        mintMinActualPosition = 100
+        mintMaxActualPosition = 0
+        For Each objField As MBPFieldData In MyBase.Values
+            If Not objField Is Nothing Then
+                If objField.ActualPosition < mintMinActualPosition Then mintMinActualPosition = objField.ActualPosition
+                If objField.ActualPosition > mintMaxActualPosition Then mintMaxActualPosition = objField.ActualPosition
+            End If
+        Next
+    End Sub
     Public Shadows Function Contains(ByVal pintKeyAsBroadcastPosition As Integer) As Boolean
         Return MyBase.Contains(pintKeyAsBroadcastPosition)
     End Function
     Public Shadows ReadOnly Property Values() As MBPFieldDataCollection
         Get
-            Return CType(MyBase.Values, MBPFieldDataCollection)
+            Dim objCopy As New MBPFieldDataCollection(mintExchangeId, mintMarketId)
+            For Each objEntry As DictionaryEntry In Me
+                objCopy(CInt(objEntry.Key)) = CType(objEntry.Value, MBPFieldData)
+            Next
+            Return objCopy
         End Get
     End Property
     Public Shadows Sub Remove(ByVal pintKeyAsBroadcastPosition As Integer)
@@ -118,10 +136,13 @@ Public Class MBPFieldDataCollection
         ' is removed. The key must exist, because a missing key yields Nothing.
         mobjDataInActualPosition.Remove(CType(MyBase.Item(pintKeyAsBroadcastPosition), MBPFieldData).ActualPosition)
         MyBase.Remove(pintKeyAsBroadcastPosition)
+        RecalculateActualPositionRange()
     End Sub
     Public Shadows Sub Clear()
         mobjDataInActualPosition.Clear()
         MyBase.Clear()
+        mintMinActualPosition = 100
+        mintMaxActualPosition = 0
     End Sub
     Public Function GetItemByActualPosition(ByVal pintActualPosition As Integer) As MBPFieldData
         ' Returns Nothing when no field has that ActualPosition.
