@@ -207,7 +207,7 @@ Partial Public Class frmMDI
         Dim lstrFormName As String
         Try
             If Not gfrmPopupWinColl Is Nothing Then
-                For Each lstrFormName In gfrmPopupWinColl.Keys
+                For Each lstrFormName In New ArrayList(gfrmPopupWinColl.Keys)
 
                     ' Only visible popups are closed, and entries stay in the collection unless
                     ' their Closing handler removes them. Any exception ends the loop silently.
@@ -224,8 +224,8 @@ Partial Public Class frmMDI
 
     Private Sub SearchFormClosing(ByVal sender As Object, ByVal e As System.ComponentModel.CancelEventArgs)
         ' The closing form is removed and the counter decremented only when the collection holds
-        ' "frmUserMarginDetail". Otherwise the closed form stays registered.
-        If Not gfrmPopupWinColl Is Nothing AndAlso gfrmPopupWinColl.Count > 0 AndAlso gfrmPopupWinColl.ContainsKey("frmUserMarginDetail") Then
+        ' that form's name. Otherwise the closed form stays registered.
+        If Not gfrmPopupWinColl Is Nothing AndAlso gfrmPopupWinColl.Count > 0 AndAlso gfrmPopupWinColl.ContainsKey(CType(sender, cmpForm).Name) Then
             gfrmPopupWinColl.Remove(CType(sender, cmpForm).Name)     ' close the current form
             gstrActivePopUpTabIndex = gstrActivePopUpTabIndex - 1
             gstrActivePopupWin = ""
@@ -392,6 +392,7 @@ Partial Public Class frmMDI
                 Exit For
             End If
         Next
+        If lstrSelectedMenuText Is Nothing Then Exit Sub
 
         ' Each line of the file holds a name, a bar, then the URL. The text before the first bar
         ' is compared trimmed and case-insensitively, so the proper-cased menu text still matches.
