@@ -109,9 +109,8 @@ Public Class MWBroadcastMsgColl
                 Dim lintIndex As Integer = 0
                 If GetBroadcastMessages(pstrKey, hsDeviatedStocks) = True Then
                     If hsDeviatedStocks Is Nothing = False AndAlso hsDeviatedStocks.Count > 0 Then
-                        ' Sizes the array one larger than the count. For example, two matches give
-                        ' three slots, with the last left Nothing.
-                        ReDim pstrReturnValues(hsDeviatedStocks.Count)
+                        ' Sizes the array to the count. For example, two matches give two slots.
+                        ReDim pstrReturnValues(hsDeviatedStocks.Count - 1)
                         For Each lobjPadNORVEVOMsg As MWBroadcastMsg In hsDeviatedStocks.Values
                             pstrReturnValues(lintIndex) = lobjPadNORVEVOMsg.BroadcastMessageString
                             lintIndex += 1
