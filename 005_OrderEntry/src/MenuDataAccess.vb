@@ -47,6 +47,7 @@ Public Class MenuDataAccess
         lobjSQLCommand.CommandText = "SELECT MYMenuItem.*, ifnull(FormKeyMappings.Keydata,0) As KeyData FROM MYMenuItem left outer join FormKeyMappings on ID=Menuid order by parentId, displayorder"
         Dim lobjReader As SQLiteDataReader = lobjSQLCommand.ExecuteReader()
 
+        Try
         mobjMenuCollection = New MyMenuCollection
 
         While lobjReader.Read()
@@ -83,6 +84,10 @@ Public Class MenuDataAccess
             mobjDynamicMenu.ParameterIndex = LocalDbUtility.GetStringValue(lobjReader("ParameterIndexes"))
             mobjMenuCollection.Add(mobjDynamicMenu)
         End While
+        Finally
+            lobjReader.Close()
+            lobjSQLCommand.Dispose()
+        End Try
     End Function
 
     Private Sub MenuVisibilityInMultiLeg(ByRef pobjDynamicMenu As DynamicMenu)
@@ -260,6 +265,8 @@ Public Class MenuDataAccess
             ' whatever shortcuts it already had.
             AssignMenuShorcuts(pobjMainMenu.MenuItems)
         Catch ex As Exception
+        Finally
+            If Not lobjReader Is Nothing Then lobjReader.Close()
         End Try
 
     End Sub
