@@ -14,6 +14,7 @@ Public Class MessageConverter
     ''' Layouts sent but not yet confirmed, oldest first.
     ''' </summary>
     Private Shared mobjMessageStructureQueue As New Queue()
+    Private Shared ReadOnly mobjCurrentMsgLock As New Object()
 
     ''' <summary>
     ''' Returns the current message structure.
@@ -89,11 +90,11 @@ Public Class MessageConverter
         Debug.WriteLine("NewMsgStructureSent : " & mstrMessage)
 
         ' The first layout sent becomes current at once only when no layout is current yet.
-        If mstrCurrentMsgStructure.Trim.Length = 0 AndAlso mstrMessage.Trim.Length > 0 Then
-            SyncLock mstrCurrentMsgStructure
+        SyncLock mobjCurrentMsgLock
+            If mstrCurrentMsgStructure.Trim.Length = 0 AndAlso mstrMessage.Trim.Length > 0 Then
                 mstrCurrentMsgStructure = mstrMessage
-            End SyncLock
-        End If
+            End If
+        End SyncLock
 
         If mstrMessage.Trim.Length > 0 Then
             SyncLock mobjMessageStructureQueue
@@ -106,8 +107,8 @@ Public Class MessageConverter
         Dim lstrLastMsgSent As String
         If mobjMessageStructureQueue IsNot Nothing Then
             SyncLock mobjMessageStructureQueue
-                lstrLastMsgSent = mobjMessageStructureQueue.Peek()
-                SyncLock mstrCurrentMsgStructure
+                If mobjMessageStructureQueue.Count > 0 Then lstrLastMsgSent = mobjMessageStructureQueue.Peek() Else lstrLastMsgSent = Nothing
+                SyncLock mobjCurrentMsgLock
                     ' Only the oldest queued layout is compared. On a match it is dequeued as
                     ' current; otherwise the server's layout is adopted and the queue is kept.
                     If Not pstrNew61MsgStruct.Trim.Equals(lstrLastMsgSent) Then
