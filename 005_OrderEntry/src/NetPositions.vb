@@ -144,8 +144,8 @@ Public Class NetPositions
                                 "MPBuyDepositAmount -ifnull(StartOfDayPositions.SDBuyAmount, 0) AS BuyAmount,  " & _
                                 "MPSellDepositQuantity - ifnull(StartOfDayPositions.SDSellQuantity, 0) AS SellQuantity,  " & _
                                 "MPSellDepositAmount - ifnull(StartOfDayPositions.SDSellAmount, 0)AS SellAmount,  " & _
-                                "MPBuyDepositQuantity - MPSellDepositQuantity + ifnull(SDNetQuantity, 0) AS NetQuantity,  " & _
-                                "MPSellDepositAmount - MPBuyDepositAmount + ifnull(SDNetAmount, 0) AS NetAmount, " & _
+                                "MPBuyDepositQuantity - MPSellDepositQuantity - ifnull(SDNetQuantity, 0) AS NetQuantity,  " & _
+                                "MPSellDepositAmount - MPBuyDepositAmount - ifnull(SDNetAmount, 0) AS NetAmount, " & _
                                 " MPBuyDepositQuantity - MPSellDepositQuantity    AS TotalNetQuantity, " & _
                                 " MPSellDepositAmount - MPBuyDepositAmount AS TotalNetAmount, " & _
                                 " ((MPSellDepositAmount " & _
@@ -176,14 +176,14 @@ Public Class NetPositions
                                        "MPBuyTradingLimitQuantity " & _
                                        "- MPSellTradingLimitQuantity " & _
                                        "- ifnull(SDNetQuantity, 0) AS NetQuantity,  " & _
-                                       "MPBuyTradingLimitAmount - MPSellTradingLimitAmount -  " & _
+                                       "MPSellTradingLimitAmount - MPBuyTradingLimitAmount -  " & _
                                        "ifnull(SDNetAmount, 0) AS NetAmount,  " & _
                                        "MPBuyTradingLimitQuantity - MPSellTradingLimitQuantity   AS TotalNetQuantity,  " & _
-                                       "MPBuyTradingLimitAmount - MPSellTradingLimitAmount   AS TotalNetAmount, " & _
-                                       "((MPSellDepositAmount " & _
-                                       "- MPBuyDepositAmount ) " & _
-                                       "- (MPSellDepositQuantity " & _
-                                       "- MPBuyDepositQuantity )*CMBPLastTradePrice) -MPProfitLoss MTM,CMBPLastTradePrice CurrentMarketPrice, MPProfitLoss AS ProfitLoss, 'N' as INTRADELV FROM MarginPositions  " & _
+                                       "MPSellTradingLimitAmount - MPBuyTradingLimitAmount   AS TotalNetAmount, " & _
+                                       "((MPSellTradingLimitAmount " & _
+                                       "- MPBuyTradingLimitAmount ) " & _
+                                       "- (MPSellTradingLimitQuantity " & _
+                                       "- MPBuyTradingLimitQuantity )*CMBPLastTradePrice) -MPProfitLoss MTM,CMBPLastTradePrice CurrentMarketPrice, MPProfitLoss AS ProfitLoss, 'N' as INTRADELV FROM MarginPositions  " & _
                                        "left OUTER JOIN StartOfDayPositions " & _
                                        "ON MPUSID = StartOfDayPositions.SDUSID  " & _
                                        "AND MPEXID = StartOfDayPositions.SDEXID  " & _
