@@ -23,7 +23,7 @@ Partial Public Class BuySellCashControl
     ''' </summary>
     Private mobjControls(34) As Object
 
-    <DllImport("user32", EntryPoint:="SetFocus", SetLastError:=True, CharSet:=CharSet.Ansi, ExactSpelling:=True)> Private Shared Function Putfocus(ByVal hwnd As Long) As Long
+    <DllImport("user32", EntryPoint:="SetFocus", SetLastError:=True, CharSet:=CharSet.Ansi, ExactSpelling:=True)> Private Shared Function Putfocus(ByVal hwnd As IntPtr) As IntPtr
     End Function
 
     Public Event SaveArbitrageOrder(ByVal KeyPressed As Keys)
@@ -925,6 +925,7 @@ Partial Public Class BuySellCashControl
         If mobjOrderEntry.UsedForBulkOrders AndAlso mobjOrderEntry.OrderEntryState = ORDER_ENTRY_STATE.SendForConfirmation Then
             RaiseEvent ReturnOrderValues(mobjOrderEntry.GetValues)
             Me.Hide()
+            Return lblnSaveOrder
 
         Else
             ' State 3 is not a member of ORDER_ENTRY_STATE. When CashOrderEntry reports it, the
@@ -948,13 +949,13 @@ Partial Public Class BuySellCashControl
                         ' active MDI child from taking it.
                         If Not lfrmPopupWin Is Nothing Then
                             If lfrmPopupWin.Visible Then
-                                Putfocus(lfrmPopupWin.Handle.ToInt64)
+                                Putfocus(lfrmPopupWin.Handle)
                                 Return lblnSaveOrder
                             End If
                         End If
                     End If
 
-                    Putfocus(gfrmMDIMain.ActiveMdiChild.Handle.ToInt64)
+                    Putfocus(gfrmMDIMain.ActiveMdiChild.Handle)
                 Else
 
                     ' After a modify, focus goes back to the order book through the event rather
@@ -974,7 +975,7 @@ Partial Public Class BuySellCashControl
         SetOrderDetailNamesForDisplay()
         SetOrderDetailValuesForDisplay(mobjOrderEntry)
 
-        If pintAddOrder = MODES.Add Then
+        If pintAddOrder <> MODES.Edit Then
             mobjOrderDetails = New frmOrderDetails(mobjParameterNames, mobjParameterValues, Nothing)
         Else
             ' Changed fields are found by comparing the displayed values with the snapshot from
@@ -1249,7 +1250,7 @@ Partial Public Class BuySellCashControl
                 If ldblPrice <> ldblTickSize Then
                     txtPrice.Text = ldblPrice - ldblTickSize
                 End If
-                If ldblPrice < 0 Then
+                If ldblPrice - ldblTickSize < 0 Then
                     txtPrice.Text = "0"
                 End If
             ElseIf ldblTickSize > 0 AndAlso e.KeyCode = Keys.Up Then
@@ -1259,7 +1260,9 @@ Partial Public Class BuySellCashControl
             End If
         Catch ex As Exception
             Debug.WriteLine("Error in txtPrice.keydown:" + ex.Message)
-            Debug.WriteLine(" Value for mobjOrderEntry.SecurityInfo.Token" & mobjOrderEntry.SecurityInfo.Token)
+            If Not mobjOrderEntry.SecurityInfo Is Nothing Then
+                Debug.WriteLine(" Value for mobjOrderEntry.SecurityInfo.Token" & mobjOrderEntry.SecurityInfo.Token)
+            End If
             Debug.WriteLine(" Value of TickSize " & ldblTickSize)
         End Try
 

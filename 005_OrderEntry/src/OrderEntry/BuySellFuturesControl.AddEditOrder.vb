@@ -111,9 +111,9 @@ Namespace OrderEntry
 
             'To display the OrderDetails form,set all the parameters
             SetOrderDetailValuesForDisplay(mobjOrderEntry)
-            ' A value of 1 shows a new order without highlighting. Any other value compares
+            ' Any value other than 2 shows the order without highlighting. Mode 2 compares
             ' against mobjOldOrderEntry, which is set only by EditOrder.
-            If pintAddOrder = 1 Then
+            If pintAddOrder <> 2 Then
                 mobjOrderDetails = New frmOrderDetails(mobjParameterNames, mobjParameterValues, Nothing)
             Else
                 arrintRefNos = CompareOrderDetailForChanges(mobjOldOrderEntry)
