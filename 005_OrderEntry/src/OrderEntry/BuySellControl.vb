@@ -275,6 +275,7 @@ Partial Public Class BuySellControl
                         lobjCashOE.AddOrder(CType(lobjOrdDtls, CashOrderInfo), "", False)
                     End If
                     lobjCashOE.Dock = DockStyle.Top
+                    lobjCashOE.Tag = "Y"
                     Me.Controls.Add(lobjCashOE)
                     lobjCashOE = Nothing
                     Exit For
@@ -288,6 +289,7 @@ Partial Public Class BuySellControl
                         lobjDerivativesOE.AddOrder(CType(lobjOrdDtls, DerivativesOrderInfo), "", False)
                     End If
                     lobjDerivativesOE.Dock = DockStyle.Top
+                    lobjDerivativesOE.Tag = "Y"
                     Me.Controls.Add(lobjDerivativesOE)
                     lobjDerivativesOE = Nothing
                     Exit For
@@ -398,8 +400,8 @@ Partial Public Class BuySellControl
     End Sub
 
     Public Sub ClearControls()
-        For Each lobjCtrl As Control In Me.Controls
-            lobjCtrl.Dispose()
+        For llngCtrlCount As Integer = Me.Controls.Count - 1 To 0 Step -1
+            Me.Controls.Item(llngCtrlCount).Dispose()
         Next
     End Sub
 
