@@ -441,7 +441,7 @@ Partial Public Class BuySellCashControl
                     Dim llngQuantity As Long = CLng(txtVolume.Text.Trim)
                     ' The disclosed quantity is rounded up from the percentage. With 10 percent,
                     ' 250 gives 25 and 255 gives 25.5, which rounds up to 26.
-                    txtDisclosedVolume.Text = Math.Ceiling(llngQuantity * (glngDQPercentage / 100))
+                    txtDisclosedVolume.Text = Math.Ceiling(llngQuantity * glngDQPercentage / 100)
                 End If
             End If
 
@@ -1308,7 +1308,7 @@ Partial Public Class BuySellCashControl
             If gblnUseDefaultDQPercent AndAlso CType(sender, TextBox).Name = "txtVolume" Then
                 If IsNumeric(CType(sender, TextBox).Text.Trim) AndAlso CLng(CType(sender, TextBox).Text.Trim) > 0 Then
                     Dim llngQuantity As Long = CLng(CType(sender, TextBox).Text.Trim)
-                    txtDisclosedVolume.Text = Math.Ceiling(llngQuantity * (glngDQPercentage / 100))
+                    txtDisclosedVolume.Text = Math.Ceiling(llngQuantity * glngDQPercentage / 100)
                 End If
             End If
 

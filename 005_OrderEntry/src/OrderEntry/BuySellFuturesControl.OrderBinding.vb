@@ -222,10 +222,10 @@ Namespace OrderEntry
 
                         If gblnUseDefaultProtectionPercentage = True Then
                             If lblTriggerPrice.Text = "Prot %" Then
-                                ' Blank and "/" are tested first, so CInt is reached only for
+                                ' Blank and "/" are tested first, so CDbl is reached only for
                                 ' other price text. The default protection percent is used only
                                 ' when there is no real price.
-                                If txtPrice.Text.Trim.Length = 0 OrElse txtPrice.Text.Trim = "/" OrElse (txtPrice.Text.Trim.Length > 0 AndAlso CInt(txtPrice.Text) = 0) Then
+                                If txtPrice.Text.Trim.Length = 0 OrElse txtPrice.Text.Trim = "/" OrElse (txtPrice.Text.Trim.Length > 0 AndAlso CDbl(txtPrice.Text) = 0) Then
                                     txtTriggerPrice.Text = glngDefaultProtectionPercentage
                                 End If
                             End If
@@ -571,7 +571,7 @@ Namespace OrderEntry
                                     ' example, a quantity of 75 at 10 percent gives 7.5, shown as
                                     ' 8. The "/" is floating division, so small percentages are
                                     ' not cut to zero first.
-                                    Me.txtDisclosedVolume.Text = Math.Ceiling(qty * (glngDQPercentage / 100))
+                                    Me.txtDisclosedVolume.Text = Math.Ceiling(qty * glngDQPercentage / 100)
 
                                 End If
 

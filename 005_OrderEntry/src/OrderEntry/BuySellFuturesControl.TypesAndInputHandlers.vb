@@ -229,7 +229,7 @@ Partial Public Class BuySellFuturesControl
 
             If IsNumeric(txtVolume.Text.Trim) AndAlso CLng(txtVolume.Text.Trim) > 0 Then
                 Dim lintVolume As Long = CLng(txtVolume.Text.Trim)
-                txtDisclosedVolume.Text = Math.Ceiling(lintVolume * (glngDQPercentage / 100))
+                txtDisclosedVolume.Text = Math.Ceiling(lintVolume * glngDQPercentage / 100)
             End If
         End If
     End Sub
