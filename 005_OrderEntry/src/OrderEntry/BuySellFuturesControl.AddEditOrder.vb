@@ -193,7 +193,7 @@ Namespace OrderEntry
             End If
 
             If mobjBusinessLogic Is Nothing OrElse mobjBusinessLogic.ScriptDetails Is Nothing Then
-                If gobjUtilitySQLScript Is Nothing Then Exit Sub
+                If gobjUtilitySQLScript Is Nothing OrElse mobjBusinessLogic Is Nothing Then Exit Sub
             End If
 
             ctlContractSelector.SetExchangeMarket(mobjBusinessLogic.EMS.GetExchangeId(pstrExchangeString), mobjBusinessLogic.EMS.GetMarketId(pstrMarketString))
@@ -221,6 +221,7 @@ Namespace OrderEntry
             Else
                 SetValuesToControl(False)
             End If
+            Return True
         End Function
 
         Public Function AddOrder(ByVal pobjDerivativesOrderInfo As DerivativesOrderInfo, ByRef pstrErrorMessage As String, Optional ByVal pblnPrcNQty As Boolean = False) As Boolean
@@ -299,6 +300,8 @@ Namespace OrderEntry
                     mlbnOrderEntered = False
                     ClearControls()
                     mobjOrderEntry = New DerivativesOrderEntry(pobjDerivativesOrderInfo)
+                    RemoveHandler mobjOrderEntry.OrderSent, AddressOf OrderSentToServer
+                    AddHandler mobjOrderEntry.OrderSent, AddressOf OrderSentToServer
                     mobjOrderEntry.BusinessLogic = mobjBusinessLogic
                     EnableDisableControls(True)
                     PopulateControls(True, False)
@@ -464,6 +467,7 @@ Namespace OrderEntry
                     ' For example, "74.1250" with a value of 2 selects "50". CDbl raises an
                     ' exception if text longer than five characters is not numeric.
                     If txtPrice.Text.Length > 5 AndAlso CDbl(txtPrice.Text) >= gintHighlightedDecInMBPMW Then
+                        txtPrice.Focus()
                         Me.txtPrice.Select(txtPrice.Text.Length - gintHighlightedDecInMBPMW, gintHighlightedDecInMBPMW)
                     Else
                         txtPrice.Focus()
