@@ -119,11 +119,10 @@ Namespace OrderEntry
 				txtTriggerPrice.Text = ""
 
 				' For BSE and USE limit orders, the trigger box becomes a protection percent when
-				' the price is empty, "/" or 0. CInt rounds, so a price below 0.5 also counts as
-				' 0.
+				' the price is empty, "/" or 0.
 				If (gobjUtilityEMS.GetExchangeId(cboExchange.Text) = EX_BSE_VALUE) OrElse gobjUtilityEMS.GetExchangeId(cboExchange.Text) = gobjUtilityEMS.GetExchangeId(EX_USE) Then
 
-					If txtPrice.Text.Trim.Length = 0 OrElse txtPrice.Text.Trim = "/" OrElse (txtPrice.Text.Trim.Length > 0 AndAlso CInt(txtPrice.Text) = 0) Then
+					If txtPrice.Text.Trim.Length = 0 OrElse txtPrice.Text.Trim = "/" OrElse (txtPrice.Text.Trim.Length > 0 AndAlso CDbl(txtPrice.Text) = 0) Then
 
 						lblTriggerPrice.Text = "Prot %"
 						txtTriggerPrice.Enabled = True
@@ -140,7 +139,7 @@ Namespace OrderEntry
 				txtTriggerPrice.Enabled = False
 
 				If gobjUtilityEMS.GetExchangeId(cboExchange.Text) <> EX_BSE_VALUE AndAlso gobjUtilityEMS.GetExchangeId(cboExchange.Text) <> gobjUtilityEMS.GetExchangeId(EX_USE) AndAlso mobjBusinessLogic.EMS.GetMarketId(mobjOrderEntry.Market) = MKT_CURRENCY_VALUE Then
-					If txtPrice.Text.Trim.Length = 0 OrElse txtPrice.Text.Trim = "/" OrElse (txtPrice.Text.Trim.Length > 0 AndAlso CInt(txtPrice.Text) = 0) Then
+					If txtPrice.Text.Trim.Length = 0 OrElse txtPrice.Text.Trim = "/" OrElse (txtPrice.Text.Trim.Length > 0 AndAlso CDbl(txtPrice.Text) = 0) Then
 
 						lblTriggerPrice.Text = "Prot %"
 						txtTriggerPrice.Enabled = True

@@ -401,7 +401,7 @@ Partial Public Class BuySellFuturesControl
 
             ' With no price, the trigger field becomes the protection percent and must stay
             ' editable.
-            If txtPrice.Text.Trim.Length = 0 OrElse txtPrice.Text.Trim = "/" OrElse (txtPrice.Text.Trim.Length > 0 AndAlso CInt(txtPrice.Text) = 0) Then
+            If txtPrice.Text.Trim.Length = 0 OrElse txtPrice.Text.Trim = "/" OrElse (txtPrice.Text.Trim.Length > 0 AndAlso CDbl(txtPrice.Text) = 0) Then
                 lblTriggerPrice.Text = "Prot %"
                 txtTriggerPrice.Enabled = True
                 Exit Sub
