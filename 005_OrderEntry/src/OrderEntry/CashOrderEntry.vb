@@ -92,7 +92,7 @@ Namespace OrderEntry
 
 
         Sub New()
-
+            mobjMessageArrivedDelegate = AddressOf OrderResponseArrived
         End Sub
 
         ''' <summary>
@@ -298,7 +298,7 @@ Namespace OrderEntry
                 End If
 
                 ' When a disclosed quantity is given, it must also be a whole number of lots.
-                If DisclosedVolume.Length > 0 Then
+                If DisclosedVolume.Length > 0 AndAlso IsNumeric(DisclosedVolume) Then
                     If (Not CLng(DisclosedVolume)) <> 0 AndAlso DisclosedVolume.Trim.Length > 0 Then lStockVolume = CLng(DisclosedVolume)
                     If lLotSize <> 0 AndAlso lStockVolume Mod lLotSize <> 0 Then
                         lstrError = "Please enter a valid Qty which is multiple of " & lLotSize
@@ -311,7 +311,7 @@ Namespace OrderEntry
             End If
 
             ' The disclosed-quantity range check is skipped when the field is blank or "0".
-            If DisclosedVolume.Trim <> "" AndAlso DisclosedVolume.Trim <> "0" Then
+            If DisclosedVolume.Trim <> "" AndAlso DisclosedVolume.Trim <> "0" AndAlso IsNumeric(DisclosedVolume) Then
                 lstrError = ValiadateDQ(CLng(Volume), CLng(DisclosedVolume))
                 If lstrError <> "" Then
                     pstrError = lstrError
@@ -388,6 +388,7 @@ Namespace OrderEntry
                                 If lTriggerPrice < lPrice Then
                                     lstrError = "The Trigger Price should be greater than the Price."
                                     pstrError = lstrError
+                                    pintPropertyId = 9
                                     Return False
                                 End If
                             End If
@@ -541,7 +542,7 @@ Namespace OrderEntry
 
                 End If
             End If
-            Return lvarReturnValue
+            Return lvarReturnValue OrElse sblnSendOrderOverTCP
         End Function
         ''' <summary>
         ''' Only responses whose first field is not the success flag raise OrderSent. A successful
@@ -551,7 +552,7 @@ Namespace OrderEntry
             Dim gobjRecordHelper As RecordHelper = New RecordHelper(pstrResponse)
 
             If gobjRecordHelper.getField(0, 0) <> Constants.General.SUCCESS_FLAG Then
-                If gobjRecordHelper.getField(0, 1).Trim.ToUpper.IndexOf("BUY") > 0 Then
+                If gobjRecordHelper.getField(0, 1).Trim.ToUpper.IndexOf("BUY") >= 0 Then
                     RaiseEvent OrderSent(gobjRecordHelper.getField(0, 1), "1")
                 Else
                     RaiseEvent OrderSent(gobjRecordHelper.getField(0, 1), "2")
