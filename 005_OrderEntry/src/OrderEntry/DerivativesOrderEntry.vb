@@ -310,7 +310,7 @@ Namespace OrderEntry
                     End If
 
                 ElseIf GoodTillCancel.Trim.ToUpper() = Constants.General.GOOD_TILL_DATE.ToUpper() Then
-                    If CDbl(GoodTillDate) <= 0 Then
+                    If Not IsNumeric(GoodTillDate) OrElse CDbl(GoodTillDate) <= 0 Then
                         lstrReturn = " Validate Good Till Date"
                         pstrError = lstrReturn
                         pintPropertyId = DerivativesOrderEntry.FNOBuySellParameters.GoodTillDate
@@ -422,10 +422,10 @@ Namespace OrderEntry
             End If
             ' Picks the minimum disclosed percentage: 25 in the first branch, 20 in the second,
             ' otherwise 10.
-            If mobjBusinessLogic.EMS.GetExchangeId(Market) = Constants.General.MKT_COMMODITIES_VALUE AndAlso _
+            If mobjBusinessLogic.EMS.GetMarketId(Market) = Constants.General.MKT_COMMODITIES_VALUE AndAlso _
                 (mobjBusinessLogic.EMS.GetExchangeId(Exchange) = Constants.General.EX_MCX_VALUE OrElse mobjBusinessLogic.EMS.GetExchangeId(Exchange) = Constants.General.EX_GBOT_VALUE) Then
                 dblDPQtyError = 25
-            ElseIf mobjBusinessLogic.EMS.GetExchangeId(Market) = Constants.General.MKT_CURRENCY_VALUE AndAlso mobjBusinessLogic.EMS.GetExchangeId(Exchange) = Constants.General.EX_MCX_VALUE Then
+            ElseIf mobjBusinessLogic.EMS.GetMarketId(Market) = Constants.General.MKT_CURRENCY_VALUE AndAlso mobjBusinessLogic.EMS.GetExchangeId(Exchange) = Constants.General.EX_MCX_VALUE Then
                 dblDPQtyError = 20
             Else
                 dblDPQtyError = 10
@@ -460,7 +460,7 @@ Namespace OrderEntry
             If pblncheckProtPercn Then
                 If IsNumeric(Price) Then
                     If CDbl(Price) > 0 Then
-                        If lobjContract.IsDefaultOrdSettings Then
+                        If lobjContract IsNot Nothing AndAlso lobjContract.IsDefaultOrdSettings Then
                             If IsNumeric(lobjContract.defaultProtPer) Then
                                 If Not validateForProtPercentage(CDbl(lobjContract.defaultProtPer), pstrError) Then
                                     pintPropertyId = DerivativesOrderEntry.FNOBuySellParameters.Price
@@ -557,16 +557,16 @@ Namespace OrderEntry
                 Return False
             End If
 
-            ' Both prices are scaled by 100 and rounded before comparing, and llngTotalQuantity
+            ' Both prices are scaled by 100 (10000 for currency) and rounded before comparing, and llngTotalQuantity
             ' holds the price here. A buy trigger may not exceed the price, and a sell trigger may
             ' not be below it. Equal values pass. A zero trigger skips the check.
             If mobjBusinessLogic.EMS.GetExchangeId(Exchange) <> Constants.General.EX_NMCE_VALUE AndAlso mobjBusinessLogic.EMS.GetExchangeId(Exchange) <> Constants.General.EX_BSE_VALUE AndAlso
                 mobjBusinessLogic.EMS.GetExchangeId(Exchange) <> mobjBusinessLogic.EMS.GetExchangeId(Constants.General.EX_USE) Then
                 If TriggerPrice.Length > 0 Then
-                    llngTriggerPrice = CLng(CDbl(TriggerPrice) * 100)
+                    llngTriggerPrice = CLng(CDbl(TriggerPrice) * If(mobjBusinessLogic.EMS.GetMarketId(Market) = Constants.General.MKT_CURRENCY_VALUE, 10000, 100))
                     If llngTriggerPrice > 0 Then
                         If Price.Length > 0 Then
-                            llngTotalQuantity = CLng(CDbl(Price) * 100)
+                            llngTotalQuantity = CLng(CDbl(Price) * If(mobjBusinessLogic.EMS.GetMarketId(Market) = Constants.General.MKT_CURRENCY_VALUE, 10000, 100))
                             If BuySellIndicator.ToUpper() = Constants.General.BUY.ToUpper() Then
                                 If llngTriggerPrice > llngTotalQuantity Then
                                     lstrReturn = "The Trigger Price should be less than the Price."
@@ -663,15 +663,15 @@ Namespace OrderEntry
             Dim blnReturn As Boolean = True
             Dim dblLTP As Double = CDbl(gfrmMDIMain.getLTPForProtectionPercn(CStr(Token), Exchange, Market, MWLegID))
             Dim dblProtValue As Double = 0
-            ' With no LTP (0 or less), the band width stays 0, so a buy at any price of 0 or more
-            ' fails and a sell passes only above 0.
+            ' With no LTP (0 or less), the band width stays 0, so a buy is not limited
+            ' and a sell passes only above 0.
             If dblLTP > 0 Then
                 dblProtValue = (dblLTP / 100) * plngProtper
             End If
             ' This comparison is case-sensitive, unlike the ToUpper tests elsewhere. Any other
             ' spelling of buy takes the sell branch.
             If BuySellIndicator = Constants.General.BUY Then
-                If CDbl(Price) >= (dblLTP + dblProtValue) Then
+                If dblLTP > 0 AndAlso CDbl(Price) >= (dblLTP + dblProtValue) Then
                     pstrError = "Buy Price is greater than set limit of prot %"
                     blnReturn = False
                 End If
@@ -801,8 +801,8 @@ Namespace OrderEntry
                 End If
             End If
             ' lblnValidated is True only when validation ran in this same call. A send over TCP on
-            ' a later call returns False here even though the message went out.
-            Return lblnValidated
+            ' a later call is reported through lblnOrderSentOverTCP.
+            Return lblnValidated OrElse lblnOrderSentOverTCP
         End Function
 
         ''' <summary>
@@ -812,9 +812,9 @@ Namespace OrderEntry
         Private Sub OrderResponseArrived(ByVal pstrResponse As String)
             Dim lobjValidOrderMessage As New RecordSplitter.RecordHelper(pstrResponse)
             If lobjValidOrderMessage.getField(0, 0) <> Constants.General.SUCCESS_FLAG Then
-                ' IndexOf must be greater than 0, so a message that starts with "BUY" is reported
-                ' with "2".
-                If lobjValidOrderMessage.getField(0, 1).Trim.ToUpper().IndexOf("BUY") > 0 Then
+                ' A message containing "BUY" anywhere, including at the start, is reported
+                ' with "1".
+                If lobjValidOrderMessage.getField(0, 1).Trim.ToUpper().IndexOf("BUY") >= 0 Then
                     RaiseEvent OrderSent(lobjValidOrderMessage.getField(0, 1), CStr(1))
                 Else
                     RaiseEvent OrderSent(lobjValidOrderMessage.getField(0, 1), CStr(2))
