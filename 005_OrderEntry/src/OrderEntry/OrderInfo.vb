@@ -85,6 +85,7 @@ Public Class OrderInfo
             Return mstrExchange
         End Get
         Set(ByVal Value As String)
+            If Value Is Nothing Then Value = ""
             If Value = Constants.General.EX_BSE_VALUE Then
                 mstrExchange = gobjUtilityEMS.GetExchangeString(Constants.General.EX_BSE_VALUE)
             ElseIf Value = Constants.General.EX_NORVEVO_VALUE Then
@@ -412,6 +413,7 @@ Public Class OrderInfo
             Dim objfrmLockTerminal As New frmLockTerminal
             objfrmLockTerminal.TransactionPwdValidation = True
             objfrmLockTerminal.ShowDialog()
+            objfrmLockTerminal.Dispose()
             objfrmLockTerminal = Nothing
 
         End If
