@@ -61,8 +61,8 @@ Partial Public Class frmUserSettings
     End Sub
 
     Private Sub txtHighlightedDecimal_KeyDown(ByVal sender As System.Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles txtHighlightedDecimal.KeyDown
-        If e.KeyData <> Keys.D0 AndAlso e.KeyData <> Keys.D1 AndAlso e.KeyData <> Keys.D2 AndAlso e.KeyData <> Keys.D4 Then
-            e.Handled = False
+        If e.KeyData <> Keys.D0 AndAlso e.KeyData <> Keys.D1 AndAlso e.KeyData <> Keys.D2 AndAlso e.KeyData <> Keys.D4 AndAlso e.KeyData <> Keys.NumPad0 AndAlso e.KeyData <> Keys.NumPad1 AndAlso e.KeyData <> Keys.NumPad2 AndAlso e.KeyData <> Keys.NumPad4 AndAlso e.KeyData <> Keys.Back AndAlso e.KeyData <> Keys.Delete Then
+            e.SuppressKeyPress = True
         End If
     End Sub
 
