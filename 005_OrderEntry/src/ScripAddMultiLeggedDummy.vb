@@ -251,9 +251,9 @@ Partial Public Class ScripAddMultiLeggedDummy
 
         If e.KeyCode = Keys.Enter Then
 
-            ' The leg number in the message counts from 1 in the table's enumeration order.
-            ' Hashtable does not define that order.
-            For Each objCurrentScriptAddControl In mobjScriptAddControlCollection.Values
+            ' The leg number in the message counts from 1 in leg ID order.
+            For lintLegIndex As Integer = 0 To mobjScriptAddControlCollection.Count - 1
+                objCurrentScriptAddControl = CType(mobjScriptAddControlCollection(lintLegIndex), ScriptAddControl)
                 intKeyPressedCount += 1
 
                 Dim strMsg As String = ""
@@ -316,14 +316,20 @@ Partial Public Class ScripAddMultiLeggedDummy
             Dim lobjScriptAddControl As ScriptAddControl
             For Each lobjScriptAddControl In mobjScriptAddControlCollection.Values
                 lobjScriptAddControl.ClearControls()
+                If pblnRemoveCntrls Then
+                    RemoveHandler lobjScriptAddControl.MyKeyDown, AddressOf InvokeKeyDown
+                    RemoveHandler lobjScriptAddControl.EquitySymbolChanged, AddressOf Me.ReceiveEquitySymbolChangedEvent
+                    RemoveHandler Me.EquitySymbolChanged, AddressOf lobjScriptAddControl.ReceiveEquitySymbolChangedEvent
+                    RemoveHandler Me.ScripSearchControlVisible, AddressOf lobjScriptAddControl.ScripSearchControlMadeVisible
+                End If
             Next
-            ' Leg values are always cleared and the table is always reset. The child controls
-            ' themselves are removed only when asked.
+            ' Leg values are always cleared. The child controls and the leg table are reset
+            ' only when asked.
             If pblnRemoveCntrls Then
                 Me.Controls.Clear()
+                mobjScriptAddControlCollection.Clear()
+                InitializeComponentCustomComponents()
             End If
-            mobjScriptAddControlCollection.Clear()
-            InitializeComponentCustomComponents()
         Catch ex As Exception
 
         End Try
@@ -479,19 +485,29 @@ Partial Public Class ScripAddMultiLeggedDummy
         larrValues.Insert(Parameters.Symbol, lobjScriptAddControl.Symbol.ToString)
         If lobjScriptAddControl.Series IsNot Nothing Then
             larrValues.Insert(Parameters.Series, lobjScriptAddControl.Series.ToString)
+        Else
+            larrValues.Insert(Parameters.Series, "")
         End If
         If lobjScriptAddControl.InstrumentName IsNot Nothing Then
             larrValues.Insert(Parameters.InstrumentName, lobjScriptAddControl.InstrumentName.ToString)
+        Else
+            larrValues.Insert(Parameters.InstrumentName, "")
         End If
         If lobjScriptAddControl.ExipiryDate IsNot Nothing Then
             ' The expiry is converted to its long form using the leg's exchange ID and market ID.
             larrValues.Insert(Parameters.ExpiryDate, mobjBusinessLogic.ScriptDetails.GetLongExpiryDateForScript(CType(mobjBusinessLogic.EMS.GetExchangeId(lobjScriptAddControl.Exchange.ToString), Integer), lobjScriptAddControl.ExipiryDate.ToString, mobjBusinessLogic.EMS.GetMarketId(lobjScriptAddControl.Market.ToString)))
+        Else
+            larrValues.Insert(Parameters.ExpiryDate, "")
         End If
         If lobjScriptAddControl.StrikePrice IsNot Nothing Then
             larrValues.Insert(Parameters.StrikePrice, UtilitiesHelper.UtilityScript.GetActualStrikePrice(lobjScriptAddControl.StrikePrice.ToString))
+        Else
+            larrValues.Insert(Parameters.StrikePrice, "")
         End If
         If lobjScriptAddControl.OptionType IsNot Nothing Then
             larrValues.Insert(Parameters.OptionType, lobjScriptAddControl.OptionType.ToString)
+        Else
+            larrValues.Insert(Parameters.OptionType, "")
         End If
         larrValues.Insert(Parameters.RowNo, mintRowNo.ToString)
         larrValues.Insert(Parameters.LegId, lobjScriptAddControl.LegID.ToString)
@@ -516,6 +532,7 @@ Partial Public Class ScripAddMultiLeggedDummy
     ''' visible.
     ''' </summary>
     Protected Overrides Sub OnVisibleChanged(ByVal e As System.EventArgs)
+        MyBase.OnVisibleChanged(e)
         If Me.Visible = False Then
             ClearControls()
         Else
