@@ -69,12 +69,13 @@ Public Class ScriptAddControl
                     ' Integer.Parse throws if GetMarketId does not return digits.
                     lstrExchange = mobjBusinessLogic.EMS.GetValidExchanges(Integer.Parse(mobjBusinessLogic.EMS.GetMarketId(mstrMarket)))
                     ' Detaching stops Items.Clear, AddRange and SetValuesToControl from running
-                    ' the exchange handler while the list is rebuilt. This class never attaches it
-                    ' again.
+                    ' the exchange handler while the list is rebuilt. It is attached again once the
+                    ' list and values are in place.
                     RemoveHandler cboExchange.SelectedIndexChanged, AddressOf cboExchange_SelectedIndexChanged
                     Me.cboExchange.Items.Clear()
                     Me.cboExchange.Items.AddRange(lstrExchange)
                     SetValuesToControl()
+                    AddHandler cboExchange.SelectedIndexChanged, AddressOf cboExchange_SelectedIndexChanged
                 End If
             End If
         End Set
@@ -444,8 +445,10 @@ Public Class ScriptAddControl
             mstrSeries = ""
             mstrInstrumentName = Me.ctlContractSelector.InstrumentName
             mstrExpiryDate = Me.ctlContractSelector.ExpiryDate
-            ' When the expiry text is blank, mlngExpiryDate keeps its previous value.
-            If mstrExpiryDate.Trim <> "" Then
+            ' When the expiry text is blank, mlngExpiryDate is set to 0.
+            If mstrExpiryDate.Trim = "" Then
+                mlngExpiryDate = 0
+            Else
                 If gblnLDBAll OrElse gblnLDBSelf Then
                     mlngExpiryDate = gobjUtilitySQLScript.GetLongExpiryDateForScript(mobjBusinessLogic.EMS.GetExchangeId(mstrExchange), ctlContractSelector.ExpiryDate, mobjBusinessLogic.EMS.GetMarketId(mstrMarket))
                 Else
@@ -619,9 +622,11 @@ Public Class ScriptAddControl
         intKeyAscii = Asc(e.KeyChar)
         Select Case intKeyAscii
             ' Allows digits 0-9 (48-57), A-Z (65-90), a-z (97-122) and backspace (8). For example
-            ' '&' (38) or a space (32) is swallowed, in both the symbol and company boxes.
+            ' '&' (38) is swallowed in both boxes, and a space (32) is allowed only in the company box.
             Case 48 To 57, 65 To 90, 97 To 122, 8
                 e.Handled = False
+            Case 32
+                e.Handled = Not sender Is Me.txtCompanyName
             Case Else
                 e.Handled = True
         End Select
