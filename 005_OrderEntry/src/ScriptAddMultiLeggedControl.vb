@@ -257,8 +257,8 @@ Public Class ScriptAddMultiLeggedControl
         Dim lobjScriptAddControl As ScriptAddControl
         If e.KeyCode = Keys.Enter Then
             'Validate combinations.
-            For Each lobjScriptAddControl In mobjScriptAddControlCollection.Values
-                lintCount += 1
+            For lintCount = 1 To mobjScriptAddControlCollection.Count
+                lobjScriptAddControl = CType(mobjScriptAddControlCollection(lintCount - 1), ScriptAddControl)
                 Dim lstrMessage As String = ""
                 If Not lobjScriptAddControl.ValidateValues(lstrMessage) Then
                     Dim lstrErrString As String = "Invalid selection in leg." & lintCount & " " & vbCrLf & lstrMessage
@@ -419,29 +419,43 @@ Public Class ScriptAddMultiLeggedControl
         lstrValues.Insert(Parameters.Symbol, lobjScriptAddControl.Symbol.ToString)
         If Not lobjScriptAddControl.Series Is Nothing Then
             lstrValues.Insert(Parameters.Series, lobjScriptAddControl.Series.ToString)
+        Else
+            lstrValues.Insert(Parameters.Series, "")
         End If
         If Not lobjScriptAddControl.InstrumentName Is Nothing Then
             lstrValues.Insert(Parameters.InstrumentName, lobjScriptAddControl.InstrumentName.ToString)
+        Else
+            lstrValues.Insert(Parameters.InstrumentName, "")
         End If
         ' With a local database, expiry and strike conversion go through gobjUtilitySQLScript and
         ' UtilityScritSql instead of BusinessLogic.ScriptDetails and UtilityScript.
         If gblnLDBAll OrElse gblnLDBSelf Then
             If Not lobjScriptAddControl.ExipiryDate Is Nothing Then
                 lstrValues.Insert(Parameters.ExpiryDate, gobjUtilitySQLScript.GetLongExpiryDateForScript(CInt(Me.mobjBusinessLogic.EMS.GetExchangeId(lobjScriptAddControl.Exchange.ToString)), lobjScriptAddControl.ExipiryDate.ToString, Me.mobjBusinessLogic.EMS.GetMarketId(lobjScriptAddControl.Market.ToString)))
+            Else
+                lstrValues.Insert(Parameters.ExpiryDate, "")
             End If
             If Not lobjScriptAddControl.StrikePrice Is Nothing Then
                 lstrValues.Insert(Parameters.StrikePrice, Utilities.UtilitiesHelper.UtilityScritSql.GetActualStrikePrice(lobjScriptAddControl.StrikePrice.ToString))
+            Else
+                lstrValues.Insert(Parameters.StrikePrice, "")
             End If
         Else
             If Not lobjScriptAddControl.ExipiryDate Is Nothing Then
                 lstrValues.Insert(Parameters.ExpiryDate, Me.mobjBusinessLogic.ScriptDetails.GetLongExpiryDateForScript(CInt(Me.mobjBusinessLogic.EMS.GetExchangeId(lobjScriptAddControl.Exchange.ToString)), lobjScriptAddControl.ExipiryDate.ToString, Me.mobjBusinessLogic.EMS.GetMarketId(lobjScriptAddControl.Market.ToString)))
+            Else
+                lstrValues.Insert(Parameters.ExpiryDate, "")
             End If
             If Not lobjScriptAddControl.StrikePrice Is Nothing Then
                 lstrValues.Insert(Parameters.StrikePrice, Utilities.UtilitiesHelper.UtilityScript.GetActualStrikePrice(lobjScriptAddControl.StrikePrice.ToString))
+            Else
+                lstrValues.Insert(Parameters.StrikePrice, "")
             End If
         End If
         If Not lobjScriptAddControl.OptionType Is Nothing Then
             lstrValues.Insert(Parameters.OptionType, lobjScriptAddControl.OptionType.ToString)
+        Else
+            lstrValues.Insert(Parameters.OptionType, "")
         End If
         ' Every leg carries the same row number, which the host sets through SetRowNumber before
         ' Add.
@@ -468,6 +482,7 @@ Public Class ScriptAddMultiLeggedControl
     ''' ScripSearchControlVisible.
     ''' </summary>
     Protected Overrides Sub OnVisibleChanged(ByVal e As System.EventArgs)
+        MyBase.OnVisibleChanged(e)
         If Me.Visible = False Then
             ClearControls()
         Else
