@@ -19,6 +19,7 @@ Public Class TemporaryMW
 
     Public Sub New(ByVal pstrMarketWatchName As String, ByVal e As Search.ISearchEventArgs)
 
+        Dim blnTransactionEnded As Boolean = False
         Try
 
             If LocalDbUtility.OpenUserSpecificDatabase(gobjSQLLiteUserScreenFieldsCon, _
@@ -43,8 +44,7 @@ Public Class TemporaryMW
                 mobjCommand.Connection.BeginTransaction()
                 mobjReader = mobjCommand.ExecuteReader()
 
-                If Not mobjReader Is Nothing Then
-                    mobjReader.Read()
+                If Not mobjReader Is Nothing AndAlso mobjReader.Read() Then
 
                     If CreateNSaveMarketWatch(mobjReader, pstrMarketWatchName) Then
 
@@ -69,6 +69,7 @@ Public Class TemporaryMW
                             'might be transaction is not saved for ADD MARKETWACTH
 
                             mobjCommand.Transaction.Commit()
+                            blnTransactionEnded = True
                             ' Scrips are added, and the broadcast opened, only after the watch and
                             ' its fields have been committed.
                             mobjMarketWatch.AddSearchedScrips(e, Nothing)
@@ -78,9 +79,14 @@ Public Class TemporaryMW
                             'bring the marketwatch to front after add scrip is complte
                             mobjMarketWatch.Activate()
                         Catch ex As Exception
-                            ' If building or showing the window fails, this undoes the saved watch
-                            ' and its fields.
-                            mobjCommand.Transaction.Rollback()
+                            ' Before the commit, this undoes the saved watch and its fields. After
+                            ' the commit, the window is closed.
+                            If blnTransactionEnded Then
+                                mobjMarketWatch.Close()
+                            Else
+                                mobjCommand.Transaction.Rollback()
+                                blnTransactionEnded = True
+                            End If
                         End Try
                     Else
                         Debug.WriteLine("There was an error while Saving a Temp MarketWatch")
@@ -94,16 +100,17 @@ Public Class TemporaryMW
             End If
         Catch ex As System.Exception
             Debug.WriteLine("Error in TemporaryMW ." & ex.Message)
+            MessageBox.Show("There was an error while creating the MarketWatch", "Temporary MarketWatch", MessageBoxButtons.OK, MessageBoxIcon.Error)
         Finally
             ' This runs on every path, including after a commit. It closes the connection when a
             ' transaction object remains and the connection is open or executing.
             If Not mobjCommand Is Nothing AndAlso Not mobjCommand.Transaction Is Nothing Then
                 If mobjCommand.Connection.State = ConnectionState.Open OrElse _
                         (mobjCommand.Connection.State = ConnectionState.Executing) Then
-                    mobjCommand.Connection.Close()
-                    If Not mobjCommand.Transaction Is Nothing Then
+                    If Not blnTransactionEnded Then
                         mobjCommand.Transaction.Rollback()
                     End If
+                    mobjCommand.Connection.Close()
                 End If
 
             End If
@@ -203,6 +210,7 @@ Public Class TemporaryMW
 
         Dim objMWField As LDB.LocalMarketWatch.MarketWatchField
         Dim objMWFieldsColletion As New LDB.LocalMarketWatch.MarketWatchFieldsCollection
+        Try
         Do While pobjMWFReader.Read()
 
             objMWField = New LDB.LocalMarketWatch.MarketWatchField()
@@ -219,7 +227,9 @@ Public Class TemporaryMW
             objMWField.Field3 = CType(pobjMWFReader.Item(Constants.MarketWatchFieldBean.f_Field3), String)
             objMWFieldsColletion.Add(objMWField)
         Loop
-        pobjMWFReader.Close()
+        Finally
+            pobjMWFReader.Close()
+        End Try
         Return LDB.LocalMarketWatch.MarketWatchField.AddFields(gobjSQLLiteUserScreenFieldsCon, objMWFieldsColletion)
     End Function
 
