@@ -110,7 +110,9 @@ Public Class TradeTickerController
 
             ' The sender is the status bar raising DrawItem; its font is read late-bound.
             sbdevent.Graphics.DrawString(tickerdata.TradeTickerMsg, sender.Font, stbrsh, New RectangleF(sbdevent.Bounds.X, sbdevent.Bounds.Y, sbdevent.Bounds.Width, sbdevent.Bounds.Height), sbFrmtStr)
+            sbFrmtStr.Dispose()
             sbFrmtStr = Nothing
+            stbrsh.Dispose()
             stbrsh = Nothing
         Catch ex As Exception
             Debug.WriteLine("Error in DrawMessagesOnSbPanel:" & ex.Message)
@@ -362,6 +364,10 @@ Public Class TradeInfoRetriever
                 reader = Nothing
             End If
         Catch ex As Exception
+            Debug.WriteLine("Error in GetCurrentOrderInfo:" & ex.Message)
+            If Not (CurrentOrder Is Nothing) Then
+                Array.Clear(CurrentOrder, 0, CurrentOrder.Length)
+            End If
             If Not reader Is Nothing AndAlso Not reader.IsClosed Then
                 Do While reader.Read
                 Loop
