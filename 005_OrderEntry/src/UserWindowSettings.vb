@@ -257,6 +257,7 @@ Public Class UserWindowSettings
             End If
 
             If Not objCommand Is Nothing Then
+                objCommand.Dispose()
                 objCommand = Nothing
             End If
 
@@ -322,6 +323,11 @@ Public Class UserWindowSettings
                         End If
                     Catch Exp As Exception
                         Debug.WriteLine("Error in SaveWindowsLoctionAndSize Loop : " & Exp.Message)
+                    Finally
+                        If Not objCommand Is Nothing Then
+                            objCommand.Dispose()
+                            objCommand = Nothing
+                        End If
                     End Try
                 Next
             End If
