@@ -171,6 +171,10 @@ Public Class frmAddDMatAccountNumber
         strParameters(Parameters.NewDMatAccNo) = txtAccountNumber.Text
         ' Sends the id of the first checked row, the same row whose number btnEDIT copied into the
         ' text box.
+        If lstListView.CheckedItems.Count = 0 Then
+            MessageBox.Show("Please select an Account Number to Edit", Me.MyText, MessageBoxButtons.OK, MessageBoxIcon.Information)
+            Exit Sub
+        End If
         strParameters(Parameters.EditId) = lstListView.CheckedItems(0).SubItems(0).Text
         Try
             strResult = GetDataFromServer("GetDmatDetails", mobjPararmeterNames, strParameters, False, Nothing, False, "")
