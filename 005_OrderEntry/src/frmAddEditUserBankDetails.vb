@@ -25,6 +25,8 @@ Public Class frmAddEditUserBankDetails
     Private mobjBanks As New Hashtable
     Private mstrRowState As String
     Private mstrId As String = ""
+    Private mstrPendingStatus As String = Nothing
+    Private mstrPendingBankName As String = Nothing
 
     Public Sub New()
         MyBase.New()
@@ -69,6 +71,8 @@ Public Class frmAddEditUserBankDetails
         Else
             Debug.WriteLine("Error while fetching BankValues from ListBank Servlet . ")
         End If
+        If mstrPendingStatus IsNot Nothing Then cboAccountStatus.SelectedItem = mstrPendingStatus
+        If mstrPendingBankName IsNot Nothing Then cboBankName.SelectedItem = mstrPendingBankName
 
     End Sub
 
@@ -84,10 +88,12 @@ Public Class frmAddEditUserBankDetails
             MessageBox.Show("Please enter a User", "UserBankDetails", MessageBoxButtons.OK, MessageBoxIcon.Error)
         ElseIf txtAccountName.Text.Trim.Length = 0 Then
             MessageBox.Show("Please enter an AccountNo for the user. ", "UserBankDetails", MessageBoxButtons.OK, MessageBoxIcon.Error)
-        ElseIf cboBankName.SelectedItem Is Nothing Then
+        ElseIf cboBankName.SelectedItem Is Nothing OrElse cboBankName.SelectedItem.ToString.Trim.Length = 0 Then
             MessageBox.Show("Please select a Bank ", "UserBankDetails", MessageBoxButtons.OK, MessageBoxIcon.Error)
         ElseIf txtBranchName.Text.Trim.Length = 0 Then
             MessageBox.Show("Please enter a Branch Name for the Bank Specified.", "UserBankDetails", MessageBoxButtons.OK, MessageBoxIcon.Error)
+        ElseIf cboAccountStatus.SelectedItem Is Nothing Then
+            MessageBox.Show("Please select an Account Status.", "UserBankDetails", MessageBoxButtons.OK, MessageBoxIcon.Error)
         Else
             ' The field order follows the UserBankDetails enum indexes 0 to 6.
             lstrFields(0) = "UBId"
@@ -124,6 +130,7 @@ Public Class frmAddEditUserBankDetails
                 End If
             Catch ex As Exception
                 Debug.WriteLine(" Error while saving UserBankDetails ")
+                MessageBox.Show(ex.Message, "UserBankDetails", MessageBoxButtons.OK, MessageBoxIcon.Error)
             End Try
             ' The form closes after every save attempt, whether the server reports success,
             ' reports failure, or the request throws.
@@ -159,6 +166,8 @@ Public Class frmAddEditUserBankDetails
         mstrId = pstrId
         ' The status is selected only if its trimmed, uppercased text equals one of the items
         ' added at load.
+        mstrPendingStatus = pstrAccountStatus.Trim.ToUpper
+        mstrPendingBankName = pstrBankName
         Me.cboAccountStatus.SelectedItem = pstrAccountStatus.Trim.ToUpper
         ' The bank name must match the text loaded from the server exactly, because no trimming or
         ' case change is applied here.
