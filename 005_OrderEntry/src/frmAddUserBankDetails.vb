@@ -70,7 +70,7 @@ Partial Public Class frmAddUserBankDetails
                 mstrBankTransParameters(ParametersNames.Field1) = AddUserBankTransaction.f_Field1
                 mstrBankTransValues(ParametersNames.Field1) = strAccountNo
                 mstrBankTransParameters(ParametersNames.Field2) = AddUserBankTransaction.f_Field2
-                mstrBankTransValues(ParametersNames.Field2) = strBackOfficeId
+                mstrBankTransValues(ParametersNames.Field2) = txtBranchId.Text.Trim
 
                 Cursor = Cursors.WaitCursor
                 strReceivedData = GetDataFromServer(AddUserBankTransaction.SERVLET_NAME_ADDUSERBANKDETAIL, mstrBankTransParameters, mstrBankTransValues, False, Nothing, False, "")
@@ -92,6 +92,7 @@ Partial Public Class frmAddUserBankDetails
 
             End If
         Catch exp As Exception
+            Cursor = Cursors.Default
             MessageBox.Show(exp.Message, gstrMyTitle, MessageBoxButtons.OK, MessageBoxIcon.Error)
         End Try
     End Sub
