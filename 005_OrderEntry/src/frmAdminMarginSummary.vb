@@ -214,12 +214,14 @@ Public Class frmAdminMarginSummary
         End If
 
         ' 0 is CATEGORY.User. Each branch fills only its own slot. The values array lives across
-        ' searches, so the slot not written keeps whatever an earlier search put there.
+        ' searches, so the slot not used is reset to its initial empty state.
         If Me.cboCategory.SelectedItem.id = 0 Then
             'User
             Me.mstrSummaryParameterValues(SummaryParameters.DepositLevel) = frmAdminMarginSummary.DEPOSIT_LEVEL.User
+            Me.mstrSummaryParameterValues(SummaryParameters.Category) = Nothing
         Else
             Me.mstrSummaryParameterValues(SummaryParameters.Category) = System.Convert.ToInt16(Me.cboCategory.SelectedItem.id)
+            Me.mstrSummaryParameterValues(SummaryParameters.DepositLevel) = Nothing
         End If
 
         If Me.chkIntraday.Checked Then
@@ -267,6 +269,8 @@ Public Class frmAdminMarginSummary
             Me.ctlInheritedList.SetMessage(m_RecordHelper)
         Catch ex As Exception
             Trace.WriteLine("frmAdminMarginSummary Exception " + ex.Message)
+            Me.Cursor = Cursors.Default
+            MessageBox.Show(ex.Message, gstrMyTitle, MessageBoxButtons.OK, MessageBoxIcon.Error)
         Finally
             EnabledDisable(True)
             Me.Cursor = Cursors.Default
@@ -420,6 +424,8 @@ Public Class frmAdminMarginSummary
             End If
         Catch ex As Exception
             Trace.WriteLine("frmAdminMarginSummary btnCancelAll_Click Exception " + ex.Message)
+            Me.Cursor = Cursors.Default
+            MessageBox.Show(ex.Message, gstrMyTitle, MessageBoxButtons.OK, MessageBoxIcon.Error)
         Finally
             EnabledDisable(True)
             Me.Cursor = Cursors.Default
