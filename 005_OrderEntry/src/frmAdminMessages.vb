@@ -31,6 +31,7 @@ Public Class frmAdminMessages
     Private mstrMessagesParameters(6) As String
     Private mstrMessagesValues(6) As String
     Private mobjfrmSearchGroups As frmSearchGroups
+    Private mintPrintStartLine As Integer
 
     ''' <summary>
     ''' These values index the parameter and value arrays, so UserName to Groups fill slots 0 to 3.
@@ -249,6 +250,7 @@ Public Class frmAdminMessages
     Private Sub btnPrint_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnPrint.Click
         mobjPrintDialog.Document = mobjPrintDocument
         If mobjPrintDialog.ShowDialog() = DialogResult.OK Then
+            mintPrintStartLine = 0
             mobjPrintDocument.Print()
         End If
     End Sub
@@ -290,7 +292,7 @@ Public Class frmAdminMessages
             lngLinesPerPage = e.MarginBounds.Height / ftPrintFont.GetHeight(e.Graphics)
 
             'You get the first line to print.
-            strNextLine = lstMessages.Lines(0)
+            strNextLine = lstMessages.Lines(mintPrintStartLine)
 
             'You keep printing lines until you have completed a page or there are no more lines left to print.
             Do Until (intLineCount >= lngLinesPerPage) Or (strNextLine = Nothing)
@@ -305,7 +307,7 @@ Public Class frmAdminMessages
                 intLineCount = intLineCount + 1
 
                 'You try to get another line from the RichTextBox.
-                strNextLine = lstMessages.Lines(intLineCount)
+                strNextLine = lstMessages.Lines(mintPrintStartLine + intLineCount)
             Loop
 
             'If you have not reached the end of the riched text box you will need to print another page.
@@ -318,9 +320,15 @@ Public Class frmAdminMessages
                 End If
             End If
 
-            'You reset the brush that you were printing with.
-            brPrintBrush.Dispose()
+            If e.HasMorePages Then
+                mintPrintStartLine = mintPrintStartLine + intLineCount
+            Else
+                mintPrintStartLine = 0
+            End If
         End If
+
+        'You reset the brush that you were printing with.
+        brPrintBrush.Dispose()
 
     End Sub
 
@@ -346,6 +354,7 @@ Public Class frmAdminMessages
         AddHandler mobjfrmSearchGroups.SelectedGroups, AddressOf ReceiveSelectedGroups
 
         mobjfrmSearchGroups.ShowDialog()
+        mobjfrmSearchGroups.Dispose()
     End Sub
 
     ''' <summary>
