@@ -76,13 +76,14 @@ Partial Public Class frmBankAccount
                 lintStartIndex = 1
                 For lintLoopCount = lintStartIndex To lintTotalCount
                     ' Each row is (bank ID, bank name). Hashtable.Add throws on a repeated ID, and
-                    ' the Catch only logs it, so only the banks added before it are kept.
+                    ' the Catch reports it, so only the banks added before it are kept.
                     mobjBankDetails.Add(lobjRecordHelper.getField(lintLoopCount, 0), lobjRecordHelper.getField(lintLoopCount, 1))
                 Next
             Else : MessageBox.Show(lobjRecordHelper.getField(0, 1), gstrMyTitle, MessageBoxButtons.OK, MessageBoxIcon.Error)
             End If
         Catch ex As Exception
             Debug.WriteLine("Exception in BankAccount : GetBankDetails() > " & ex.Message)
+            MessageBox.Show(ex.Message, gstrMyTitle, MessageBoxButtons.OK, MessageBoxIcon.Error)
         End Try
     End Sub
     ''' <summary>
@@ -118,7 +119,7 @@ Partial Public Class frmBankAccount
         Try
             lstrParameters(0) = UserBankBean.f_BnkId
             ' When the list is empty, SelectedItem is Nothing and this line throws. The Catch
-            ' below only logs it.
+            ' below reports it.
             lstrValues(0) = CType(cmbBanks.SelectedItem, BankInfo).ID
             lstrParameters(1) = UserBean.f_BackOfficeId
             lstrValues(1) = txtBackOfficeId.Text.Trim
@@ -139,6 +140,9 @@ Partial Public Class frmBankAccount
 
         Catch ex As Exception
             Debug.WriteLine(ex.Message)
+            MessageBox.Show(ex.Message, gstrMyTitle, MessageBoxButtons.OK, MessageBoxIcon.Error)
+            btnAction.Text = ADD_TEXT
+            txtBankAccountNumber.Text = ""
         End Try
     End Sub
     ''' <summary>
@@ -155,8 +159,9 @@ Partial Public Class frmBankAccount
             Dim lobjSearchedUser As Search.SearchedUser = lobjSearchedUsers(1)
             txtBackOfficeId.Text = lobjSearchedUser.BackOfficeId
         End If
-        ' Clear the number because it belonged to the previously chosen client.
+        ' Clear the number and reset the mode because they belonged to the previously chosen client.
         txtBankAccountNumber.Text = ""
+        btnAction.Text = ADD_TEXT
         ' Hide rather than close, so btnFind can show the same search form again.
         sender.Hide()
         Me.Visible = True
@@ -199,6 +204,10 @@ Partial Public Class frmBankAccount
             End If
         End If
 
+        If cmbBanks.SelectedItem Is Nothing Then
+            MessageBox.Show("Select a bank", gstrMyTitle, MessageBoxButtons.OK, MessageBoxIcon.Warning)
+            Exit Sub
+        End If
         lstrBankParameters(0) = UserBankBean.f_BnkId
         lstrBankValues(0) = CType(cmbBanks.SelectedItem, BankInfo).ID
         lstrBankParameters(1) = UserBean.f_BackOfficeId
@@ -224,6 +233,7 @@ Partial Public Class frmBankAccount
             End If
         Catch ex As Exception
             Debug.WriteLine(ex.Message)
+            MessageBox.Show(ex.Message, gstrMyTitle, MessageBoxButtons.OK, MessageBoxIcon.Error)
         Finally
             Call EnableControls()
         End Try
@@ -260,6 +270,15 @@ Partial Public Class frmBankAccount
         Call FillBankDetails()
         ' Start in ADD mode. AddEditBank reads this caption.
         btnAction.Text = ADD_TEXT
+    End Sub
+
+    Private Sub frmBankAccount_FormClosed(ByVal sender As Object, ByVal e As FormClosedEventArgs) Handles MyBase.FormClosed
+        If Not mobjUserSearch Is Nothing Then
+            RemoveHandler mobjUserSearch.SelectionFinished, AddressOf ReceiveSelectedUser
+            mobjUserSearch.Close()
+            mobjUserSearch.Dispose()
+            mobjUserSearch = Nothing
+        End If
     End Sub
 
 End Class
