@@ -20,6 +20,7 @@ Public Class frmBhavCopy
     ''' </summary>
     Private mstrParameterNames(9) As String
     Private mstrParameterValues(9) As String
+    Private mblnSearchFailed As Boolean
     Public Enum BhavCopy
         Exchange
         Segment
@@ -40,6 +41,7 @@ Public Class frmBhavCopy
     Public Function FindBhavCopy()
         Try
             Me.Cursor = Cursors.WaitCursor
+            mblnSearchFailed = True
 
             mstrParameterValues(BhavCopy.Exchange) = ctlSearchControl.SelectedExchangeId()
             mstrParameterValues(BhavCopy.Market) = ctlSearchControl.SelectedMarketId()
@@ -65,6 +67,7 @@ Public Class frmBhavCopy
                     ' handler below.
                     If Convert.ToInt16(objRecHelper.getField(0, 0)) = 0 Then
                         ctlInheritedList.SetMessage(objRecHelper)
+                        mblnSearchFailed = False
                     Else
                         MessageBox.Show(objRecHelper.getField(0, 1), gstrMyTitle, MessageBoxButtons.OK, MessageBoxIcon.Error)
                     End If
@@ -118,10 +121,10 @@ Public Class frmBhavCopy
     End Sub
 
     ''' <summary>
-    ''' Re-fetches on every activation, but only while an account is selected.
+    ''' Re-fetches on activation while an account is selected and the last search did not fail.
     ''' </summary>
     Private Sub frmListActivityLog_Activated(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Activated
-        If ctlSearchControl.SelectedAccount <> "" Then
+        If ctlSearchControl.SelectedAccount <> "" AndAlso Not mblnSearchFailed Then
             btnFind_Click(Me, New EventArgs)
         End If
     End Sub
