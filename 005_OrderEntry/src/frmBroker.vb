@@ -128,6 +128,7 @@ Public Class frmBroker
                 strResponce = GetDataFromServer(Brokers.SERVLET_NAME_PREEDIT_BROKERS, strArrColumnHeaders, strArrColumnValues, False, Nothing, False, "")
             Catch excPtn As Exception
                 MessageBox.Show(excPtn.Message, Me.Text, MessageBoxButtons.OK, MessageBoxIcon.Error)
+                Exit Sub
             End Try
             mobjRecordHelper = New RecordSplitter.RecordHelper(strResponce)
             FillControlsWithValues()
@@ -159,6 +160,7 @@ Public Class frmBroker
             strData = mobjRecordHelper.getRecord(ROW_DATA_START)
         Catch exc As Exception
             ExceptionHandler(Me.Text, "btnSave_Click", exc)
+            Exit Sub
         Finally
             Me.Cursor = System.Windows.Forms.Cursors.Default
         End Try
