@@ -75,6 +75,7 @@ Public Class frmCMExchangeLimit
     Private Sub frmCMExchangeLimit_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
         mobjRefreshTimer = New System.Timers.Timer
         mobjRefreshTimer.Interval = 5000
+        mobjRefreshTimer.SynchronizingObject = Me
         AddHandler mobjRefreshTimer.Elapsed, AddressOf onElapsed
         AddHandler txtLimit.KeyPress, AddressOf Utilities.UtilityKeyEvents.TextBox_Numeric_KeyPress
         ' Only member type "C" gets the trading member, collateral and upload tabs. Every other
@@ -356,7 +357,7 @@ Public Class frmCMExchangeLimit
 
 #Region "Upload Trd Mem Limit"
     Private Sub btnSelectFile_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnSelectFile.Click
-        ofdUpdFile.Filter = "Comma Seperated file (*.csv)|*.csv|All files (*.*)|"
+        ofdUpdFile.Filter = "Comma Seperated file (*.csv)|*.csv|All files (*.*)|*.*"
         If ofdUpdFile.ShowDialog() = Windows.Forms.DialogResult.OK Then
             lblFile.Text = ofdUpdFile.FileName
         End If
@@ -423,6 +424,7 @@ Public Class frmCMExchangeLimit
                             dblVal = dblVal * 100000
                         End If
                         objLVSubItem.Text = CStr(dblVal)
+                        objLVSubItem.Name = "NewMarginLimit"
                         objItem.SubItems.Insert(3, objLVSubItem)
                         ' After the insert, index 4 holds the value the server returned at index
                         ' 3.
@@ -449,8 +451,8 @@ Public Class frmCMExchangeLimit
     End Sub
 
     ''' <summary>
-    ''' Reads "code,limit" lines. The collections are rebuilt on every upload, so a read that throws
-    ''' leaves them partial.
+    ''' Reads "code,limit" lines. The collections are rebuilt on every upload, and a read that throws
+    ''' discards them.
     ''' </summary>
     Private Sub btnUpload_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnUpload.Click
         mobjUpdLimitColl = New Collections.Hashtable
@@ -459,8 +461,8 @@ Public Class frmCMExchangeLimit
         ' and first preview.
         chkUploadValuesInLakhs.Enabled = False
         If lblFile.Text.Trim.Length > 0 Then
+            Dim objSR As StreamReader = Nothing
             Try
-                Dim objSR As StreamReader
                 Dim strRec() As String
                 Dim strRecord As String
                 Dim blnPrint As Boolean
@@ -493,7 +495,11 @@ Public Class frmCMExchangeLimit
                 ' exception.
                 btnPreview.Visible = True
             Catch ex As Exception
-
+                mobjUpdLimitColl = Nothing
+                btnPreview.Visible = False
+                MessageBox.Show(ex.Message, gstrMyTitle, MessageBoxButtons.OK, MessageBoxIcon.Error)
+            Finally
+                If Not objSR Is Nothing Then objSR.Close()
             End Try
         Else
             MessageBox.Show("Browse File", gstrMyTitle, MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
@@ -537,8 +543,8 @@ Public Class frmCMExchangeLimit
     End Sub
 
     ''' <summary>
-    ''' Sends every row, checked or not. The replies are parsed but not shown, and "Released"
-    ''' appears afterwards whatever they said.
+    ''' Sends every row, checked or not. Each error reply is shown, and the final message says
+    ''' whether every row was released.
     ''' </summary>
     Private Sub btnReleaseAll_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnReleaseAll.Click
         If ctlPreview.Items.Count > 0 Then
@@ -561,6 +567,10 @@ Public Class frmCMExchangeLimit
                 Dim objRecordHelper As RecordSplitter.RecordHelper
                 objRecordHelper = New RecordSplitter.RecordHelper(strResp)
                 Cursor = Cursors.Default
+                If CInt(objRecordHelper.getField(0, 0)) > 0 Then
+                    MessageBox.Show(objRecordHelper.getField(0, 1), gstrMyTitle, MessageBoxButtons.OK, MessageBoxIcon.Error)
+                    strMsg = "Some limits were not released"
+                End If
             Next
             MessageBox.Show(strMsg, gstrMyTitle, MessageBoxButtons.OK, MessageBoxIcon.Information)
             mblnQueryToExchange = True
@@ -580,6 +590,7 @@ Public Class frmCMExchangeLimit
             Dim strResp As String
             mblnQueryToExchange = False
             For Each objItem As ListViewItem In ctlPreview.Items
+                If Not objItem.SubItems.ContainsKey("NewMarginLimit") Then Continue For
                 dblLimit = CDbl(objItem.SubItems(3).Text.Trim)
                 dblTotalLimit = CDbl(objItem.SubItems(4).Text.Trim)
                 ' Sends a row only when its new limit is strictly higher than the current one. For
