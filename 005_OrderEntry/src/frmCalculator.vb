@@ -159,6 +159,7 @@ Public Class frmCalculator
     End Sub
 
     Private Sub btnClear_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnClear.Click
+        mblnCalculating = True
         txtContractFairValue.Clear()
         txtUnderlyingPrice.Value = 0
         txtStrikePrice.Value = 0
@@ -171,12 +172,14 @@ Public Class frmCalculator
         txtGamma.Clear()
         txtTheta.Clear()
         txtVega.Clear()
+        txtRho.Clear()
         optBlackScholes.Checked = False
         optCox.Checked = False
         optEuropean.Checked = False
         optAmerican.Checked = False
         cmbContractType.SelectedIndex = -1
         chkImpliedVolatality.Checked = False
+        mblnCalculating = False
     End Sub
 #End Region
 
@@ -845,10 +848,14 @@ Public Class frmCalculator
     ''' </summary>
     Private Sub verifyAndCalculate()
         If mblnCalculating Then Exit Sub
+        Dim ctlActive As Control = Me.ActiveControl
         'Check first that the parameters are correct before calculating again
         Dim strValidation As String = ValidateParameters()
         If strValidation.Equals("Success") Then
             btnCalculate.PerformClick()
+        ElseIf ctlActive IsNot Nothing Then
+            ' Keep the user in the field being edited
+            ctlActive.Focus()
         End If
     End Sub
 
