@@ -114,10 +114,13 @@ Public Class frmCancelUnsentOrders
                 End If
             Catch ex As Exception
                 Trace.WriteLine(" Exception" & ex.Message)
+                MessageBox.Show(ex.Message, gstrMyTitle, MessageBoxButtons.OK, MessageBoxIcon.Error)
             Finally
                 EnabledDisable(True)
                 Me.Cursor = Cursors.Default
             End Try
+        Else
+            Me.Cursor = Cursors.Default
         End If
     End Sub
 
@@ -157,10 +160,14 @@ Public Class frmCancelUnsentOrders
                 End If
             Catch ex As Exception
                 Trace.WriteLine("Exception " & ex.Message)
+                MessageBox.Show(ex.Message, gstrMyTitle, MessageBoxButtons.OK, MessageBoxIcon.Error)
+                tmrRefresh.Enabled = True
             Finally
                 EnabledDisable(True)
                 Me.Cursor = Cursors.Default
             End Try
+        Else
+            Me.Cursor = Cursors.Default
         End If
     End Sub
 
@@ -264,6 +271,7 @@ Public Class frmCancelUnsentOrders
             lstrSelectString.Append(" > 0 ")
             GetOrdersToDisplay = lstrSelectString.ToString
         Catch ex As Exception
+            GetOrdersToDisplay = " 1 = 0 "
         End Try
     End Function
 
@@ -400,8 +408,8 @@ Public Class frmCancelUnsentOrders
             mstrListOrderParameters(ListOrderParameters.Group) = SearchConstants.PARAMGROUP
             mstrListOrderValues(ListOrderParameters.Group) = ctlSearchControl.SelectedGroup
 
-            ' Buttons are disabled until RefreshForm runs. That callback is the only place on this
-            ' path that re-enables them.
+            ' Buttons are disabled until RefreshForm runs. Once the request has started, that
+            ' callback is the only place on this path that re-enables them.
             EnabledDisable(False)
             Dim lobjCallBack As New HTTPRequestHelper.HTTPHelper.ResponseReturned(AddressOf RefreshForm)
             Me.Cursor = Cursors.WaitCursor
@@ -409,11 +417,13 @@ Public Class frmCancelUnsentOrders
             Return True
         Catch ex As Exception
             Trace.WriteLine("frmOrderList GetDataByCallingServlet Exception " & ex.Message)
+            EnabledDisable(True)
+            Me.Cursor = Cursors.Default
             Return False
         Finally
-            ' The wait cursor is left on after returning. RefreshForm restores the default cursor
-            ' when the reply arrives.
-            Me.Cursor = Cursors.WaitCursor
+            ' While the request is pending, the wait cursor is left on after returning. RefreshForm
+            ' restores the default cursor when the reply arrives.
+            If AreButtonsDiabled() Then Me.Cursor = Cursors.WaitCursor
         End Try
     End Function
     Private Sub RefreshForm(ByVal pstrResult As String)
