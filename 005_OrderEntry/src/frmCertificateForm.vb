@@ -48,6 +48,7 @@ Partial Public Class frmCertificateForm
             req.Method = "GET"
             Dim resp As HttpWebResponse = CType(req.GetResponse(), HttpWebResponse)
             ' This is the point at which the certificate is obtained.
+            resp.Close()
         Catch ex As Exception
             System.Diagnostics.Debug.WriteLine(ex.Message)
         End Try
