@@ -89,6 +89,8 @@ Public Class frmChangePwd
 
             Catch ex As Exception
                 If Not mblnIsDialog Then
+                    mstrResult = "CANCEL"
+                    Call ExceptionHandler(Me.Text, "btnSubmit_Click", ex)
                     Return
                 Else
                     mstrResult = "CANCEL"
