@@ -37,7 +37,7 @@ Public Class frmChangeTransPwd
             MessageBox.Show("Enter the Old Password", Me.Text, MessageBoxButtons.OK, MessageBoxIcon.Error)
             txtOldPwd.Focus()
             Exit Sub
-        ElseIf txtNewPwd.Text.Trim.Length = 0 Then
+        ElseIf ValidatePassword(txtNewPwd) IsNot Nothing Then
             MessageBox.Show("Enter the New Password and should be > 6 characters", Me.Text, MessageBoxButtons.OK, MessageBoxIcon.Error)
             txtNewPwd.Focus()
             Exit Sub
@@ -47,9 +47,8 @@ Public Class frmChangeTransPwd
             Exit Sub
         End If
 
-        ' The match ignores leading and trailing spaces, but the values sent below are the
-        ' untrimmed text.
-        If txtNewPwd.Text.Trim <> txtConfirmPwd.Text.Trim Then
+        ' The match compares the untrimmed text, the same values that are sent below.
+        If txtNewPwd.Text <> txtConfirmPwd.Text Then
             MessageBox.Show("Confirm Password does not match with New Password", Me.Text, MessageBoxButtons.OK, MessageBoxIcon.Error)
             Exit Sub
         End If
