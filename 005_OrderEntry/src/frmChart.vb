@@ -405,9 +405,9 @@ Public Class frmChart
             lobjSocket = gobjReceiveSocket
         End If
 
-        ' Only the first chart in the process to finish navigating sends OPEN. Charts opened later
-        ' skip it.
-        If mblnFirstTime Then
+        ' Only the first chart in the process to finish navigating while a socket is available sends
+        ' OPEN. Charts opened later skip it.
+        If mblnFirstTime AndAlso Not lobjSocket Is Nothing Then
             mblnFirstTime = False
             Dim strMessageCode As String
             strMessageCode = "OPEN" & "|" & CStr(gobjUtilityLoginDetails.UserId) & "|" & gobjUtilityLoginDetails.LoginKeyValue & "|" & CStr(0) & "|"
