@@ -29,10 +29,11 @@ Public Class frmCharts
     End Property
     Private mctlWebBrowser As AxSHDocVw.AxWebBrowser
     Private Sub frmCharts_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
-        ' The browser made here is only sized to fill the form. Nothing else in this file
+        ' The browser made here is only added and sized to fill the form. Nothing else in this file
         ' navigates it.
         mctlWebBrowser = New AxSHDocVw.AxWebBrowser
         mctlWebBrowser.Dock = DockStyle.Fill
+        Me.Controls.Add(mctlWebBrowser)
     End Sub
 
     Public Function BroadcastMessageReceived(ByVal pstrBroadcastMessage As String) As Boolean
