@@ -92,7 +92,7 @@ Public Class frmClientMasters
 
         Try
             hshAsk = ClientMastersController.SearchClientMaster(txtLoginID.Text, txtBackOfficeID.Text, txtFirstName.Text, txtLastName.Text, txtUSstatus.Text, txtUSType.Text, txtUSCreatedAt.Text)
-            ' A Nothing result leaves the previous rows on screen rather than clearing the grid.
+            ' A Nothing result means the search failed; the old rows are cleared and a message shown.
             If Not hshAsk Is Nothing Then
                 ctlInheritedList.Items.Clear()
                 Dim enumator As IDictionaryEnumerator = hshAsk.GetEnumerator()
@@ -115,9 +115,14 @@ Public Class frmClientMasters
                 ctlInheritedList.Sort()
                 enumator = Nothing
                 objItem = Nothing
+            Else
+                ctlInheritedList.Items.Clear()
+                MessageBox.Show("Search could not be completed")
             End If
         Catch ex As Exception
+            ctlInheritedList.Items.Clear()
             Debug.WriteLine("Error in Search Function,frmClientMasters:" & ex.Message)
+            MessageBox.Show("Search could not be completed: " & ex.Message)
         End Try
     End Sub
 
