@@ -159,8 +159,8 @@ Partial Public Class frmClientMessages
             Else
                 e.HasMorePages = False
             End If
-            brushToUse.Dispose()
         End If
+        brushToUse.Dispose()
 
     End Sub
 
