@@ -159,6 +159,7 @@ Public Class frmDPAccount
             ' Collection indexes start at 1. MultiSelect is off, so the first item is the pick.
             objUser = CType(objUsers.Item(1), Search.SearchedUser)
             txtBackOfficeId.Text = objUser.BackOfficeId
+            btnAction.Text = ADD_TEXT
         End If
 
         ' The account number belonged to the previous client, so it is cleared.
@@ -189,7 +190,7 @@ Public Class frmDPAccount
             Dim strValues(intParamLimit - 1) As String
 
             strParameters(0) = Constants.UserDPBean.f_DpId
-            ' If no DP is selected, this throws, and the catch only writes to debug output.
+            ' If no DP is selected, this throws, and the catch shows the error to the user.
             strValues(0) = CType(cmbDPs.SelectedItem, DPInfo).ID
 
             strParameters(1) = Constants.UserBean.f_BackOfficeId
@@ -212,6 +213,7 @@ Public Class frmDPAccount
 
         Catch ex As Exception
             Debug.WriteLine(ex.Message)
+            MessageBox.Show(ex.Message, gstrMyTitle, MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
         End Try
     End Sub
 
@@ -263,6 +265,7 @@ Public Class frmDPAccount
                     End If
             Catch ex As Exception
                 Debug.WriteLine(ex.Message)
+                MessageBox.Show(ex.Message, gstrMyTitle, MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
             Finally
                 EnableControls()
             End Try
