@@ -161,6 +161,8 @@ Public Class frmDepositDetails
             objfrmTransferDeposit.ShowDialog()
         Catch ex As Exception
             MessageBox.Show(ex.Message, gstrMyTitle, MessageBoxButtons.OK, MessageBoxIcon.Information)
+        Finally
+            objfrmTransferDeposit.Dispose()
         End Try
     End Sub
 
@@ -214,6 +216,8 @@ Public Class frmDepositDetails
             objfrmTransferDeposit.ShowDialog()
         Catch ex As Exception
             MessageBox.Show(ex.Message, gstrMyTitle, MessageBoxButtons.OK, MessageBoxIcon.Information)
+        Finally
+            objfrmTransferDeposit.Dispose()
         End Try
     End Sub
 
