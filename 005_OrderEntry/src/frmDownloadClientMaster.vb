@@ -76,11 +76,33 @@ Public Class frmDownloadClientMaster
         If mobjRecordHelper.getField(0, 2).Trim.Length > 0 Then
             ' Local users are cleared only in full mode, and only after the server has reported
             ' success.
+            ' In full mode the clear and the store run in one transaction, so a failed store keeps
+            ' the existing users.
             If optFullClientMasterDownload.Checked = True Then
+                objCMD = modMDI.gobjUserTransConn.CreateCommand()
+                objCMD.CommandText = "BEGIN TRANSACTION"
+                objCMD.ExecuteNonQuery()
                 LDB.User.ClearAllUsers(modMDI.gobjUserTransConn)
             End If
 
-            blnProcessSuccess = objUser.SetUser(modMDI.gobjUserTransConn, modMDI.gobjUtilityLoginDetails.UserId, strRecords, CType(mobjRecordHelper.getField(0, 2), Int64), False)
+            Try
+                blnProcessSuccess = objUser.SetUser(modMDI.gobjUserTransConn, modMDI.gobjUtilityLoginDetails.UserId, strRecords, CType(mobjRecordHelper.getField(0, 2), Int64), False)
+            Catch
+                If Not objCMD Is Nothing Then
+                    objCMD.CommandText = "ROLLBACK TRANSACTION"
+                    objCMD.ExecuteNonQuery()
+                End If
+                Throw
+            End Try
+
+            If Not objCMD Is Nothing Then
+                If blnProcessSuccess = True Then
+                    objCMD.CommandText = "COMMIT TRANSACTION"
+                Else
+                    objCMD.CommandText = "ROLLBACK TRANSACTION"
+                End If
+                objCMD.ExecuteNonQuery()
+            End If
 
             If blnProcessSuccess = True Then
                 MessageBox.Show(mobjRecordHelper.getField(0, 2) & " Users Successfully Downloaded", gstrMyTitle, MessageBoxButtons.OK, MessageBoxIcon.Information)
