@@ -173,6 +173,7 @@ Public Class frmDownloadDPRelease
             End If
         Catch ex As Exception
             Debug.WriteLine("Exception in DownloadDPRelease : GetBankDetails() > " & ex.Message)
+            MessageBox.Show("Error in Getting Bank Details : " & ex.Message, gstrMyTitle, MessageBoxButtons.OK, MessageBoxIcon.Error)
         End Try
     End Sub
 
