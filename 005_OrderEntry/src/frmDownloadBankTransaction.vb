@@ -68,13 +68,13 @@ Partial Public Class frmDownloadBankTransaction
             mstrBankTransValues(BankTransParameters.UserId) = strBackOfficeId
             mstrBankTransParameters(BankTransParameters.StartTime) = "STARTTIME"
             If dtpStartDateTime.Checked = True Then
-                mstrBankTransValues(BankTransParameters.StartTime) = dtpStartDateTime.Value.ToString(BANK_TRANSACTION_DATE_FORMAT)
+                mstrBankTransValues(BankTransParameters.StartTime) = dtpStartDateTime.Value.ToString(BANK_TRANSACTION_DATE_FORMAT, System.Globalization.CultureInfo.InvariantCulture)
             Else
                 mstrBankTransValues(BankTransParameters.StartTime) = ""
             End If
             mstrBankTransParameters(BankTransParameters.EndTime) = "ENDTIME"
             If dtpEndDateTime.Checked = True Then
-                mstrBankTransValues(BankTransParameters.EndTime) = dtpEndDateTime.Value.ToString(BANK_TRANSACTION_DATE_FORMAT)
+                mstrBankTransValues(BankTransParameters.EndTime) = dtpEndDateTime.Value.ToString(BANK_TRANSACTION_DATE_FORMAT, System.Globalization.CultureInfo.InvariantCulture)
             Else
                 mstrBankTransValues(BankTransParameters.EndTime) = ""
             End If

@@ -62,7 +62,7 @@ Public Class frmDownloadDPRelease
 
             mstrParameters(2) = "DATE"
             If dtpDateTime.Checked = True Then
-                mstrValues(2) = dtpDateTime.Value.ToString(DATE_FORMAT)
+                mstrValues(2) = dtpDateTime.Value.ToString(DATE_FORMAT, System.Globalization.CultureInfo.InvariantCulture)
             Else
                 ' An empty DATE is sent when the picker is unchecked.
                 mstrValues(2) = ""
@@ -106,6 +106,12 @@ Public Class frmDownloadDPRelease
                                 ' A file that fails is left out of the completion list; earlier
                                 ' and later files are still saved.
                                 Trace.WriteLine("Error in DownloadDepositTransaction : " & ex.Message)
+                                If Not lobjStreamWriter Is Nothing Then
+                                    Try
+                                        lobjStreamWriter.Close()
+                                    Catch
+                                    End Try
+                                End If
                                 lobjStreamWriter = Nothing
                             End Try
                         End If

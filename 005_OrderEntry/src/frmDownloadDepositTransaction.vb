@@ -84,14 +84,14 @@ Public Class frmDownloadDepositTransaction
             mstrBankTransParameters(0) = PARAMDEPOSITTRANSFERSTARTDATE
             ' An unchecked picker sends an empty string for that bound.
             If dtpStartDateTime.Checked = True Then
-                mstrBankTransValues(0) = dtpStartDateTime.Value.ToString(BANK_TRANSACTION_DATE_FORMAT)
+                mstrBankTransValues(0) = dtpStartDateTime.Value.ToString(BANK_TRANSACTION_DATE_FORMAT, System.Globalization.CultureInfo.InvariantCulture)
             Else
                 mstrBankTransValues(0) = ""
             End If
 
             mstrBankTransParameters(1) = PARAMDEPOSITTRANSFERENDDATE
             If dtpEndDateTime.Checked = True Then
-                mstrBankTransValues(1) = dtpEndDateTime.Value.ToString(BANK_TRANSACTION_DATE_FORMAT)
+                mstrBankTransValues(1) = dtpEndDateTime.Value.ToString(BANK_TRANSACTION_DATE_FORMAT, System.Globalization.CultureInfo.InvariantCulture)
             Else
                 mstrBankTransValues(1) = ""
             End If
@@ -128,6 +128,12 @@ Public Class frmDownloadDepositTransaction
                                 strBankFile = ""
                             Catch oExcepp As Exception
                                 Trace.WriteLine("Error in DownloadDepositTransaction : " & oExcepp.Message)
+                                If Not sbWriteFile Is Nothing Then
+                                    Try
+                                        sbWriteFile.Close()
+                                    Catch
+                                    End Try
+                                End If
                                 sbWriteFile = Nothing
                             End Try
                         End If

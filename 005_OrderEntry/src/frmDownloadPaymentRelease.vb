@@ -52,7 +52,7 @@ Public Class frmDownloadPaymentRelease
             If dtpDateTime.Checked Then
                 ' Sent as eight digits, year then month then day, whatever the picker's display
                 ' format.
-                mstrValues(1) = dtpDateTime.Value.ToString(DATE_FORMAT)
+                mstrValues(1) = dtpDateTime.Value.ToString(DATE_FORMAT, System.Globalization.CultureInfo.InvariantCulture)
             Else
                 mstrValues(1) = ""
             End If
