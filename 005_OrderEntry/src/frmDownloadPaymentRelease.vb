@@ -87,6 +87,13 @@ Public Class frmDownloadPaymentRelease
                                 strFileName = ""
                             Catch objExp As Exception
                                 Trace.WriteLine("Error in DownloadPaymentRelease : " & objExp.Message)
+                                If Not objStreamWriter Is Nothing Then
+                                    Try
+                                        objStreamWriter.Close()
+                                    Catch objCloseExp As Exception
+                                        Trace.WriteLine("Error in DownloadPaymentRelease : " & objCloseExp.Message)
+                                    End Try
+                                End If
                                 objStreamWriter = Nothing
                             End Try
                         End If
