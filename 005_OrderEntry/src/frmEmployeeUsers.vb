@@ -83,12 +83,12 @@ Public Class frmEmployeeUsers
         lstParmValueList(1) = "1"
         lstParmList(2) = Constants.UserConstants.PARAMEMPLOYEEUSERID
         lstParmValueList(2) = CStr(lngEmployeeId)
-        Cursor = Cursors.Default
         Try
             lstrData = GetDataFromServer(Constants.UserConstants.URL_LIST_EMPLOYEES, lstParmList, lstParmValueList, False, Nothing, False, "")
         Catch ex As Exception
             Cursor = Cursors.Default
             ExceptionHandler(Me.Text, "btnFindUser_Click", ex)
+            Exit Sub
         Finally
             Cursor = Cursors.Default
         End Try
@@ -159,9 +159,12 @@ Public Class frmEmployeeUsers
         Try
             lstrData = GetDataFromServer(Constants.UserConstants.URL_LIST_EMPLOYEES, lstParmList, lstParmValueList, False, Nothing, False, "")
         Catch ex As Exception
+            Cursor = Cursors.Default
+            ExceptionHandler(Me.Text, "btnEmployeeFind_Click", ex)
+            Exit Sub
         End Try
-        ' If the server call throws, the error is swallowed and lstrData is still Nothing when it
-        ' is parsed here.
+        ' If the server call throws, the error is shown and the search ends before the reply is
+        ' parsed here.
         lobjRecordHelper = New RecordSplitter.RecordHelper(lstrData)
         If CDbl(lobjRecordHelper.getField(0, 2)) > 0 Then
             lstrGrid = lstrData.Substring(0, lstrData.IndexOf("~")) & "~5|~USID|USFirstName|USLastName|USLOGINID|USBackOfficeId" & lstrData.Substring(lstrData.IndexOf("~"))
@@ -498,10 +501,13 @@ Public Class frmEmployeeUsers
 
         If lstEmployees.SelectedItems.Count > 0 Then
             lobjEmployeeItem = CType(lstEmployees.SelectedItems(0), EmployeeItem)
-            ' The employee comes from the current selection, not from mlngUserId. If the selection
-            ' changed after the sub-user search, the changes are saved against the newly selected
-            ' employee.
-            lstrEmployeeId = lobjEmployeeItem.USId
+            ' The employee is the one whose sub-users were last listed (mlngUserId). Before any
+            ' sub-user search, or after a save, it comes from the current selection.
+            If mlngUserId <> 0 Then
+                lstrEmployeeId = CStr(mlngUserId)
+            Else
+                lstrEmployeeId = lobjEmployeeItem.USId
+            End If
         End If
 
         If lstrAddUser.Items.Count > 0 Then
@@ -521,9 +527,11 @@ Public Class frmEmployeeUsers
             lstParmValueList(1) = lstrEmployeeId
             Try
                 lstrData = GetDataFromServer(Constants.UserConstants.URL_EDIT_EMPLOYEE_USERS, lstParmList, lstParmValueList, False, Nothing, False, "")
+                lstrAddUser.Items.Clear()
             Catch ex As Exception
                 Cursor = Cursors.Default
                 ExceptionHandler(Me.Text, "btnSave_Click", ex)
+                Exit Sub
             Finally
                 Cursor = Cursors.Default
             End Try
@@ -543,14 +551,16 @@ Public Class frmEmployeeUsers
             Catch ex As Exception
                 Cursor = Cursors.Default
                 ExceptionHandler(Me.Text, "btnSave_Click", ex)
+                Exit Sub
             Finally
                 Cursor = Cursors.Default
             End Try
         End If
         ' Both queues are cleared and the success message is shown once both calls have returned
-        ' or their errors have been handled by ExceptionHandler.
+        ' without error.
         lstRemoveSubUsers.Items.Clear()
         lstrAddUser.Items.Clear()
+        mlngUserId = 0
 
         MessageBox.Show("Record Updated successfully", Me.Text, MessageBoxButtons.OK)
 
