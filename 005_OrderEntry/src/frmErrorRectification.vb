@@ -136,6 +136,7 @@ Public Class frmErrorRectification
             strResult = GetDataFromServer(ERROR_RECTIFY_REQ, arrData, arrHeader, False, Nothing, False, "")
         Catch ex As Exception
             'Form exited befor completing the request
+            Exit Sub
         End Try
 
         objRH = New RecordHelper(strResult)
