@@ -163,6 +163,7 @@ Public Class frmExchTrdMemLimtMod
                 End If
             End If
         Catch ex As Exception
+            MessageBox.Show(ex.Message, gstrMyTitle, MessageBoxButtons.OK, MessageBoxIcon.Error)
         End Try
     End Sub
 
@@ -205,6 +206,11 @@ Public Class frmExchTrdMemLimtMod
             Dim lstrResponse As String = GetDataFromServer("/AddExchangeLimits", mstrLimitNameParam, mstrLimitValueParam, _
                                               False, Nothing, False, "")
             If gstrExchLimitMemType = "C" Then
+                Dim lstrFirstResponse As New RecordSplitter.RecordHelper(lstrResponse)
+                If CInt(lstrFirstResponse.getField(0, 0)) > 0 Then
+                    MessageBox.Show(lstrFirstResponse.getField(0, 1), gstrMyTitle, MessageBoxButtons.OK, MessageBoxIcon.Error)
+                    Exit Sub
+                End If
 
                 ' The second request sends the same limit value under group code 1 and member type
                 ' T, naming the member in TMCODEFORAUTOGROUPLIMIT.
@@ -218,15 +224,15 @@ Public Class frmExchTrdMemLimtMod
                                               False, Nothing, False, "")
 
             End If
-            ' Only the last response is shown; for a clearing member the first request's message
-            ' is replaced.
+            ' Only the last response is shown; for a clearing member a successful first request's
+            ' message is replaced.
             Dim lstrMemberLimitResponse As New RecordSplitter.RecordHelper(lstrResponse)
             Me.Cursor = Cursors.Default
             MessageBox.Show(lstrMemberLimitResponse.getField(0, 1), gstrMyTitle, MessageBoxButtons.OK, MessageBoxIcon.Information)
 
 
         Catch ex As Exception
-
+            MessageBox.Show(ex.Message, gstrMyTitle, MessageBoxButtons.OK, MessageBoxIcon.Error)
         Finally
             btnNewLimit.Enabled = True
         End Try
@@ -273,7 +279,8 @@ Public Class frmExchTrdMemLimtMod
             lblLacs2.Visible = True
             lbllacs3.Visible = True
             lbllacs4.Visible = True
-            ' Only values above zero are rescaled; empty fields are skipped.
+            ' Total and used are rescaled only above zero, the remaining limit whenever non-zero;
+            ' empty fields are skipped.
             If txtTotalLimit.Text.Trim.Length > 0 Then
                 If CDbl(txtTotalLimit.Text.Trim) > 0 Then
                     ' Rupees to lakhs, e.g. 2500000 becomes 25.
@@ -286,7 +293,7 @@ Public Class frmExchTrdMemLimtMod
                 End If
             End If
             If txtRemLimt.Text.Trim.Length > 0 Then
-                If CDbl(txtRemLimt.Text.Trim) > 0 Then
+                If CDbl(txtRemLimt.Text.Trim) <> 0 Then
                     txtRemLimt.Text = CDec(txtRemLimt.Text.Trim) / 100000
                 End If
             End If
@@ -306,7 +313,7 @@ Public Class frmExchTrdMemLimtMod
             End If
             lblLacs2.Visible = False
             If txtRemLimt.Text.Trim.Length > 0 Then
-                If CDbl(txtRemLimt.Text.Trim) > 0 Then
+                If CDbl(txtRemLimt.Text.Trim) <> 0 Then
                     txtRemLimt.Text = CDec(txtRemLimt.Text.Trim) * 100000
                 End If
             End If
