@@ -23,7 +23,7 @@ Partial Public Class frmExchangeAdminReport
     Dim mblnOpenReportsInBrowser As Boolean
     Dim lobjAppReader As New System.Configuration.AppSettingsReader
     Dim o = Nothing
-    Dim ie As New InternetExplorerClass
+    Dim ie As InternetExplorerClass
     Dim wb As SHDocVw.IWebBrowserApp
 
 
@@ -51,11 +51,15 @@ Partial Public Class frmExchangeAdminReport
                 Dim tmp As Object = Nothing
                 ctlWebBrowser1.Navigate(mstrReportUrl, tmp, tmp, tmp, tmp)
             Catch ex As Exception
+                ' Closing the message re-activates the form, so the failed navigation is not retried.
+                RemoveHandler MyBase.Activated, AddressOf frmReportsClient_Activated
+                MessageBox.Show(ex.Message)
             End Try
             Me.Cursor = Cursors.Default
         Else
             ' The form is hidden, not closed, while the report shows in the separate window.
             Me.Hide()
+            If ie Is Nothing Then ie = New InternetExplorerClass
             wb = ie
             wb.Visible = True
             wb.Navigate(mstrReportUrl, o, o, o, o)
@@ -84,6 +88,7 @@ Partial Public Class frmExchangeAdminReport
 
         Catch ex As Exception
             Me.Cursor = Cursors.Default
+            MessageBox.Show(ex.Message)
         End Try
     End Sub
 
