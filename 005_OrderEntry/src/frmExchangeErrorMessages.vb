@@ -93,7 +93,8 @@ Public Class frmExchangeErrorMessages
     End Function
 
     Private Sub cboExchange_SelectedIndexChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cboExchange.SelectedIndexChanged
-        FillComboWithValues()
+        modMDI.gobjUtilityEMS.FillMarketCombo(Me.cboMarket, True)
+        modMDI.gobjUtilityEMS.FillSegmentCombo(Me.cboSegment, True)
     End Sub
 
     Private Sub cboMarket_SelectedIndexChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cboMarket.SelectedIndexChanged
