@@ -107,7 +107,8 @@ Public Class frmExchangeLimit
             End If
 
         Catch ex As Exception
-
+            btnView.Enabled = True
+            MessageBox.Show(ex.Message, gstrMyTitle, MessageBoxButtons.OK, MessageBoxIcon.Error)
         End Try
     End Sub
     Private Sub DisplayRecords(ByVal pstrResponse As String)
@@ -184,7 +185,8 @@ Public Class frmExchangeLimit
             GetDataFromServer("/GetCollaterals", mstrRefreshNameParam, mstrRefreshValueParam, False, objCallBack, False, "")
 
         Catch ex As Exception
-
+            btnRefresh.Enabled = True
+            MessageBox.Show(ex.Message, gstrMyTitle, MessageBoxButtons.OK, MessageBoxIcon.Error)
         End Try
     End Sub
     Private Sub DisplayRefreshresult(ByVal pstrResult As String)
@@ -277,6 +279,7 @@ Public Class frmExchangeLimit
             ClearControls()
 
         Catch ex As Exception
+            MessageBox.Show(ex.Message, gstrMyTitle, MessageBoxButtons.OK, MessageBoxIcon.Error)
         Finally
             Me.Cursor = Cursors.Default
             btnSet.Enabled = True
