@@ -210,7 +210,7 @@ Public Class frmExerciseNCDEX
         If mlngToken > 0 Then
             Dim objContract As Utilities.Contract
             objContract = CType(gobjUtilityScript.GetScript(Integer.Parse(Constants.General.EX_NCDEX_VALUE), mlngToken, Integer.Parse(Constants.General.MKT_COMMODITIES_VALUE)), Utilities.Contract)
-            cboEXExerciseType.SelectedIndex = 0
+            If Not mblnModify Then cboEXExerciseType.SelectedIndex = 0
             mstrParameterNames(EXERCISE.EXToken) = Constants.ExerciseBean.f_Token
             mstrParameterNames(EXERCISE.EXNSEToken) = Constants.ExerciseBean.f_NorvevoToken
             mstrParameterNames(EXERCISE.EXBSEToken) = Constants.ExerciseBean.f_BseToken
