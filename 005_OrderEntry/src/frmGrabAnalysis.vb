@@ -141,9 +141,13 @@ Public Class frmGrabAnalysis
         End If
         If Not txtQty.Text.Trim = "" AndAlso IsNumeric(txtQty.Text) Then
             ' IsNumeric accepts text such as "12.5", which CType rounds to an Integer. A value
-            ' beyond Integer range throws here, since nothing in this method catches it. A
+            ' beyond Integer range is ignored and leaves the previous results on screen. A
             ' quantity of 0 skips both calculations and leaves the previous results on screen.
-            mintQty = CType(txtQty.Text, Integer)
+            Try
+                mintQty = CType(txtQty.Text, Integer)
+            Catch ex As OverflowException
+                Exit Sub
+            End Try
             If mintQty <> 0 Then
                 BuyPriceCalculations()
                 SellPriceCalculations()
@@ -310,6 +314,8 @@ Public Class frmGrabAnalysis
 
     Private Sub ClearValues()
         mintQty = 0
+        mintAvlBuyQty = 0
+        mintAvlSellQty = 0
         txtQty.Text = "0"
         txtAvlSellQty.Text = "0"
         txtBuyAvgprc.Text = "0"
@@ -361,9 +367,9 @@ Public Class frmGrabAnalysis
                     End If
                 Catch ex As Exception
                 Finally
-                    If Not lBrushBackGround Is Nothing Then lBrushBackGround = Nothing
-                    If Not lBrushForeGround Is Nothing Then lBrushForeGround = Nothing
-                    If Not lfnt Is Nothing Then lfnt = Nothing
+                    If Not lBrushBackGround Is Nothing Then lBrushBackGround.Dispose() : lBrushBackGround = Nothing
+                    If Not lBrushForeGround Is Nothing Then lBrushForeGround.Dispose() : lBrushForeGround = Nothing
+                    If Not lfnt Is Nothing Then lfnt.Dispose() : lfnt = Nothing
                     Dim lrctSmallPart As RectangleF = New RectangleF
                     Dim lrctLargePart As RectangleF = New RectangleF
                 End Try
@@ -432,9 +438,10 @@ Public Class frmGrabAnalysis
                 End If
             End If
         Catch ex As Exception
+            MessageBox.Show("Unable to send order", gstrMyTitle, MessageBoxButtons.OK, MessageBoxIcon.Error)
         Finally
             ' The buttons are re-enabled even when sending throws. Exceptions are otherwise
-            ' swallowed with no message.
+            ' reported with a message.
             enabledisablebuysell(True)
         End Try
     End Sub
@@ -488,7 +495,7 @@ Public Class frmGrabAnalysis
     Private Function GetValues() As String()
         Dim strVal(NO_OF_PARAMETERS + 2) As String, lContract As Utilities.Contract
         ' Assigning the IScript to a Contract casts at run time. A script that is not a Contract
-        ' throws InvalidCastException, which sendOrder swallows, so no order is sent.
+        ' throws InvalidCastException, which sendOrder reports, so no order is sent.
         lContract = mobjScripDtls
         strVal(FNOBuySellParameters.Token) = lContract.Id
         strVal(FNOBuySellParameters.NorvevoToken) = lContract.Token
