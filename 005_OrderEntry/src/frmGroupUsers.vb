@@ -221,6 +221,7 @@ Partial Public Class frmGroupUsers
             End If
         Catch ex As Exception
             Me.Cursor = Cursors.Default
+            ExceptionHandler(Me.Text, "btnSave_Click", ex)
         Finally
             Me.Cursor = Cursors.Default
         End Try
@@ -290,12 +291,14 @@ Partial Public Class frmGroupUsers
         'Creating a object of the GetRecords function 
         objRecordHelper = New RecordHelper(strSuccess)
 
-        ' There is no else branch, so on a non-success flag the member list keeps its previous
-        ' contents.
+        ' On a non-success flag the member list is cleared so an earlier group's members are not
+        ' left on screen.
         If objRecordHelper.getField(0, 0) = Constants.General.SUCCESS_FLAG Then
 
             'Populating the listbox with the values being received
             FillListBox(objRecordHelper, lstSubUsers, False)
+        Else
+            lstSubUsers.Items.Clear()
         End If
 
         Me.Cursor = Cursors.Default
