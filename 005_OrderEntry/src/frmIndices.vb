@@ -95,7 +95,7 @@ Public Class frmIndices
                     MessageBox.Show(rhIndicesList.getField(0, 1), gstrMyTitle, MessageBoxButtons.OK, MessageBoxIcon.Error)
                     Exit Sub
                 End If
-                FillCustomControl("~" & strMessage)
+                If Not FillCustomControl("~" & strMessage) Then Exit Sub
                 OpenIndex()
                 If Not gobjUtilityEMS Is Nothing Then
                     MyText = ""
@@ -198,7 +198,7 @@ Public Class frmIndices
                 If ctlIndices.GetCellData(iRow, 0).ToUpper = rhTemp.getField(0, 4).ToUpper Then
                     ' Record field iCol goes into grid column iCol - 4, so field 5 (the value)
                     ' lands in column 1.
-                    For iCol = 5 To ctlIndices.MaxCol - 1
+                    For iCol = 5 To ctlIndices.MaxCol + 3
                         ctlIndices.SetCellData(iRow, iCol - 4, rhTemp.getField(0, iCol), "", True)
                     Next
                     Exit For
