@@ -426,7 +426,7 @@ Partial Public Class frmInstitutionalClients
 
                             If ctlInheritedList.Items.Count = 0 Then
                                 If lobjDataRecordHelper.numberOfRecords() = 6 Then
-                                    If Me.ctlInheritedList.Columns.Count = 0 Then
+                                    If Me.ctlInheritedList.Columns.Count = 0 OrElse Not (gblnLDBSelf OrElse gblnLDBAll) Then
                                         lobjDataRecordHelper = New RecordSplitter.RecordHelper(pstrMessage)
                                         ctlInheritedList.SetMessage(lobjDataRecordHelper)
                                     End If
@@ -625,6 +625,9 @@ Partial Public Class frmInstitutionalClients
             Dim lintSideColIndex As Integer = ctlInheritedList.GetColumnIndex("Buy/Sell")
 
             Dim lintLotIndex As Integer = ctlInheritedList.GetColumnIndex("MarketLot")
+            Dim lintInstTypeIndex As Integer = ctlInheritedList.GetColumnIndex("Inst Type")
+            Dim ldblPriceDivisor As Double = 10000
+            If lintInstTypeIndex > -1 AndAlso ctlInheritedList.Items(pintRowNum).SubItems(lintInstTypeIndex).Text.ToUpper.IndexOf("CUR") > 0 Then ldblPriceDivisor = 1000000
             lListValue = 0
             lListQty = 0
             lstrTotalSellQty = ""
@@ -689,10 +692,11 @@ Partial Public Class frmInstitutionalClients
                 End If
                 If lstrAvgBuyPrc IsNot Nothing AndAlso lstrAvgBuyPrc.Trim.Length > 0 Then
                     If lstrprice IsNot Nothing AndAlso lstrprice.Trim.Length > 0 AndAlso IsNumeric(lstrprice) Then
-                        ' Average = value / qty * lot / 1000000, to 4 places. Example: value
-                        ' 50000000, qty 10, lot 1 -> 5. Without a numeric lot the lot factor is
-                        ' left out and 2 places are used.
-                        lstrTotalBuyPrice = CStr(CDbl(FormatNumber(lTotalBuyValue / lintMarketLot * CInt(lstrprice) / 1000000, 4, , , )))
+                        ' Average = value / qty * lot / divisor (1000000 for currency, 10000
+                        ' otherwise), to 4 places. Example: currency value 50000000, qty 10, lot 1
+                        ' -> 5. Without a numeric lot the lot factor is left out and 2 places are
+                        ' used.
+                        lstrTotalBuyPrice = CStr(CDbl(FormatNumber(lTotalBuyValue / lintMarketLot * CInt(lstrprice) / ldblPriceDivisor, 4, , , )))
                     Else
                         lstrTotalBuyPrice = CStr(CDbl(FormatNumber(lTotalBuyValue / lintMarketLot / 1000000, 2, , , )))
                     End If
@@ -724,7 +728,7 @@ Partial Public Class frmInstitutionalClients
                 End If
                 If lstrAvgSellPrc IsNot Nothing AndAlso lstrAvgSellPrc.Trim.Length > 0 Then
                     If lstrprice IsNot Nothing AndAlso lstrprice.Trim.Length > 0 AndAlso IsNumeric(lstrprice) Then
-                        lstrTotalSellPrice = CStr(CDbl(FormatNumber(lTotalSellValue / lintMarketLot * CInt(lstrprice) / 1000000, 4, , , )))
+                        lstrTotalSellPrice = CStr(CDbl(FormatNumber(lTotalSellValue / lintMarketLot * CInt(lstrprice) / ldblPriceDivisor, 4, , , )))
                     Else
                         lstrTotalSellPrice = CStr(CDbl(FormatNumber(lTotalSellValue / lintMarketLot / 1000000, 2, , , )))
                     End If
@@ -922,7 +926,7 @@ Partial Public Class frmInstitutionalClients
 #Region "Get Data By Calling the Servlet "
     ''' <summary>
     ''' The request is sent with RefreshForm as callback. Find stays disabled until RefreshForm
-    ''' re-enables it.
+    ''' re-enables it, or until sending the request fails.
     ''' </summary>
     Private Function GetDataByCallingServlet() As Boolean
         Try
@@ -933,6 +937,7 @@ Partial Public Class frmInstitutionalClients
             Return True
         Catch objException As Exception
             Trace.WriteLine("frmInstitutionalClients GetDataByCallingServlet Exception" & objException.Message)
+            EnabledDisableButton(True)
             Return False
         Finally
             Me.Cursor = System.Windows.Forms.Cursors.Default
@@ -980,9 +985,6 @@ Partial Public Class frmInstitutionalClients
                             If lobjDelegate IsNot Nothing Then
                                 lobjSetListMessage = CType(lobjDelegate, SetDelegatedMessage)
                                 lobjResult = BeginInvoke(lobjSetListMessage, New Object() {objRecord})
-                                While lobjResult.IsCompleted = False
-                                End While
-                                EndInvoke(lobjResult)
                             End If
 
                         Else
@@ -992,9 +994,6 @@ Partial Public Class frmInstitutionalClients
                             If lobjDelegate IsNot Nothing Then
                                 lobjSetListMessage = CType(lobjDelegate, SetDelegatedMessage)
                                 lobjResult = ctlInheritedList.BeginInvoke(lobjSetListMessage, New Object() {objRecord})
-                                While lobjResult.IsCompleted = False
-                                End While
-                                ctlInheritedList.EndInvoke(lobjResult)
                             End If
                         End If
                         lobjDelegate = Nothing
@@ -1015,9 +1014,6 @@ Partial Public Class frmInstitutionalClients
                         If lobjDelegate IsNot Nothing Then
                             lobjSetListMessage = CType(lobjDelegate, SetDelegatedMessage)
                             lobjResult = BeginInvoke(lobjSetListMessage, New Object() {objRecord})
-                            While lobjResult.IsCompleted = False
-                            End While
-                            EndInvoke(lobjResult)
                         End If
                     End Try
                 End SyncLock
@@ -1312,7 +1308,7 @@ Partial Public Class frmInstitutionalClients
     ''' first.
     ''' </summary>
     Private Sub ctlInheritedList_ColumnResizePositionComplete() Handles ctlInheritedList.ColumnResizePositionComplete
-        If gblnLDBAll OrElse gblnLDBSelf Then
+        If (gblnLDBAll OrElse gblnLDBSelf) AndAlso mobjTradeScreen IsNot Nothing Then
             mobjTradeScreen.ColumnSettingChanged()
         End If
         FindTrades(True, True)
@@ -2101,9 +2097,12 @@ Partial Public Class frmInstitutionalClients
                             If SaveDownLoadTrade.ShowDialog = Windows.Forms.DialogResult.OK Then
                                 If Not lstrCreateFilename Is Nothing AndAlso lstrCreateFilename.Trim <> "" Then
                                     Dim lstrmWriter As New System.IO.StreamWriter(SaveDownLoadTrade.FileName)
-                                    lstrmWriter.WriteLine(lstrCreateFilename)
-                                    lstrmWriter.Flush()
-                                    lstrmWriter.Close()
+                                    Try
+                                        lstrmWriter.WriteLine(lstrCreateFilename)
+                                        lstrmWriter.Flush()
+                                    Finally
+                                        lstrmWriter.Close()
+                                    End Try
                                     lstrmWriter = Nothing
                                     lblnTradesdownloaded = True
                                     lstrDownloadedFiles = lstrDownloadedFiles & SaveDownLoadTrade.FileName & vbCrLf

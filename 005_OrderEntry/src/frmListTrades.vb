@@ -997,7 +997,7 @@ Public Class frmListTrades
                                 ' Its Qty and Value are seeded from the single trade, so the
                                 ' totals match that one row.
                                 If lobjRecordHelper.numberOfRecords() = 6 Then
-                                    If ctlInheritedList.Columns.Count = 0 Then
+                                    If ctlInheritedList.Columns.Count = 0 OrElse Not (gblnLDBSelf OrElse gblnLDBAll) Then
                                         lobjRecordHelper = New RecordSplitter.RecordHelper(pstrMessage)
                                         ctlInheritedList.SetMessage(lobjRecordHelper)
                                     End If
@@ -1172,6 +1172,9 @@ Public Class frmListTrades
             lshtQtyColumn = CShort(ctlInheritedList.GetColumnIndex(CType(MyBase.GetValue(KeyMaps.KeyMapConstants.TOTALQTY, ""), KeyMaps.FormColumnMap).ActualColumnName))
             lintBuySellColumn = ctlInheritedList.GetColumnIndex("Buy/Sell")
             lintMarketLotColumn = ctlInheritedList.GetColumnIndex("MarketLot")
+            Dim lintInstTypeColumn As Integer = ctlInheritedList.GetColumnIndex("Inst Type")
+            Dim ldblPriceDivisor As Double = 10000
+            If lintInstTypeColumn > -1 AndAlso ctlInheritedList.Items(pintRowNum).SubItems(lintInstTypeColumn).Text.ToUpper.IndexOf("CUR") > 0 Then ldblPriceDivisor = 1000000
 
             ldblValue = 0
             lintQty = 0
@@ -1250,10 +1253,11 @@ Public Class frmListTrades
 
                 If Not lstrBuyAvgPrc Is Nothing AndAlso lstrBuyAvgPrc.Trim.Length > 0 Then
                     If Not lstrMarketLot Is Nothing AndAlso lstrMarketLot.Trim.Length > 0 AndAlso IsNumeric(lstrMarketLot) Then
-                        ' This is the average price with market lot scaling. For example, a total
-                        ' value of 3,000,000 over 200 units with a lot of 100 gives 3000000 / 200
-                        ' * 100 / 1000000 = 1.5000.
-                        ldblAvgPrice = CDbl(FormatNumber(ldblTotalValue / lintTotalQty * CInt(lstrMarketLot) / 1000000, 4))
+                        ' This is the average price with market lot scaling, divided by 1000000
+                        ' for currency and 10000 otherwise. For example, a currency total value of
+                        ' 3,000,000 over 200 units with a lot of 100 gives 3000000 / 200 * 100 /
+                        ' 1000000 = 1.5000.
+                        ldblAvgPrice = CDbl(FormatNumber(ldblTotalValue / lintTotalQty * CInt(lstrMarketLot) / ldblPriceDivisor, 4))
                     Else
                         ldblAvgPrice = CDbl(FormatNumber(ldblTotalValue / lintTotalQty / 1000000, 2))
                     End If
@@ -1285,7 +1289,7 @@ Public Class frmListTrades
 
                 If Not lstrSellAvgPrc Is Nothing AndAlso lstrSellAvgPrc.Trim.Length > 0 Then
                     If Not lstrMarketLot Is Nothing AndAlso lstrMarketLot.Trim.Length > 0 AndAlso IsNumeric(lstrMarketLot) Then
-                        ldblAvgPrice = CDbl(FormatNumber(ldblTotalValue / lintTotalQty * CInt(lstrMarketLot) / 1000000, 4))
+                        ldblAvgPrice = CDbl(FormatNumber(ldblTotalValue / lintTotalQty * CInt(lstrMarketLot) / ldblPriceDivisor, 4))
                     Else
                         ldblAvgPrice = CDbl(FormatNumber(ldblTotalValue / lintTotalQty / 1000000, 2))
                     End If
