@@ -42,6 +42,9 @@ Public Class frmLimitsSummary
             MessageBox.Show("Please select Group / Individual", gstrMyTitle)
         Else
             Cursor = Cursors.WaitCursor
+            For iCount As Integer = 0 To mstrSummaryParameterValues.Length - 1
+                mstrSummaryParameterValues(iCount) = ""
+            Next
             mstrSummaryParameterValues(LimitsSummary.BackOfficeId) = ctlBackOfficeId.SubUserBackOfficeId
             mstrSummaryParameterValues(LimitsSummary.Exchange) = gobjUtilityEMS.GetExchangeId(cboExchange)
             mstrSummaryParameterValues(LimitsSummary.Market) = gobjUtilityEMS.GetMarketId(cboMarket)
