@@ -205,13 +205,14 @@ Public Class frmListActivityLog
                             lAsyncResult = BeginInvoke(lobjSetDelegatedMessage, New Object() {lobjRecordHelper})
                         End If
                     Else
-                        ' SetMessage on the list is bound by name. BeginInvoke only queues it on
-                        ' the UI thread, so this method returns before the rows are replaced.
+                        ' SetMessage on the list is bound by name. BeginInvoke queues it on the
+                        ' UI thread and EndInvoke waits until the rows are replaced.
                         lDelegate = System.Delegate.CreateDelegate(GetType(SetDelegatedMessage), Me.ctlInheritedList, "SetMessage")
                         If lDelegate IsNot Nothing Then
                             lobjSetDelegatedMessage = CType(lDelegate, SetDelegatedMessage)
 
                             lAsyncResult = ctlInheritedList.BeginInvoke(lobjSetDelegatedMessage, New Object() {lobjRecordHelper})
+                            ctlInheritedList.EndInvoke(lAsyncResult)
                         End If
 
                         'Change for Rejected Confirmed Text Color due to Centrlize IP based TM
@@ -370,6 +371,8 @@ Public Class frmListActivityLog
             Try
                 lstrResult = GetDataFromServer(Constants.UserDepositBean.SERVLET_NAME_LIST_USER_DEPOSIT, lstrParameterNames, lstrParameterValues, False, Nothing, False, "")
             Catch ex As Exception
+                ExceptionHandler(Me.Text, "ctlInheritedList_DoubleClick", ex)
+                Exit Sub
             Finally
 
             End Try
@@ -653,6 +656,8 @@ Public Class frmListActivityLog
                             larylstArray.Add(" Ord.Canc. Conf.")
                         ElseIf CDbl(lstrMessage) = StockConstants.ORDER_PRICE_CONFIRMATION Then
                             larylstArray.Add(" Ord.Prc.Conf.")
+                        Else
+                            larylstArray.Add("")
                         End If
                     End If
                 Next
@@ -680,6 +685,8 @@ Public Class frmListActivityLog
                             larylstArray.Add(" Trd.Intr.ToDel. ")
                         ElseIf CDbl(lstrMessage) = StockConstants.ON_STOP_NOTIFICATION Then
                             larylstArray.Add(" STLossNoti. ")
+                        Else
+                            larylstArray.Add("")
                         End If
                     End If
                 Next
