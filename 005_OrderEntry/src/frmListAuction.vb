@@ -70,6 +70,7 @@ Public Class frmListAuction
             Return True
         Catch exp As Exception
             Trace.WriteLine("frmListAuction GetDataByCallingServlet Exception" & exp.Message)
+            EnabledDisableButton(True)
             Return False
         Finally
             Cursor = Cursors.Default
@@ -171,7 +172,7 @@ Public Class frmListAuction
     End Sub
 
     Private Sub cboExchanges_SelectedIndexChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cboExchanges.SelectedIndexChanged
-        mstrExchangeId = gobjUtilityEMS.GetExchangeId(cboExchanges.SelectedText)
+        mstrExchangeId = gobjUtilityEMS.GetExchangeId(cboExchanges.Text)
         Call SetListViewScreenId()
     End Sub
 
