@@ -43,6 +43,8 @@ Public Class frmListBrokers
             mstrResult = GetDataFromServer(SERVLET_NAME_LIST_BROKERS, mstrFetchParameterNames, mstrFetchParameterValues, False, Nothing, False, "")
         Catch ex As Exception
             MessageBox.Show(ex.Message, Me.Text, MessageBoxButtons.OK, MessageBoxIcon.Error)
+            Me.Cursor = Cursors.Default
+            Exit Sub
         End Try
         mobjRecordHelper = New RecordSplitter.RecordHelper(mstrResult)
         Try
@@ -56,6 +58,7 @@ Public Class frmListBrokers
             Me.Cursor = Cursors.Default
         Catch ex As Exception
             MessageBox.Show(ex.Message, Me.Text, MessageBoxButtons.OK, MessageBoxIcon.Error)
+            Me.Cursor = Cursors.Default
         End Try
     End Sub
     Private Sub EmptyValuesArray()
@@ -150,6 +153,7 @@ Public Class frmListBrokers
             Me.Cursor = Cursors.Default
         Catch ex As Exception
             MessageBox.Show(ex.Message, Me.Text, MessageBoxButtons.OK, MessageBoxIcon.Error)
+            Me.Cursor = Cursors.Default
         End Try
     End Sub
 
