@@ -83,6 +83,8 @@ Public Class frmListExercise
                 mstrListExerciseValues(ExerciseParameters.Flag) = "1"
             ElseIf cboEXFlag.SelectedItem = "Delivery" Then
                 mstrListExerciseValues(ExerciseParameters.Flag) = "3"
+            Else
+                mstrListExerciseValues(ExerciseParameters.Flag) = Nothing
             End If
             lstrMsg = GetDataFromServer(Constants.OrderConstants.URL_LIST_EXERCISE, mstrListExerciseParameters, mstrListExerciseValues)
             lobjRecordHelper = New RecordSplitter.RecordHelper(lstrMsg)
@@ -330,6 +332,7 @@ Public Class frmListExercise
             objOrderRecordHelper = New RecordSplitter.RecordHelper(lstrMsg)
             If objOrderRecordHelper.getField(0, 0) <> Constants.General.SUCCESS_FLAG Then
                 MessageBox.Show(objOrderRecordHelper.getField(0, 1), gstrMyTitle, MessageBoxButtons.OK, MessageBoxIcon.ERROR)
+                Exit Sub
             End If
             ' Both fields come from the first data row. The commodities market value selects
             ' frmExerciseNCDEX, and any other value selects frmExercise.
