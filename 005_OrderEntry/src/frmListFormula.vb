@@ -217,6 +217,7 @@ Public Class frmListFormula
     Private Sub SaveTolocal(ByVal lobjFormulaData As MultiLegMW.FormulaData)
 
         Dim lobjFormulaDataLocal As New LDB.FormulaLocal(mobjFormulaMasterConn, gobjUtilityLoginDetails.UserId)
+        Dim lblnSaved As Boolean = False
         Try
             If lobjFormulaData.Id = -1 Then
                 ' CreatedBy is set only for new formulas; edits keep the stored creator.
@@ -226,6 +227,7 @@ Public Class frmListFormula
                 Else
                     MessageBox.Show("Formula Successfully Added.", gstrMyTitle, MessageBoxButtons.OK, MessageBoxIcon.Information)
                     ' The builder closes only on success, so after a failed save it stays open.
+                    lblnSaved = True
                     mobjFrmFormulaEvaluator.Close()
                 End If
             Else
@@ -233,6 +235,7 @@ Public Class frmListFormula
                     MessageBox.Show("Error in EditingFormula", gstrMyTitle, MessageBoxButtons.OK, MessageBoxIcon.Error)
                 Else
                     MessageBox.Show("Formula Successfully Edited.", gstrMyTitle, MessageBoxButtons.OK, MessageBoxIcon.Information)
+                    lblnSaved = True
                     mobjFrmFormulaEvaluator.Close()
                 End If
             End If
@@ -242,9 +245,13 @@ Public Class frmListFormula
 
         Catch ex As Exception
             Debug.Write("Error in SaveToLocal in ListFormulas .")
+            MessageBox.Show("Error : " & ex.Message & " occured trying to save Formula", gstrMyTitle, MessageBoxButtons.OK, MessageBoxIcon.Error)
+            RefreshList()
         Finally
-            RemoveHandler mobjFrmFormulaEvaluator.SaveLocal, AddressOf SaveTolocal
-            RemoveHandler mobjFrmFormulaEvaluator.Cancel, AddressOf Cancel
+            If lblnSaved Then
+                RemoveHandler mobjFrmFormulaEvaluator.SaveLocal, AddressOf SaveTolocal
+                RemoveHandler mobjFrmFormulaEvaluator.Cancel, AddressOf Cancel
+            End If
         End Try
     End Sub
     Private Sub DeleteFromLocal(ByVal lintFormulaId As Integer)
@@ -258,7 +265,7 @@ Public Class frmListFormula
             End If
 
         Catch ex As Exception
-
+            MessageBox.Show("Error : " & ex.Message & " occured trying to delete Formula", gstrMyTitle, MessageBoxButtons.OK, MessageBoxIcon.Error)
         End Try
     End Sub
 
@@ -310,10 +317,10 @@ Public Class frmListFormula
             If gblnMarketWatchLocal = False Then
                 Me.Cursor = Cursors.WaitCursor
                 mstrListFormulaParameters(0) = Constants.Formula.f_Id
-                ' The first column must hold the id. Convert.ToInt16 limits ids to -32768..32767;
-                ' an id such as 40000 raises OverflowException, reported by the Catch below. With
+                ' The first column must hold the id. A non-numeric id raises an exception, reported
+                ' by the Catch below. With
                 ' no row selected, the index access throws and is reported the same way.
-                mstrListFormulaValues(0) = CInt(Convert.ToInt16(ctlInheritedList.Items(ctlInheritedList.SelectedIndices.Item(0)).SubItems(0).Text))
+                mstrListFormulaValues(0) = CInt(Convert.ToInt32(ctlInheritedList.Items(ctlInheritedList.SelectedIndices.Item(0)).SubItems(0).Text))
                 lstrResult = GetDataFromServer(Constants.UserConstants.URL_DELETE_Formula, mstrListFormulaParameters, mstrListFormulaValues, False, Nothing, False, "")
                 lclsRecordHelper = New RecordHelper(lstrResult)
                 If Convert.ToInt16(lclsRecordHelper.getField(0, 0)) > 0 Then
