@@ -104,10 +104,14 @@ Public Class frmListIPAddress
     End Property
 
     ''' <summary>
-    ''' Closing is cancelled and the form only hidden, so this instance and its list stay alive;
-    ''' RefreshList makes it visible again.
+    ''' When the user closes it, closing is cancelled and the form only hidden, so this instance
+    ''' and its list stay alive; RefreshList makes it visible again.
     ''' </summary>
     Private Sub frmListIPAddress_Closing(ByVal sender As Object, ByVal e As System.ComponentModel.CancelEventArgs) Handles Me.Closing
+        Dim objClosingArgs As FormClosingEventArgs = TryCast(e, FormClosingEventArgs)
+        If objClosingArgs IsNot Nothing AndAlso objClosingArgs.CloseReason <> CloseReason.UserClosing Then
+            Return
+        End If
         Me.Hide()
         e.Cancel = True
     End Sub
