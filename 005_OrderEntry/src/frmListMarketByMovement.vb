@@ -147,7 +147,7 @@ Public Class frmListMarketByMovement
         ctlInheritedList.Items.Clear()
     End Sub
     Public Sub ResetControls()
-        cboExchange.SelectedValue = ctlContractSelector
+        ResetControls(Me.Controls)
     End Sub
     Private Sub ClearSegmentBasedControls()
         txtSymbol.Text = ""
@@ -230,6 +230,7 @@ Public Class frmListMarketByMovement
             End If
         Catch exp As Exception
             Cursor = Cursors.Default
+            MessageBox.Show(exp.Message, gstrMyTitle, MessageBoxButtons.OK, MessageBoxIcon.Error)
         Finally
             ' Runs even on error, so the search dialog is always hidden and this window brought
             ' back.
