@@ -624,7 +624,7 @@ Public Class frmListMarketWatch
                     ' My Stocks rows carry only a "Token" column, so the exchange comes from the
                     ' combo and the segment is fixed to equity.
                     strExchangeId = gobjUtilityEMS.GetExchangeId(cboExchange.Text)
-                    strScriptId = gobjUtilityEMS.GetSegmentId(Constants.General.MKT_EQUITY)
+                    strScriptId = CStr(gobjUtilityEMS.GetMarketIDBasedOnSegmentId(gobjUtilityEMS.GetSegmentId(Constants.General.MKT_EQUITY)))
                     strToken = pobjRecordHelper.getFieldByName(intFieldSTartIndex + intCounter, "Token", 1)
 
                 End If
