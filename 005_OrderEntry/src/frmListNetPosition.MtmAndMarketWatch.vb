@@ -114,6 +114,7 @@ Partial Public Class frmListNetPosition
                                     lstrToken = objListItem.SubItems.Item(lintTokenColIndx).Text 'Token
                                     lstrComTokenCode = lstrToken & "^" & lstrExch & "^" & lstrMkt
                                     If lstrComTokenCode = lstrTokenKey Then
+                                        Try
                                         lstrLT = objListItem.SubItems.Item(lintCMPColIndx).Text
                                         If lstrLT.Length > 0 Then
                                             ' Rows whose displayed price already equals the new
@@ -165,15 +166,17 @@ Partial Public Class frmListNetPosition
                                                 End If
                                             End If
                                         End If
-
+                                        Catch lobjRowExp As Exception
+                                            Debug.WriteLine("Error While refreshing MTM row in netposition " & lobjRowExp.Message.ToString())
+                                        End Try
                                     End If
                                     objListItem = Nothing
                                 Next
 
                                 ''''''''ADDED For MTM+PL
                                 For lintIndx As Integer = 0 To ctlInheritedList.Items.Count - 2
-                                    lstrSum = lstrSum + CDbl(ctlInheritedList.Items.Item(lintIndx).SubItems.Item(lintMTMndex).Text)
-                                    lintSum = lintSum + CDbl(ctlInheritedList.Items.Item(lintIndx).SubItems.Item(lintMTMPLIndex).Text)
+                                    If IsNumeric(ctlInheritedList.Items.Item(lintIndx).SubItems.Item(lintMTMndex).Text) Then lstrSum = lstrSum + CDbl(ctlInheritedList.Items.Item(lintIndx).SubItems.Item(lintMTMndex).Text)
+                                    If IsNumeric(ctlInheritedList.Items.Item(lintIndx).SubItems.Item(lintMTMPLIndex).Text) Then lintSum = lintSum + CDbl(ctlInheritedList.Items.Item(lintIndx).SubItems.Item(lintMTMPLIndex).Text)
                                 Next
                                 If lintExchange = CDbl(General.MKT_CURRENCY_VALUE) Then
                                     ctlInheritedList.Items.Item(ctlInheritedList.Items.Count - 1).SubItems.Item(lintMTMndex).Text = FormatNumber(lstrSum, 4, TriState.True, TriState.UseDefault, TriState.UseDefault)
