@@ -276,6 +276,7 @@ Partial Public Class frmListNetPosition
                     If mobjNetPositionScreen Is Nothing Then
                         mobjNetPositionScreen = New LocalDb.ScreenSQL(gobjUtilityLoginDetails.UserId, CInt(GetRecordTypeFilter()), gobjSQLScreensConn, gobjUserScreenFieldsConn)
                         AddHandler mobjNetPositionScreen.GetDatabaseConnection, AddressOf GetNetPositionsDbConnection
+                        RemoveHandler ctlInheritedList.ColumnResizePositionComplete, AddressOf onColoPositonsChanged
                         AddHandler ctlInheritedList.ColumnResizePositionComplete, AddressOf onColoPositonsChanged
                         PopulateNetPosColMap()
                         mobjNetPositionScreen.NameLocationMap = mobjNetPosLocationMap
@@ -309,7 +310,7 @@ Partial Public Class frmListNetPosition
     End Function
     ''' <summary>
     ''' Locks the same object as ListNetPosition, so an incoming trade cannot interleave with a full
-    ''' reload. Exceptions end here without a log entry.
+    ''' reload. Exceptions end here after a debug log entry.
     ''' </summary>
     Public Sub AutoRefreshNetBook(ByVal pstrUsID As String, ByVal pstrExch As String, ByVal pstrToken As String, ByVal pobjRecordHelper As RecordHelper, ByVal pstrData As String)
         SyncLock Me
@@ -320,6 +321,7 @@ Partial Public Class frmListNetPosition
                     AutoRefreshForServer(pstrUsID, pstrExch, pstrToken, pobjRecordHelper, pstrData)
                 End If
             Catch ex As Exception
+                Debug.WriteLine("Error in frmListNetPosition.AutoRefreshNetBook for " & pstrData & " : " & ex.Message)
             End Try
         End SyncLock
     End Sub
@@ -328,6 +330,7 @@ Partial Public Class frmListNetPosition
         If mobjNetPositionScreen Is Nothing Then
             mobjNetPositionScreen = New LocalDb.ScreenSQL(gobjUtilityLoginDetails.UserId, CInt(GetRecordTypeFilter()), gobjSQLScreensConn, gobjUserScreenFieldsConn)
             AddHandler mobjNetPositionScreen.GetDatabaseConnection, AddressOf GetNetPositionsDbConnection
+            RemoveHandler ctlInheritedList.ColumnResizePositionComplete, AddressOf onColoPositonsChanged
             AddHandler ctlInheritedList.ColumnResizePositionComplete, AddressOf onColoPositonsChanged
             PopulateNetPosColMap()
             mobjNetPositionScreen.NameLocationMap = mobjNetPosLocationMap
