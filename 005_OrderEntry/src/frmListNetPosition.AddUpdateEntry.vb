@@ -130,13 +130,14 @@ Partial Public Class frmListNetPosition
                                             lstrExch = lobjBroadRefRecordHelper.getField(lintRow, lintExchColIndx)
                                             lstrUsId = lobjBroadRefRecordHelper.getField(lintRow, lintUsIdColIndx)
                                             ' Key is token^exchange^user^delivery. Only the token
-                                            ' is trimmed here, and the grid key is not trimmed per
-                                            ' field, so the final compare trims just the outer
-                                            ' ends of the joined string. Padding inside the other
+                                            ' is trimmed, here and in the grid key, and the other
+                                            ' fields are not trimmed, so the final compare trims
+                                            ' just the outer ends of the joined string. Padding inside the other
                                             ' fields must match exactly, and the compare is
                                             ' ordinal and case-sensitive.
                                             lstrSearchKey.Append(lobjBroadRefRecordHelper.getField(lintRow, lintTokenColIndx).Trim).Append("^").Append(lstrExch).Append("^").Append(lstrUsId).Append("^").Append(lstrDelIntra)
                                             lblnFound = False
+                                            lintCount = ctlInheritedList.Items.Count - 1
 
                                             For lintItemIndex = 0 To lintCount - 1
                                                 lstrToken.Length = 0
@@ -147,7 +148,7 @@ Partial Public Class frmListNetPosition
                                                 lstrDelIntra = lobjItem.SubItems(lintDelIntrColIndx).Text
 
 
-                                                lstrToken.Append(lobjItem.SubItems(lintTokenColIndx).Text).Append("^").Append(lstrExch).Append("^").Append(lstrUsId).Append("^").Append(lstrDelIntra)
+                                                lstrToken.Append(lobjItem.SubItems(lintTokenColIndx).Text.Trim).Append("^").Append(lstrExch).Append("^").Append(lstrUsId).Append("^").Append(lstrDelIntra)
                                                 lobjItem = Nothing
 
                                                 ' First match wins; a later grid row with the same
@@ -263,6 +264,7 @@ Partial Public Class frmListNetPosition
                                         ' with BeginUpdate above.
                                         ctlInheritedList.stopFlicker = False
                                         ctlInheritedList.EndUpdate()
+                                        ctlInheritedList.ResumeLayout()
                                         lstrSearchKey = Nothing
                                         lstrToken = Nothing
                                     End Try
@@ -379,6 +381,7 @@ Partial Public Class frmListNetPosition
                                             ' around any key field do not stop a match.
                                             lstrSearchKey.Append(lobjBroadRefRecordHelper.getField(lintRow, lintTokenColIndx).Trim).Append("^").Append(Trim(lstrExch)).Append("^").Append(Trim(lstrUsId)).Append("^").Append(Trim(lstrDelIntra))
                                             lblnFound = False
+                                            lintCount = ctlInheritedList.Items.Count - 1
 
                                             For lintItemIndex = 0 To lintCount - 1
                                                 lstrToken.Length = 0
@@ -494,6 +497,7 @@ Partial Public Class frmListNetPosition
                                         ctlInheritedList.stopFlicker = False
 
                                         ctlInheritedList.EndUpdate()
+                                        ctlInheritedList.ResumeLayout()
                                         lstrSearchKey = Nothing
                                         lstrToken = Nothing
                                     End Try
