@@ -293,6 +293,20 @@ Public Class ChartTests
     End Sub
 
     <Fact>
+    Public Sub MissingDatesUnderADayFirstCultureLeaveOutTheStoredDay()
+        Dim lobjCulture As Globalization.CultureInfo = Threading.Thread.CurrentThread.CurrentCulture
+        Threading.Thread.CurrentThread.CurrentCulture = New Globalization.CultureInfo("en-GB")
+        Try
+            ' Monday 16 to Friday 20 March 2026, with the Wednesday stored.
+            Assert.True(Chart.LDB.ExecuteInsertQuery("1004^2^1", "INSERT INTO tblhistoricalData VALUES (1, '1004^2^1', '2026-03-18 00:00:00', 10, 11, 9, 10, 500, 10)"))
+            Assert.Equal("1004^2^1|16/03/2026|17/03/2026|19/03/2026|20/03/2026~",
+                         Chart.LDB.getMissingDateData(New Date(2026, 3, 16), New Date(2026, 3, 20), New ArrayList From {"1004^2^1"}))
+        Finally
+            Threading.Thread.CurrentThread.CurrentCulture = lobjCulture
+        End Try
+    End Sub
+
+    <Fact>
     Public Sub ChartTypeChangesFromThePriceStyleAndFromTheContextMenu()
         Dim lobjMain As Chart.frmChartsExe = OpenIntradayChart("1003^2^1")
         Try
