@@ -307,6 +307,26 @@ Public Class ChartTests
     End Sub
 
     <Fact>
+    Public Sub MissingDatesClosedWithoutAButtonAfterADownloadAskForNoDownload()
+        Dim lintShown As Integer = 0
+        Using New DialogWatcher(Function(pobjForm As Form)
+                                    If pobjForm.Text <> "Data Missing For Dates" Then Return False
+                                    lintShown += 1
+                                    If lintShown = 1 Then
+                                        Dim lobjDownload As Button = Find(Of Button)(pobjForm, "cmdDownload")
+                                        pobjForm.BeginInvoke(New MethodInvoker(AddressOf lobjDownload.PerformClick))
+                                    Else
+                                        ' As Alt+F4 or the title bar's close button.
+                                        pobjForm.BeginInvoke(New MethodInvoker(AddressOf pobjForm.Close))
+                                    End If
+                                    Return True
+                                End Function)
+            Assert.True(Chart.InputBox.ShowMissingDates("1002^2^1|16/03/2026~"))
+            Assert.False(Chart.InputBox.ShowMissingDates("1002^2^1|17/03/2026~"))
+        End Using
+    End Sub
+
+    <Fact>
     Public Sub ChartTypeChangesFromThePriceStyleAndFromTheContextMenu()
         Dim lobjMain As Chart.frmChartsExe = OpenIntradayChart("1003^2^1")
         Try
