@@ -33,6 +33,15 @@ Public Class MarketDataScreensTests
             lobjForm.ContractType = "Futures"
             lobjCalculate.PerformClick()
             Assert.Equal(1008.25, CDbl(lobjForm.ContractFairValue), 2)
+            ' Put with a 5 % dividend yield: delta -e^(-qt)·N(-d1) = -0.4581 and theta, with its
+            ' dividend term on N(-d1), -0.3093 a day.
+            lobjForm.ContractType = "Put"
+            lobjForm.Method = BLACK_SCHOLES
+            lobjForm.DividendYield = 5
+            lobjForm.Volatility = 20
+            lobjCalculate.PerformClick()
+            Assert.Equal(-0.4581, CDbl(lobjForm.Delta), 3)
+            Assert.Equal(-0.3093, CDbl(lobjForm.Theta), 3)
         Finally
             lobjForm.Close()
         End Try
