@@ -89,6 +89,24 @@ Public Class MoneyScreensTests
     End Sub
 
     <Fact>
+    Public Sub UserBankDetailsWithoutStatusAsksForIt()
+        LogIn("ADMIN", "admin123")
+        Using lobjList As New frmUserBankDetails
+            lobjList.Show()
+            Click(lobjList, "btnAdd")
+            Dim lobjAdd As frmAddEditUserBankDetails = Application.OpenForms.OfType(Of frmAddEditUserBankDetails).Single
+            lobjAdd.Controls.Find("ctlBackOfficeId", True)(0).Controls.Find("txtBackOfficeId", True)(0).Text = "TRD101"
+            lobjAdd.Controls.Find("txtAccountName", True)(0).Text = "99887766"
+            lobjAdd.Controls.Find("txtBranchName", True)(0).Text = "Fort"
+            CType(lobjAdd.Controls.Find("cboBankName", True)(0), ComboBox).SelectedItem = "STATE BANK"
+            Click(lobjAdd, "btnSave")
+            Assert.False(lobjAdd.IsDisposed)
+            lobjAdd.Close()
+        End Using
+        Assert.Equal({"Please select an Account Status."}, mobjMessages)
+    End Sub
+
+    <Fact>
     Public Sub DPTransferOpensTheReportOfTheAccount()
         LogIn("TRADER1", "pass123")
         ' As View > DP Transfer (frmMDI.OpenDPTransfer) opens it.
