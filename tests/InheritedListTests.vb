@@ -156,6 +156,29 @@ Public Class InheritedListTests
         End Using
     End Sub
 
+    <Fact>
+    Public Sub AColumnSaveThatFailsKeepsTheUsersColumns()
+        Using lobjScreen As New OrderScreen
+            lobjScreen.Show().Dispose()
+            Dim lobjChoice As New RecordSplitter.RecordHelper(lobjScreen.Screen.GetPreEditUserScreenFields())
+            ' The second column's position is not a number, so its insert fails.
+            Dim lstrPrice() As String = lobjChoice.getRecord(4)
+            lstrPrice(5) = "second"
+            Assert.ThrowsAny(Of Exception)(Sub() lobjScreen.Screen.SetPreEditUserScreenFields("0||2~" & String.Join("|", lobjChoice.getRecord(1)) & "~" & String.Join("|", lstrPrice)))
+
+            Using lobjCommand As SQLiteCommand = lobjScreen.UserScreenFields.CreateCommand()
+                lobjCommand.CommandText = "SELECT USFSFID FROM UserScreenFields WHERE USFUSID = " & lobjScreen.UserId & " ORDER BY USFPosition"
+                Dim lobjReader As SQLiteDataReader = lobjCommand.ExecuteReader()
+                Dim lobjIds As New List(Of Long)
+                While lobjReader.Read()
+                    lobjIds.Add(CLng(lobjReader(0)))
+                End While
+                lobjReader.Close()
+                Assert.Equal({1L, 2L, 3L}, lobjIds)
+            End Using
+        End Using
+    End Sub
+
     ' Answers the two column-settings servlets and keeps what the save sends.
     Private Class ScreenFieldsServer
         Implements IDisposable
