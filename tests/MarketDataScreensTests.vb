@@ -84,6 +84,8 @@ Public Class MarketDataScreensTests
             ' A 72 line reaches the board (frmMDI.IndexMessageArrived) and the window shows it.
             lobjControl.UpdateIndexForms(lobjIndice, "72|10:00:00|2|1|NVX50|12345.67|12400|12300|12350|12333|12.67|0.1|15000|9000")
             Assert.Equal(12345.67, CDbl(lobjWindow.ctlIndices.GetCellData(0, 1)), 2)
+            ' Its last field, the year low, reaches the last column too.
+            Assert.Equal(9000, CDbl(lobjWindow.ctlIndices.GetCellData(0, 9)), 2)
         Finally
             lobjWindow.Close()
             lobjBoard.Close()
