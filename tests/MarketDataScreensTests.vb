@@ -93,6 +93,17 @@ Public Class MarketDataScreensTests
     End Sub
 
     <Fact>
+    Public Sub GrabAnalysisRecalculationIgnoresAQuantityBeyondIntegerRange()
+        Using lobjForm As New frmGrabAnalysis
+            lobjForm.Show()
+            lobjForm.Controls.Find("txtQty", True)(0).Text = "99999999999"
+            ' As a depth update (UpdateData) has its worker run CalculateValues on the UI thread;
+            ' an exception there would reach the worker through EndInvoke.
+            GetType(frmGrabAnalysis).GetMethod("CalculateValues", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(lobjForm, Nothing)
+        End Using
+    End Sub
+
+    <Fact>
     Public Sub SecurityGroupAddedWithTwoScripsIsFoundWithThem()
         LogIn("TRADER1", "pass123")
         ' Admin > Security Group Details: Add, find and assign ACME and BLUEBANK, Save,
