@@ -42,6 +42,9 @@ Public Class MarketDataScreensTests
             lobjCalculate.PerformClick()
             Assert.Equal(-0.4581, CDbl(lobjForm.Delta), 3)
             Assert.Equal(-0.3093, CDbl(lobjForm.Theta), 3)
+            ' Clear leaves the result boxes empty: nothing is recalculated from the cleared inputs.
+            CType(lobjForm.Controls.Find("btnClear", True)(0), Button).PerformClick()
+            Assert.Equal("", lobjForm.ContractFairValue)
         Finally
             lobjForm.Close()
         End Try
