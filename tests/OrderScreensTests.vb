@@ -127,6 +127,29 @@ Public Class OrderScreensTests
     End Sub
 
     <Fact>
+    Public Sub FuturesBuyWithTheDefaultProtectionPercentIsPlacedWhileNoLastPriceIsKnown()
+        LogIn("TRADER1", "pass123")
+        gobjUtilityScript.Initialize(Constants.General.EX_NORVEVO_VALUE, Constants.General.MKT_DERIVATIVE_VALUE)
+        ' As the user settings turn on a default protection percent; no market window gives a last price.
+        Dim lblnUse As Boolean = gblnUseDefaultProtectionPercentage
+        Dim ldblPercent As Double = glngDefaultProtectionPercentage
+        gblnUseDefaultProtectionPercentage = True
+        glngDefaultProtectionPercentage = 5
+        Try
+            Dim lobjInfo As New OrderEntry.DerivativesOrderInfo With {.Mode = OrderEntry.DerivativesOrderEntry.MODES.Add, .Exchange = "NORVEVO", .Market = Constants.General.MKT_DERIVATIVE,
+                .InstrumentName = "FUTSTK", .Symbol = "ACME", .ExpiryDate = "26-Dec-2030", .StrikePrice = "", .OptionType = "XX", .Volume = "500", .Price = "1000.00",
+                .BuySellIndicator = Constants.General.BUY_VALUE, .BookType = Constants.General.ORDER_TYPE_RL_VALUE, .OrderType = Constants.General.ORDER_TYPE_RL_VALUE, .BackOfficeId = "TRD101"}
+            Dim lobjOrder As New OrderEntry.DerivativesOrderEntry(lobjInfo) With {.BusinessLogic = gobjBusinessLogic,
+                .ContractInfo = gobjUtilityScript.GetScript(Constants.General.EX_NORVEVO_VALUE, Constants.General.MKT_DERIVATIVE_VALUE, "ACME", "FUTSTK", "1608940800", "", "XX")}
+            Dim lstrError As String = ""
+            Assert.True(lobjOrder.SaveOrder(lstrError), lstrError)
+        Finally
+            gblnUseDefaultProtectionPercentage = lblnUse
+            glngDefaultProtectionPercentage = ldblPercent
+        End Try
+    End Sub
+
+    <Fact>
     Public Sub CancelUnsentOrdersDropsTheCheckedOrder()
         LogIn("TRADER1", "pass123")
         GetDataFromServer(Constants.OrderConstants.URL_UPLOAD_BULK_ORDERS, {Constants.UserConstants.PARAMROWCOUNT, "ORToken0", "ORDestination0", "ORMarket0", "ORBuySellIndicator0", "ORVolume0", "ORPrice0", "USBackOfficeId0", "", ""},
