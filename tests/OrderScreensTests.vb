@@ -150,6 +150,30 @@ Public Class OrderScreensTests
     End Sub
 
     <Fact>
+    Public Sub TwoCashOrdersReplaceBothFuturesFormsOfTheOrderPanelAndClearRemovesAll()
+        LogIn("TRADER1", "pass123")
+        ' A cash form sets the order entries' shared confirm-key flag; the other tests send at once.
+        Dim lblnConfirm As Boolean = OrderEntry.CashOrderEntry.CONTROL_ON_ORDER_ENTRY
+        Try
+            Using lobjForm As New Form
+                ' As frmFloatingOrder holds it: the panel sizes its parent to its forms.
+                Dim lobjPanel As New OrderEntry.BuySellControl With {.BusinessLogic = gobjBusinessLogic}
+                lobjForm.Controls.Add(lobjPanel)
+                lobjPanel.AddOrder(New ArrayList From {New OrderEntry.DerivativesOrderInfo With {.Exchange = "NORVEVO", .Market = Constants.General.MKT_DERIVATIVE},
+                                                       New OrderEntry.DerivativesOrderInfo With {.Exchange = "NORVEVO", .Market = Constants.General.MKT_DERIVATIVE}})
+                ' As a two-leg order of the multi-leg market watch: each leg takes a form of its own.
+                lobjPanel.AddOrder(New ArrayList From {New OrderEntry.CashOrderInfo With {.Exchange = "NORVEVO", .Market = Constants.General.MKT_EQUITY, .Symbol = "ACME", .Series = "EQ"},
+                                                       New OrderEntry.CashOrderInfo With {.Exchange = "NORVEVO", .Market = Constants.General.MKT_EQUITY, .Symbol = "ACME", .Series = "EQ"}})
+                Assert.Equal(2, lobjPanel.Controls.OfType(Of OrderEntry.BuySellCashControl)().Count())
+                lobjPanel.ClearControls()
+                Assert.Equal(0, lobjPanel.Controls.Count)
+            End Using
+        Finally
+            OrderEntry.CashOrderEntry.CONTROL_ON_ORDER_ENTRY = lblnConfirm
+        End Try
+    End Sub
+
+    <Fact>
     Public Sub CancelUnsentOrdersDropsTheCheckedOrder()
         LogIn("TRADER1", "pass123")
         GetDataFromServer(Constants.OrderConstants.URL_UPLOAD_BULK_ORDERS, {Constants.UserConstants.PARAMROWCOUNT, "ORToken0", "ORDestination0", "ORMarket0", "ORBuySellIndicator0", "ORVolume0", "ORPrice0", "USBackOfficeId0", "", ""},
