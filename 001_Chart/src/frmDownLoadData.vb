@@ -278,7 +278,6 @@ Public Class frmDownLoadData
     Private Function GetSecurities(ByVal pintExchangeID As Integer, ByVal pstrSymbol As String, ByVal pstrSeries As String, Optional ByVal pstrBSEGroupName As String = "", Optional ByVal pstrCompanyName As String = "") As String
         Dim lstrSqlQuery As String
         Dim lstrWhereClause As New Text.StringBuilder
-        Dim lintScripCodePos As Integer
         Dim lobjStrBuilder As New System.Text.StringBuilder
         Try
             If mobjSQLLiteCon Is Nothing Then
@@ -313,7 +312,18 @@ Public Class frmDownLoadData
                         lstrWhereClause.Append(Constants.BSESecurityBean.f_GroupName & " LIKE '" & EscapeQuotes(pstrBSEGroupName) & "%'")
                     End If
                     lstrWhereClause.Append(" ) ")
-                    lintScripCodePos = lstrWhereClause.Length
+                    ' A row whose BscScripCode starts with the symbol is an alternative to a symbol
+                    ' match, inside this group, so the series and exchange filters still apply. For
+                    ' symbol "AB" the group reads "( ( Symbol LIKE 'AB%' ) OR ( BscScripCode LIKE
+                    ' 'AB%' ) )".
+                    If (lstrWhereClause.ToString.Trim.Length > 0) Then lstrWhereClause.Append(" OR ")
+                    lstrWhereClause.Append(" ( ")
+                    lstrWhereClause.Append(" BscScripCode LIKE '" & EscapeQuotes(pstrSymbol) & "%' ")
+                    If (pstrBSEGroupName.Trim.Length > 0) Then
+                        If (lstrWhereClause.ToString.Trim.Length > 0) Then lstrWhereClause.Append(" AND ")
+                        lstrWhereClause.Append(Constants.BSESecurityBean.f_GroupName & " LIKE '" & EscapeQuotes(pstrBSEGroupName) & "%'")
+                    End If
+                    lstrWhereClause.Append(" ) ")
                     lstrWhereClause.Append(" ) ")
                 End If
 
@@ -336,27 +346,6 @@ Public Class frmDownLoadData
                         If (lstrWhereClause.ToString.Trim.Length > 0) Then lstrWhereClause.Append(" AND ")
                         lstrWhereClause.Append(Constants.NORVEVOSecurityBean.f_Token & " <> -1 ")
                     End If
-                End If
-
-                ' This part is moved inside the symbol group, so a row whose BscScripCode starts
-                ' with the symbol is an alternative to a symbol match while the series and
-                ' exchange filters still apply. For symbol "AB" the group reads "( ( Symbol LIKE
-                ' 'AB%' ) OR ( BscScripCode LIKE 'AB%' ) )".
-                If pstrSymbol.Trim.Length > 0 Then
-                    Dim lintTailStart As Integer = lstrWhereClause.Length
-                    If (lstrWhereClause.ToString.Trim.Length > 0) Then lstrWhereClause.Append(" OR ")
-
-                    lstrWhereClause.Append(" ( ")
-                    lstrWhereClause.Append(" BscScripCode LIKE '" & EscapeQuotes(pstrSymbol) & "%' ")
-                    If (pstrBSEGroupName.Trim.Length > 0) Then
-                        If (lstrWhereClause.ToString.Trim.Length > 0) Then lstrWhereClause.Append(" AND ")
-                        lstrWhereClause.Append(Constants.BSESecurityBean.f_GroupName & " LIKE '" & EscapeQuotes(pstrBSEGroupName) & "%'")
-                    End If
-                    lstrWhereClause.Append(" ) ")
-                    Dim lstrTail As String = lstrWhereClause.ToString(lintTailStart, lstrWhereClause.Length - lintTailStart)
-                    lstrWhereClause.Remove(lintTailStart, lstrTail.Length)
-                    lstrWhereClause.Insert(lintScripCodePos, lstrTail)
-
                 End If
 
                 'Append whereclause to the Query
