@@ -98,6 +98,20 @@ Public Class InheritedListTests
             Return lobjList
         End Function
 
+        ' The field ids of the user's own columns, in their order.
+        Public Function UserColumnIds() As List(Of Long)
+            Dim lobjIds As New List(Of Long)
+            Using lobjCommand As SQLiteCommand = UserScreenFields.CreateCommand()
+                lobjCommand.CommandText = "SELECT USFSFID FROM UserScreenFields WHERE USFUSID = " & UserId & " ORDER BY USFPosition"
+                Dim lobjReader As SQLiteDataReader = lobjCommand.ExecuteReader()
+                While lobjReader.Read()
+                    lobjIds.Add(CLng(lobjReader(0)))
+                End While
+                lobjReader.Close()
+            End Using
+            Return lobjIds
+        End Function
+
         Public Sub Dispose() Implements IDisposable.Dispose
             Screens.Dispose()
             UserScreenFields.Dispose()
@@ -119,16 +133,7 @@ Public Class InheritedListTests
             Assert.Equal({"BETA", "2.50", "8"}, lobjList.Items(1).SubItems.Cast(Of ListViewItem.ListViewSubItem)().Select(Function(s) s.Text))
             Assert.Equal(2, lobjList.RowIndexOfTotals)
             ' The default columns became the user's own.
-            Using lobjCommand As SQLiteCommand = lobjScreen.UserScreenFields.CreateCommand()
-                lobjCommand.CommandText = "SELECT USFSFID FROM UserScreenFields WHERE USFUSID = " & lobjScreen.UserId & " ORDER BY USFPosition"
-                Dim lobjReader As SQLiteDataReader = lobjCommand.ExecuteReader()
-                Dim lobjIds As New List(Of Long)
-                While lobjReader.Read()
-                    lobjIds.Add(CLng(lobjReader(0)))
-                End While
-                lobjReader.Close()
-                Assert.Equal({1L, 2L, 3L}, lobjIds)
-            End Using
+            Assert.Equal({1L, 2L, 3L}, lobjScreen.UserColumnIds())
         End Using
     End Sub
 
@@ -166,16 +171,7 @@ Public Class InheritedListTests
             lstrPrice(5) = "second"
             Assert.ThrowsAny(Of Exception)(Sub() lobjScreen.Screen.SetPreEditUserScreenFields("0||2~" & String.Join("|", lobjChoice.getRecord(1)) & "~" & String.Join("|", lstrPrice)))
 
-            Using lobjCommand As SQLiteCommand = lobjScreen.UserScreenFields.CreateCommand()
-                lobjCommand.CommandText = "SELECT USFSFID FROM UserScreenFields WHERE USFUSID = " & lobjScreen.UserId & " ORDER BY USFPosition"
-                Dim lobjReader As SQLiteDataReader = lobjCommand.ExecuteReader()
-                Dim lobjIds As New List(Of Long)
-                While lobjReader.Read()
-                    lobjIds.Add(CLng(lobjReader(0)))
-                End While
-                lobjReader.Close()
-                Assert.Equal({1L, 2L, 3L}, lobjIds)
-            End Using
+            Assert.Equal({1L, 2L, 3L}, lobjScreen.UserColumnIds())
         End Using
     End Sub
 
