@@ -216,9 +216,6 @@ Public Class LDB
 
     Public Shared Function getMissingDateData(ByVal pFrmDt As Date, ByVal pTodt As Date, ByVal pstrTokenList As ArrayList) As String
         Dim mobjMainList As New System.Text.StringBuilder
-        Dim mfrmDt, mTodt As String
-        mfrmDt = pFrmDt.ToString("MM/dd/yyyy")
-        mTodt = pTodt.ToString("MM/dd/yyyy")
         Dim mobjSQliteCmd As SQLiteCommand
         Try
             Dim arlDtData As ArrayList
@@ -282,9 +279,6 @@ Public Class LDB
         Dim arlstData As New ArrayList
         Dim mbarData As BarData
         Dim mobjSQLLiteConn As SQLiteConnection
-        Dim mfrmDt, mTodt As String
-        mfrmDt = pfrmDt.ToString("MM/dd/yyyy")
-        mTodt = ptoDt.ToString("MM/dd/yyyy")
         Dim mobjSQliteCmd As SQLiteCommand
         Try
             mobjSQLLiteConn = checkNCreateDBnTbl(pstrToken)
