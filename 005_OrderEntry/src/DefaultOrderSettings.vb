@@ -70,15 +70,16 @@ Public Class DefaultOrderSettings
                                              ByVal pstrPrice As String, ByVal pstrProtPer As String) As Boolean
         ' checkForExists also writes the new values into the cached entry, so the cache changes
         ' before the UPDATE runs.
-        Dim strKey As String = getScripKey(pobjScript)
-        Dim objPrev As Object = Nothing
-        If strKey IsNot Nothing AndAlso mobjScripWiseOrdSett IsNot Nothing Then objPrev = mobjScripWiseOrdSett(strKey)
+        Dim objPrevSett As Hashtable = Nothing
+        If Not mobjScripWiseOrdSett Is Nothing Then objPrevSett = CType(mobjScripWiseOrdSett.Clone(), Hashtable)
         If checkForExists(pobjScript, pstrDQ, pstrQTY, pstrPrice, pstrProtPer) = True Then
             Try
                 updateOrderSettings(pobjConnection, pobjScript, pstrDQ, pstrQTY, pstrPrice, pstrProtPer)
             Catch ex As System.Exception
                 Debug.WriteLine("Error while updating ScripWiseOrderValues " & ex.Message)
-                If objPrev IsNot Nothing Then mobjScripWiseOrdSett(strKey) = objPrev
+                For Each objKey As Object In objPrevSett.Keys
+                    mobjScripWiseOrdSett.Item(objKey) = objPrevSett.Item(objKey)
+                Next
                 Return False
             End Try
             Return True
@@ -257,21 +258,6 @@ Public Class DefaultOrderSettings
         If pstrValue Is Nothing Then pstrValue = ""
         pobjCmd.Parameters.AddWithValue(pstrName, pstrValue)
     End Sub
-
-    Private Shared Function getScripKey(ByVal pobjScript As IScript) As String
-        Try
-            If pobjScript.MarketId = Constants.General.MKT_EQUITY_VALUE Then
-                Dim objSec As Security
-                objSec = pobjScript
-                Return objSec.Token & "^" & objSec.ExchangeId & "^" & objSec.MarketId
-            End If
-            Dim objCon As Contract
-            objCon = pobjScript
-            Return objCon.Id & "^" & objCon.ExchangeId & "^" & objCon.MarketId
-        Catch ex As System.Exception
-            Return Nothing
-        End Try
-    End Function
 
     ''' <summary>
     ''' Returns True only for a cached key and, as a side effect, overwrites that entry's four
