@@ -535,12 +535,12 @@ Partial Public Class BuySellFuturesControl
                         Dim frmWin As cmpForm = CType(gfrmPopupWinColl(gstrActivePopupWin), cmpForm)
                         If Not frmWin Is Nothing Then
                             If frmWin.Visible = True Then
-                                Putfocus(frmWin.Handle.ToInt64)
+                                Putfocus(frmWin.Handle)
                                 Exit Function
                             End If
                         End If
                     End If
-                    Putfocus(gfrmMDIMain.ActiveMdiChild.Handle.ToInt64)
+                    Putfocus(gfrmMDIMain.ActiveMdiChild.Handle)
                 Else
                     RaiseEvent SetFocusToOrderBook()
                 End If

@@ -46,11 +46,7 @@ Partial Public Class BuySellFuturesControl
     Private mblnClearingControls As Boolean
 
     'Win API function to set focus to control
-    Private Declare Function NativeSetFocus Lib "user32" Alias "SetFocus" (ByVal hwnd As IntPtr) As IntPtr
-
-    Private Function PutFocus(ByVal hwnd As Long) As Long
-        Return NativeSetFocus(New IntPtr(hwnd)).ToInt64()
-    End Function
+    Private Declare Function PutFocus Lib "user32" Alias "SetFocus" (ByVal hwnd As IntPtr) As IntPtr
 
 
     'used to assign a BackOfficeId to an order if entered with BackOfficeId control but neither
