@@ -326,10 +326,6 @@ Partial Public Class frmMDI
         If objAL Is Nothing OrElse objAL.Count = 0 Then
             If pintMarketId = Constants.General.MKT_EQUITY_VALUE Then
                 objOrderInfo = New OrderEntry.CashOrderInfo
-            ElseIf pintMarketId = Constants.General.MKT_DERIVATIVE_VALUE Then
-                objOrderInfo = New OrderEntry.DerivativesOrderInfo
-            ElseIf pintMarketId = Constants.General.MKT_COMMODITIES_VALUE Then
-                objOrderInfo = New OrderEntry.DerivativesOrderInfo
             Else
                 objOrderInfo = New OrderEntry.DerivativesOrderInfo
             End If
