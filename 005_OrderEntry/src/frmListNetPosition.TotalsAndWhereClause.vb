@@ -162,7 +162,7 @@ Partial Public Class frmListNetPosition
 
                     ' As above, a zero quantity leaves MTM at 0 and MTM+PL equal to mdblPL.
                     If lLngCFQTY <> 0 Then
-                        lDblMTM = (((lDblCFQTY - mdblCfApr) * (Math.Abs(lLngCFQTY)) * mlngBroadLot) - mdblPL)
+                        lDblMTM = (((lDblCFQTY - mdblCfApr) * (lLngCFQTY) * mlngBroadLot) - mdblPL)
                     End If
                     ctlInheritedList.Items(pintItemIndx).SubItems(lintCMPColIndx).Text = CStr(FormatNumber(lDblCFQTY, 2, TriState.True, TriState.UseDefault, TriState.UseDefault))
                     ctlInheritedList.Items(pintItemIndx).SubItems(lintMTMndex).Text = CStr(FormatNumber(lDblMTM, 2, TriState.True, TriState.UseDefault, TriState.UseDefault))
@@ -582,7 +582,8 @@ Partial Public Class frmListNetPosition
             End If
 
             If pstrUsID.Length > 0 Then
-                If lstrWhereClause.Length > 0 Then lstrWhereClause.Append(" AND " & SearchConstants.PARAMUSERID & " = " & ToSqlNumber(pstrUsID))
+                If lstrWhereClause.Length > 0 Then lstrWhereClause.Append(" AND ")
+                lstrWhereClause.Append(SearchConstants.PARAMUSERID & " = " & ToSqlNumber(pstrUsID))
                 lstrWhereClause.Append(" AND " & SearchConstants.PARAMEXCHANGE & " = " & ToSqlNumber(pstrExch))
                 lstrWhereClause.Append(" AND " & SearchConstants.PARAMTOKEN & " = " & ToSqlNumber(pstrToken))
             End If
