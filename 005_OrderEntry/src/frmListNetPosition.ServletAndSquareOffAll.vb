@@ -276,6 +276,7 @@ Partial Public Class frmListNetPosition
             Return True
         Catch ex As Exception
             Me.Cursor = Cursors.Default
+            EnableDisableButtons(True)
             MessageBox.Show(ex.Message, Me.Text, MessageBoxButtons.OK, MessageBoxIcon.Error)
 
             Return False
@@ -411,16 +412,9 @@ Labelb:
                         MessageBox.Show(ex.Message, Me.Text, MessageBoxButtons.OK, MessageBoxIcon.Error)
 
                     Finally
-                        Me.Cursor = Cursors.Default
                         lobjRecordHelper = Nothing
 
-                        EnableDisableButtons(True)
-
-                        ' These two lines come after EnableDisableButtons(True), so the aggregate
-                        ' rule decides their state. Square off stays disabled whenever an
-                        ' aggregate report is shown.
-                        btnSquareoffAll.Enabled = Not mblnAggregateData
-                        btnSquareOff.Enabled = Not mblnAggregateData
+                        Me.Invoke(New MethodInvoker(AddressOf RestoreControlsAfterRefresh))
 
                         lobjDel = [Delegate].CreateDelegate(GetType(SetDelegatedMessage), Me, "GetLablelNSetFocus")
                         If lobjDel IsNot Nothing Then
@@ -444,7 +438,7 @@ Labelc:
                             SendOpenMessage()
                         End If
 
-                        ctlInheritedList.Focus()
+                        Me.Invoke(New MethodInvoker(AddressOf FocusList))
                     End Try
 
                     Try
@@ -499,6 +493,21 @@ Labelc:
     Private Sub ClearList(ByVal pobjDumpVariable As RecordSplitter.RecordHelper)
         'clear the list.
         ctlInheritedList.Items.Clear()
+    End Sub
+
+    Private Sub RestoreControlsAfterRefresh()
+        Me.Cursor = Cursors.Default
+        EnableDisableButtons(True)
+
+        ' These two lines come after EnableDisableButtons(True), so the aggregate
+        ' rule decides their state. Square off stays disabled whenever an
+        ' aggregate report is shown.
+        btnSquareoffAll.Enabled = Not mblnAggregateData
+        btnSquareOff.Enabled = Not mblnAggregateData
+    End Sub
+
+    Private Sub FocusList()
+        ctlInheritedList.Focus()
     End Sub
 
 #End Region 'Private Methods
@@ -600,51 +609,51 @@ Labelc:
                                     ' Column headers are matched without regard to case, except
                                     ' "Seg", which must match exactly.
                                     If .Columns(lintColumnNo).Text.ToUpper = "Exch".ToUpper Then
-                                        ' Parameter names carry the row number as a suffix, so the
+                                        ' Parameter names carry the sent row's number as a suffix, so the
                                         ' server can group fields by row, e.g. OEDestination0 and
                                         ' OEToken0.
-                                        lstrNamePartialSqOff(lintRowNo + lintColumnCount) = "OEDestination" & CType(lintRowNo, String)
-                                        lstrValuePartialSqOff(lintRowNo + lintColumnCount) = ctlInheritedList.Items(lintRowNo).SubItems(lintColumnNo).Text
+                                        lstrNamePartialSqOff(lintTotalRecCount + lintColumnCount) = "OEDestination" & CType(lintTotalRecCount, String)
+                                        lstrValuePartialSqOff(lintTotalRecCount + lintColumnCount) = ctlInheritedList.Items(lintRowNo).SubItems(lintColumnNo).Text
                                         lintColumnCount += 1
                                     End If
 
                                     If .Columns(lintColumnNo).Text.ToUpper = "Select".ToUpper Then
-                                        lstrNamePartialSqOff(lintRowNo + lintColumnCount) = "OEToken" & CType(lintRowNo, String)
+                                        lstrNamePartialSqOff(lintTotalRecCount + lintColumnCount) = "OEToken" & CType(lintTotalRecCount, String)
                                         lnSQSymbol = ctlInheritedList.Items(lintRowNo).SubItems(lintColumnNo).Text
-                                        lstrValuePartialSqOff(lintRowNo + lintColumnCount) = lnSQSymbol
+                                        lstrValuePartialSqOff(lintTotalRecCount + lintColumnCount) = lnSQSymbol
                                         lintColumnCount += 1
                                     End If
 
                                     If .Columns(lintColumnNo).Text.ToUpper = "Mkt".ToUpper Then
-                                        lstrNamePartialSqOff(lintRowNo + lintColumnCount) = "OEMarket" & CType(lintRowNo, String)
-                                        lstrValuePartialSqOff(lintRowNo + lintColumnCount) = ctlInheritedList.Items(lintRowNo).SubItems(lintColumnNo).Text
-                                        lnSelect = lstrValuePartialSqOff(lintRowNo + lintColumnCount)
+                                        lstrNamePartialSqOff(lintTotalRecCount + lintColumnCount) = "OEMarket" & CType(lintTotalRecCount, String)
+                                        lstrValuePartialSqOff(lintTotalRecCount + lintColumnCount) = ctlInheritedList.Items(lintRowNo).SubItems(lintColumnNo).Text
+                                        lnSelect = lstrValuePartialSqOff(lintTotalRecCount + lintColumnCount)
                                         lintColumnCount += 1
                                     End If
 
                                     If (.Columns(lintColumnNo).Text = "Seg") Then
-                                        lstrNamePartialSqOff(lintRowNo + lintColumnCount) = "OESegment" & CType(lintRowNo, String)
-                                        lstrValuePartialSqOff(lintRowNo + lintColumnCount) = ctlInheritedList.Items(lintRowNo).SubItems(lintColumnNo).Text
+                                        lstrNamePartialSqOff(lintTotalRecCount + lintColumnCount) = "OESegment" & CType(lintTotalRecCount, String)
+                                        lstrValuePartialSqOff(lintTotalRecCount + lintColumnCount) = ctlInheritedList.Items(lintRowNo).SubItems(lintColumnNo).Text
                                         lintColumnCount += 1
                                     End If
 
                                     If .Columns(lintColumnNo).Text.ToUpper = "UserId".ToUpper Then
-                                        lstrNamePartialSqOff(lintRowNo + lintColumnCount) = "OEUSID" & CType(lintRowNo, String)
-                                        lstrValuePartialSqOff(lintRowNo + lintColumnCount) = ctlInheritedList.Items(lintRowNo).SubItems(lintColumnNo).Text
+                                        lstrNamePartialSqOff(lintTotalRecCount + lintColumnCount) = "OEUSID" & CType(lintTotalRecCount, String)
+                                        lstrValuePartialSqOff(lintTotalRecCount + lintColumnCount) = ctlInheritedList.Items(lintRowNo).SubItems(lintColumnNo).Text
                                         lintColumnCount += 1
                                     End If
 
                                     If .Columns(lintColumnNo).Text.ToUpper = "Delv/Intra Day".ToUpper Then
-                                        lstrNamePartialSqOff(lintRowNo + lintColumnCount) = "INTRADELV" & CType(lintRowNo, String)
-                                        lstrValuePartialSqOff(lintRowNo + lintColumnCount) = ctlInheritedList.Items(lintRowNo).SubItems(lintColumnNo).Text
+                                        lstrNamePartialSqOff(lintTotalRecCount + lintColumnCount) = "INTRADELV" & CType(lintTotalRecCount, String)
+                                        lstrValuePartialSqOff(lintTotalRecCount + lintColumnCount) = ctlInheritedList.Items(lintRowNo).SubItems(lintColumnNo).Text
                                         lintColumnCount += 1
                                     End If
 
                                 Next
 
 
-                                lstrNamePartialSqOff(lintRowNo + lintColumnCount) = "OETransactionCode" & CType(lintRowNo, String)
-                                lstrValuePartialSqOff(lintRowNo + lintColumnCount) = "2000"
+                                lstrNamePartialSqOff(lintTotalRecCount + lintColumnCount) = "OETransactionCode" & CType(lintTotalRecCount, String)
+                                lstrValuePartialSqOff(lintTotalRecCount + lintColumnCount) = "2000"
 
                                 lstrPartialSQSymbol = lstrPartialSQToken & "|" & lnSQSymbol & "|" & lnSelect
                                 lstrSQSymbols = (lstrPartialSQSymbol) & "~" & lstrSQSymbols
@@ -657,13 +666,13 @@ Labelc:
 
             Next
 
-            ' After the For loop, lintRowNo equals Items.Count. The trailing fields therefore land
+            ' After the For loop, lintTotalRecCount equals the number of rows sent. The trailing fields therefore land
             ' just past the last slot used by the rows.
-            lstrNamePartialSqOff(lintRowNo + lintColumnCount) = "NUMBEROFRECORDS"
-            lstrValuePartialSqOff(lintRowNo + lintColumnCount) = CType(lintTotalRecCount, String)
+            lstrNamePartialSqOff(lintTotalRecCount + lintColumnCount) = "NUMBEROFRECORDS"
+            lstrValuePartialSqOff(lintTotalRecCount + lintColumnCount) = CType(lintTotalRecCount, String)
 
-            lstrNamePartialSqOff(lintRowNo + lintColumnCount + 1) = "SQUAREOFFALL"
-            lstrValuePartialSqOff(lintRowNo + lintColumnCount + 1) = "Y"
+            lstrNamePartialSqOff(lintTotalRecCount + lintColumnCount + 1) = "SQUAREOFFALL"
+            lstrValuePartialSqOff(lintTotalRecCount + lintColumnCount + 1) = "Y"
 
             ' The request is sent with no callback, so no reply is processed here.
             If gblnSendOrderOverInteractiveIP Then
