@@ -127,6 +127,8 @@ Public Class frmListOrderTradeMessages
         Catch ex As Exception
             Debug.WriteLine("Error in frmListOrderTradeMessages.FillListView : " & ex.Message)
             Debug.WriteLine("Error While Retrieving from Local Database : " & ex.Message)
+            ctlInheritedList.Clear()
+            MessageBox.Show(Me, "Unable to refresh the order trade messages : " & ex.Message, Me.Text, MessageBoxButtons.OK, MessageBoxIcon.Error)
         Finally
             If Not lSqlDataReader Is Nothing Then
                 ' Read all data to close connection
