@@ -415,7 +415,7 @@ Partial Public Class frmListOrders
         'Display Message Confirm Release
         If MessageBox.Show("Are you Sure you want to Release selected Orders?", Me.Text, MessageBoxButtons.YesNoCancel, MessageBoxIcon.Information) = DialogResult.Yes Then
             strParameters.SetValue(Constants.Orders.OE_ID, 0)
-            ' SelectedNodes(False) sends the chosen rows, but on success only objItem is removed
+            ' SelectedNodes(False) sends the chosen rows, and on success those rows are removed
             ' from the list here.
             strValues.SetValue(SelectedNodes(False), 0)
 
@@ -434,11 +434,24 @@ Partial Public Class frmListOrders
                 If Not strArr(0) = Constants.General.SUCCESS_FLAG Then
                     MessageBox.Show(strArr(1).ToString, Me.Text, MessageBoxButtons.OK, MessageBoxIcon.Error)
                 Else
-                    ctlInheritedList.DecrementRecordCount()
-                    ctlInheritedList.Items.Remove(objItem)
+                    Dim lobjRows() As ListViewItem
+                    If ctlInheritedList.CheckBoxes Then
+                        ReDim lobjRows(ctlInheritedList.CheckedItems.Count - 1)
+                        ctlInheritedList.CheckedItems.CopyTo(lobjRows, 0)
+                    Else
+                        ReDim lobjRows(ctlInheritedList.SelectedItems.Count - 1)
+                        ctlInheritedList.SelectedItems.CopyTo(lobjRows, 0)
+                    End If
+                    For Each lobjRow As ListViewItem In lobjRows
+                        If lobjRow.SubItems(0).Text.Trim.Length > 0 Then
+                            ctlInheritedList.DecrementRecordCount()
+                            ctlInheritedList.Items.Remove(lobjRow)
+                        End If
+                    Next
                 End If
             Catch objExp As Exception
                 Trace.WriteLine("Exception " & objExp.Message)
+                MessageBox.Show(objExp.Message, Me.Text, MessageBoxButtons.OK, MessageBoxIcon.Error)
             Finally
                 ' Controls are re-enabled and the cursor restored whether the server call fails or
                 ' throws.
@@ -446,6 +459,8 @@ Partial Public Class frmListOrders
                 Me.Cursor = Cursors.Default
             End Try
 
+        Else
+            Me.Cursor = Cursors.Default
         End If
     End Sub
 
@@ -483,6 +498,8 @@ Partial Public Class frmListOrders
             End Try
 
 
+        Else
+            Me.Cursor = Cursors.Default
         End If
     End Sub
 
