@@ -568,6 +568,7 @@ Partial Public Class frmListOrders
                     Me.Cursor = Cursors.Default
                 End Try
             Else
+                EnabledDisable(True)
                 MessageBox.Show(pobjResult.getField(0, 1), gstrMyTitle, MessageBoxButtons.OK, MessageBoxIcon.Error)
             End If
             Me.Cursor = Cursors.Default
@@ -784,8 +785,7 @@ Partial Public Class frmListOrders
                     Else
                         mstrUnsentOrdersValueParameters(0) = SelectedNodes(True)
                         mstrUnsentOrdersValueParameters(1) = "cancelunsent"
-                        strResultFromServlet = GetDataFromServer("ManageUnSentOrders", mstrUnsentOrdersNameParameters, mstrUnsentOrdersValueParameters, False, Nothing, False, "")
-                        GetDataByCallingServlet("ManageUnSentOrders", mstrUnsentOrdersNameParameters, mstrUnsentOrdersValueParameters, CStr("CANCELUNSEND"), "", "")
+                        GetDataByCallingServlet("ManageUnSentOrders", mstrUnsentOrdersNameParameters, mstrUnsentOrdersValueParameters, False, "CANCELUNSEND", "")
                     End If
 
                     If gblnShowOrderSent Then
@@ -794,6 +794,7 @@ Partial Public Class frmListOrders
                 End If
             End If
         Catch ex As Exception
+            MessageBox.Show(ex.Message, Me.Text, MessageBoxButtons.OK, MessageBoxIcon.Error)
         Finally
             EnabledDisable(True)
             Me.Cursor = Cursors.Default
