@@ -54,13 +54,17 @@ Public Class frmListUserAlerts
 
         Cursor = Cursors.WaitCursor
 
-        ' A selection of "0" leaves this slot as it is, and the array lives across calls. So a
-        ' refresh with no exchange picked sends whatever the previous refresh stored.
+        ' A selection of "0" resets this slot to Nothing, as on the first call, because the array
+        ' lives across calls.
         If ctlSearchControl.SelectedExchangeId <> "0" Then
             mstrParameterValues(USER_ALERTS.Exchange) = ctlSearchControl.SelectedExchangeId
+        Else
+            mstrParameterValues(USER_ALERTS.Exchange) = Nothing
         End If
         If ctlSearchControl.SelectedMarketId <> "0" Then
             mstrParameterValues(USER_ALERTS.Market) = ctlSearchControl.SelectedMarketId
+        Else
+            mstrParameterValues(USER_ALERTS.Market) = Nothing
         End If
         mstrParameterValues(USER_ALERTS.Symbol) = ctlSearchControl.SelectedSymbol
         mstrParameterValues(USER_ALERTS.Series) = ctlSearchControl.SelectedSeries
