@@ -208,6 +208,10 @@ Public Class frmListUserDeposit
     ''' window's close box only hide it and the filters survive to the next show.
     ''' </summary>
     Private Sub frmListUserDeposit_Closing(ByVal sender As Object, ByVal e As System.ComponentModel.CancelEventArgs) Handles MyBase.Closing
+        If TypeOf e Is System.Windows.Forms.FormClosingEventArgs AndAlso _
+            CType(e, System.Windows.Forms.FormClosingEventArgs).CloseReason <> System.Windows.Forms.CloseReason.UserClosing Then
+            Return
+        End If
         Me.Hide()
         e.Cancel = True
     End Sub
