@@ -28,7 +28,11 @@ Public Class frmLockTerminal
             If txtPassword.Text.Trim <> "" Then
                 CheckTransPassword()
 
-                Me.Close()
+                If mblnCanCloseWindow Then
+                    Me.Close()
+                Else
+                    txtPassword.Focus()
+                End If
             Else
                 MessageBox.Show("Please Enter the Correct Transaction Password", Me.Text, MessageBoxButtons.OK, MessageBoxIcon.Warning)
                 txtPassword.Focus()
@@ -59,8 +63,10 @@ Public Class frmLockTerminal
                 Exit Sub
             Else
                 gstrTransactionPwd = txtPassword.Text.Trim
+                mblnCanCloseWindow = True
             End If
         Catch ex As Exception
+            MessageBox.Show(ex.Message, gstrMyTitle, MessageBoxButtons.OK, MessageBoxIcon.Error)
         End Try
     End Sub
 
