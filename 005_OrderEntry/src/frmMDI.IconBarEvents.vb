@@ -449,6 +449,7 @@ Partial Public Class frmMDI
         objfrmDownloadTrades = New frmDownloadTrades()
         ' Shown modally, so the main window is blocked until the download window closes.
         objfrmDownloadTrades.ShowDialog()
+        objfrmDownloadTrades.Dispose()
 
     End Sub
 
