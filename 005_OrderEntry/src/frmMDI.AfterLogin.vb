@@ -70,9 +70,11 @@ Partial Public Class frmMDI
             Try
                 lfrmMarketMovement.FillControlsUsingCurrentlySelectedScript()
                 lfrmMarketMovement.Show()
+                lfrmMarketMovement.Activate()
             Catch objException As Exception
+                lfrmMarketMovement.Dispose()
+                MessageBox.Show(objException.Message, Me.Text, MessageBoxButtons.OK, MessageBoxIcon.Error)
             End Try
-            lfrmMarketMovement.Activate()
         End If
     End Sub
 
