@@ -299,12 +299,13 @@ Partial Public Class frmMDI
                 If arrReadLinks IsNot Nothing AndAlso arrReadLinks.Count > 0 Then
                     For j = 0 To arrReadLinks.Count - 1
                         ' Each line is "caption|target". Parts after the second are ignored. A
-                        ' line with no "|" throws at strSplit(1), the outer Catch takes it, and
-                        ' the remaining lines are not added.
+                        ' line with no "|" is skipped, and the remaining lines are still added.
                         strSplit = CStr(arrReadLinks(j)).Split("|"c)
-                        strCaption = strSplit(0)
-                        strLink = strSplit(1)
-                        AddUseFullLinkToMenu(strCaption, strLink)
+                        If strSplit.Length > 1 Then
+                            strCaption = strSplit(0)
+                            strLink = strSplit(1)
+                            AddUseFullLinkToMenu(strCaption, strLink)
+                        End If
                     Next
                 End If
             End If
