@@ -62,6 +62,7 @@ Partial Public Class frmMDI
 
         Try
             While gblnMDIClosing = False AndAlso gblnStopHTTPThread = False
+                Try
                 If gblnStopHTTPThread = False AndAlso gblnConnectOnHTTP = True Then
                     ' Streaming runs only while at least one window that shows market data is
                     ' open; otherwise the loop just sleeps a second and checks again.
@@ -118,10 +119,10 @@ Partial Public Class frmMDI
                                 SetBorderStyleToStatusBarPanel(sbpBroadcast, StatusBarPanelBorderStyle.Sunken)
 
                                 SetTextToStatusBarPanel(sbpHeartBeat, "OFF")
-                                If sbpHeartBeat.BorderStyle = StatusBarPanelBorderStyle.Sunken Then
+                                If sbpHeartBeat.BorderStyle = StatusBarPanelBorderStyle.Raised Then
                                     Console.WriteLine(Now & " Broadcast Stopped")
                                 End If
-                                SetBorderStyleToStatusBarPanel(sbpHeartBeat, StatusBarPanelBorderStyle.Raised)
+                                SetBorderStyleToStatusBarPanel(sbpHeartBeat, StatusBarPanelBorderStyle.Sunken)
                             End If
                             objCount = objCount + 1
                         Catch ex As Exception
@@ -163,6 +164,9 @@ Partial Public Class frmMDI
                         Continue While
                     End If
                 End If
+                Catch ex As Exception
+                    System.Diagnostics.Debug.WriteLine("Error in ConnectOverHTTP loop : " & ex.Message)
+                End Try
                 System.Threading.Thread.Sleep(1000)
             End While
         Catch ex As Exception
