@@ -242,7 +242,7 @@ Partial Public Class frmMDI
                                 If Not gobjLTPUpdConn Is Nothing Then
                                     ' Broadcasts with a blank field 8 are not saved, so an empty
                                     ' LTP never overwrites a stored one.
-                                    If lstrBrodcast.Length >= 8 AndAlso lstrBrodcast(8).Trim.Length > 0 Then
+                                    If lstrBrodcast.Length > 8 AndAlso lstrBrodcast(8).Trim.Length > 0 Then
                                         Call lobjLDBCurrentMarketByPrice.SaveLTP_FromBroadCast(gobjLTPUpdConn, gobjUtilityLoginDetails.UserId, lstrBrodcast)
                                     End If
                                 End If
@@ -826,7 +826,8 @@ Partial Public Class frmMDI
                     EditOrder(lRhOrderType)
                     Me.Cursor = Cursors.Default
                 Catch lexcError As Exception
-                    Debug.WriteLine("Error while fetching value of NewMarketWatch from config file while Editing Order")
+                    Debug.WriteLine("Error while opening the edit order window " & lexcError.Message)
+                    MessageBox.Show(lexcError.Message, gstrMyTitle, MessageBoxButtons.OK, MessageBoxIcon.Error)
                 End Try
             End If
         End If
