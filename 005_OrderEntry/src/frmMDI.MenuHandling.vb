@@ -181,7 +181,7 @@ Partial Public Class frmMDI
                     If gfrmMarketWatch(lngCounter).IsDisposed = False Then
                         ' Deletes from the market watch whose window is the active MDI child, then
                         ' stops.
-                        If gfrmMarketWatch(lngCounter).Handle.GetHashCode = Me.ActiveMdiChild.Handle.GetHashCode Then
+                        If Me.ActiveMdiChild IsNot Nothing AndAlso gfrmMarketWatch(lngCounter).Handle.GetHashCode = Me.ActiveMdiChild.Handle.GetHashCode Then
                             gfrmMarketWatch(lngCounter).DeleteScrip()
                             Exit For
                         End If
@@ -392,6 +392,8 @@ Partial Public Class frmMDI
                         ' Windows shown in a tab are brought forward through AddTabPage.
                         If CType(frmForm, cmpForm).IS_OpenInTab Then
                             AddTabPage(CType(frmForm, GUI.cmpForm), True)
+                        Else
+                            frmForm.Activate()
                         End If
 
                     End If
@@ -563,7 +565,7 @@ Partial Public Class frmMDI
 
             frmItem.Show()
         Catch ex As Exception
-
+            Trace.WriteLine("OpenAdminUserAlertMessages : " & ex.Message)
         End Try
     End Sub
 
@@ -709,6 +711,7 @@ Partial Public Class frmMDI
             ' Each lock builds a new dialog. The field keeps the current one so that the logout
             ' branch can close it.
             If mfrmLockTerminal IsNot Nothing Then
+                mfrmLockTerminal.Dispose()
                 mfrmLockTerminal = Nothing
             End If
             mfrmLockTerminal = New frmLockTerminal
@@ -817,7 +820,7 @@ Partial Public Class frmMDI
     Protected Overrides Function ProcessDialogKey(ByVal keyData As System.Windows.Forms.Keys) As Boolean
         ' Any dialog key counts as user activity for the idle lock.
         SetLastTime()
-        Call MyBase.ProcessDialogKey(keyData)
+        Return MyBase.ProcessDialogKey(keyData)
 
     End Function
 
@@ -826,14 +829,16 @@ Partial Public Class frmMDI
         SetLastTime()
 
         ' Only Ctrl+Tab is looked at here. When a topmost popup is visible, Ctrl+Tab cycles the
-        ' popup windows instead of the MDI children.
+        ' popup windows instead of the MDI children. Other keys are not handed to the base, so the
+        ' menus' shortcuts (set from the key map) only show; frmMDI_KeyDown's key map runs them.
         Select Case keyData
 
             Case Keys.Control Or Keys.Tab
                 If Not isTopmostFormVisible(False) Then
-                    MyBase.ProcessCmdKey(msg, keyData)
+                    Return MyBase.ProcessCmdKey(msg, keyData)
                 Else
                     ShiftBetweenPopupWindows(False)
+                    Return True
                 End If
         End Select
 
@@ -888,6 +893,10 @@ Partial Public Class frmMDI
         Try
             ' Each reconnect builds a new timer. The menu item stays disabled until that timer
             ' ticks after RECONNECT_DISABLE_TIME ms.
+            If mobjReConnectTimer IsNot Nothing Then
+                mobjReConnectTimer.Stop()
+                mobjReConnectTimer.Dispose()
+            End If
             mobjReConnectTimer = New System.Windows.Forms.Timer
             mobjReConnectTimer.Interval = RECONNECT_DISABLE_TIME
 
