@@ -766,6 +766,7 @@ Partial Public Class frmMDI
                     Dim strObjectName, strObjectQuery, strObjectType As String
                     Dim blnObjectExists As Boolean
 
+                    blnDataBaseCreated = True
                     For intCount = 0 To alDbDetails.Count - 1
                         strFileInfo = CStr(alDbDetails(intCount))
                         ' Each entry from GetDataBaseDetails must hold name, create query and
@@ -809,6 +810,7 @@ Partial Public Class frmMDI
                                 FetchNInsertAllRecords(strObjectName, objMemConnection, pobjConnection, arrStruct)
                             Catch objE As Exception
                                 Debug.WriteLine("Error while copying database. " & objE.Message)
+                                blnDataBaseCreated = False
                             End Try
                         End If
 
@@ -816,7 +818,7 @@ Partial Public Class frmMDI
 
                     ' This saves the same name, size and creation time that IsCurrentDBNew checks.
                     ' Without it, the next call cannot tell that this file was already copied.
-                    If pblnCopyIFExisting Then
+                    If pblnCopyIFExisting AndAlso blnDataBaseCreated Then
                         SaveDBDetails(pstrDBFileName, blnFileSize, objCreationDate, pobjConnection)
                     End If
 
