@@ -1,6 +1,7 @@
 Option Strict Off
 Option Explicit On
 Imports System.Text
+Imports System.Globalization
 Imports System.Data.SqlClient
 Imports Microsoft.Win32
 Imports System.Collections.Generic
@@ -49,6 +50,7 @@ Partial Public Class frmMDI
                                 LocalDbUtilitySQL.ExecuteInsertQuery(pobjconn, LocalDbUtilitySQL.ModifiedCreateQuery(strTableName))
                             End If
                         Catch exTableCreation As Exception
+                            Debug.WriteLine("Error while creating " & strViewName & " " & exTableCreation.Message)
 
                         End Try
 
@@ -113,9 +115,9 @@ Partial Public Class frmMDI
                             ' must follow the SQLite column order. Constraint entries must come
                             ' after all columns.
                             Dim lstrParameterName As String = "@p" & intcount.ToString()
-                            ' Every value is bound as a string, and SQL Server converts it to the
-                            ' column type.
-                            objSQLCommand.Parameters.AddWithValue(lstrParameterName, objSQLITEReader.GetString(intcount))
+                            ' Every non-null value is bound as a string in the invariant culture, and SQL
+                            ' Server converts it to the column type.
+                            objSQLCommand.Parameters.AddWithValue(lstrParameterName, IIf(objSQLITEReader.IsDBNull(intcount), DBNull.Value, Convert.ToString(objSQLITEReader.GetValue(intcount), CultureInfo.InvariantCulture)))
                             lstrValue.Append(lstrParameterName)
                             lstrValue.Append(",")
                         End If
@@ -154,7 +156,7 @@ Partial Public Class frmMDI
             If Not LocalDbUtilitySQL.DoesTableExist(lstrDBDetailsTable, pobjCommand.Connection) Then
                 pobjCommand.CommandText = " Create Table " & lstrDBDetailsTable & " ( DBSize BigInt , DBUpdatedAt DateTime )"
                 pobjCommand.ExecuteNonQuery()
-                pobjCommand.CommandText = "Insert Into " & lstrDBDetailsTable & "(DBSize,DBUpdatedAt) Values (" & pllngMastersDBSize & ",'" & pobjFileCreationDate.ToString() & "')"
+                pobjCommand.CommandText = "Insert Into " & lstrDBDetailsTable & "(DBSize,DBUpdatedAt) Values (" & pllngMastersDBSize & ",'" & pobjFileCreationDate.ToString("yyyyMMdd HH:mm:ss", CultureInfo.InvariantCulture) & "')"
                 pobjCommand.ExecuteNonQuery()
                 Return True
             End If
@@ -216,14 +218,14 @@ Partial Public Class frmMDI
                 lobjCommand.ExecuteNonQuery()
                 ' The insert has no column list, so the values rely on the column order DBSize,
                 ' DBUpdatedAt.
-                lobjCommand.CommandText = "Insert Into " & lstrDBDetailsTable & " Values (" & pstrMastersDBSize & ",'" & DateTime.Parse(CStr(pobjLastUpdatedAt)).ToString("MM/dd/yyyy hh:mm:ss") & "')"
+                lobjCommand.CommandText = "Insert Into " & lstrDBDetailsTable & " Values (" & pstrMastersDBSize & ",'" & DateTime.Parse(CStr(pobjLastUpdatedAt)).ToString("yyyyMMdd HH:mm:ss", CultureInfo.InvariantCulture) & "')"
             Else
                 lobjCommand.CommandText = " Truncate Table " & lstrDBDetailsTable
                 lobjCommand.ExecuteNonQuery()
                 ' Truncate and insert leave exactly one row, which IsCurrentDBNew reads. If the
                 ' insert fails after the truncate, the table is left empty and the next check
                 ' reports the database as new.
-                lobjCommand.CommandText = "Insert Into " & lstrDBDetailsTable & " Values (" & pstrMastersDBSize & ",'" & DateTime.Parse(CStr(pobjLastUpdatedAt)).ToString("MM/dd/yyyy hh:mm:ss") & "')"
+                lobjCommand.CommandText = "Insert Into " & lstrDBDetailsTable & " Values (" & pstrMastersDBSize & ",'" & DateTime.Parse(CStr(pobjLastUpdatedAt)).ToString("yyyyMMdd HH:mm:ss", CultureInfo.InvariantCulture) & "')"
             End If
             lobjCommand.ExecuteNonQuery()
         Catch ex As Exception

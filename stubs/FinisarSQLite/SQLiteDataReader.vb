@@ -61,6 +61,14 @@ Public Class SQLiteDataReader
         Return mobjReader.GetName(pintIndex)
     End Function
 
+    Public Function IsDBNull(ByVal pintIndex As Integer) As Boolean
+        Return mobjReader.IsDBNull(pintIndex)
+    End Function
+
+    Public Function GetValue(ByVal pintIndex As Integer) As Object
+        Return Me.Item(pintIndex)
+    End Function
+
     ''' <summary>Any column reads as its text, whatever the type it declares.</summary>
     Public Function GetString(ByVal pintIndex As Integer) As String
         Return Convert.ToString(Me.Item(pintIndex), CultureInfo.InvariantCulture)
