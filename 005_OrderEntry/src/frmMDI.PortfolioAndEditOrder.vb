@@ -53,7 +53,9 @@ Partial Public Class frmMDI
             ElseIf pintMarketId = MKT_DERIVATIVE_VALUE OrElse pintMarketId = MKT_COMMODITIES_VALUE Then
                 pstrKeysTEM = glngFNOToken & "^" & gobjUtilityEMS.GetExchangeId(gstrFNOExchange) & "^" & pintMarketId
             End If
-            larrSplitKeys = pstrKeysTEM.Split(CChar("~"))
+            If pstrKeysTEM IsNot Nothing Then
+                larrSplitKeys = pstrKeysTEM.Split(CChar("~"))
+            End If
         End If
         lalOrderInfo = New ArrayList
         If larrSplitKeys Is Nothing OrElse larrSplitKeys.Length <= 0 Then
@@ -104,6 +106,8 @@ Partial Public Class frmMDI
                             lobjContract = gobjBusinessLogic.ScriptDetails.GetScript(Integer.Parse(lstrExchange), CLng(lstrToken), Integer.Parse(lstrMarket))
                             lporderInfo = New DerivativesOrderInfo
                             CType(lporderInfo, DerivativesOrderInfo).ContractInfo = lobjContract
+                        Else
+                            lporderInfo = New OrderInfo
                         End If
 
                         lporderInfo.Exchange = lstrExchange
@@ -150,7 +154,7 @@ Partial Public Class frmMDI
 
                                 ' MCX contracts start at volume 1, and every other exchange takes
                                 ' the contract's board lot quantity.
-                                If (lporderInfo.Exchange.Trim.ToUpper = EX_MCX.Trim.ToUpper) Then
+                                If (lporderInfo.Exchange.Trim = EX_MCX_VALUE) Then
                                     CType(lporderInfo, DerivativesOrderInfo).Volume = 1
                                 Else
                                     CType(lporderInfo, DerivativesOrderInfo).Volume = CType(lporderInfo, DerivativesOrderInfo).ContractInfo.BoardLotQuantity
