@@ -411,7 +411,9 @@ Partial Public Class frmMDI
             Dim sbrfIndices As New System.Text.StringBuilder()
             Dim strIndices As String
 
-
+            ' A login whose reply carries no indices leaves the collection Nothing; there is then
+            ' nothing to refresh, and no error to show.
+            If gobjIndicesByName Is Nothing Then Exit Sub
             objEnum = gobjIndicesByName.GetEnumerator()
 
             While objEnum.MoveNext
@@ -456,7 +458,7 @@ Partial Public Class frmMDI
                 End If
             Next
         Catch ex As Exception
-
+            MessageBox.Show(ex.Message, "Indices", MessageBoxButtons.OK, MessageBoxIcon.Information)
         End Try
     End Sub
 
