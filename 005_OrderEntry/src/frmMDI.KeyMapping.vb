@@ -236,17 +236,17 @@ Partial Public Class frmMDI
                     ' NonPublic and Static let private and shared methods be reached by name.
                     intBinding = CType(BindingFlags.DeclaredOnly Or BindingFlags.Public Or BindingFlags.NonPublic Or BindingFlags.Instance Or BindingFlags.Static Or BindingFlags.InvokeMethod, BindingFlags)
                     Try
-                        If structFuncInfo.FormNameForInvoke Is Nothing Then
+                        If structFuncInfo.FormNameForInvoke Is Nothing AndAlso Not pobjFrm Is Nothing Then
                             structFuncInfo.FormNameForInvoke = CType(pobjFrm, Form).Name
                         End If
 
                         ' Forms registered in gfrmMstrChilds under a multi-form owner are
                         ' dispatched through frmMasters instead of being shown and invoked
                         ' directly.
-                        If Not structFuncInfo.FormNameForInvoke Is Nothing AndAlso Not pobjFrm.SetMultiFrmOnwer Is Nothing AndAlso Not gfrmMstrChilds Is Nothing AndAlso gfrmMstrChilds.ContainsKey(structFuncInfo.FormNameForInvoke.ToString) Then
+                        If Not structFuncInfo.FormNameForInvoke Is Nothing AndAlso Not pobjFrm Is Nothing AndAlso Not pobjFrm.SetMultiFrmOnwer Is Nothing AndAlso Not gfrmMstrChilds Is Nothing AndAlso gfrmMstrChilds.ContainsKey(structFuncInfo.FormNameForInvoke.ToString) Then
                             frmMasters.CallMethodFromKeyMap(structFuncInfo.ClassObject, structFuncInfo.FormNameForInvoke.ToString, structFuncInfo.ClassObject.GetType, structFuncInfo.FunctionName, intBinding, structFuncInfo.ParameterValues)
                         Else
-                            CType(structFuncInfo.ClassObject, cmpForm).Show()
+                            CType(structFuncInfo.ClassObject, Form).Show()
                             structFuncInfo.ClassObject.GetType.InvokeMember(structFuncInfo.FunctionName,
                                                                               intBinding,
                                                                             Nothing,
@@ -254,8 +254,8 @@ Partial Public Class frmMDI
                                                                             structFuncInfo.ParameterValues)
 
                             'check code to avoid the tabpage addition if the form is a popupwin
-                            If CType(structFuncInfo.ClassObject, cmpForm).Handle.GetHashCode() <> Me.Handle.GetHashCode() Then
-                                If Not pobjFrm Is Nothing AndAlso pobjFrm Is GetType(frmMultiLegMW) AndAlso CType(structFuncInfo.ClassObject, cmpForm).IS_MWLinked Then
+                            If CType(structFuncInfo.ClassObject, Form).Handle.GetHashCode() <> Me.Handle.GetHashCode() Then
+                                If Not pobjFrm Is Nothing AndAlso TypeOf pobjFrm Is frmMultiLegMW AndAlso CType(structFuncInfo.ClassObject, cmpForm).IS_MWLinked Then
                                     AddTabPage(structFuncInfo.ClassObject, True) 'Tab page need to be added if the object is not a popup
                                 End If
                             End If
@@ -512,9 +512,13 @@ Partial Public Class frmMDI
             Dim grfx As Graphics = sbdevent.Graphics
             Dim rctf As New RectangleF(sbdevent.Bounds.X, sbdevent.Bounds.Y + 4, sbdevent.Bounds.Width, sbdevent.Bounds.Height)
             If sbdevent.Panel Is sbpUserDetail Then
-                grfx.DrawString(sbpUserDetail.Text, New System.Drawing.Font(sbarStatus.Font, FontStyle.Bold), New System.Drawing.SolidBrush(sbarStatus.ForeColor), rctf)
+                Using objFont As New System.Drawing.Font(sbarStatus.Font, FontStyle.Bold), objBrush As New System.Drawing.SolidBrush(sbarStatus.ForeColor)
+                    grfx.DrawString(sbpUserDetail.Text, objFont, objBrush, rctf)
+                End Using
             ElseIf sbdevent.Panel Is spbSebiRegNo Then
-                grfx.DrawString(spbSebiRegNo.Text, New System.Drawing.Font(sbarStatus.Font, FontStyle.Bold), New System.Drawing.SolidBrush(sbarStatus.ForeColor), rctf)
+                Using objFont As New System.Drawing.Font(sbarStatus.Font, FontStyle.Bold), objBrush As New System.Drawing.SolidBrush(sbarStatus.ForeColor)
+                    grfx.DrawString(spbSebiRegNo.Text, objFont, objBrush, rctf)
+                End Using
             ElseIf sbdevent.Panel Is sbpBSETime Then
                 ' When gblnTimeInStatusBarDefault is True nothing is drawn for the time panel
                 ' here.
@@ -527,27 +531,35 @@ Partial Public Class frmMDI
                     If Not gstrTimeInStatusBarBackColor Is Nothing AndAlso gstrTimeInStatusBarBackColor.Trim.Length > 0 Then
                         ' Colours are stored as integer ARGB strings. A non-numeric value makes
                         ' CInt throw; the Catch below logs it and the panel stays undrawn.
-                        grfx.DrawRectangle(New Pen(Color.FromArgb(CInt(gstrTimeInStatusBarBackColor))), sbdevent.Bounds)
-                        sbdevent.Graphics.FillRectangle(New SolidBrush(Color.FromArgb(CInt(gstrTimeInStatusBarBackColor))), sbdevent.Bounds)
+                        Using objPen As New Pen(Color.FromArgb(CInt(gstrTimeInStatusBarBackColor))), objBackBrush As New SolidBrush(Color.FromArgb(CInt(gstrTimeInStatusBarBackColor)))
+                            grfx.DrawRectangle(objPen, sbdevent.Bounds)
+                            sbdevent.Graphics.FillRectangle(objBackBrush, sbdevent.Bounds)
+                        End Using
                     End If
-                    grfx.DrawString(sbpBSETime.Text, mobjTimeFont, New System.Drawing.SolidBrush(Color.FromArgb(CInt(gstrTimeInStatusBarForeColor))), rctf)
+                    Using objBrush As New System.Drawing.SolidBrush(Color.FromArgb(CInt(gstrTimeInStatusBarForeColor)))
+                        grfx.DrawString(sbpBSETime.Text, mobjTimeFont, objBrush, rctf)
+                    End Using
                 End If
             ElseIf sbdevent.Panel Is sbpHeartBeat Then
                 ' "ON" fills green and "OFF" red, case-insensitively. Any other text is drawn in
                 ' white without a fill.
                 If UCase(sbpHeartBeat.Text.Trim) = "ON" Then
-                    sbdevent.Graphics.FillRectangle(New SolidBrush(Color.Green), sbdevent.Bounds)
+                    sbdevent.Graphics.FillRectangle(Brushes.Green, sbdevent.Bounds)
                 ElseIf UCase(sbpHeartBeat.Text.Trim) = "OFF" Then
-                    sbdevent.Graphics.FillRectangle(New SolidBrush(Color.Red), sbdevent.Bounds)
+                    sbdevent.Graphics.FillRectangle(Brushes.Red, sbdevent.Bounds)
                 End If
-                grfx.DrawString(sbpHeartBeat.Text, New System.Drawing.Font(sbarStatus.Font, FontStyle.Regular), New System.Drawing.SolidBrush(Color.White), rctf)
+                Using objFont As New System.Drawing.Font(sbarStatus.Font, FontStyle.Regular)
+                    grfx.DrawString(sbpHeartBeat.Text, objFont, Brushes.White, rctf)
+                End Using
             ElseIf sbdevent.Panel Is sbpBroadcast Then
                 If UCase(sbpBroadcast.Text.Trim) = "ON" Then
-                    sbdevent.Graphics.FillRectangle(New SolidBrush(Color.Green), sbdevent.Bounds)
+                    sbdevent.Graphics.FillRectangle(Brushes.Green, sbdevent.Bounds)
                 ElseIf UCase(sbpBroadcast.Text.Trim) = "OFF" Then
-                    sbdevent.Graphics.FillRectangle(New SolidBrush(Color.Red), sbdevent.Bounds)
+                    sbdevent.Graphics.FillRectangle(Brushes.Red, sbdevent.Bounds)
                 End If
-                grfx.DrawString(sbpBroadcast.Text, New System.Drawing.Font(sbarStatus.Font, FontStyle.Regular), New System.Drawing.SolidBrush(Color.White), rctf)
+                Using objFont As New System.Drawing.Font(sbarStatus.Font, FontStyle.Regular)
+                    grfx.DrawString(sbpBroadcast.Text, objFont, Brushes.White, rctf)
+                End Using
             End If
         Catch ex As Exception
             Debug.WriteLine("Error in sbarStatus_DrawItem : " & ex.Message)
