@@ -229,19 +229,19 @@ Partial Public Class frmMDI
         Dim lstrResult As String
 
 
-        ' This runs before the confirmation prompt, so the login status thread is already stopped
-        ' if the user then declines the logoff.
-        If Not gobjLoginStatusThread Is Nothing Then
-            gobjLoginStatusThread.Abort()
-            gobjLoginStatusThread = Nothing
-        End If
-
         ' A forced full logoff skips the pending-order and open-position prompt, so the user
         ' cannot cancel it.
         If pblnForceFullLogoff = False Then
             If Not CheckForPendingOrdersNOpenPositions() Then
                 Exit Sub
             End If
+        End If
+
+        ' This runs after the confirmation prompt, so the login status thread keeps running
+        ' if the user declines the logoff.
+        If Not gobjLoginStatusThread Is Nothing Then
+            gobjLoginStatusThread.Abort()
+            gobjLoginStatusThread = Nothing
         End If
 
         Try
@@ -301,7 +301,7 @@ Partial Public Class frmMDI
             ' to the next "|" is shown, e.g. a reply "X|Session expired|9" whose first character
             ' is not SUCCESS_FLAG shows "Session expired". With no later "|", the rest of the
             ' reply is shown.
-            If Not lstrResult Is Nothing AndAlso lstrResult.Substring(0, 1) <> SUCCESS_FLAG Then
+            If Not lstrResult Is Nothing AndAlso lstrResult.Length >= 2 AndAlso lstrResult.Substring(0, 1) <> SUCCESS_FLAG Then
                 Dim pos As Integer
                 pos = lstrResult.IndexOf("|", 2)
                 If pos <= 0 Then pos = lstrResult.Length
@@ -442,6 +442,7 @@ Jump1:
             End If
 
             If Not gobjInteractiveThread Is Nothing Then
+                gobjInteractiveThread.Abort()
                 gobjInteractiveThread = Nothing
             End If
 
