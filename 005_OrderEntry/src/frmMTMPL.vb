@@ -291,7 +291,7 @@ Public Class frmMTMPL
         mstrValueParameters(Net_Pos_Parameters.CarryForward) = "Y"
         'Days Position
         mstrValueParameters(Net_Pos_Parameters.DaysPosition) = "Y"
-        mstrNameParameters(Net_Pos_Parameters.USID) = ""
+        mstrValueParameters(Net_Pos_Parameters.USID) = ""
 
 
     End Sub
