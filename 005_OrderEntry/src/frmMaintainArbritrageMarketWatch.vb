@@ -270,6 +270,7 @@ Public Class frmMaintainArbritrageMarketWatch
             ' panels, dropping formula changes queued so far.
             mobjMarketWatchController.MarketWatch.NoOfLegs = CInt(txtNoOfLegs.Text)
             mobjMarketWatchController.GenerateMWFieldList()
+            mHTobjMWFFormulaParam.Clear()
             CreateListViewsLocal(Integer.Parse(txtNoOfLegs.Text))
             mobjFormulaCollection = New MarketWatchFieldsCollection
             cmdSave.Enabled = True
@@ -356,7 +357,7 @@ Public Class frmMaintainArbritrageMarketWatch
         End Try
 
         ' A new market watch builds its leg panels here from the default leg count.
-        If mlngMarketWatchId = 0 Then
+        If mlngMarketWatchId = 0 AndAlso mLoaded Then
             txtNoOfLegs_LostFocus(Nothing, Nothing)
         End If
     End Sub
@@ -1476,12 +1477,13 @@ Public Class frmMaintainArbritrageMarketWatch
         Dim marrchar() As Char = New Char() {"0"c, "1"c, "2"c, "3"c, "4"c, "5"c, "6"c, "7"c, "8"c, "9"c}
         Dim mlstrIndex As String = CStr(DirectCast(sender, Button).Name.Trim.ToUpper)
 
-        mstrIndex = mlstrIndex.Substring(mlstrIndex.IndexOfAny(marrchar), 1)
+        If mlstrIndex.IndexOfAny(marrchar) >= 0 Then mstrIndex = mlstrIndex.Substring(mlstrIndex.IndexOfAny(marrchar), 1)
 
         If Not IsNumeric(mstrIndex) Then
             mlstrvwColumns = lvwFormulaColumns
+        Else
+            mlstrvwColumns = GetListViewControl(mstrIndex)
         End If
-        mlstrvwColumns = GetListViewControl(mstrIndex)
 
         If Not mlstrvwColumns Is Nothing Then
             If mlstrIndex.IndexOfAny("UP") > 0 Then
@@ -1713,6 +1715,8 @@ Public Class frmMaintainArbritrageMarketWatch
                     If mobjMarketWatchController.AddMarketWatch() Then
                         gobjMarketWatchColl.Add(mobjMarketWatchController.MarketWatch)
                         gintNumberOfMarketWatch = gintNumberOfMarketWatch + 1
+                    Else
+                        Return False
                     End If
                 Else
                     MessageBox.Show("Number of Market Watches exceed the Max Limit of " & gintMaxNoOfMWsCreatable, gstrMyTitle, MessageBoxButtons.OK, MessageBoxIcon.Information)
