@@ -145,8 +145,8 @@ Public Class frmMaintainIPAddress
         End If
 
         ' This replaces the designer's AcceptButton, so pressing Enter on this form triggers
-        ' Cancel rather than Save.
-        Me.AcceptButton = cmdCancel
+        ' Save.
+        Me.AcceptButton = cmdSave
 
         'Adding an handler to the search form to receive selected user Ids
         AddHandler mobjFrmUserSearch.SelectionFinished, AddressOf ReceiveSelectedUser
@@ -467,6 +467,11 @@ Public Class frmMaintainIPAddress
         If Not mobjFrmListIPAddress Is Nothing Then
             mobjFrmListIPAddress.Visible = True
         End If
+    End Sub
+
+    Private Sub frmMaintainIPAddress_Closed(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles MyBase.Closed
+        RemoveHandler mobjFrmUserSearch.SelectionFinished, AddressOf ReceiveSelectedUser
+        mobjFrmUserSearch.Dispose()
     End Sub
 
 
