@@ -356,6 +356,7 @@ Public Class frmMasters
             ' form that is not named in the sequence stays Nothing.
             If Not mobjfrmNet Is Nothing Then
                 mobjfrmNet.Close()
+                mobjfrmNet = Nothing
             End If
 
             If Not mobjfrmTrd Is Nothing Then
@@ -434,6 +435,11 @@ Public Class frmMasters
                     CType(mPnlFrmRel.Item(pnlTrd.Name), GUI.cmpForm).Dispose()
                     mPnlFrmRel.Remove(pnlTrd.Name)
                     ShowFormInPnl(mstrFormSeqArr(1), pnlTrd)
+                ElseIf pnlNet.Visible Then
+                    pnlNet.Dock = DockStyle.Top
+                    CType(mPnlFrmRel.Item(pnlNet.Name), GUI.cmpForm).Dispose()
+                    mPnlFrmRel.Remove(pnlNet.Name)
+                    ShowFormInPnl(mstrFormSeqArr(0), pnlNet)
                 End If
                 pnlOrd.Dock = DockStyle.Fill
                 ShowFormInPnl(mstrFormSeqArr(2), pnlOrd)
@@ -455,6 +461,16 @@ Public Class frmMasters
                     CType(mPnlFrmRel.Item(pnlOrd.Name), GUI.cmpForm).Dispose()
                     mPnlFrmRel.Remove(pnlOrd.Name)
                     ShowFormInPnl(mstrFormSeqArr(2), pnlOrd)
+                ElseIf pnlTrd.Visible Then
+                    pnlTrd.Dock = DockStyle.Top
+                    CType(mPnlFrmRel.Item(pnlTrd.Name), GUI.cmpForm).Dispose()
+                    mPnlFrmRel.Remove(pnlTrd.Name)
+                    ShowFormInPnl(mstrFormSeqArr(1), pnlTrd)
+                ElseIf pnlNet.Visible Then
+                    pnlNet.Dock = DockStyle.Top
+                    CType(mPnlFrmRel.Item(pnlNet.Name), GUI.cmpForm).Dispose()
+                    mPnlFrmRel.Remove(pnlNet.Name)
+                    ShowFormInPnl(mstrFormSeqArr(0), pnlNet)
                 End If
                 pnlDP.Dock = DockStyle.Fill
                 pnlBool = True
