@@ -42,7 +42,7 @@ Public Class frmMessages
     ''' </summary>
     Private Sub frmMessages_Closing(ByVal sender As Object, ByVal e As System.ComponentModel.CancelEventArgs) Handles MyBase.Closing
         If gblnMDIClosing Then
-            Me.Close()
+            e.Cancel = False
         Else
             e.Cancel = True
             Me.Hide()
@@ -178,6 +178,6 @@ Public Class frmMessages
     End Sub
 
     Private Sub frmMessages_KeyDown(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles MyBase.KeyDown
-        If e.KeyCode = Windows.Forms.Keys.Escape Then btnClose.PerformClick()
+        If e.KeyCode = Windows.Forms.Keys.Escape Then Me.Close()
     End Sub
 End Class
