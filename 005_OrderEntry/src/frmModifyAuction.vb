@@ -149,6 +149,7 @@ Public Class frmModifyAuction
             Me.Close()
             Me.Cursor = Cursors.Default
         Catch ex As Exception
+            Me.Cursor = Cursors.Default
             MessageBox.Show(ex.Message, gstrMyTitle, MessageBoxButtons.OK)
         End Try
     End Sub
