@@ -68,6 +68,9 @@ Public Class frmModifyTrade
 
         Catch ex As Exception
             Trace.WriteLine(ex.Message)
+            Me.Cursor = Cursors.Default
+            MessageBox.Show(ex.Message, Me.Text, MessageBoxButtons.OK)
+            Exit Sub
         End Try
 
         Dim rhd As New RecordSplitter.RecordHelper(strResponse)
@@ -202,6 +205,7 @@ Public Class frmModifyTrade
             Me.Cursor = Cursors.Default
 
         Catch ex As Exception
+            Me.Cursor = Cursors.Default
             MessageBox.Show(ex.Message, Me.Text, MessageBoxButtons.OK)
         End Try
 
