@@ -53,8 +53,8 @@ Partial Public Class frmMultiLegMW
                 ' values added below in the same order. Add or remove entries in both lists
                 ' together.
                 strKeys.Add(gobjUtilityConnParameters.LoginKeyName)
-                strKeys.Add(gobjUtilityConnParameters.LoginKeyValue)
-                strValues.Add(gobjUtilityConnParameters.ThickClientParameter)
+                strKeys.Add(gobjUtilityConnParameters.ThickClientParameter)
+                strValues.Add(gobjUtilityConnParameters.LoginKeyValue)
                 strValues.Add(gobjUtilityConnParameters.ThickClientValue)
                 strData = GetDataFromServer(strRequest, strKeys.ToArray(GetType(System.String)), strValues.ToArray(GetType(System.String)), False, Nothing, False, "")
             End If
@@ -181,7 +181,7 @@ Partial Public Class frmMultiLegMW
             e.Handled = False
             Exit Sub
         End If
-        If e.Control = True Then
+        If e.Control = True AndAlso (e.Shift OrElse Not (e.KeyCode = Keys.C OrElse e.KeyCode = Keys.X OrElse e.KeyCode = Keys.V)) Then
             Shiftwindows(e)
         Else
             If e.KeyCode = Keys.Escape Then
@@ -563,9 +563,11 @@ Partial Public Class frmMultiLegMW
             Else
                 mobjMWColumns(intColumnIndex).Width = CInt(mobjRecordHelper.getField(3, intColumnIndex))
             End If
-            ' This replaces the index assigned above, so the position from record 5 is the one
-            ' that stays.
-            mobjMWColumns(intColumnIndex).Position = CInt(mobjRecordHelper.getField(5, intColumnIndex))
+            ' With at least 6 records this replaces the index assigned above, so the position from
+            ' record 5 is the one that stays.
+            If mobjRecordHelper.numberOfRecords >= 6 Then
+                mobjMWColumns(intColumnIndex).Position = CInt(mobjRecordHelper.getField(5, intColumnIndex))
+            End If
             If intColumnIndex = 0 Then
                 mobjMWColumns(intColumnIndex).StartingPosition = 0
             Else
