@@ -243,7 +243,8 @@ Partial Public Class frmMultiLegMW
 
         For i = 0 To ctlMarketWatchControl.MaxRow - 1
 
-            ' Each row's keys are joined with "~" and the rows are concatenated as they are.
+            ' Each row's keys are joined with "~" and the rows are also separated by "~".
+            If strKeys <> "" Then strKeys &= "~"
             strKeys &= Join(ctlMarketWatchControl.MW_Rows_Array(i).KeysTEM, "~")   'This statement is added to add all keys
 
         Next
@@ -555,8 +556,8 @@ Partial Public Class frmMultiLegMW
 
     Private Sub frmMultiLegMW_Activated(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Me.Activated
         ' Clamps a stale selection after the column count shrank.
-        If mintSelectedCol > mintNumberOfColumns Then
-            mintSelectedCol = mintNumberOfColumns
+        If mintSelectedCol >= mintNumberOfColumns Then
+            mintSelectedCol = mintNumberOfColumns - 1
         End If
         gblnIsMBPActive = False
         gstrActivePopupWin = ""
