@@ -264,6 +264,8 @@ Partial Public Class frmMultiLegMW
             lFormArbitrageMarketWatch.ShowDialog()
             ' If the dialog never finished loading, it is closed explicitly.
             If Not (lFormArbitrageMarketWatch.mLoaded) Then lFormArbitrageMarketWatch.Close()
+            RemoveHandler lFormArbitrageMarketWatch.MarketWatchUpdated, AddressOf LoadMultiLegMW
+            lFormArbitrageMarketWatch.Dispose()
         Catch exp As Exception
             MessageBox.Show(exp.Message, Text, MessageBoxButtons.OK, MessageBoxIcon.Error)
         End Try
@@ -272,8 +274,12 @@ Partial Public Class frmMultiLegMW
     Private Sub mntSaveSymbolSettings_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles mntSaveSymbolSettings.Click
         ' If the save throws, the flag below is not cleared, so unsaved moves stay marked. The
         ' local path relies on this line to reset the flag.
-        SaveSymbolSettings(True)
-        mblnHasRowsAddedMoved = False
+        Try
+            SaveSymbolSettings(True)
+            mblnHasRowsAddedMoved = False
+        Catch exp As Exception
+            MessageBox.Show(exp.Message, Text, MessageBoxButtons.OK, MessageBoxIcon.Error)
+        End Try
     End Sub
 
     Private Sub SaveSymbolSettings(Optional ByVal pblnShowMessage As Boolean = True)
@@ -456,8 +462,7 @@ Partial Public Class frmMultiLegMW
     Private Sub mntAddReutersFeed_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles mntAddReutersFeed.Click
         Try
             Dim lcolsrchScripsColl As Utilities.ScriptCollection
-            ' Any failure while fetching or adding is swallowed, so nothing is added and no
-            ' message is shown.
+            ' Any failure while fetching or adding is reported in a message box.
             lcolsrchScripsColl = gobjBusinessLogic.ScriptDetails.GetContracts(gobjUtilityEMS.GetExchangeId(EX_USE), MKT_CURRENCY_VALUE, "31 Dec 1969", 10000000)
             AddSearchedScrips(Nothing, lcolsrchScripsColl)
             RefreshColorSettings()
@@ -465,7 +470,7 @@ Partial Public Class frmMultiLegMW
             lcolsrchScripsColl.Clear()
             lcolsrchScripsColl = Nothing
         Catch Exp As Exception
-
+            MessageBox.Show(Exp.Message, Text, MessageBoxButtons.OK, MessageBoxIcon.Error)
         End Try
     End Sub
 
