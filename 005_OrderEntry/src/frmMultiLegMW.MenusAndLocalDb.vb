@@ -55,7 +55,7 @@ Partial Public Class frmMultiLegMW
                 frmMasters.OpenTrd("frmListTrades", gstrCMSymbol, gstrCMSeries, gstrFNOSymbol, gstrFNOInstrumentName)
             End If
         Catch ex As Exception
-
+            MessageBox.Show(ex.Message, Me.Text, MessageBoxButtons.OK, MessageBoxIcon.Error)
         End Try
 
         ' Reached after any exception, since the Catch swallows it, so the wait cursor is always
@@ -548,9 +548,9 @@ Partial Public Class frmMultiLegMW
             Next
 
         Catch ex As Exception
-
+            Throw
         End Try
-        ' Any failure above returns only the text appended so far, never an error.
+        ' Any failure above is passed on to the caller rather than returning partial text.
         Return lsbData.ToString()
     End Function
 
@@ -663,7 +663,7 @@ Partial Public Class frmMultiLegMW
             Next
 
         Catch ex As Exception
-
+            Throw
         End Try
         Return lsbData.ToString()
     End Function
