@@ -140,6 +140,9 @@ Public Class frmMultipleMW
                 objFilestream = Nothing
             Catch ex As Exception
                 Debug.WriteLine("Error:While restoring MWs Size in Multiple MWs form " + ex.Message.ToString)
+            Finally
+                If objStreamReader IsNot Nothing Then objStreamReader.Close()
+                If objFilestream IsNot Nothing Then objFilestream.Close()
             End Try
 
         End If
@@ -334,29 +337,37 @@ Public Class frmMultipleMW
     ''' zero mintcurrMW1.
     ''' </summary>
     Private Sub btnMW1Close_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles btnMW1Close.Click
-        If Me.cmbMW1.SelectedIndex <> 0 Then
-            Me.CloseMarketWatch(mintcurrMW1)
+        If Me.cmbMW1.SelectedIndex > 0 Then
+            If Me.CloseMarketWatch(mintcurrMW1) Then
+                mobjFrmMultiLegMW1 = Nothing
+            End If
             Me.cmbMW1.SelectedIndex = 0
         End If
     End Sub
 
     Private Sub btnMW2Close_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles btnMW2Close.Click
-        If Me.cmbMW2.SelectedIndex <> 0 Then
-            Me.CloseMarketWatch(mintcurrMW2)
+        If Me.cmbMW2.SelectedIndex > 0 Then
+            If Me.CloseMarketWatch(mintcurrMW2) Then
+                mobjFrmMultiLegMW2 = Nothing
+            End If
             Me.cmbMW2.SelectedIndex = 0
         End If
     End Sub
 
     Private Sub btnMW3Close_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles btnMW3Close.Click
-        If Me.cmbMW3.SelectedIndex <> 0 Then
-            Me.CloseMarketWatch(mintcurrMW3)
+        If Me.cmbMW3.SelectedIndex > 0 Then
+            If Me.CloseMarketWatch(mintcurrMW3) Then
+                mobjFrmMultiLegMW3 = Nothing
+            End If
             Me.cmbMW3.SelectedIndex = 0
         End If
     End Sub
 
     Private Sub btnMW4Close_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles btnMW4Close.Click
-        If Me.cmbMW4.SelectedIndex <> 0 Then
-            Me.CloseMarketWatch(mintcurrMW4)
+        If Me.cmbMW4.SelectedIndex > 0 Then
+            If Me.CloseMarketWatch(mintcurrMW4) Then
+                mobjFrmMultiLegMW4 = Nothing
+            End If
             Me.cmbMW4.SelectedIndex = 0
         End If
     End Sub
