@@ -42,6 +42,10 @@ Partial Public Class frmMypf
         btnDisable()
         ctlInheritedList.Columns(0).Width = 20
 
+        If ctlInheritedList.CheckedItems.Count = 0 Then
+            MessageBox.Show("Please select proper Symbol!!", gstrMyTitle, MessageBoxButtons.OK, MessageBoxIcon.Information)
+            Return
+        End If
         ' The summary row carries "Total" in its second column and is not a holding, so it cannot
         ' be edited or deleted.
         If ctlInheritedList.CheckedItems(0).SubItems(1).Text = "Total" Then
@@ -643,10 +647,11 @@ Partial Public Class frmMypf
 
 
                 'for each row insert data as per column values
-                strData = ctlInheritedList.Items(0).SubItems(0).Text
+                If ctlInheritedList.Items.Count > 0 Then strData = ctlInheritedList.Items(0).SubItems(0).Text
                 For intRowCount = 0 To ctlInheritedList.Items.Count - 1
 
                     For intColumnCount = 1 To ctlInheritedList.Columns.Count - 1
+                        If ctlInheritedList.Columns(intColumnCount).Text = "" Then Continue For
                         strData = ctlInheritedList.Items(intRowCount).SubItems(intColumnCount).Text
                         sbExportedData.Append(strData).Append(",")
                     Next
