@@ -175,6 +175,7 @@ Partial Public Class frmMypf
                     ctlInheritedList.SetMessage(objRecord)
                 Else
                     MessageBox.Show("No Records Found !!", gstrMyTitle, MessageBoxButtons.OK, MessageBoxIcon.Information)
+                    ctlInheritedList.Items.Clear()
                 End If
                 Me.Cursor = Cursors.Default
 
@@ -556,12 +557,12 @@ Partial Public Class frmMypf
 
     Public Function IsPositiveNumber(ByVal strNumber As String) As Boolean
         Dim strNumberRegEx As System.Text.RegularExpressions.Regex = New System.Text.RegularExpressions.Regex("[^0-9.]")
-        ' Only digits and dots are allowed, and the text must end in a digit. ".5" and "0" pass;
-        ' "1." and "-1" fail.
+        ' Only digits and at most one dot are allowed, and the text must end in a digit. ".5" and
+        ' "0" pass; "1.", "1.2.3" and "-1" fail.
         Dim strValidRealPattern As System.Text.RegularExpressions.Regex = New System.Text.RegularExpressions.Regex("^[.][0-9]+$|[0-9]*[.]*[0-9]+$")
         Dim strValidRealPattern1 As System.Text.RegularExpressions.Regex = New System.Text.RegularExpressions.Regex("[0-9]*[.][0-9]*[.][0-9]*")
 
-        Return Not strNumberRegEx.IsMatch(strNumber) AndAlso strValidRealPattern.IsMatch(strNumber)
+        Return Not strNumberRegEx.IsMatch(strNumber) AndAlso strValidRealPattern.IsMatch(strNumber) AndAlso Not strValidRealPattern1.IsMatch(strNumber)
     End Function
 
     Private Sub btnAdd_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnAdd.Click
