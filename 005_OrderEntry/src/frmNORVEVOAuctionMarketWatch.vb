@@ -90,13 +90,13 @@ Public Class frmNORVEVOAuctionMarketWatch
                 objRecordHelper = New RecordSplitter.RecordHelper(pstrMsg)
                 intNoOfCols = Convert.ToInt16(objRecordHelper.getField(1, 3))
                 intNoOfRows = Convert.ToInt16(objRecordHelper.getField(1, 2))
-                ' ReDim takes upper bounds, so each array holds count + 1 entries and the loops
-                ' below run 0 To count inclusive. A column count of 5 gives 6 columns, indexed 0
-                ' to 5.
-                ReDim mwDataArray(intNoOfRows), mwColumns(intNoOfCols), mwRows(intNoOfRows)
+                ' ReDim takes upper bounds, so each array is sized to count - 1 to hold count
+                ' entries and the loops below run 0 To count - 1. A column count of 5 gives 5
+                ' columns, indexed 0 to 4.
+                ReDim mwDataArray(intNoOfRows - 1), mwColumns(intNoOfCols - 1), mwRows(intNoOfRows - 1)
                 Dim intCols, intRows As Integer
                 Dim arrmwData As MultiLegMW.MWData()
-                For intCols = 0 To intNoOfCols
+                For intCols = 0 To intNoOfCols - 1
                     mwColumns(intCols) = New MultiLegMW.MWColumn
                     mwColumns(intCols).Name = objRecordHelper.getField(2, intCols)
                     ' Grid positions are 1-based while the array is 0-based.
@@ -104,11 +104,11 @@ Public Class frmNORVEVOAuctionMarketWatch
                     mwColumns(intCols).SetType(objRecordHelper.getField(3, intCols))
                     mwColumns(intCols).Width = Convert.ToInt16(objRecordHelper.getField(4, intCols))
                 Next
-                For intRows = 0 To intNoOfRows
+                For intRows = 0 To intNoOfRows - 1
                     mwRows(intRows) = New MultiLegMW.MWRow
-                    ReDim arrmwData(intNoOfCols)
+                    ReDim arrmwData(intNoOfCols - 1)
                     mwDataArray(intRows) = arrmwData
-                    For intCols = 0 To intNoOfCols
+                    For intCols = 0 To intNoOfCols - 1
                         If mwColumns(intCols).Type = Constant.GridConstants.DataType.CustomForeBackColor OrElse mwColumns(intCols).Type = Constant.GridConstants.DataType.CustomBackColor Then
                             ' Data rows start at record 6. Only the custom colour columns keep
                             ' their server type; every other cell is shown as text.
