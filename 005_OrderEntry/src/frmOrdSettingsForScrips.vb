@@ -95,7 +95,7 @@ Public Class frmOrdSettingsForScrips
                 lvwSearchedContracts.Items(0).Selected = True
             End If
         Catch ex As Exception
-
+            MessageBox.Show(ex.Message, gstrMyTitle, MessageBoxButtons.OK, MessageBoxIcon.Error)
         End Try
     End Sub
 
@@ -320,9 +320,10 @@ Public Class frmOrdSettingsForScrips
     End Sub
 
     ''' <summary>
-    ''' Saves contract defaults and shows them as a list row. Any exception is swallowed.
+    ''' Saves contract defaults and shows them as a list row. Any exception is shown to the user.
     ''' </summary>
     Private Sub saveNDisplayForContract(ByVal lobjContract As Utilities.Contract)
+        Dim lblnUpdating As Boolean = False
         Try
 
             Dim lblnFound As Boolean = False
@@ -347,6 +348,7 @@ Public Class frmOrdSettingsForScrips
             End If
 
             lvwSearchedContracts.BeginUpdate()
+            lblnUpdating = True
 
             litem = New ListViewItem
             ' Contract rows use the contract Id as the first part of the same
@@ -385,9 +387,13 @@ Public Class frmOrdSettingsForScrips
 
 
             lvwSearchedContracts.EndUpdate()
+            lblnUpdating = False
 
         Catch ex As Exception
-
+            If lblnUpdating Then
+                lvwSearchedContracts.EndUpdate()
+            End If
+            MessageBox.Show(ex.Message, gstrMyTitle, MessageBoxButtons.OK, MessageBoxIcon.Error)
         End Try
     End Sub
 
@@ -688,7 +694,7 @@ Public Class frmOrdSettingsForScrips
 
             End If
         Catch ex As Exception
-
+            MessageBox.Show(ex.Message, gstrMyTitle, MessageBoxButtons.OK, MessageBoxIcon.Error)
         End Try
     End Sub
 
