@@ -46,6 +46,9 @@ Public Class frmListSpotPrice
 
         Catch ex As Exception
             Debug.WriteLine("Error in ListSpotPrice : " & ex.Message)
+            ctlInheritedList.Clear()
+            Cursor = Cursors.Default
+            MessageBox.Show(ex.Message, modMDI.gstrMyTitle, MessageBoxButtons.OK, MessageBoxIcon.Error)
         End Try
     End Sub
 
