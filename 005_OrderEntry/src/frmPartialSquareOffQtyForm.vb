@@ -14,7 +14,7 @@ Public Class frmPartialSquareOffQtyForm
 
     ''' <summary>
     ''' Raised on every close with the entered quantity, 0 if the box was left empty, or -1 after
-    ''' Cancel.
+    ''' Cancel or when the entered quantity is above the maximum.
     ''' </summary>
     Public Event QtySelected(ByVal pintSelectedQty As Integer)
 
@@ -57,6 +57,8 @@ Public Class frmPartialSquareOffQtyForm
     Private Sub frmPartialSquareOffQtyForm_Closing(ByVal sender As Object, ByVal e As System.ComponentModel.CancelEventArgs) Handles MyBase.Closing
         If txtQty.Text.Trim.Length = 0 Then
             txtQty.Text = CStr(0)
+        ElseIf CDbl(txtQty.Text) > mintMaxQty Then
+            txtQty.Text = CStr(-1)
         End If
         ' CInt rounds fractional input to even, so 2.5 is reported as 2.
         RaiseEvent QtySelected(CInt(txtQty.Text))
