@@ -209,6 +209,8 @@ Partial Public Class frmProfile
             strProfileResponse = GetDataFromServer(SERVLET_SEARCH_PROFILE, strProfileKeys, strProfileValues, False, Nothing, False, "")
         Catch ex As Exception
             MessageBox.Show(ex.Message, Me.Text, MessageBoxButtons.OK, MessageBoxIcon.Error)
+            Me.Cursor = Cursors.Default
+            Exit Sub
         End Try
 
         ' A leading "1" marks an error reply; otherwise a "0" at index 3 is taken as no matching
@@ -268,6 +270,8 @@ Partial Public Class frmProfile
             flgAdd = False
             flgEdit = False
             mstrProfileId = ""
+            Me.Cursor = Cursors.Default
+            Exit Sub
         End Try
 
         ' A leading "1" marks an error; the rest of the reply is the message shown.
@@ -381,10 +385,11 @@ Partial Public Class frmProfile
         strValues(1) = txtPFDescription.Text.Trim()
 
         Try
-            ' Save is enabled only by Add and Get Details, which set exactly one of these flags.
+            ' Save is enabled only by Add and Get Details; any save that is not an add is sent
+            ' as an edit.
             If flgAdd Then
                 strResponse = GetDataFromServer(SERVLET_ADD_PROFILE, strKeys, strValues, False, Nothing, False, "")
-            ElseIf flgEdit Then
+            Else
                 strResponse = GetDataFromServer(SERVLET_EDIT_PROFILE, strKeys, strValues, False, Nothing, False, "")
             End If
         Catch ex As Exception
@@ -501,6 +506,8 @@ Partial Public Class frmProfile
                     strResponse = GetDataFromServer(SERVLET_DELETE_PROFILE, strKeys, strValues, False, Nothing, False, "")
                 Catch ex As Exception
                     MessageBox.Show(ex.Message, Me.Text, MessageBoxButtons.OK, MessageBoxIcon.Error)
+                    Me.Cursor = Cursors.Default
+                    Exit Sub
                 End Try
 
                 mobjRecordHelper = New RecordSplitter.RecordHelper(strResponse)
