@@ -9,7 +9,6 @@ Public Class frmRecoverpwd
     Dim mstrNameParameters() As String = New String(2) {}
     Dim mstrValueParameters() As String = New String(2) {}
     Dim lstrValue As String
-    Private mobjSecureServletList As Hashtable = Nothing
 
     Public Sub New()
         MyBase.New()
@@ -67,7 +66,9 @@ Public Class frmRecoverpwd
                 objHTTPHelper.ProxyUserPassword = gobjUtilityConnParameters.PROXYPASSWORD
             End If
         End If
-        pblnSecure = IsServletInSecureList(pstrServlet)
+        ' As in modMDI.GetDataFromServer: the main program's secure-servlet list or the
+        ' secure-connection setting selects https.
+        pblnSecure = IsServletInSecureList(pstrServlet) OrElse gblnSecureConnection
         If pblnSecure Then
             objHTTPHelper.Protocol = "https://"
         Else
@@ -110,8 +111,8 @@ Public Class frmRecoverpwd
                 If pstrServlet <> "" Then
                     pstrServlet = pstrServlet.Replace("/", "")
                     If pstrServlet <> "" Then
-                        If Not mobjSecureServletList Is Nothing Then
-                            Return mobjSecureServletList.ContainsKey(pstrServlet)
+                        If Not gobjUtilityScript Is Nothing Then
+                            Return gobjUtilityScript.IsServletInSecureList(pstrServlet)
                         End If
                     End If
                 End If
