@@ -38,8 +38,8 @@ Public Class frmRequestResponseLog
         Dim objServletHash As ArrayList
         Dim strServletName As String
         Dim i As Integer
-        For i = 1 To objKeys.Count - 1
-            objRequest = HTTPHelper.Request(i)
+        For i = 0 To objKeys.Count - 1
+            objRequest = HTTPHelper.Request(objKeys(i))
             strServletName = objRequest.ServletName
             ' The empty Then branch skips names already seen. The first request of a servlet
             ' fetches its whole list at once, so later ones add nothing.
