@@ -50,6 +50,8 @@ Public Class frmRoleUsers
             Else
                 txtSearchUserForSelectedRole.Clear()
                 lvwAssociatedUsers.Items.Clear()
+                mobjAddedUsersCollection = New Hashtable
+                mobjRemovedUsersCollection = New Hashtable
             End If
         Else
             txtSearchUserForSelectedRole.Clear()
@@ -74,10 +76,9 @@ Public Class frmRoleUsers
 
     Private Sub btnCancel_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnCancel.Click
         Cursor.Current = Cursors.WaitCursor
-        ' Pending changes are dropped here. The collections are built again by the next Find Users
-        ' or Get Users For Role.
-        mobjAddedUsersCollection = Nothing
-        mobjRemovedUsersCollection = Nothing
+        ' Pending changes are dropped here by starting both collections empty.
+        mobjAddedUsersCollection = New Hashtable
+        mobjRemovedUsersCollection = New Hashtable
         lvwAssociatedUsers.Items.Clear()
         Cursor.Current = Cursors.Default
     End Sub
@@ -294,10 +295,10 @@ Public Class frmRoleUsers
         Dim larrResult(3), larrName(3) As String
         EnableAddUserButtons()
         mobjRecordHelper = Nothing
-        ' Both change collections are created only here and in btnFindUserForRole_Click. The add
-        ' and remove handlers work on them.
-        mobjAddedUsersCollection = New Hashtable
-        mobjRemovedUsersCollection = New Hashtable
+        ' Both change collections are created here when missing, and afresh in
+        ' btnFindUserForRole_Click. The add and remove handlers work on them.
+        If mobjAddedUsersCollection Is Nothing Then mobjAddedUsersCollection = New Hashtable
+        If mobjRemovedUsersCollection Is Nothing Then mobjRemovedUsersCollection = New Hashtable
         Try
             Dim lstrSelectedUserName As String = Trim(txtSearchUsersForEdit.Text)
             ' Blank or whitespace-only text is rejected before any request is sent.
@@ -620,7 +621,7 @@ Public Class frmRoleUsers
     ''' Builds the save request from two sources. Added IDs come from list items whose row state is
     ''' "Null"; removed IDs come from the keys of mobjRemovedUsersCollection. The added collection
     ''' is not read here. The reset after the Try clears the buttons, both collections and the
-    ''' selected role whether or not an error was shown.
+    ''' selected role whether or not an exception was shown; a rejected reply returns before it.
     ''' </summary>
     Function SaveRolesAndUsers()
         Try
@@ -663,6 +664,11 @@ Public Class frmRoleUsers
             VarArray1(2) = "roledeleteusers"
             VarArray2(2) = lstrRemovedUsersId
             Dim lstrMessageReceived As String = GetDataFromServer(Constants.UserRoleBean.SERVLET_SAVE_ROLE_USERS, VarArray1, VarArray2, False, Nothing, False, "")
+            mobjRecordHelper = New RecordSplitter.RecordHelper(lstrMessageReceived)
+            If mobjRecordHelper.getField(0, 0) <> 0 Then
+                MessageBox.Show(mobjRecordHelper.getField(0, 1).ToString, "RoleUsers", MessageBoxButtons.OK, MessageBoxIcon.Error)
+                Exit Function
+            End If
             MessageBox.Show("Changes has been Saved SuccessFully", "RoleUsers", MessageBoxButtons.OK, MessageBoxIcon.Information)
             lvwAssociatedUsers.Items.Clear()
 
@@ -673,8 +679,8 @@ Public Class frmRoleUsers
         btnCancel.Enabled = False
         btnRemoveAll.Enabled = True
         btnRemove.Enabled = True
-        mobjAddedUsersCollection = Nothing
-        mobjRemovedUsersCollection = Nothing
+        mobjAddedUsersCollection = New Hashtable
+        mobjRemovedUsersCollection = New Hashtable
         mobjRecordHelper = Nothing
         mobjSearchedRole = Nothing
 
