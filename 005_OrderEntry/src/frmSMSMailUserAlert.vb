@@ -131,7 +131,7 @@ Partial Public Class frmSMSMailUserAlert
             If ((chkEveryTransactionSMS.Checked = False) AndAlso (chkOrderTransactionSMS.Checked = False) AndAlso (chkTraderTransactionSMS.Checked = False)) Then
                 sParameterValueList(3) = 0
             Else
-                If (chkEveryTransactionSMS.Checked = True) AndAlso (chkTraderTransactionSMS.Checked = True) AndAlso (chkOrderTransactionSMS.Checked = True) Then
+                If (chkEveryTransactionSMS.Checked = True) OrElse ((chkTraderTransactionSMS.Checked = True) AndAlso (chkOrderTransactionSMS.Checked = True)) Then
                     sParameterValueList(3) = 1
                 ElseIf (chkOrderTransactionSMS.Checked = True) AndAlso (chkEveryTransactionSMS.Checked = False) AndAlso (chkTraderTransactionSMS.Checked = False) Then
                     sParameterValueList(3) = 2
@@ -143,7 +143,7 @@ Partial Public Class frmSMSMailUserAlert
             If ((chkEveryTransactionMail.Checked = False) AndAlso (chkTradeTransactionMail.Checked = False) AndAlso (chkOrderTransactionMail.Checked = False)) Then
                 sParameterValueList(4) = 0
             Else
-                If (chkEveryTransactionMail.Checked = True) AndAlso (chkTradeTransactionMail.Checked = True) AndAlso (chkOrderTransactionMail.Checked = True) Then
+                If (chkEveryTransactionMail.Checked = True) OrElse ((chkTradeTransactionMail.Checked = True) AndAlso (chkOrderTransactionMail.Checked = True)) Then
                     sParameterValueList(4) = 1
                 ElseIf (chkEveryTransactionMail.Checked = False) AndAlso (chkTradeTransactionMail.Checked = False) AndAlso (chkOrderTransactionMail.Checked = True) Then
                     sParameterValueList(4) = 2
