@@ -159,6 +159,7 @@ ByRef objLVCOLUMN As LV_COLUMN) As Int32
                 mlngScreenId = objScreenIds.ScreenId
             End If
         Next
+        mobjScreens = Nothing
         LoadFields()
     End Sub
 
@@ -202,8 +203,7 @@ ByRef objLVCOLUMN As LV_COLUMN) As Int32
 
             If FetchNSaveToLDB Then
                 If mobjScreens Is Nothing Then
-                    ' This is created once per form with the screen id of the first load. Later
-                    ' loads of another screen reuse it.
+                    ' This is created once per screen; picking another screen clears it.
                     mobjScreens = New InheritedList.LocalDb.Screen(mlngUserId, CInt(mlngScreenId), mobjSQLLiteScreensCon, mobjSQLLiteUserScreenFieldsCon)
                 End If
                 strResult = mobjScreens.GetPreEditUserScreenFields()
@@ -227,6 +227,7 @@ ByRef objLVCOLUMN As LV_COLUMN) As Int32
                 Me.lvwScreenFields.Columns.Add("Id", 0, HorizontalAlignment.Left)
                 Me.lvwScreenFields.Columns.Add("Width", 0, HorizontalAlignment.Left)
                 Me.lvwScreenFields.CheckBoxes = True
+                mintNumberOfShowRecords = 0
                 ' Row 0 of the response is the header (code, message, record count); records are
                 ' rows 1 to count.
                 For intCounter = 1 To System.Convert.ToInt16(mobjRecordHelper.getField(0, 2))
@@ -438,7 +439,7 @@ ByRef objLVCOLUMN As LV_COLUMN) As Int32
 
         ' A field id not matched in the scanned rows returns the default False, so it counts as
         ' not removable.
-        For intCounter = 2 To mintNumberOfRecords - 1
+        For intCounter = 1 To mintNumberOfRecords
             If mobjRecordHelper.getField(intCounter, 4) = pstrFieldId Then
                 If mobjRecordHelper.getField(intCounter, 16) = "Y" Then
                     Return True
@@ -454,7 +455,7 @@ ByRef objLVCOLUMN As LV_COLUMN) As Int32
         Dim intCounter As Integer
         ' Returns 0 when no scanned row has the id. CInt throws if the stored width is not
         ' numeric.
-        For intCounter = 1 To mintNumberOfRecords - 1
+        For intCounter = 1 To mintNumberOfRecords
             If mobjRecordHelper.getField(intCounter, 4) = pstrFieldId Then
                 Return CInt(mobjRecordHelper.getField(intCounter, 12))
             End If

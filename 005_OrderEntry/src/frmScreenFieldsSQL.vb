@@ -191,6 +191,7 @@ Public Class frmScreenFieldsSQL
             End If
         Next
 
+        mobjScreens = Nothing
         LoadFields()
     End Sub
 
@@ -232,7 +233,7 @@ Public Class frmScreenFieldsSQL
             mstrFetchParameterValues(2) = CStr(mlngScreenId)
 
             If FetchNSaveToLDB Then
-                ' The local store object is created once with the user, the screen and the
+                ' The local store object is created once per screen with the user, the screen and the
                 ' connections as they are at that moment, so SetLocalDatabaseConnections must be
                 ' called first.
                 If mobjScreens Is Nothing Then
@@ -264,6 +265,7 @@ Public Class frmScreenFieldsSQL
                 lvwScreenFields.Columns.Add("Width", 0, HorizontalAlignment.Left)
 
                 lvwScreenFields.CheckBoxes = True
+                mintNumberOfShowRecords = 0
                 ' Data records start at 1. Field 15 is the column caption, field 4 the field id
                 ' and field 12 the width. Field 16 = "N" marks a field that cannot be removed, so
                 ' it always starts checked.
@@ -462,9 +464,9 @@ Public Class frmScreenFieldsSQL
     Private Function IsRemovable(ByVal pstrFieldId As String) As Boolean
         Dim intRecordCounter As Integer
 
-        ' Returns False when the id is not found among records 2 to count-1, and that blocks
+        ' Returns False when the id is not found among records 1 to count, and that blocks
         ' unchecking.
-        For intRecordCounter = 2 To mintNumberOfRecords - 1
+        For intRecordCounter = 1 To mintNumberOfRecords
             If mobjRecordHelper.getField(intRecordCounter, 4) = pstrFieldId Then
                 If mobjRecordHelper.getField(intRecordCounter, 16) = "Y" Then
                     IsRemovable = True
@@ -481,8 +483,8 @@ Public Class frmScreenFieldsSQL
     Private Function GetWidth(ByVal pstrFieldId As String) As Integer
         Dim intRecordCounter As Integer
 
-        ' Returns 0 when no record from 1 to count-1 has this id.
-        For intRecordCounter = 1 To mintNumberOfRecords - 1
+        ' Returns 0 when no record from 1 to count has this id.
+        For intRecordCounter = 1 To mintNumberOfRecords
             If mobjRecordHelper.getField(intRecordCounter, 4) = pstrFieldId Then
                 GetWidth = CInt(mobjRecordHelper.getField(intRecordCounter, 12))
                 Exit For

@@ -711,7 +711,7 @@ Public Class frmScreenFields
         Dim lintCnt As Integer
         Dim blnIsRemovable As Boolean
         ' An id that is not found returns False, so it cannot be unchecked.
-        For lintCnt = 2 To mintNumberOfRecords
+        For lintCnt = 1 To mintNumberOfRecords
             If mobjRecordHelper.getField(lintCnt, UserScreenFieldsPosition.SFId) = pstrFieldId Then
                 If mobjRecordHelper.getField(lintCnt, UserScreenFieldsPosition.IsRemovable) = "Y" Then
                     blnIsRemovable = True
