@@ -116,6 +116,7 @@ Partial Public Class frmSetConnection
             txtMainServerIP1.Clear()
             txtMainServerIP1.Text = objSortIPs.SelectedIp
         End If
+        objSortIPs.Dispose()
     End Sub
 
     Private Sub FillConnPorts()
@@ -432,8 +433,8 @@ Partial Public Class frmSetConnection
 
     Private Sub EnableDisable()
 
-        txtReceiveIP1.Enabled = True
-        txtServerIP1.Enabled = True
+        txtReceiveIP1.Enabled = False
+        txtServerIP1.Enabled = False
 
         ' The UDP/Multicast choice is usable only while Local LAN is selected.
         grpForLocalLAN.Enabled = False
