@@ -64,7 +64,20 @@ Public Class frmSocketMessages
 
     Public Sub SelectedListview()
         Dim objListView As ListView
-        MessageBox.Show(objListView.Name.ToString)
+        Dim lobjctrl As Control
+        Dim lobjctrlChild As Control
+        For Each lobjctrl In pnlTabs.Controls
+            If TypeOf (lobjctrl) Is TabControl AndAlso Not CType(lobjctrl, TabControl).SelectedTab Is Nothing Then
+                For Each lobjctrlChild In CType(lobjctrl, TabControl).SelectedTab.Controls
+                    If TypeOf (lobjctrlChild) Is ListView Then
+                        objListView = CType(lobjctrlChild, ListView)
+                    End If
+                Next
+            End If
+        Next
+        If Not objListView Is Nothing Then
+            MessageBox.Show(objListView.Name.ToString)
+        End If
     End Sub
 
     Public Sub GenerateTab()
@@ -74,7 +87,13 @@ Public Class frmSocketMessages
         ' Clearing the panel drops the previous tab control, so pressing Get Messages again
         ' rebuilds every page instead of adding a second set.
         If pnlTabs.Controls.Count > 0 Then
+            Dim lobjOldControls(pnlTabs.Controls.Count - 1) As Control
+            Dim lobjOldControl As Control
+            pnlTabs.Controls.CopyTo(lobjOldControls, 0)
             pnlTabs.Controls.Clear()
+            For Each lobjOldControl In lobjOldControls
+                lobjOldControl.Dispose()
+            Next
         End If
 
         pnlTabs.Controls.Add(objctrlTab)
@@ -320,7 +339,11 @@ Public Class frmSocketMessages
             For Each litem In pobjListView.Items
 
                 lstrString = litem.Text.Trim
-                lobjFile.Write(lstrString & ",")
+                If litem.SubItems.Count > 1 Then
+                    lobjFile.Write(lstrString & ",")
+                Else
+                    lobjFile.Write(lstrString & vbCrLf)
+                End If
                 For lintCount = 1 To litem.SubItems.Count - 1
 
                     lstrString = ""
