@@ -127,6 +127,7 @@ Public Class frmStatus
         Catch exp As Exception
             MessageBox.Show(exp.Message, Me.Text, MessageBoxButtons.OK)
             Me.Cursor = Cursors.Default
+            Exit Sub
         End Try
 
         Me.Cursor = Cursors.Default
@@ -206,9 +207,9 @@ Public Class frmStatus
         mstrPreviousStatus = ctlInheritedList.Items(e.Index).SubItems(3).Text
         ' Equal values mean no pending change until SetSelectedStatus sets mstrCurrentStatus.
         mstrCurrentStatus = mstrPreviousStatus
-        btnEdit.Enabled = True
+        btnEdit.Enabled = (e.NewValue = CheckState.Checked)
         ' Refresh stays off while a row is checked.
-        btnRefresh.Enabled = False
+        btnRefresh.Enabled = Not btnEdit.Enabled
 
     End Sub
 
