@@ -10,8 +10,8 @@ Public Class frmTradingRights
         Me.ctlTradingRights.GetParentForm = Me
         Me.ctlTradingRights.IsMdiChild = True
         Me.ctlTradingRights.ListTradingRights = mobjListTradingRights
-        ' The profile flag is set on the list itself, so the list must be assigned first.
-        Me.ctlTradingRights.ListTradingRights.ProfileVisible = gblnProfiles
+        ' The profile flag is set on the control itself.
+        Me.ctlTradingRights.ProfileVisible = gblnProfiles
     End Sub
 
 #End Region
