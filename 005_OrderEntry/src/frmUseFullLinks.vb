@@ -10,13 +10,12 @@ Public Class frmUseFullLinks
         InitializeComponent()
         mstrURL = pstrURL
         Me.Text = pstrTitle
-        ActivatedWhenShown(Me, AddressOf frmUseFullLinks_Activated)
     End Sub
 
     ''' <summary>
-    ''' Runs on every activation, so the page is loaded again each time the window regains focus.
+    ''' Runs once when the form loads, so the page is loaded a single time.
     ''' </summary>
-    Private Sub frmUseFullLinks_Activated(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Activated
+    Private Sub frmUseFullLinks_Activated(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Load
 
         Me.Cursor = Cursors.WaitCursor
         ctlWebBrowser.Navigate(mstrURL)
