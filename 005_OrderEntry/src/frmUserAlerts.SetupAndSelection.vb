@@ -324,11 +324,12 @@ Partial Public Class frmUserAlerts
             strData = GetDataFromServer(Constants.UserAlertBean.SERVLET_PREADD_USERALERT, strNames, strValues, False, Nothing, False, "")
         Catch ex As Exception
             Me.Cursor = Cursors.Default
+            MessageBox.Show(ex.Message, MyText, MessageBoxButtons.OK, MessageBoxIcon.Error)
             Exit Sub
         End Try
 
         mobjRH = New RecordHelper(strData)
-        ' A nonzero status also leaves the index combo empty.
+        ' A nonzero status leaves the index combo empty and shows the reply's message.
         If (mobjRH.getField(0, 0)) = 0 Then
             If (mobjRH.getField(0, 2)) > 0 Then
                 Dim intIndex As Integer
@@ -341,6 +342,8 @@ Partial Public Class frmUserAlerts
                     cboUAIndexName.Items.Add(objIndexItem)
                 Next
             End If
+        Else
+            MessageBox.Show(mobjRH.getField(0, 1), MyText, MessageBoxButtons.OK, MessageBoxIcon.Error)
         End If
         Me.Cursor = Cursors.Default
     End Sub
