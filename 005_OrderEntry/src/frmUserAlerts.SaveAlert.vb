@@ -437,9 +437,9 @@ Partial Public Class frmUserAlerts
             FillPriceTypeDetailsFromControls(pnlIndexAlert)
         End If
 
-        ' Only derivative and commodities take the symbol from the contract selector. Currency is
-        ' not part of this test, and the match is on the displayed market text.
-        If cboUASegmentId.Text = Constants.General.MKT_DERIVATIVE OrElse cboUASegmentId.Text = Constants.General.MKT_COMMODITIES Then
+        ' Derivative, currency and commodities take the symbol from the contract selector.
+        If cboUASegmentId.Text = Constants.General.MKT_DERIVATIVE OrElse cboUASegmentId.Text = Constants.General.MKT_COMMODITIES OrElse _
+        gobjUtilityEMS.GetMarketId(cboUASegmentId.Text.ToUpper()) = Constants.General.MKT_CURRENCY_VALUE Then
             mobjRecordHelper.setFieldByName(Constants.General.ROW_DATA_START, Constants.UserAlertBean.f_Symbol, ctlContractSelector.Symbol)
         End If
 
