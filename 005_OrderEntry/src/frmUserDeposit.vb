@@ -277,6 +277,9 @@ Public Class frmUserDeposit
                 Catch objException As Exception
 
                     MessageBox.Show(objException.Message, Me.Text, MessageBoxButtons.OK, MessageBoxIcon.Error)
+                    Me.Cursor = System.Windows.Forms.Cursors.Default
+                    Me.Close()
+                    Exit Sub
 
                 End Try
 
@@ -481,6 +484,9 @@ Public Class frmUserDeposit
                 Next
 
                 mtxtDepositAmount(intI).Tag = strTag
+                mtxtDepositAmount(intI).Enabled = True
+                mtxtMultiplicationFactor(intI).Enabled = True
+                mtxtActualDepositAmount(intI).Enabled = True
                 'check if Deposits are allowed to the User
 
                 strCategory = UCase(strTemp).Trim
