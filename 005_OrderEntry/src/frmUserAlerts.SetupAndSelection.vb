@@ -437,4 +437,9 @@ Partial Public Class frmUserAlerts
         Me.Cursor = Cursors.Default
     End Sub
 
+    Private Sub frmUserAlerts_FormClosed(ByVal sender As Object, ByVal e As System.Windows.Forms.FormClosedEventArgs) Handles Me.FormClosed
+        RemoveHandler mobjFrmUserSearch.SelectionFinished, AddressOf ReceiveSelectedUser
+        mobjFrmUserSearch.Dispose()
+    End Sub
+
 End Class

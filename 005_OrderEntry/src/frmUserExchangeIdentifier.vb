@@ -294,6 +294,11 @@ Public Class frmUserExchangeIdentifier
         Me.Close()
     End Sub
 
+    Private Sub frmUserExchangeIdentifier_FormClosed(ByVal sender As Object, ByVal e As System.Windows.Forms.FormClosedEventArgs) Handles Me.FormClosed
+        RemoveHandler mobjFrmUserSearch.SelectionFinished, AddressOf ReceiveSelectedUser
+        mobjFrmUserSearch.Dispose()
+    End Sub
+
     Private Sub SetDataInControls()
 
         ' The login column is read by the literal name "USLOGINID", while the other fields use
@@ -388,6 +393,7 @@ Public Class frmUserExchangeIdentifier
             mobjEditRH = Nothing
             Call ToggleButtonVisibility(False)
             Me.Cursor = Cursors.Default
+            MessageBox.Show(ex.Message, gstrMyTitle, MessageBoxButtons.OK, MessageBoxIcon.Error)
         End Try
     End Sub
 
@@ -422,13 +428,17 @@ Public Class frmUserExchangeIdentifier
             Exit Sub
         End Try
 
-        objRecordHelper = New RecordHelper(lstrResult)
-        ' A status of 0 is success, and the re-fetch also leaves edit mode.
-        If Convert.ToInt16(objRecordHelper.getField(0, 0)) = 0 Then
-            btnFind_Click(Me, New EventArgs)
-        Else
-            MessageBox.Show(objRecordHelper.getField(0, 1), GUI.Constants.MY_TITLE, MessageBoxButtons.OK, MessageBoxIcon.Error)
-        End If
+        Try
+            objRecordHelper = New RecordHelper(lstrResult)
+            ' A status of 0 is success, and the re-fetch also leaves edit mode.
+            If Convert.ToInt16(objRecordHelper.getField(0, 0)) = 0 Then
+                btnFind_Click(Me, New EventArgs)
+            Else
+                MessageBox.Show(objRecordHelper.getField(0, 1), GUI.Constants.MY_TITLE, MessageBoxButtons.OK, MessageBoxIcon.Error)
+            End If
+        Catch ex As Exception
+            MessageBox.Show(ex.Message, GUI.Constants.MY_TITLE, MessageBoxButtons.OK, MessageBoxIcon.Error)
+        End Try
 
     End Sub
 
