@@ -144,7 +144,7 @@ Public Class frmUserMarginDetail
                         ' The deposit count is the third "|" field of the first "~" record. If no
                         ' count is read, it stays 0 and the deposit block is just the header
                         ' records.
-                        If mstrDepositcount.Length >= 2 Then
+                        If mstrDepositcount.Length >= 3 Then
                             mintNoOfDepositDetails = CInt(mstrDepositcount(2))
                         End If
                         ' The deposit block is records 0 through count + HEADER_LENGTH inclusive,
@@ -188,9 +188,9 @@ Public Class frmUserMarginDetail
     Private Shared Function Join(ByRef pstrArray() As String, ByVal pstrJoinString As String, ByVal pintStartIndex As Integer, ByVal pintEndIndex As Integer) As String
         Dim mstrString As New StringBuilder
         Dim i As Integer
-        ' Both indexes are inclusive. If the array is shorter than the end index, or start is past
+        ' Both indexes are inclusive. If the array has no element at the end index, or start is past
         ' end, the result is an empty string.
-        If pstrArray.Length >= pintEndIndex Then
+        If pstrArray.Length > pintEndIndex Then
             For i = pintStartIndex To pintEndIndex
                 If mstrString.Length > 0 Then
                     mstrString.Append(pstrJoinString)
