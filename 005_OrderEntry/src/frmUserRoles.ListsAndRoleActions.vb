@@ -329,12 +329,14 @@ Partial Public Class frmUserRoles
         lstActions.Columns.Add("ACTIONS", 200, HorizontalAlignment.Center)
 
         Dim objSourceAct As Action
-        For Each objSourceAct In mobjActionCollection
-            ' A ListViewItem can belong to only one ListView at a time, so each list gets its own
-            ' Action copy rather than the instance held in mobjActionCollection.
-            Dim objAction As New Action(objSourceAct.ActionId, objSourceAct.Text)
-            lstActions.Items.Add(objAction)
-        Next
+        If Not mobjActionCollection Is Nothing Then
+            For Each objSourceAct In mobjActionCollection
+                ' A ListViewItem can belong to only one ListView at a time, so each list gets its own
+                ' Action copy rather than the instance held in mobjActionCollection.
+                Dim objAction As New Action(objSourceAct.ActionId, objSourceAct.Text)
+                lstActions.Items.Add(objAction)
+            Next
+        End If
 
 
     End Sub
@@ -1112,12 +1114,12 @@ Partial Public Class frmUserRoles
             EnableRoleActionLists(False)
             txtRoleName.Enabled = False
             lstActions.Enabled = False
+            btnEditRole.Enabled = True
         End If
 
         ' The selection is cleared once the role is held in mobjEditRole, so details need a fresh
         ' selection to load again.
         lstRoles.SelectedItems.Clear()
-        btnEditRole.Enabled = True
         Me.Cursor = Windows.Forms.Cursors.Default
     End Sub
 
