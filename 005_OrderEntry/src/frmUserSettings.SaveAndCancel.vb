@@ -16,7 +16,7 @@ Partial Public Class frmUserSettings
 
     Private Sub btnSave_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles btnSave.Click
         ' Any exception in this block, such as non-numeric text reaching CType, CInt, CDbl or
-        ' Int64.Parse, lands in the empty Catch: no message is shown and the window stays open.
+        ' Int64.Parse, lands in the Catch: its message is shown and the window stays open.
         Try
             ' This flag is set before any check, so it stays True even when a check below stops
             ' the save.
@@ -143,8 +143,8 @@ Partial Public Class frmUserSettings
                 End If
             End If
             If IsNumeric(gstrMinOrderQuantity) Then
-                If gblnUseDefaultQuantity AndAlso CType(gstrMinOrderQuantity, Int64) <> 0 AndAlso glngDefaultQuantity > CType(gstrMinOrderQuantity, Int64) Then
-                    MessageBox.Show("Default order Quantity should be less than or equal to Minimum order quantity")
+                If gblnUseDefaultQuantity AndAlso CType(gstrMinOrderQuantity, Int64) <> 0 AndAlso glngDefaultQuantity < CType(gstrMinOrderQuantity, Int64) Then
+                    MessageBox.Show("Default order Quantity should be greater than or equal to Minimum order quantity")
                     txtDefaultQty.Focus()
                     Exit Sub
                 End If
@@ -332,15 +332,11 @@ Partial Public Class frmUserSettings
             Else
                 InheritedList.InheritedList.ListColorController = New MyColorConfiguration.ColorController(gobjUtilityLoginDetails.UserId, System.Windows.Forms.Application.StartupPath, False)
             End If
-            ' The success message appears before the floating-indices refresh and the
-            ' user-settings save. If either of those throws, the user has already seen success,
-            ' and the window stays open.
+            ' The success message is shown only after every save step below has returned.
             If gblnLDBAll = True OrElse gblnLDBSelf = True Then
                 SaveOnGlobalLevelSQL()
-                MessageBox.Show("Successfully saved the record", gstrMyTitle)
             Else
                 SaveOnGlobalLevel()
-                MessageBox.Show("Successfully saved the record", gstrMyTitle)
             End If
             If gfrmMDIMain IsNot Nothing Then
                 gfrmMDIMain.ShowFloatingIndicesPnl()
@@ -354,8 +350,10 @@ Partial Public Class frmUserSettings
             End If
             ' Close is reached only when every check passed and every save step returned without
             ' throwing.
+            MessageBox.Show("Successfully saved the record", gstrMyTitle)
             Me.Close()
         Catch ex As Exception
+            MessageBox.Show(ex.Message, gstrMyTitle, MessageBoxButtons.OK, MessageBoxIcon.Error)
         End Try
     End Sub
 
