@@ -340,8 +340,11 @@ Partial Public Class frmUserSettings
         RemoveHandler txtMaxOrderValue.KeyPress, AddressOf Utilities.UtilityKeyEvents.TextBox_Numeric_KeyPress
         RemoveHandler txtTickerNoOfPanels.KeyPress, AddressOf Utilities.UtilityKeyEvents.TextBox_Numeric_KeyPress
         RemoveHandler txtDefaultDQ.KeyPress, AddressOf Utilities.UtilityKeyEvents.TextBox_Numeric_KeyPress
+        RemoveHandler txtDQPercentage.KeyPress, AddressOf Utilities.UtilityKeyEvents.TextBox_Numeric_KeyPress
         RemoveHandler txtDefaultPrice.KeyPress, AddressOf Utilities.UtilityKeyEvents.TextBox_Numeric_KeyPress
+        RemoveHandler txtDefaultProtectionPrice.KeyPress, AddressOf Utilities.UtilityKeyEvents.TextBox_Numeric_KeyPress
         RemoveHandler txtDefaultQty.KeyPress, AddressOf Utilities.UtilityKeyEvents.TextBox_Numeric_KeyPress
+        RemoveHandler txtHighlightedDecimal.KeyPress, AddressOf Utilities.UtilityKeyEvents.TextBox_Numeric_KeyPress
 
     End Sub
 
