@@ -375,6 +375,8 @@ Partial Public Class frmUserSettings
                 mobjRecordHelper = Nothing
             End If
         Catch ex As Exception
+            mobjRecordHelper = Nothing
+            MessageBox.Show(ex.Message, Me.Text, MessageBoxButtons.OK, MessageBoxIcon.Error)
         Finally
             If mobjStreamReader IsNot Nothing Then
                 mobjStreamReader.Close()
@@ -473,7 +475,14 @@ Partial Public Class frmUserSettings
 
         ' The old tabs are removed before the new ones are built, so tabs from the previous form
         ' never mix with the current one.
+        Dim loldPages As New System.Collections.Generic.List(Of TabPage)
+        For Each loldPage As TabPage In tabColorCustomization.TabPages
+            loldPages.Add(loldPage)
+        Next
         tabColorCustomization.TabPages.Clear()
+        For Each loldPage As TabPage In loldPages
+            loldPage.Dispose()
+        Next
         System.Windows.Forms.Application.DoEvents()
 
         Me.SuspendLayout()
