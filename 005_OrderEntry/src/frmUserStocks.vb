@@ -125,6 +125,7 @@ Public Class frmUserStocks
         Catch objExp As Exception
             Me.Cursor = Cursors.Default
             MessageBox.Show(objExp.Message, Me.Text, MessageBoxButtons.OK, MessageBoxIcon.Error)
+            Return False
         End Try
         Dim strMessages() As String = strValue.Split("~"c)
         If strMessages.Length > 0 Then
@@ -267,8 +268,10 @@ Public Class frmUserStocks
                 Call btnFind.PerformClick()
             End If
         Catch Exp As Exception
-            ' Failures are only traced, and no message is shown to the user.
+            ' Failures are traced and shown to the user.
             Trace.WriteLine("frmUserStocks btnSquareOff_Click Exception = " + Exp.Message)
+            Me.Cursor = Cursors.Default
+            MessageBox.Show(Exp.Message, Me.Text, MessageBoxButtons.OK, MessageBoxIcon.Error)
         Finally
             Me.Cursor = Cursors.Default
         End Try
@@ -354,6 +357,8 @@ Public Class frmUserStocks
             End If
         Catch Exp As Exception
             Trace.WriteLine("frmUserStocks btnSquareoffAll_Click Exception = " + Exp.Message)
+            Me.Cursor = Cursors.Default
+            MessageBox.Show(Exp.Message, Me.Text, MessageBoxButtons.OK, MessageBoxIcon.Error)
         Finally
             Me.Cursor = Cursors.Default
         End Try
