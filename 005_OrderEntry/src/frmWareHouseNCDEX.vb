@@ -78,7 +78,7 @@ Partial Public Class frmWareHouseNCDEX
                     Me.ctlInheritedList.Columns(4).Width = 0
                     Me.ctlInheritedList.Columns(5).Width = 0
                     If Me.ctlInheritedList.Items.Count > 0 Then
-                        EnableDisableButtons()
+                        Me.btnClearAll.Enabled = True
                     End If
 
                     ' Rows 0 to 4 are header rows and records start at row 5, so a count of 3
@@ -90,11 +90,11 @@ Partial Public Class frmWareHouseNCDEX
                         strSymbol = mobjRecordHelper.getField(lngCounter, 2)
                         strLocation = mobjRecordHelper.getField(lngCounter, 3)
                         strId = mobjRecordHelper.getField(lngCounter, 5)
-                        ' The key is field 1 & "," & field 3. ShowWareHouseDetails rebuilds it
-                        ' from list sub-items 1 and 3, so both places must use the same fields and
-                        ' separator.
-                        strSymbolName = strLocationName & "," & strLocation
-                        objWarehouseDetail = New WarehouseDetails(strSeries, strLocation, strLocationName, strSymbol, strId)
+                        ' The key is field 1 & "," & field 3 & "," & field 2. ShowWareHouseDetails
+                        ' rebuilds it from list sub-items 1, 3 and 2, so both places must use the
+                        ' same fields and separator.
+                        strSymbolName = strLocationName & "," & strLocation & "," & strSymbol
+                        objWarehouseDetail = New WarehouseDetails(strId, strLocationName, strSymbol, strSeries, mobjRecordHelper.getField(lngCounter, 4))
                         ' Hashtable.Add throws on a repeated key. The catch then reports it, and
                         ' later rows are not stored although the list is already filled.
                         mobjWarehouseDetails.Add(strSymbolName, objWarehouseDetail)
@@ -242,7 +242,7 @@ Partial Public Class frmWareHouseNCDEX
         For Each lstView In Me.ctlInheritedList.SelectedItems
             strLocation = lstView.SubItems(1).Text
             strSeries = lstView.SubItems(3).Text
-            strSymbolName = strLocation & "," & strSeries
+            strSymbolName = strLocation & "," & strSeries & "," & lstView.SubItems(2).Text
         Next
 
         ' VB compares a Nothing string as equal to "", so having no selection skips the lookup.
