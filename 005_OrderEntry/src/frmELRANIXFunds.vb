@@ -11,6 +11,7 @@ Public Class frmELRANIXFunds
     ''' </summary>
     Dim mstrReportUrl As String = "http://" & HTTPRequestHelper.HTTPHelper.ServerCurrent & "/"
     Dim mblnOpenReportsInBrowser As Boolean
+    Dim mblnPageLoaded As Boolean
 
 #Region " Windows Form Designer generated code "
 
@@ -59,8 +60,10 @@ Public Class frmELRANIXFunds
     End Sub
 
     Private Sub frmELRANIXFunds_Activated(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Activated
-        ' This runs on every activation, so returning to the form navigates again.
+        ' This runs on every activation; the page is navigated only on the first one.
         If mblnOpenReportsInBrowser = False Then
+            If mblnPageLoaded Then Exit Sub
+            mblnPageLoaded = True
             Me.Cursor = Cursors.WaitCursor
             ctlWebBrowser.Navigate(mstrReportUrl)
             Me.Cursor = Cursors.Default

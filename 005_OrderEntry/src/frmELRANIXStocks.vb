@@ -11,6 +11,7 @@ Public Class frmELRANIXStocks
     ''' </summary>
     Dim mstrReportUrl As String = "http://" & HTTPRequestHelper.HTTPHelper.ServerCurrent & "/"
     Dim mblnOpenReportsInBrowser As Boolean
+    Dim mblnPageLoaded As Boolean
 #Region " Windows Form Designer generated code "
 
     Public Sub New()
@@ -58,8 +59,10 @@ Public Class frmELRANIXStocks
     End Sub
 
     Private Sub frmELRANIXStocks_Activated(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Activated
-        ' Activated fires each time the form regains focus, so the page reloads then too.
+        ' Activated fires each time the form regains focus; the page is navigated only the first time.
         If mblnOpenReportsInBrowser = False Then
+            If mblnPageLoaded Then Exit Sub
+            mblnPageLoaded = True
             Me.Cursor = Cursors.WaitCursor
             ctlWebBrowser.Navigate(mstrReportUrl)
             Me.Cursor = Cursors.Default

@@ -21,6 +21,7 @@ Partial Public Class frmExchangeAdminReport
 
     Dim mstrReportUrl As String
     Dim mblnOpenReportsInBrowser As Boolean
+    Dim mblnPageLoaded As Boolean
     Dim lobjAppReader As New System.Configuration.AppSettingsReader
     Dim o = Nothing
     Dim ie As InternetExplorerClass
@@ -41,11 +42,13 @@ Partial Public Class frmExchangeAdminReport
     End Sub
 
     ''' <summary>
-    ''' Activated fires each time the form regains focus, so the report is navigated again on every
-    ''' activation.
+    ''' Activated fires each time the form regains focus, so the embedded report is navigated only on
+    ''' the first activation.
     ''' </summary>
     Private Sub frmReportsClient_Activated(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Activated
         If mblnOpenReportsInBrowser = False Then
+            If mblnPageLoaded Then Exit Sub
+            mblnPageLoaded = True
             Me.Cursor = Cursors.WaitCursor
             Try
                 Dim tmp As Object = Nothing

@@ -15,6 +15,7 @@ Public Class frmReportHistory
     ' settings and is shown in the WebBrowser control or in IE.
     Private mstrReportUrl As String
     Private mblnOpenReportsInBrowser As Boolean
+    Private mblnPageLoaded As Boolean
 
     Private Sub frmReportHistory_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
         Dim lobjAppReader As New AppSettingsReader
@@ -30,6 +31,8 @@ Public Class frmReportHistory
 
     Private Sub frmReportHistory_Activated(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Activated
         If mblnOpenReportsInBrowser = False Then
+            If mblnPageLoaded Then Exit Sub
+            mblnPageLoaded = True
             Me.Cursor = Cursors.WaitCursor
             ctlWebBrowser.Navigate(mstrReportUrl)
             Me.Cursor = Cursors.Default

@@ -21,6 +21,7 @@ Public Class frmReportPortFolio
     ' The html display can be done in WebBrowser control or IE
     Private mstrReportUrl As String
     Private mblnOpenReportsInBrowser As Boolean
+    Private mblnPageLoaded As Boolean
 
 
     ''' <summary>
@@ -40,12 +41,14 @@ Public Class frmReportPortFolio
     End Sub
 
     ''' <summary>
-    ''' This runs on every activation, so the report reloads, or IE is started again, each time the
-    ''' window regains focus.
+    ''' This runs on every activation; the report is navigated only on the first one, while IE is
+    ''' started again each time the window regains focus.
     ''' </summary>
     Private Sub frmReportPortFolio_Activated(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Activated
         ' Navigate to the URL specified as reportUrl
         If mblnOpenReportsInBrowser = False Then
+            If mblnPageLoaded Then Exit Sub
+            mblnPageLoaded = True
             Me.Cursor = Cursors.WaitCursor
             ctlWebBrowser.Navigate(mstrReportUrl)
             Me.Cursor = Cursors.Default

@@ -19,6 +19,7 @@ Public Class frmReportsAdmin
     ' The html display can be done in WebBrowser control or IE
     Private mstrReportUrl As String
     Private mblnOpenReportsInBrowser As Boolean
+    Private mblnPageLoaded As Boolean
 
     ''' <summary>
     ''' The setting is read before the URL is built. If the key is missing or not a Boolean, the
@@ -37,12 +38,14 @@ Public Class frmReportsAdmin
     End Sub
 
     ''' <summary>
-    ''' This runs on every activation, so the report reloads, or IE is started again, each time the
-    ''' window regains focus.
+    ''' This runs on every activation; the report is navigated only on the first one, while IE is
+    ''' started again each time the window regains focus.
     ''' </summary>
     Private Sub frmReportsAdmin_Activated(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Activated
         ' Navigate to the URL specified as reportUrl
         If mblnOpenReportsInBrowser = False Then
+            If mblnPageLoaded Then Exit Sub
+            mblnPageLoaded = True
             Me.Cursor = Cursors.WaitCursor
             ctlWebBrowser.Navigate(mstrReportUrl)
             Me.Cursor = Cursors.Default

@@ -20,6 +20,7 @@ Public Class frmReportsClient
     ' The html display can be done in WebBrowser control or IE
     Private mstrReportUrl As String
     Private mblnOpenReportsInBrowser As Boolean
+    Private mblnPageLoaded As Boolean
 
     ''' <summary>
     ''' The setting is read before the URL is built. If the key is missing or not a Boolean, the
@@ -38,11 +39,13 @@ Public Class frmReportsClient
     End Sub
 
     ''' <summary>
-    ''' This runs on every activation, so the report reloads each time the window regains focus.
+    ''' This runs on every activation, but the report is navigated only on the first one.
     ''' </summary>
     Private Sub frmReportsClient_Activated(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Activated
         ' Navigate to the URL specified as reportUrl
         If mblnOpenReportsInBrowser = False Then
+            If mblnPageLoaded Then Exit Sub
+            mblnPageLoaded = True
             Me.Cursor = Cursors.WaitCursor
             Try
                 Dim lobjNothing As Object = Nothing

@@ -20,6 +20,7 @@ Public Class frmWebSite
 
     Private mstrReportUrl As String
     Private mblnOpenReportsInBrowser As Boolean
+    Private mblnPageLoaded As Boolean
 
     'Form Load
     Private Sub frmWebSite_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
@@ -37,11 +38,13 @@ Public Class frmWebSite
 
     End Sub
     ''' <summary>
-    ''' Activated fires each time the form regains focus, so the page is navigated again on every
-    ''' return to it.
+    ''' Activated fires each time the form regains focus, so the embedded page is navigated only on
+    ''' the first activation.
     ''' </summary>
     Private Sub frmWebSite_Activated(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Activated
         If mblnOpenReportsInBrowser = False Then
+            If mblnPageLoaded Then Exit Sub
+            mblnPageLoaded = True
 
             Me.Cursor = Cursors.WaitCursor
             ctlWebBrowser.Navigate(mstrReportUrl)
