@@ -132,11 +132,11 @@ Partial Public Class frmtoolbar
                     Else
                         ' Bottom dock leaves one pixel between the toolbar and the bottom of the
                         ' working area of the screen that holds the form's old corner.
-                        .Top = System.Windows.Forms.Screen.GetWorkingArea(i).Height - (.Height + 1)
+                        .Top = System.Windows.Forms.Screen.GetWorkingArea(i).Bottom - (.Height + 1)
                     End If
                     ' The form keeps its left position unless its right edge would run past the
                     ' working area.
-                    .Left = Math.Min(.Left, System.Windows.Forms.Screen.GetWorkingArea(i).Width - (.Width + 1))
+                    .Left = Math.Min(.Left, System.Windows.Forms.Screen.GetWorkingArea(i).Right - (.Width + 1))
                 Case DockPosition.Left, DockPosition.Right
                     currDockStyle = DockStyle.Vertical
                     LblMove.Dock = System.Windows.Forms.DockStyle.Top
@@ -668,7 +668,9 @@ Partial Public Class frmtoolbar
             arrLsvs = Nothing
             GC.Collect()
         Catch objException As Exception
-            Debug.WriteLine("Error While Calling Export Form for " & CType(frm, GUI.cmpForm).Text & objException.Message.ToString)
+            Dim strFormText As String = ""
+            If Not frm Is Nothing Then strFormText = frm.Text
+            Debug.WriteLine("Error While Calling Export Form for " & strFormText & objException.Message.ToString)
         End Try
 
     End Sub
