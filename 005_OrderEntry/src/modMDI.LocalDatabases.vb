@@ -311,11 +311,11 @@ Partial Module modMDI
                         End While
 
                         objReader.Close()
-                        If Not objCmd Is Nothing Then objCmd.Dispose()
 
                         objReader = Nothing
                     End If
 
+                    If Not objCmd Is Nothing Then objCmd.Dispose()
                     objCmd = Nothing
                 End Try
             End If
@@ -463,6 +463,7 @@ Partial Module modMDI
         For intCntr = intFillArrayLastIndex To intFillArrayLastIndex + intWithArrayLastIndex - 1
             parrFillArray(intCntr) = parrWithArray(intCntr - intFillArrayLastIndex)
         Next
+        Return True
     End Function
 
     ''' <summary>
@@ -521,6 +522,7 @@ Partial Module modMDI
                 modMDI.Putfocus(gfrmMDIMain.ActiveMdiChild.Handle)
             End If
         End If
+        Return blnShifted
     End Function
     ''' <summary>
     ''' Cycles focus through the popups by their Tag, which isTopmostFormVisible(True) numbers 1 to
@@ -576,7 +578,7 @@ Partial Module modMDI
                                     If pblnCalledFrmPOPUP Then
                                         If Not gfrmMDIMain.ActiveMdiChild Is Nothing Then
                                             Putfocus(gfrmMDIMain.ActiveMdiChild.Handle)
-                                            Exit Function
+                                            Return blnAnyVisible
                                         End If
                                     End If
                                     intTabIndex = 1
