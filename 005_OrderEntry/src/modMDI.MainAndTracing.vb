@@ -258,6 +258,7 @@ Partial Module modMDI
         Dim mainthread As New System.Threading.Thread(AddressOf MainProcess)
         mainthread.Priority = ThreadPriority.Highest
         mainthread.Name = "Main Thread"
+        mainthread.SetApartmentState(ApartmentState.STA)
         ' Main returns at once; MainProcess runs the message loop on this thread.
         mainthread.Start()
 
