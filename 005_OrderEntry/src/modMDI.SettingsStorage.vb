@@ -277,7 +277,7 @@ Partial Module modMDI
 
             lblnHasSubUsers = lobjUserForLogin.CheckForUsersWithOwnerId(gobjUserTransConn)
 
-            lstrSubUsersBackOfficeIds = lobjUserForLogin.SubUsersLoginIds
+            lstrSubUsersBackOfficeIds = lobjUserForLogin.SubUsersBackOfficeIds
             lstrSubUsersLoginIds = lobjUserForLogin.SubUsersLoginIds
             larrSubUserDetailsForSmartSearch = lobjUserForLogin.SubUserDetailsForSmartSearch
             lstrSubUsersIds = lobjUserForLogin.SubUsersIds
