@@ -18,8 +18,7 @@ Partial Module modMDI
     ''' Reads the logged-in user's saved settings into the module globals and into shared fields on
     ''' the order-entry, report, market-watch and ticker classes. gobjSQLLiteUserScreenFieldsCon,
     ''' gobjUtilityLoginDetails and gfrmMDIMain must be set before this is called. Any exception is
-    ''' swallowed, so a failure partway leaves the earlier settings loaded and the later ones at
-    ''' their previous values.
+    ''' written to the trace log, and the later settings keep their previous values.
     ''' </summary>
     Public Sub GetUserSettings()
         Try
@@ -161,9 +160,9 @@ Partial Module modMDI
                 WindowsLocationAndSize = Nothing
             End If
         Catch objException As Exception
-            ' Errors go only to debug output. The caller is not told, and the login goes on with
-            ' whatever settings were loaded.
-            Debug.WriteLine("Error in GetUserSettings : " & objException.Message)
+            ' Errors go to the trace log and are not passed on: the call sits in the middle of the
+            ' login, which goes on with whatever settings were loaded.
+            Trace.WriteLine("Error in GetUserSettings : " & objException.Message)
         Finally
         End Try
     End Sub
