@@ -295,8 +295,10 @@ Partial Module modMDI
                 ' This docks the first content of the manager, which is the one just added only if
                 ' the manager had no contents before.
                 pobjdockmanger.Contents.Item(0).Docked = True
-                ' Handlers are attached on every call, so repeated calls on the same manager
-                ' attach them again.
+                ' Handlers are detached before being attached, so repeated calls on the same
+                ' manager leave only one of each.
+                RemoveHandler pobjdockmanger.ContextMenu, AddressOf OnDockPnlContextMenu
+                RemoveHandler pobjdockmanger.ContentHiding, AddressOf OnDockPnlContentHiding
                 AddHandler pobjdockmanger.ContextMenu, AddressOf OnDockPnlContextMenu
                 AddHandler pobjdockmanger.ContentHiding, AddressOf OnDockPnlContentHiding
 
