@@ -159,8 +159,10 @@ Partial Module modMDI
             For i = 0 To stryIPPorts.Length - 1
                 ' strPorts starts as Nothing, so a comma is added only before the second and later
                 ' ports.
-                If strPorts IsNot Nothing Then strPorts &= ","
-                strPorts = strPorts & stryIPPorts(i).Split(":"c)(1)
+                If stryIPPorts(i).Contains(":") Then
+                    If strPorts IsNot Nothing Then strPorts &= ","
+                    strPorts = strPorts & stryIPPorts(i).Split(":"c)(1)
+                End If
             Next
             ' The default is returned only when the joined ports are blank, as for a single
             ' "host:" entry. "a:,b:" yields "," and is returned as is.
@@ -350,6 +352,7 @@ Partial Module modMDI
                 End If
 
                 findSearchedScriptSearchForm = New Search.frmSearchContracts
+                pobjSearchFormObject = findSearchedScriptSearchForm
                 If Not pobjMdiParent Is Nothing Then
                     findSearchedScriptSearchForm.MdiParent = pobjMdiParent
                 End If
