@@ -351,7 +351,7 @@ Public Class Database
                 If Not lobjDatab.IsDbOpen Then
                     REM    /* if we do have an entry for a group of databases in our hash table */
                     REM    /* but the database is closed, open it again */
-                    If lobjDatab.OpenDB(pstrName) Then
+                    If Not lobjDatab.OpenDB(pstrName) Then
                         Debug.WriteLine("Prob with open database")
                     End If
                 End If
@@ -490,11 +490,13 @@ Public Class Database
             sqlr.Close()
             sqlr = Nothing
         End Try
+        If Not sqlr Is Nothing Then sqlr.Close()
         ' Fields are read back for every table from the result columns' .NET types, with no key
         ' flags.
         For Each strTableName As String In mTableHash.Keys
             LoadTableFields(CType(mTableHash(strTableName), Table))
         Next
+        Return True
     End Function
 
 
