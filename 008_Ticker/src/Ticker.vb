@@ -27,6 +27,7 @@ Public Class Ticker
     Private mintTextTop As Integer = 0
     Private mintTextBottom As Integer = Me.Height
     Private mobjGraphics As Graphics
+    Private ReadOnly mobjGraphicsLock As New Object
     Private mlngDelay As Long
     Private mlngXDelta As Long
     Private mlngCurrentX As Long
@@ -41,6 +42,7 @@ Public Class Ticker
 
         If mobjMoveThread Is Nothing Then
             mobjMoveThread = New System.Threading.Thread(AddressOf MoveTicker)
+            mobjMoveThread.IsBackground = True
             mobjMoveThread.Start()
 
         End If
@@ -51,6 +53,7 @@ Public Class Ticker
             Catch ex As Exception
                 mobjMoveThread = Nothing
                 mobjMoveThread = New System.Threading.Thread(AddressOf MoveTicker)
+                mobjMoveThread.IsBackground = True
                 mobjMoveThread.Start()
             End Try
         End If
@@ -91,10 +94,11 @@ Public Class Ticker
 
                 If mData Then
 
-                    While (Not ((-1 * mlngCurrentX) > intRightBoundary And mblnMove))
+                    While (Not ((-1 * mlngCurrentX) > intRightBoundary) And mblnMove)
 
                         intRightBoundary = 0
                         Dim i As Integer
+                        SyncLock mobjGraphicsLock
                         For i = 0 To mclsData.Length - 1
 
                             sizei = mobjGraphics.MeasureString(mclsData(i).DisplaySymbol, mobjFont)
@@ -116,6 +120,7 @@ Public Class Ticker
                             intRightBoundary += 8
 
                         Next
+                        End SyncLock
                         mlngCurrentX = mlngCurrentX - mlngXDelta
                         System.Threading.Thread.Sleep(mlngDelay)
                     End While
@@ -261,11 +266,16 @@ Public Class Ticker
     End Sub
 
     Private Sub Ticker_Resize(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Resize
-        mobjGraphics = Nothing
-        mobjGraphics = Me.CreateGraphics()
-        If Not bgUpColor Is Nothing Then
-            mobjGraphics.FillRectangle(bgColor, 0, 0, Me.Width, Me.Height)
-        End If
+        SyncLock mobjGraphicsLock
+            If Not mobjGraphics Is Nothing Then
+                mobjGraphics.Dispose()
+            End If
+            mobjGraphics = Nothing
+            mobjGraphics = Me.CreateGraphics()
+            If Not bgColor Is Nothing Then
+                mobjGraphics.FillRectangle(bgColor, 0, 0, Me.Width, Me.Height)
+            End If
+        End SyncLock
     End Sub
 
 End Class
