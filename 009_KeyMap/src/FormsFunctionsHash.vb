@@ -109,8 +109,7 @@ Public Class FormsFunctionsHash
                     If theFormColumnMapHash.Contains(theFormColumnMap.FormName.Trim.ToUpper) Then
                         theColumnHash = CType(theFormColumnMapHash(theFormColumnMap.FormName.Trim.ToUpper), System.Collections.Hashtable)
                         ' Hashtable.Add throws on a repeated CommonColumnName within one form.
-                        ' The Catch below then ends the loop and a partly filled hash is
-                        ' returned.
+                        ' The Catch below then ends the loop and Nothing is returned.
                         theColumnHash.Add(theFormColumnMap.CommonColumnName, theFormColumnMap)
                     Else
                         theColumnHash = New Hashtable
@@ -121,14 +120,13 @@ Public Class FormsFunctionsHash
                     theColumnHash = Nothing
                 End While
                 ' Callers get Nothing rather than an empty table when there are no rows. They
-                ' also get Nothing when the reader is Nothing or an error occurs before the
-                ' hash is created.
+                ' also get Nothing when the reader is Nothing or an error occurs.
                 If theFormColumnMapHash.Count = 0 Then theFormColumnMapHash = Nothing
             End If
         Catch ex As Exception
-            ' Errors only reach debug output. The caller still receives whatever was built so
-            ' far.
+            ' Errors only reach debug output. The caller then receives Nothing.
             Debug.WriteLine("Error in KeyMap.Classes.GetFormColumnHash : " & ex.Message)
+            theFormColumnMapHash = Nothing
         Finally
             If Not dataReader Is Nothing Then
                 While dataReader.Read()
@@ -359,6 +357,7 @@ Public MustInherit Class ATable
         If intCount <= 0 Then
             MessageBox.Show("Records is not saved", "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
         End If
+        Return intCount > 0
     End Function
 
     ''' <summary>
