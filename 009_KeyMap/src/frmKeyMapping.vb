@@ -132,7 +132,7 @@ Public Class frmKeyMapping
 
 #Region "Tree List Events"
     Private Sub tlvKeyMap_KeyDown(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles tlvKeyMap.KeyDown
-        If (e.KeyCode = Keys.Enter) Then
+        If (e.KeyCode = Keys.Enter) AndAlso tlvKeyMap.SelectedItems.Count > 0 Then
             ' Needs a selected row, otherwise index 0 does not exist.
             Dim objItem As TreeListViewItem = tlvKeyMap.SelectedItems(0)
             objItem.BeginEdit(1)
