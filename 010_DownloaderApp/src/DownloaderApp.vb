@@ -26,8 +26,11 @@ Public Class frmDownloadUpdates
             btnCheckForUpdate.Enabled = False
             btnUpdate.Enabled = False
             larrDownloadDetails = mobjDownloadUpdates.UpdateFiles(larrDownloadDetails)
+            UpdateView(larrDownloadDetails)
             btnCheckForUpdate.Enabled = False
             btnUpdate.Enabled = False
+            ' Started once the dialog runs, as Application.Exit during Load fails under ShowDialog.
+            Me.BeginInvoke(New MethodInvoker(AddressOf StartApplicationExe))
         End If
     End Sub
 
@@ -85,9 +88,14 @@ Public Class frmDownloadUpdates
 
     Private Sub CheckForUpdate()
         Dim lobjResult As ArrayList
-        btnUpdate.Enabled = False
         lobjResult = mobjDownloadUpdates.CheckForUpdates()
-        UpdateView(lobjResult)
+        ' The window may have been closed meanwhile, which destroys its handle.
+        If Me.IsHandleCreated Then Me.Invoke(New Action(Of ArrayList)(AddressOf ShowCheckResult), lobjResult)
+    End Sub
+
+    Private Sub ShowCheckResult(ByVal pobjResult As ArrayList)
+        btnUpdate.Enabled = False
+        UpdateView(pobjResult)
         btnUpdate.Enabled = True
         ' Check stays disabled after a check. Only a finished update enables it again.
         btnCheckForUpdate.Enabled = False
@@ -105,13 +113,21 @@ Public Class frmDownloadUpdates
 
     Private Sub UpdateFiles()
         Dim lstrSelectedFiles As New ArrayList
+        Me.Invoke(New Action(Of ArrayList)(AddressOf CollectCheckedFiles), lstrSelectedFiles)
+        lstrSelectedFiles = mobjDownloadUpdates.UpdateFiles(lstrSelectedFiles)
+        If Me.IsHandleCreated Then Me.Invoke(New Action(Of ArrayList)(AddressOf ShowUpdateResult), lstrSelectedFiles)
+    End Sub
+
+    Private Sub CollectCheckedFiles(ByVal pobjSelectedFiles As ArrayList)
         Dim lstrFile As ListViewItem
         For Each lstrFile In lvwDetails.CheckedItems
             ' The cast holds because UpdateView adds every row as a FileInfoItem.
-            lstrSelectedFiles.Add(CType(lstrFile, FileInfoItem).DownloadFileDetials)
+            pobjSelectedFiles.Add(CType(lstrFile, FileInfoItem).DownloadFileDetials)
         Next
-        lstrSelectedFiles = mobjDownloadUpdates.UpdateFiles(lstrSelectedFiles)
-        UpdateView(lstrSelectedFiles)
+    End Sub
+
+    Private Sub ShowUpdateResult(ByVal pobjSelectedFiles As ArrayList)
+        UpdateView(pobjSelectedFiles)
         Me.Cursor = Cursors.Default
         btnCheckForUpdate.Enabled = True
         btnUpdate.Enabled = False
@@ -143,14 +159,17 @@ Public Class frmDownloadUpdates
         End If
     End Sub
     Private Sub UpdateView(ByRef pobjCollection As ArrayList)
-        ' Any failure is swallowed, so the list may show only part of the collection, or nothing.
+        ' Any failure is reported, and the list may show only part of the collection, or nothing.
         Try
             lvwDetails.Items.Clear()
+            ' Nothing means no list was made (a failed check or update), so there is nothing to show.
+            If pobjCollection Is Nothing Then Exit Sub
             Dim obj As DownloadFileDetails
             For Each obj In pobjCollection
                 lvwDetails.Items.Add(New FileInfoItem(obj))
             Next
         Catch ex As Exception
+            MessageBox.Show(ex.Message, "", MessageBoxButtons.OK, MessageBoxIcon.Error)
         End Try
     End Sub
 End Class
