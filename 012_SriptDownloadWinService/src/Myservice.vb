@@ -68,7 +68,8 @@ Public Class Myservice
             Dim objDownload As New clsDownload
             objDownload.InitializeDownload()
         Catch ex As Exception
-
+            Me.EventLog.WriteEntry(ex.ToString(), System.Diagnostics.EventLogEntryType.Error)
+            Throw
         End Try
 
     End Sub
