@@ -52,7 +52,9 @@ Public Class clsDownload
                 mRenmeRioAppPath = StrSettings(5)
             End If
         Catch ex As Exception
-
+            WriteLog("Error in Reading Settings:" & System.DateTime.Now.ToString)
+            WriteLog("Error in Reading Settings:" & ex.Message.ToString)
+            mRenmeRioAppPath = Nothing
         Finally
             If Not IOFileStream Is Nothing Then IOFileStream.Close()
             If Not IOStreamReader Is Nothing Then IOStreamReader.Close()
@@ -186,7 +188,7 @@ Public Class clsDownload
     End Function
 
     Private Sub CloseThread()
-        If Not mDowunloadThread Is Nothing Then
+        If Not mDowunloadThread Is Nothing AndAlso mDowunloadThread Is System.Threading.Thread.CurrentThread Then
             mDowunloadThread.Abort()
             mDowunloadThread = Nothing
         End If
