@@ -71,7 +71,12 @@ Public Class MyToolTipController
         cmComm.Connection = mobjconnection
         cmComm.CommandText = strQuery
         drReader = cmComm.ExecuteReader()
-        GetClassTT(drReader)
+        Try
+            GetClassTT(drReader)
+        Finally
+            drReader.Close()
+            cmComm.Connection.Close()
+        End Try
         ' Created after loading, so it starts empty before any form registers on-demand controls.
         mHashControlHandles = New MyControlHandles
     End Sub
@@ -295,6 +300,7 @@ Public Class MyToolTipController
             If Not mobjTooltipOnDemand Is Nothing Then
                 mobjTooltipOnDemand.Destroy()
                 mobjTooltipOnDemand = Nothing
+                mobjPopupTimer.Enabled = False
             End If
             If mHashControlHandles.ContainsKey(objRetControl.Handle.ToInt32) Then
                 objTTdata = mHashControlHandles.Item(objRetControl.Handle.ToInt32)
