@@ -96,7 +96,7 @@ Partial Module modMDI
     Public gblnUseForceFullReconnect As Boolean = True
     Public gblnShowOrderSent As Boolean = True
 
-    Public Declare Function GetInputState Lib "user32" () As Long
+    Public Declare Function GetInputState Lib "user32" () As Integer
     Private wc As WindowContent
 
     Public gfrmMDIMain As frmMDI

@@ -48,7 +48,7 @@ Public Class cmpForm
     Private Const HTCAPTION As Short = 2
     Private Const WM_NCLBUTTONDOWN As Short = 161
 
-    Private Declare Function GetInputState Lib "user32" () As Long
+    Private Declare Function GetInputState Lib "user32" () As Integer
     Private Declare Function ReleaseCapture Lib "user32" () As Integer
     Private Declare Function SendMessage Lib "user32" Alias "SendMessageA" (ByVal hwnd As Integer, ByVal wMsg As Integer, ByVal wParam As Integer, ByRef lParam As Integer) As Integer
     Private Declare Function LockWindowUpdate Lib "User32" (ByVal hWnd As IntPtr) As Long
@@ -134,9 +134,9 @@ Public Class cmpForm
         Catch ex As Exception
         End Try
 
-        ' Exits when all three stay -1, as when FormBackColorR is missing; mobjBackColor then
+        ' Exits when any component stays -1, as when a key is missing; mobjBackColor then
         ' keeps Color.Empty.
-        If lintBackColorR < 0 AndAlso lintBackColorG < 0 AndAlso lintBackColorB < 0 Then
+        If lintBackColorR < 0 OrElse lintBackColorG < 0 OrElse lintBackColorB < 0 Then
             Exit Sub
         End If
 
@@ -503,8 +503,9 @@ Public Class cmpForm
                 If Not MyBase.WindowState = FormWindowState.Maximized Then
                     MyBase.WindowState = FormWindowState.Maximized
                 End If
+            Else
+                MyBase.WindowState = Value
             End If
-            MyBase.WindowState = Value
             ' Minimizing runs SetFormDetails, which adds an entry for the form if it has none yet.
             ' Only assignments through a cmpForm reference reach this property.
             If Value = FormWindowState.Minimized Then SetFormDetails()
@@ -537,10 +538,12 @@ Public Class cmpForm
                     End If
                 Else
                     Try
+                        Dim objBounds As Rectangle = Me.Bounds
+                        If Me.WindowState = FormWindowState.Minimized Then objBounds = Me.RestoreBounds
                         FormDetails.WindowsLocationAndSize.Add(lstrFormName, _
                         New WindowLocationAndSize(lstrFormName, _
-                                Me.Location.X, Me.Location.Y, _
-                                Me.Width, Me.Height))
+                                objBounds.X, objBounds.Y, _
+                                objBounds.Width, objBounds.Height))
                         Me.SizeNPositionSet = True
                     Catch ex As Exception
                         Debug.WriteLine("Error in Adding Form Details : " & ex.Message)
@@ -587,8 +590,7 @@ Public Class cmpForm
     Private mblnSizeNPositionSet As Boolean
     Private mblnAllowWinStateSave As Boolean = False
     ''' <summary>
-    ''' While AllowWinStateSave is False the base method is not called, so VisibleChanged handlers
-    ''' on the form do not run and no bounds are saved or restored.
+    ''' While AllowWinStateSave is False no bounds are saved or restored.
     ''' </summary>
     Protected Overrides Sub OnVisibleChanged(ByVal e As System.EventArgs)
         If mblnAllowWinStateSave Then
@@ -600,8 +602,8 @@ Public Class cmpForm
             ElseIf Me.Visible Then
                 Me.StartPosition = FormStartPosition.CenterScreen
             End If
-            MyBase.OnVisibleChanged(e)
         End If
+        MyBase.OnVisibleChanged(e)
     End Sub
 #End Region
 

@@ -12,7 +12,7 @@ Public Class MultiLegMW
     ''' <summary>
     ''' Nonzero when mouse-button or keyboard messages are waiting in the calling thread's queue.
     ''' </summary>
-    Public Declare Function GetInputState Lib "user32" () As Long
+    Public Declare Function GetInputState Lib "user32" () As Integer
 
     Public Event RowsShuffled(ByVal Rows() As MWRow)
     Public Event GridColumnClicked(ByVal ColumnPosition As Integer)

@@ -41,7 +41,7 @@ Public Class frmSearchContracts
         BSEGroupName
     End Enum
 
-    Public Declare Function GetInputState Lib "user32" () As Long
+    Public Declare Function GetInputState Lib "user32" () As Integer
     ''' <summary>
     ''' Shared, so all search windows use the same business logic and SQL helper. The helper is
     ''' assigned only in Load and only when ISLDB is True.
