@@ -608,6 +608,7 @@ Public Class Constants
             Dim propInfo As System.Reflection.PropertyInfo
             Dim objValue As String
             For Each propInfo In propInfos
+                objValue = Nothing
                 Try
                     ' AppSettingsReader throws when the key is absent. The inner Catch keeps one
                     ' missing key from stopping the loop.
