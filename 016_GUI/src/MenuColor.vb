@@ -48,7 +48,7 @@ Public Class MenuColor
             LogErrorInApi(ex.Message)
         End Try
         Try
-            SetMenuInfo(GetMenu(hwndfrm), mnuinfo)
+            SetMenuColour = (SetMenuInfo(GetMenu(hwndfrm), mnuinfo) <> 0)
         Catch ex As Exception
             LogErrorInApi(ex.Message)
         End Try
