@@ -60,8 +60,8 @@ Public Class SmartCombo
 
         Set(ByVal Value As String)
 
-            ' Writes into the selected item; nothing happens when no item is selected.
-            If SelectedItem IsNot Nothing Then
+            ' Writes into the selected item; nothing happens when no UserDetails item is selected.
+            If TypeOf SelectedItem Is UserDetails Then
                 CType(SelectedItem, UserDetails).BackOfficeId = value
             End If
 
@@ -107,7 +107,7 @@ Public Class SmartCombo
 
         Set(ByVal Value As String)
 
-            If Not Me.SelectedItem Is Nothing Then
+            If TypeOf Me.SelectedItem Is UserDetails Then
                 CType(SelectedItem, UserDetails).LoginId = value
             End If
 
