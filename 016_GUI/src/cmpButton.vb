@@ -258,6 +258,7 @@ Public Class cmpButton
                     ' All ampersands are removed, not just mnemonic markers, so "A&&B" is drawn as
                     ' "AB".
                     e.Graphics.DrawString(Text.Replace("&", ""), Font, objTextFrontBrush, objRectangle, objAlignment)
+                    objAlignment.Dispose()
 
                     vectTopLeft = New Point 'Point
                     vectBottomRight = New Point 'Point
@@ -284,6 +285,7 @@ Public Class cmpButton
     ''' </summary>
     Protected Overrides Sub OnMouseHover(ByVal e As EventArgs)
         Dim objTextFrontBrush As New SolidBrush(ForeColor)
+        Dim objGraphics As Graphics = Nothing
         Try
             If mblnShowBackCustomizedColor Then
                 Dim objRectangle As Rectangle = ClientRectangle    'Gets client area to draw in
@@ -292,8 +294,9 @@ Public Class cmpButton
                 objAlignment.LineAlignment = StringAlignment.Center
                 mblnHovering = True
 
-                CreateGraphics.Clear(BackColor)
-                CreateGraphics.SmoothingMode = Drawing2D.SmoothingMode.HighQuality
+                objGraphics = CreateGraphics()
+                objGraphics.Clear(BackColor)
+                objGraphics.SmoothingMode = Drawing2D.SmoothingMode.HighQuality
                 'Do that vertical fade
                 Dim vectTopLeft As New Point(0, 0)
                 Dim vectBottomRight As New Point(0, objRectangle.Height) 'Vertical fade
@@ -303,9 +306,9 @@ Public Class cmpButton
                     mobjSelectedBackColorGrad1, _
                     mobjSelectedBackColorGrad2)
 
-                CreateGraphics.FillRectangle(objBrush, objRectangle)
-                System.Windows.Forms.ControlPaint.DrawBorder(CreateGraphics, objRectangle, Color.White, Windows.Forms.ButtonBorderStyle.Dotted)
-                CreateGraphics.DrawString(Text.Replace("&", ""), Font, objTextFrontBrush, objRectangle, objAlignment)
+                objGraphics.FillRectangle(objBrush, objRectangle)
+                System.Windows.Forms.ControlPaint.DrawBorder(objGraphics, objRectangle, Color.White, Windows.Forms.ButtonBorderStyle.Dotted)
+                objGraphics.DrawString(Text.Replace("&", ""), Font, objTextFrontBrush, objRectangle, objAlignment)
 
                 mblnHovering = False
                 ' After a hover, the red focus rectangle stays off until OnGotFocus sets the flag
@@ -320,14 +323,19 @@ Public Class cmpButton
             System.Diagnostics.Debug.WriteLine("Error in OnMouseHover." & ex.Message)
         Finally
             objTextFrontBrush.Dispose()
+            If objGraphics IsNot Nothing Then
+                objGraphics.Dispose()
+            End If
         End Try
     End Sub
     Protected Overrides Sub OnGotFocus(ByVal e As System.EventArgs)
         ' Only the flag is set. The rectangle appears at the next paint.
         mblnFocus = True
+        MyBase.OnGotFocus(e)
     End Sub
 
     Protected Overrides Sub OnLostFocus(ByVal e As System.EventArgs)
         mblnFocus = False
+        MyBase.OnLostFocus(e)
     End Sub
 End Class
