@@ -19,7 +19,7 @@ Partial Class cmpCheckbox
     <System.Diagnostics.DebuggerStepThrough()> _
     Private Sub InitializeComponent()
         Me.BackColor = System.Drawing.Color.FromArgb(CType(255, Byte), CType(249, Byte), CType(227, Byte))
-        Me.FlatStyle = System.Windows.Forms.FlatStyle.Popup
+        MyBase.FlatStyle = System.Windows.Forms.FlatStyle.Popup
         Me.Font = New System.Drawing.Font("Microsoft Sans Serif", 11.0!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
 
     End Sub

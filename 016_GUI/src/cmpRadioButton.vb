@@ -44,7 +44,7 @@ Public Class cmpRadioButton
     <System.Diagnostics.DebuggerStepThrough()> _
     Private Sub InitializeComponent()
         Me.BackColor = System.Drawing.Color.FromArgb(CType(CType(255, Byte), Integer), CType(CType(249, Byte), Integer), CType(CType(227, Byte), Integer))
-        Me.FlatStyle = System.Windows.Forms.FlatStyle.System
+        MyBase.FlatStyle = System.Windows.Forms.FlatStyle.System
         Me.Font = New System.Drawing.Font("Microsoft Sans Serif", 11.0!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Pixel, CType(0, Byte))
 
     End Sub
