@@ -72,6 +72,7 @@ Public Class cmpCombobox
 
                 ' The arrow is drawn grey while the list is open and black otherwise. A new brush
                 ' is made on each paint and disposed below.
+                If ArrowBrush IsNot Nothing Then ArrowBrush.Dispose()
                 If DroppedDown = True Then
                     ArrowBrush = New SolidBrush(Color.DarkGray)
 
