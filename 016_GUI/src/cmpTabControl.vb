@@ -43,8 +43,8 @@ Public Class cmpTabControl
     ''' Header read from LParam of the reflected notification. Only code is used.
     ''' </summary>
     Private Structure NMHDR
-        Public HWND As Integer
-        Public idFrom As Integer
+        Public HWND As IntPtr
+        Public idFrom As IntPtr
         Public code As Integer
         Public Shadows Function ToString() As String
             Return String.Format("Hwnd: {0}, ControlID: {1}, Code: {2}", HWND, idFrom, code)
@@ -205,11 +205,12 @@ Public Class cmpTabControl
     End Sub
     Protected Overrides Sub OnKeyDown(ByVal ke As System.Windows.Forms.KeyEventArgs)
         'ctrl+tab pressed
-        If ke.Control AndAlso ke.KeyData = Keys.Tab AndAlso Me.TabPages.Count > 0 Then
+        If ke.Control AndAlso ke.KeyCode = Keys.Tab AndAlso Me.TabPages.Count > 0 Then
             If Not CType(Me.TabPages(0), cmpTabPage).ShowCloseButton Then
                 ke.Handled = True 'we don't want standard behaviour since first tab can't lose focus
             End If
         End If
+        If Not ke.Handled Then MyBase.OnKeyDown(ke)
     End Sub
 
     Protected Overrides Sub OnPaint(ByVal e As System.Windows.Forms.PaintEventArgs)
@@ -322,7 +323,11 @@ Public Class cmpTabControl
                     e.Graphics.DrawString(mobjTabPage.Text, Me.Font, mbrshTextBrush, mrctBounds, mstrgFormat)
                 End If
             Else
-                ControlPaint.DrawStringDisabled(e.Graphics, mobjTabPage.Text.Remove(mobjTabPage.Text.Length - 1, 1), Me.Font, mobjTabPage.BackColor, mrctBounds, mstrgFormat)
+                If (Not mblnParentIsTabPage) AndAlso CType(mobjTabPage, cmpTabPage).ShowCloseButton AndAlso mobjTabPage.Text.Length > 0 Then
+                    ControlPaint.DrawStringDisabled(e.Graphics, mobjTabPage.Text.Remove(mobjTabPage.Text.Length - 1, 1), Me.Font, mobjTabPage.BackColor, mrctBounds, mstrgFormat)
+                Else
+                    ControlPaint.DrawStringDisabled(e.Graphics, mobjTabPage.Text, Me.Font, mobjTabPage.BackColor, mrctBounds, mstrgFormat)
+                End If
             End If
 
             ' Any exception while drawing the close button is discarded so the remaining tabs
@@ -448,6 +453,7 @@ Public Class cmpTabControl
     End Sub
 
     Protected Overrides Sub OnMouseMove(ByVal e As System.Windows.Forms.MouseEventArgs)
+        MyBase.OnMouseMove(e)
         Dim mintXPos As Integer
         Dim mintYPos As Integer
         Dim mintInd As Integer
@@ -457,9 +463,13 @@ Public Class cmpTabControl
         End If
 
 
-        ' Leaves cursor and mblnCanClose as they were when a top-level control's selected page
-        ' shows no close button.
-        If Me.SelectedIndex >= 0 AndAlso Me.TabPages.Count > 0 AndAlso Not mblnParentIsTabPage AndAlso Not CType(Me.TabPages(Me.SelectedIndex), cmpTabPage).ShowCloseButton Then Exit Sub
+        ' Restores the default cursor and clears mblnCanClose when a top-level control's selected
+        ' page shows no close button.
+        If Me.SelectedIndex >= 0 AndAlso Me.TabPages.Count > 0 AndAlso Not mblnParentIsTabPage AndAlso Not CType(Me.TabPages(Me.SelectedIndex), cmpTabPage).ShowCloseButton Then
+            Me.Cursor = Cursors.Default
+            mblnCanClose = False
+            Exit Sub
+        End If
 
         ' Sums header widths up to the selected tab, which gives its right edge for one row of
         ' tabs starting at x 0. Example: widths 60 and 80 with tab 1 selected give 140, and 140 -
@@ -487,7 +497,9 @@ Public Class cmpTabControl
             Me.Cursor = Cursors.Hand
             mblnCanClose = True
             ' Drawn outside OnPaint, so the highlight lasts only until the next repaint.
-            Me.CreateGraphics.DrawRectangle(mpen, mrctCloseButtonRect)
+            Using mobjGraphics As Graphics = Me.CreateGraphics
+                mobjGraphics.DrawRectangle(mpen, mrctCloseButtonRect)
+            End Using
             mpen.Dispose()
             mrctCloseButtonRect = New Rectangle
             mpen = Nothing
@@ -502,9 +514,10 @@ Public Class cmpTabControl
     ''' then selects the page before it.
     ''' </summary>
     Protected Overrides Sub OnMouseDown(ByVal e As System.Windows.Forms.MouseEventArgs)
+        MyBase.OnMouseDown(e)
         If mblnCanClose Then
-            ' The step-back position comes from the page's TabIndex property.
-            Dim mintTabIndex As Integer = SelectedTab.TabIndex
+            ' The step-back position comes from the selected page's position in TabPages.
+            Dim mintTabIndex As Integer = SelectedIndex
             'After the Close the page we will close based on the old page index so prev tab if possible
             RaiseEvent TabPageRemoved(Me.SelectedTab)
             If Me.TabPages.Count > 0 Then
@@ -514,8 +527,6 @@ Public Class cmpTabControl
             End If
 
             Me.Invalidate()
-        Else
-            MyBase.OnMouseDown(e)
         End If
     End Sub
 
