@@ -112,6 +112,7 @@ Public Class cmpTextbox
     ''' </summary>
     Protected Overrides Sub OnStyleChanged(ByVal e As EventArgs)
         Me.BorderStyle = Windows.Forms.BorderStyle.FixedSingle
+        MyBase.OnStyleChanged(e)
     End Sub
 
     Protected Overrides Sub OnKeyPress(ByVal e As System.Windows.Forms.KeyPressEventArgs)
