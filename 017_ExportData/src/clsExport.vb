@@ -9,8 +9,9 @@ Public Class clsExport
     ''' </summary>
     Public Sub ShowForm()
 
-        Dim frm As New frmExport
-        frm.ShowDialog()
+        Using frm As New frmExport
+            frm.ShowDialog()
+        End Using
 
     End Sub
 
