@@ -172,6 +172,18 @@ Public Class frmExport
             GC.Collect()
             ' **********************************************************************************
         Catch lobjEx As Exception
+            If Not objExcel Is Nothing Then
+                Try
+                    ' Once shown, Excel is the user's and stays open.
+                    If Not objExcel.Visible Then
+                        objExcel.DisplayAlerts = False
+                        objExcel.Quit()
+                    End If
+                    Marshal.ReleaseComObject(objExcel)
+                Catch
+                End Try
+                objExcel = Nothing
+            End If
             ' "Excel" is shown as the target name in the failure message.
             Me.Invoke(mEvtSuccessFailure, New Object() {"Excel"})
             Debug.WriteLine("Error while exporting data for " & FormName & " " & lobjEx.Message.ToString)
@@ -363,6 +375,15 @@ Public Class frmExport
 
             GC.Collect()
         Catch lobjEx As Exception
+            If Not objWordApp Is Nothing Then
+                Try
+                    ' 0 is wdDoNotSaveChanges. Once shown, Word is the user's and stays open.
+                    If Not objWordApp.Visible Then objWordApp.Quit(0)
+                    Marshal.ReleaseComObject(objWordApp)
+                Catch
+                End Try
+                objWordApp = Nothing
+            End If
             ' "Word" is shown as the target name in the failure message.
             Me.Invoke(mEvtSuccessFailure, New Object() {"Word"})
             Debug.WriteLine("Error while exporting data to Word " & FormName & " " & lobjEx.Message.ToString)
