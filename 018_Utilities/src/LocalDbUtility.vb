@@ -5,7 +5,7 @@ Imports ScreensConstants
 
 <Serializable()> Public Class LocalDbUtility
 
-    Private Const DATE_FORMAT As String = "yyyy-MM-dd hh:mm:ss"
+    Private Const DATE_FORMAT As String = "yyyy-MM-dd HH:mm:ss"
 
     ''' <summary>
     ''' Strings are quoted with single quotes doubled, and integer types go in unquoted. Dates use
@@ -173,24 +173,24 @@ Imports ScreensConstants
             If pintDataType = ScreensConstants.DataType.DATA_TYPE_DOUBLE AndAlso pintPresion > 0 Then
                 ' Zero skips scaling and padding and stays "0".
                 If CDbl(_strToReturn) <> 0 Then
-                    Dim _intDecimalFactor As Integer
+                    Dim _intDecimalFactor As Double
                     ' The factor is 10 to the power of the precision: precision 2 gives 100, so a
-                    ' stored 12345 shows as 123.45. Int16 holds at most 32767, so only precisions
-                    ' 1 to 4 fit.
-                    _intDecimalFactor = Convert.ToInt16("1" & StrDup(pintPresion, "0"))
+                    ' stored 12345 shows as 123.45.
+                    _intDecimalFactor = Math.Pow(10, pintPresion)
                     _strToReturn = Double.Parse(Convert.ToDouble(_strToReturn) / _intDecimalFactor)
                     Dim _intIndex As Integer
-                    _intIndex = _strToReturn.IndexOf(".")
+                    Dim _strSeparator As String = System.Globalization.NumberFormatInfo.CurrentInfo.NumberDecimalSeparator
+                    _intIndex = _strToReturn.IndexOf(_strSeparator)
                     If _intIndex = -1 Then
-                        _strToReturn = _strToReturn + "."
-                        _intIndex = _strToReturn.IndexOf(".")
+                        _strToReturn = _strToReturn + _strSeparator
+                        _intIndex = _strToReturn.IndexOf(_strSeparator)
                     End If
                     ' Pads to exactly the precision after the point. With precision 2, 123.4
                     ' becomes "123.40" and 5 becomes "5." and then "5.00".
                     _strToReturn = _strToReturn.PadRight(_intIndex + pintPresion + 1, "0")
                 End If
             Else
-                _strToReturn = pobjValue
+                If IsNumeric(pobjValue) Then _strToReturn = pobjValue
             End If
 
             If pintDataType = ScreensConstants.DataType.DATA_TYPE_DOUBLE Then
@@ -209,7 +209,7 @@ Imports ScreensConstants
 
             ' Zero or a negative count means "no date" and shows as an empty string instead of 1
             ' January 1980.
-            If pobjValue Is DBNull.Value Or pobjValue <= 0 Then
+            If pobjValue Is DBNull.Value OrElse pobjValue <= 0 Then
                 _strToReturn = ""
             Else
                 Try
@@ -503,7 +503,7 @@ Imports ScreensConstants
 
             End While
         Catch ex As Exception
-
+            Throw
         Finally
             If Not _objSqliteDataReader Is Nothing Then
                 _objSqliteDataReader.Close()
@@ -847,7 +847,7 @@ Imports ScreensConstants
                 ' The key column stays out of SET and is used only in WHERE.
                 If Not pintUpdateKeyIndex = _intCount Then
                     _stbQuery.Append(pstrNames(_intCount) & "=" & pstrValues(_intCount))
-                    If Not _intCount = pintNumberOfColumns Then
+                    If Not _intCount = pintNumberOfColumns AndAlso Not (pintUpdateKeyIndex = pintNumberOfColumns AndAlso _intCount = pintNumberOfColumns - 1) Then
                         _stbQuery.Append(", ")
                     End If
                 End If

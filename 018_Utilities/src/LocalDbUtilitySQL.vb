@@ -148,15 +148,16 @@ Public Class LocalDbUtilitySQL
                 strValue = pobjValue
             End If
             If pintDataType = ScreensConstants.DataType.DATA_TYPE_DOUBLE AndAlso pintPresion > 0 Then
-                Dim pintDivFactor As Integer
+                Dim pintDivFactor As Double
                 Dim iPos As Integer
+                Dim strSeparator As String = System.Globalization.NumberFormatInfo.CurrentInfo.NumberDecimalSeparator
                 If CDbl(strValue) <> 0 Then
-                    pintDivFactor = System.Convert.ToInt16("1" & StrDup(pintPresion, "0"))
+                    pintDivFactor = Math.Pow(10, pintPresion)
                     strValue = System.Convert.ToDouble(strValue) / pintDivFactor
-                    iPos = strValue.IndexOf(".")
+                    iPos = strValue.IndexOf(strSeparator)
                     If iPos = -1 Then
-                        strValue = strValue & "."
-                        iPos = strValue.IndexOf(".")
+                        strValue = strValue & strSeparator
+                        iPos = strValue.IndexOf(strSeparator)
                     End If
                     strValue = strValue.PadRight(iPos + pintPresion + 1, "0"c)
 
