@@ -2,7 +2,7 @@ Imports System.Text
 
 <Serializable()> _
 Public Class LocalDbUtilitySQL
-    Private Const DATE_FORMAT As String = "yyyy-MM-dd hh:mm:ss"
+    Private Const DATE_FORMAT As String = "yyyy-MM-dd HH:mm:ss"
     Public Shared mstrApplicationPath As String
     Public Shared mstrLDBInstanceName As String = ""
 
@@ -25,8 +25,11 @@ Public Class LocalDbUtilitySQL
             ElseIf pobjValue.GetType Is GetType(System.Int16) Or pobjValue.GetType Is GetType(System.Int32) Or pobjValue.GetType Is GetType(System.Int64) Then
                 Return CStr(pobjValue)
             ElseIf pobjValue.GetType Is GetType(System.DateTime) Then
-                Return CStr(" '" & pobjValue & "' ")
+                Return CStr(" '" & CDate(pobjValue).ToString(DATE_FORMAT, System.Globalization.CultureInfo.InvariantCulture) & "' ")
+            ElseIf pobjValue.GetType Is GetType(System.Boolean) Then
+                Return If(CBool(pobjValue), "1", "0")
             Else
+                Return Convert.ToString(pobjValue, System.Globalization.CultureInfo.InvariantCulture)
             End If
         End If
 
@@ -109,6 +112,7 @@ Public Class LocalDbUtilitySQL
                 End If
 
             Catch ex As Exception
+                Return " Null "
             End Try
         Catch ex As Exception
             Return " Null "
@@ -163,7 +167,7 @@ Public Class LocalDbUtilitySQL
 
                 End If
 
-            Else
+            ElseIf IsNumeric(pobjValue) Then
                 strValue = pobjValue
             End If
             If pintDataType = ScreensConstants.DataType.DATA_TYPE_DOUBLE Then
@@ -353,13 +357,14 @@ Public Class LocalDbUtilitySQL
     ''' <param name="pstrAppPath"></param>
     ''' <returns></returns>
     ''' <remarks></remarks>
-    Public Shared Function OpenDatabase(ByRef pobjConnection As System.Data.SqlClient.SqlConnection, ByVal pstrDataSource As String, Optional ByVal pstrAppPath As String = "") As Boolean
+    Public Shared Function OpenDatabase(ByRef pobjConnection As System.Data.SqlClient.SqlConnection, ByVal pstrDataSource As String, Optional ByVal pstrAppPath As String = "", Optional ByVal pstrLDBInstanceNm As String = "") As Boolean
         Dim strLDBInstanceNm As String
         Try
             If (pobjConnection Is Nothing) OrElse (Not (pobjConnection Is Nothing) AndAlso Not (pobjConnection.State() = ConnectionState.Open)) Then
                 pobjConnection = New System.Data.SqlClient.SqlConnection
                 strLDBInstanceNm = "SQLEXPRESS"
                 If (mstrLDBInstanceName.Length > 0) Then strLDBInstanceNm = mstrLDBInstanceName
+                If (pstrLDBInstanceNm.Length > 0) Then strLDBInstanceNm = pstrLDBInstanceNm
                 pobjConnection.ConnectionString = "Server=.\" & strLDBInstanceNm & ";" & "Database= " & pstrDataSource & _
                            "; User Id =" & mstrDatabaseUserName & ";password =" & mstrDatabasePassword & ";Pooling =False;"
                 pobjConnection.Open()
@@ -386,7 +391,7 @@ Public Class LocalDbUtilitySQL
     ''' <remarks></remarks>
     Public Shared Function OpenUserSpecificDatabase(ByRef pobjConnection As System.Data.SqlClient.SqlConnection, ByVal plngUserIdForConnection As Long, ByVal pstrDatabaseName As String, Optional ByVal pstrAppPath As String = "", Optional ByVal pstrLDBInstanceNm As String = "") As Boolean
         Try
-            Return OpenDatabase(pobjConnection, pstrDatabaseName & CStr(plngUserIdForConnection), pstrLDBInstanceNm)
+            Return OpenDatabase(pobjConnection, pstrDatabaseName & CStr(plngUserIdForConnection), pstrAppPath, pstrLDBInstanceNm)
         Catch ex As Exception
             Return False
         End Try
@@ -523,7 +528,7 @@ Public Class LocalDbUtilitySQL
             For intLoop = intstart To pintNumberOfColumns
                 If pintUpdateKeyIndex <> intLoop Then
                     objsbQuery.Append(pstrNames(intLoop) & "=" & pstrValues(intLoop))
-                    If intLoop <> pintNumberOfColumns Then
+                    If intLoop <> pintNumberOfColumns AndAlso Not (pintUpdateKeyIndex = pintNumberOfColumns AndAlso intLoop = pintNumberOfColumns - 1) Then
                         objsbQuery.Append(", ")
                     End If
                 End If
@@ -642,8 +647,9 @@ Public Class LocalDbUtilitySQL
                         End Try
                         blnDBCreateStatus = CreateDataBase(objsqlconn, objsqlcmd, strDataBaseName, pobjSbQry.ToString, pblnIncreasedDataBaseSize)
                         pblnIs_DataBaseCreated = True
+                    Else
+                        blnDBCreateStatus = True
                     End If
-                    blnDBCreateStatus = True
                 Else
                     blnDBCreateStatus = CreateDataBase(objsqlconn, objsqlcmd, strDataBaseName, pobjSbQry.ToString, pblnIncreasedDataBaseSize)
                     pblnIs_DataBaseCreated = True
@@ -690,9 +696,9 @@ Public Class LocalDbUtilitySQL
             Try
 
                 CheckNDeleteMDFandLDFFiles(pstrDbFilePath)
-                objsqlcommand.Append("CREATE DATABASE ").Append(pstrDBName)
-                objsqlcommand.Append(" ON ( NAME =").Append("'").Append(pstrDBName).Append("_dat").Append("'").Append(",")
-                objsqlcommand.Append(" FILENAME =").Append("'").Append(pstrDbFilePath).Append(".mdf").Append("'").Append(",")
+                objsqlcommand.Append("CREATE DATABASE [").Append(pstrDBName.Replace("]", "]]")).Append("]")
+                objsqlcommand.Append(" ON ( NAME =").Append("'").Append(pstrDBName.Replace("'", "''")).Append("_dat").Append("'").Append(",")
+                objsqlcommand.Append(" FILENAME =").Append("'").Append(pstrDbFilePath.Replace("'", "''")).Append(".mdf").Append("'").Append(",")
 
 
                 If pblnIncreasedDatabaseSize Then
@@ -702,13 +708,13 @@ Public Class LocalDbUtilitySQL
                     objsqlcommand.Append(" SIZE = 10,MAXSIZE = 100,FILEGROWTH = 5 )")
                 End If
 
-                objsqlcommand.Append(" LOG ON").Append("( NAME = ").Append("'").Append(pstrDBName).Append("_log").Append("'").Append(",")
+                objsqlcommand.Append(" LOG ON").Append("( NAME = ").Append("'").Append(pstrDBName.Replace("'", "''")).Append("_log").Append("'").Append(",")
 
 
                 If pblnIncreasedDatabaseSize Then
-                    objsqlcommand.Append(" FILENAME = ").Append("'").Append(pstrDbFilePath).Append(".ldf").Append("'").Append(",").Append("SIZE = 25MB,MAXSIZE = 500MB,FILEGROWTH = 10MB );")
+                    objsqlcommand.Append(" FILENAME = ").Append("'").Append(pstrDbFilePath.Replace("'", "''")).Append(".ldf").Append("'").Append(",").Append("SIZE = 25MB,MAXSIZE = 500MB,FILEGROWTH = 10MB );")
                 Else
-                    objsqlcommand.Append(" FILENAME = ").Append("'").Append(pstrDbFilePath).Append(".ldf").Append("'").Append(",").Append("SIZE = 10MB,MAXSIZE = 100MB,FILEGROWTH = 5MB );")
+                    objsqlcommand.Append(" FILENAME = ").Append("'").Append(pstrDbFilePath.Replace("'", "''")).Append(".ldf").Append("'").Append(",").Append("SIZE = 10MB,MAXSIZE = 100MB,FILEGROWTH = 5MB );")
                 End If
                 pobjSqlCmd.CommandText = objsqlcommand.ToString()
                 pobjSqlCmd.ExecuteNonQuery()
