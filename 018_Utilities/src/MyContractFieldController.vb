@@ -61,7 +61,7 @@ Public Class MyContractFieldController
 
                         If lobjMyContractInfoName Is Nothing = False Then
                             ' The collection key is the first two arguments given to Add.
-                            mobjMyContractInfoNameColl.Add(lintLoopIndex1, lintLoopIndex2, lobjMyContractInfoName)
+                            mobjMyContractInfoNameColl.Add(pobjUtilityEMS.ValidExhangeIDs(lintLoopIndex1), lintLoopIndex2, lobjMyContractInfoName)
                         End If
                     End If
                 Next
@@ -193,6 +193,9 @@ Public Class MyContractFieldController
                 lobjDR = Nothing
             End If
 
+            If lobjCMDRead Is Nothing = False Then
+                lobjCMDRead.Dispose()
+            End If
             lobjCMDRead = Nothing
 
         End Try
@@ -267,6 +270,9 @@ Public Class MyContractFieldController
                 lobjDR = Nothing
             End If
 
+            If lobjCMDRead Is Nothing = False Then
+                lobjCMDRead.Dispose()
+            End If
             lobjCMDRead = Nothing
 
         End Try
@@ -313,6 +319,9 @@ Public Class MyContractFieldController
         Catch ex As Exception
             Debug.WriteLine("Error in CreateTable MyContractFieldNameMap : " & ex.Message)
         Finally
+            If lCMD Is Nothing = False Then
+                lCMD.Dispose()
+            End If
             lCMD = Nothing
         End Try
 
@@ -534,6 +543,9 @@ Public Class MyContractFieldController
         Catch ex As Exception
             Debug.WriteLine("Error in InputData : " & ex.Message)
         Finally
+            If lCMD Is Nothing = False Then
+                lCMD.Dispose()
+            End If
             lCMD = Nothing
         End Try
 
