@@ -187,7 +187,7 @@ Imports System.Data.SqlClient
                 End If
             End If
         Catch ex As Exception
-
+            Debug.WriteLine("Error in GetValues : " & ex.Message)
         Finally
             ' The reader is closed here, before the per-pair queries below.
             If Not lobjSqlDataReader Is Nothing Then
@@ -248,7 +248,7 @@ Imports System.Data.SqlClient
             If Not pobjConnection Is Nothing Then
                 If Not LocalDbUtilitySQL.DoesTableExist("MyContractFieldNameMap", pobjConnection) Then
                     lobjSqlCommand = pobjConnection.CreateCommand()
-                    lstrSql = "CREATE TABLE MyContractFieldNameMap (ExchangeId long, MarketId long, CommonName string, ActualName string)"
+                    lstrSql = "CREATE TABLE MyContractFieldNameMap (ExchangeId BIGINT, MarketId BIGINT, CommonName NVARCHAR(MAX), ActualName NVARCHAR(MAX))"
                     lobjSqlCommand.CommandText = lstrSql
                     lobjSqlCommand.ExecuteNonQuery()
                     ' Seeding runs only right after a successful CREATE.
