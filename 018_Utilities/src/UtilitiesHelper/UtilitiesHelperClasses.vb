@@ -45,7 +45,7 @@ End Class
                 lobjMyLongExpiryDatesSQL.Add(pobjMyExpiryDatesSQL.LongExpiryDate, pobjMyExpiryDatesSQL)
 
                 lobjMyStringExpiryDatesSQL = CType(Me.mobjStringExpiryDates.Item(pstrExchangeId + "|" + pstrMarketId), Hashtable)
-                lobjMyStringExpiryDatesSQL.Add(pobjMyExpiryDatesSQL.StringExpiryDate.ToUpper, pobjMyExpiryDatesSQL)
+                lobjMyStringExpiryDatesSQL.Add(pobjMyExpiryDatesSQL.StringExpiryDate.Trim.ToUpper, pobjMyExpiryDatesSQL)
             End If
         End If
 
