@@ -776,9 +776,11 @@ Namespace UtilitiesHelper
             Dim intExch, intMkt, intSeg As Integer
             Dim strEMS As String
             Dim strValue As String
-            ' Only the exact strings "ALL" and "" count as no selection, and the test is
-            ' case-sensitive. Exchange, segment or market alone, or none at all, is accepted
-            ' without a table check.
+            ' "All" in any letter case and "" count as no selection. Exchange, segment or market
+            ' alone, or none at all, is accepted without a table check.
+            If String.Equals(pstrExchange, "ALL", StringComparison.OrdinalIgnoreCase) Then pstrExchange = "ALL"
+            If String.Equals(pstrSegment, "ALL", StringComparison.OrdinalIgnoreCase) Then pstrSegment = "ALL"
+            If String.Equals(pstrMarket, "ALL", StringComparison.OrdinalIgnoreCase) Then pstrMarket = "ALL"
             If (pstrExchange = "ALL" OrElse pstrExchange = "") Then 'Exchange Selection not made
                 If (pstrSegment = "ALL" OrElse pstrSegment = "") Then 'Compare market
                     If (pstrMarket = "ALL" OrElse pstrMarket = "") Then 'Exchange-Market validation not valid
@@ -1508,10 +1510,10 @@ Namespace UtilitiesHelper
         '''' <remarks></remarks>
         Function GetValidExchanges(Optional ByVal pblnAll As Boolean = True) As String()
             Try
-                ' Dim a(n) in VB gives n+1 slots, so this is one longer than mArrExchangesID;
-                ' slots of zero ids and the spare end slots stay Nothing. With 8 ids and pblnAll
-                ' False, names go to slots 0 to 6 and slots 7 and 8 stay Nothing.
-                Dim arrExchanges(mArrExchangesID.Length) As String
+                ' Dim a(n) in VB gives n+1 slots, so this holds one slot per id, less the "All"
+                ' slot when pblnAll is False; slots of zero ids stay Nothing. With 8 ids and
+                ' pblnAll False, names go to slots 0 to 6.
+                Dim arrExchanges(mArrExchangesID.Length - 1 - If(pblnAll, 0, 1)) As String
                 Dim i, j, iOffset As Integer
                 If Not pblnAll Then
                     iOffset = 1
