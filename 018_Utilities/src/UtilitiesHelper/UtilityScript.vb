@@ -31,7 +31,11 @@ Namespace UtilitiesHelper
         Public Shared ReadOnly Property GetInstance() As UtilityScript
             Get
                 If mobjInstance Is Nothing Then
-                    mobjInstance = New UtilityScript
+                    SyncLock mobjSharedObj
+                        If mobjInstance Is Nothing Then
+                            mobjInstance = New UtilityScript
+                        End If
+                    End SyncLock
                 End If
                 Return mobjInstance
             End Get
@@ -464,7 +468,7 @@ OtherExchanges:
                                 If objMyContractFieldName.PQFactor.Trim.Length > 0 AndAlso objMyContractFieldName.PQFactor <> "0" Then
                                     objContract.PQFactor = LocalDbUtility.GetStringValue((objDataReader(objMyContractFieldName.PQFactor)))
                                 End If
-                                If objMyContractFieldName.TradingUnit.Trim = "0" OrElse objDataReader(CInt(objMyContractFieldName.TradingUnit)) Is DBNull.Value Then
+                                If objMyContractFieldName.TradingUnit.Trim = "0" OrElse (objMyContractFieldName.TradingUnit.Trim.Length > 0 AndAlso objDataReader(objMyContractFieldName.TradingUnit) Is DBNull.Value) Then
                                     objContract.TradingUnit = 0
                                 ElseIf objMyContractFieldName.TradingUnit.Trim.Length > 0 AndAlso objMyContractFieldName.TradingUnit <> "0" Then
                                     objContract.TradingUnit = CStr(objDataReader(objMyContractFieldName.TradingUnit))
@@ -871,17 +875,17 @@ OtherExchanges:
 
                             If Not strLongExpiryDates Is Nothing Then
                                 strLongExpDates = strLongExpiryDates.ToString.Split(CType("|", Char))
-                                If pstrSymbol.Trim.Length = 0 Then
+                                If pstrSymbol.Trim.Length = 0 AndAlso pstrInstType.Trim.Length = 0 Then
                                     mobjMyExpiryDatesSQL.AddLongExpiryList(strLongExpDates, pintExchangeId, pintMarketId)
                                 End If
                             End If
                             If Not strStringExpiryDates Is Nothing Then
                                 strStringExpDates = strStringExpiryDates.ToString.Split(CType("|", Char))
-                                If pstrSymbol.Trim.Length = 0 Then
+                                If pstrSymbol.Trim.Length = 0 AndAlso pstrInstType.Trim.Length = 0 Then
                                     mobjMyExpiryDatesSQL.AddStringExpiryList(strStringExpDates, pintExchangeId, pintMarketId)
                                 End If
                             End If
-                            If pstrSymbol.Trim.Length = 0 Then
+                            If pstrSymbol.Trim.Length = 0 AndAlso pstrInstType.Trim.Length = 0 Then
                                 mobjMyExpiryDatesSQL.AddExpiryList(strLongExpDates, strStringExpDates, pintExchangeId, pintMarketId)
                             End If
                             If pblnGetLongExpiryDates Then
@@ -994,7 +998,7 @@ OtherExchanges:
                                 ElseIf (pintExchangeId = Constants.General.EX_NORVEVO_VALUE) Then
                                     strQuery += " WHERE NscToken > 0 "
                                 ElseIf pintExchangeId <= 0 Then
-
+                                    strQuery += " WHERE 1 = 1 "
                                 End If
 
                                 If (pstrCompanyName <> "") Then
@@ -1039,7 +1043,7 @@ OtherExchanges:
                             strSymbols = CType(arrList.ToArray(GetType(String)), String())
                         End If
 
-                        If Not strSymbols Is Nothing Then
+                        If Not strSymbols Is Nothing AndAlso pstrInstrumentName.Trim.Length = 0 AndAlso pstrCompanyName = "" Then
                             mobjMySymbolsSQL.Add(strSymbols, pintExchangeId, pintMarketId)
                         End If
 
@@ -1083,7 +1087,7 @@ OtherExchanges:
                             ElseIf (pintExchangeId = Constants.General.EX_NORVEVO_VALUE) Then
                                 strQuery += " WHERE NscToken > 0 "
                             ElseIf pintExchangeId <= 0 Then
-
+                                strQuery += " WHERE 1 = 1 "
                             End If
 
                             If (pstrSymbol.Trim.Length > 0) Then
@@ -1257,6 +1261,8 @@ OtherExchanges:
                             strQuery &= " BSCSCRIPCODE <> -1"
                         ElseIf pstrExchangeId = Constants.General.EX_NORVEVO_VALUE Then
                             strQuery &= " NSCTOKEN <> -1 "
+                        Else
+                            strQuery &= " 1 = 1 "
                         End If
 
                         objSqlleCmd = mobjSQLMastersCon.CreateCommand

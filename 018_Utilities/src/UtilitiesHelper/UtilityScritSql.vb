@@ -35,7 +35,7 @@ Namespace UtilitiesHelper
         Private mobjMyContractFieldController As MyContractFieldControllerSQL
         ''' <summary>
         ''' Expiry dates per exchange and market; written only by GetExpiryDates, and only when no
-        ''' symbol filter is given.
+        ''' symbol or instrument type filter is given.
         ''' </summary>
         Private mobjMyExpiryDatesSQL As New MyExpiryDatesSQLHash
         ''' <summary>
@@ -65,7 +65,11 @@ Namespace UtilitiesHelper
         Public Shared ReadOnly Property GetInstance() As UtilityScritSql
             Get
                 If mobjInstance Is Nothing Then
-                    mobjInstance = New UtilityScritSql
+                    SyncLock mobjSharedObj
+                        If mobjInstance Is Nothing Then
+                            mobjInstance = New UtilityScritSql
+                        End If
+                    End SyncLock
                 End If
                 Return mobjInstance
             End Get
@@ -177,6 +181,7 @@ Namespace UtilitiesHelper
                     ' Broken) is dropped and replaced. The controller is rebuilt because it was
                     ' constructed with the old connection object.
                     If Not (mobjSQLMastersCon.State = ConnectionState.Open) Then
+                        mobjSQLMastersCon.Dispose()
                         mobjSQLMastersCon = Nothing
                         If LocalDbUtilitySQL.OpenDatabase(mobjSQLMastersCon, "Masters_Express", False) Then
                             mobjSecureServletList = GetSecureServletList() ' Added on 21102011
@@ -185,7 +190,7 @@ Namespace UtilitiesHelper
                     Else
                     End If
                 End If
-                Return True
+                Return Not mobjSQLMastersCon Is Nothing AndAlso mobjSQLMastersCon.State = ConnectionState.Open
             Catch ex As Exception
                 System.Diagnostics.Debug.WriteLine("Error in ConnectToSqlteMasters  SQL " & ex.Message)
                 System.Diagnostics.Debug.WriteLine("Error in ConnectToSqlteMasters  SQL " & ex.StackTrace)
@@ -716,7 +721,7 @@ OtherExchanges:
                                 If objMyContractFieldName.PQFactor.Trim.Length > 0 AndAlso objMyContractFieldName.PQFactor <> "0" Then
                                     objContract.PQFactor = LocalDbUtilitySQL.GetStringValue((objDataReader(objMyContractFieldName.PQFactor)))
                                 End If
-                                If objMyContractFieldName.TradingUnit.Trim = "0" OrElse objDataReader(CInt(objMyContractFieldName.TradingUnit)) Is DBNull.Value Then
+                                If objMyContractFieldName.TradingUnit.Trim = "0" OrElse (objMyContractFieldName.TradingUnit.Trim.Length > 0 AndAlso objDataReader(objMyContractFieldName.TradingUnit) Is DBNull.Value) Then
                                     objContract.TradingUnit = 0
                                 ElseIf objMyContractFieldName.TradingUnit.Trim.Length > 0 AndAlso objMyContractFieldName.TradingUnit <> "0" Then
                                     objContract.TradingUnit = CStr(objDataReader(objMyContractFieldName.TradingUnit))
@@ -1190,22 +1195,21 @@ OtherExchanges:
                             If Not strLongExpiryDates Is Nothing Then
                                 ' CType("|", Char) takes the first character of the string.
                                 strLongExpDates = strLongExpiryDates.ToString.Split(CType("|", Char))
-                                ' Whether the result is cached depends only on the symbol being
-                                ' blank, so a list narrowed by instrument type alone is also
-                                ' stored for the pair.
-                                If pstrSymbol.Trim.Length = 0 Then
+                                ' The result is cached only when both the symbol and the
+                                ' instrument type are blank.
+                                If pstrSymbol.Trim.Length = 0 AndAlso pstrInstType.Trim.Length = 0 Then
                                     mobjMyExpiryDatesSQL.AddLongExpiryList(strLongExpDates, pintExchangeId, pintMarketId)
                                 End If
                             End If
                             If Not strStringExpiryDates Is Nothing Then
                                 strStringExpDates = strStringExpiryDates.ToString.Split(CType("|", Char))
-                                If pstrSymbol.Trim.Length = 0 Then
+                                If pstrSymbol.Trim.Length = 0 AndAlso pstrInstType.Trim.Length = 0 Then
                                     mobjMyExpiryDatesSQL.AddStringExpiryList(strStringExpDates, pintExchangeId, pintMarketId)
                                 End If
                             End If
                             ' With no rows both arrays are Nothing, and that is what is stored and
                             ' returned.
-                            If pstrSymbol.Trim.Length = 0 Then
+                            If pstrSymbol.Trim.Length = 0 AndAlso pstrInstType.Trim.Length = 0 Then
                                 mobjMyExpiryDatesSQL.AddExpiryList(strLongExpDates, strStringExpDates, pintExchangeId, pintMarketId)
                             End If
                             If pblnGetLongExpiryDates Then
@@ -1342,7 +1346,7 @@ OtherExchanges:
                                 ElseIf (pintExchangeId = Constants.General.EX_NORVEVO_VALUE) Then
                                     strQuery += " WHERE NscToken > 0 "
                                 ElseIf pintExchangeId <= 0 Then
-
+                                    strQuery += " WHERE 1 = 1 "
                                 End If
 
                                 ' The company filter is a prefix match: "ABC" is sent as "ABC%".
@@ -1390,9 +1394,9 @@ OtherExchanges:
                             strSymbols = CType(arrList.ToArray(GetType(String)), String())
                         End If
 
-                        ' Every non-Nothing result is passed to mobjMySymbolsSQL.Add, whichever
-                        ' filters produced it.
-                        If Not strSymbols Is Nothing Then
+                        ' Only a non-Nothing result with no instrument or company filter is
+                        ' passed to mobjMySymbolsSQL.Add.
+                        If Not strSymbols Is Nothing AndAlso pstrInstrumentName.Trim.Length = 0 AndAlso pstrCompanyName = "" Then
                             mobjMySymbolsSQL.Add(strSymbols, pintExchangeId, pintMarketId)
                         End If
 
@@ -1441,7 +1445,7 @@ OtherExchanges:
                             ElseIf (pintExchangeId = Constants.General.EX_NORVEVO_VALUE) Then
                                 strQuery += " WHERE NscToken > 0 "
                             ElseIf pintExchangeId <= 0 Then
-
+                                strQuery += " WHERE 1 = 1 "
                             End If
 
                             If (pstrSymbol.Trim.Length > 0) Then
@@ -1699,6 +1703,8 @@ OtherExchanges:
                             strQuery &= " BSCSCRIPCODE <> -1"
                         ElseIf pstrExchangeId = Constants.General.EX_NORVEVO_VALUE Then
                             strQuery &= " NSCTOKEN <> -1 "
+                        Else
+                            strQuery &= " 1 = 1 "
                         End If
 
                         objSqlleCmd = mobjSQLMastersCon.CreateCommand
@@ -2002,7 +2008,7 @@ OtherExchanges:
                             strQuery += " AND " & objMyContractFieldName.ExpiryDate & " = " & CStr(plngExpiryDate)
                         End If
 
-                        strQuery += " ORDER BY " & objMyContractFieldName.StrikePrice & " ASC "
+                        strQuery += " ORDER BY 1 ASC "
 
                         If strQuery.Trim.Length > 0 Then
                             objSqlleCmd = mobjSQLMastersCon.CreateCommand
