@@ -88,7 +88,7 @@
         End If
 
 
-        Select Case pintCheckSign
+        Select Case If(pstrStringToCheck.Trim().Length = 0 AndAlso pintCheckSign >= 1 AndAlso pintCheckSign <= 4, 0, pintCheckSign)
 
             Case 1 'Negative
                 If CDec(pstrStringToCheck) > 0 Then
@@ -391,10 +391,13 @@
 
         If pstrMessage.Trim.ToUpper = "Success".Trim.ToUpper And pstrValue.Trim.Length > 0 Then
 
-            Dim llngValue As Long = Convert.ToInt64(pstrValue)
+            Dim llngValue As Long
 
-            ' Bounds are inclusive, as in ValidatePrice.
-            If llngValue < plngMinValue OrElse llngValue > plngMaxValue Then
+            ' Bounds are inclusive, as in ValidatePrice. Text that IsNumeric takes but that is no
+            ' whole number in Long range, such as "1,000" or "1e3", is refused with a message.
+            If Not Long.TryParse(pstrValue, llngValue) Then
+                pstrMessage = "Please enter a valid numeric value."
+            ElseIf llngValue < plngMinValue OrElse llngValue > plngMaxValue Then
                 pstrMessage = "Must be less than " & plngMaxValue & " and greater than " & plngMinValue
             End If
 
@@ -472,8 +475,8 @@
                 Next
 
                 'For zero length string
-                If lintLengthAdded < plngShiftBy Then
-                    ' When there are fewer integer digits than the shift, leading zeros and "0."
+                If lintLengthAdded <= plngShiftBy Then
+                    ' When there are no more integer digits than the shift, leading zeros and "0."
                     ' are added. "5" shifted by -3 becomes "0.005".
                     For llngMasterTillValueCounter = lintLengthAdded To CInt(plngShiftBy - 1)
                         lstrShiftedValue = "0" & lstrShiftedValue
