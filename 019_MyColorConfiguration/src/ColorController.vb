@@ -39,8 +39,10 @@ Public Class ColorController
                 End If
             End If
             ' Removing first keeps this instance subscribed at most once.
-            RemoveHandler mobjSQLConnection.StateChange, AddressOf Connection_StateChanged
-            AddHandler mobjSQLConnection.StateChange, AddressOf Connection_StateChanged
+            If Not mobjSQLConnection Is Nothing Then
+                RemoveHandler mobjSQLConnection.StateChange, AddressOf Connection_StateChanged
+                AddHandler mobjSQLConnection.StateChange, AddressOf Connection_StateChanged
+            End If
         End If
 
         GetInfo()
@@ -87,12 +89,15 @@ Public Class ColorController
             If ColorInfo.EditInfo(mobjConnection, mobjColorInfoCollection) Then
                 ' Reloads after a successful save so the collection matches what was stored.
                 mobjColorInfoCollection = ColorInfo.GetColorInfo(mobjConnection)
+                Return True
             End If
         Else
             If ColorInfo.EditInfo(mobjSQLConnection, mobjColorInfoCollection) Then
                 mobjColorInfoCollection = ColorInfo.GetColorInfo(mobjSQLConnection)
+                Return True
             End If
         End If
+        Return False
     End Function
 
     Public Function EditInfo(ByVal pobjColorInfo As ColorInfo) As Boolean
