@@ -200,19 +200,20 @@ Public Class ColorInfo
 
 #Region "SQLITE"
   ''' <summary>
-  ''' Per-item results are not checked, because the single-row overload returns False instead of
-  ''' throwing. True means the loop ran to the end. A Nothing connection or collection returns the
+  ''' Per-item results are checked, because the single-row overload returns False instead of
+  ''' throwing. True means every row was saved. A Nothing connection or collection returns the
   ''' default False.
   ''' </summary>
   Public Shared Function EditInfo(ByVal pobjConnection As Finisar.SQLite.SQLiteConnection, ByVal pobjCollection As ColorInfoCollection) As Boolean
     If Not pobjConnection Is Nothing Then
       If Not pobjCollection Is Nothing Then
         Try
+          Dim lblnAllSaved As Boolean = True
           For Each lobjColorInfo As ColorInfo In pobjCollection
-            EditInfo(pobjConnection, lobjColorInfo)
+            If Not EditInfo(pobjConnection, lobjColorInfo) Then lblnAllSaved = False
           Next
 
-          EditInfo = True
+          EditInfo = lblnAllSaved
         Catch pobjException As Exception
           EditInfo = False
 
@@ -229,11 +230,12 @@ Public Class ColorInfo
     If Not pobjConnection Is Nothing Then
       If Not pobjCollection Is Nothing Then
         Try
+          Dim lblnAllSaved As Boolean = True
           For Each lobjColorInfo As ColorInfo In pobjCollection
-            EditInfo(pobjConnection, lobjColorInfo)
+            If Not EditInfo(pobjConnection, lobjColorInfo) Then lblnAllSaved = False
           Next
 
-          EditInfo = True
+          EditInfo = lblnAllSaved
         Catch pobjException As Exception
           EditInfo = False
 
@@ -555,7 +557,7 @@ Public Class ColorInfo
     lstrTypeString = New System.Text.StringBuilder()
     lstrTypeString.Append(pobjFont.FontFamily.Name)
     lstrTypeString.Append(",")
-    lstrTypeString.Append(pobjFont.Size)
+    lstrTypeString.Append(pobjFont.Size.ToString(System.Globalization.CultureInfo.InvariantCulture))
     lstrTypeString.Append(",")
     lstrTypeString.Append(CInt(pobjFont.Style))
     FontToString = lstrTypeString.ToString
@@ -572,8 +574,8 @@ Public Class ColorInfo
         lstrSplit = pstrStringFont.Split(",")
         If lstrSplit.Length = 3 Then
           Dim lnewStyle As System.Drawing.FontStyle = 0
-          ' Only a single style flag is restored: 1, 2, 4 or 8. Any other value, such as 3 for
-          ' Bold plus Italic, gives Regular.
+          ' Single style flags 1, 2, 4 or 8 are matched directly. Any other value, such as 3 for
+          ' Bold plus Italic, is restored as its flag sum.
           If CDbl(lstrSplit(FontParameters.FontStyle)) = 1 Then
             lnewStyle = lnewStyle + 1
           ElseIf CDbl(lstrSplit(FontParameters.FontStyle)) = 2 Then
@@ -582,10 +584,12 @@ Public Class ColorInfo
             lnewStyle = lnewStyle + 4
           ElseIf CDbl(lstrSplit(FontParameters.FontStyle)) = 8 Then
             lnewStyle = lnewStyle + 8
+          Else
+            lnewStyle = CType(CInt(CDbl(lstrSplit(FontParameters.FontStyle))), System.Drawing.FontStyle)
           End If
           ' The stored size is read back as pixels, whatever unit the saved font used. A
           ' non-numeric size or style part throws here.
-          lobjFont = New System.Drawing.Font(lstrSplit(FontParameters.FontFamilyName), CSng(lstrSplit(FontParameters.FontSize)), lnewStyle, System.Drawing.GraphicsUnit.Pixel, CType(0, Byte))
+          lobjFont = New System.Drawing.Font(lstrSplit(FontParameters.FontFamilyName), Single.Parse(lstrSplit(FontParameters.FontSize), System.Globalization.CultureInfo.InvariantCulture), lnewStyle, System.Drawing.GraphicsUnit.Pixel, CType(0, Byte))
           StringToFont = lobjFont
 
         Else
