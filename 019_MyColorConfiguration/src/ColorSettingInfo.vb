@@ -64,6 +64,7 @@ Public Class ColorSettingInfo
 #Region "Set Values"
     'Set the Compare Condition
     Private Sub SetCompareCondition(Optional ByVal pstrCompareCondition As String = "")
+        Me.cboCompareCondition.Items.Clear()
         Me.cboCompareCondition.Items.Add(Equal)
         Me.cboCompareCondition.Items.Add(GreatorThen)
         Me.cboCompareCondition.Items.Add(GreatorThenEqualTo)
@@ -87,6 +88,7 @@ Public Class ColorSettingInfo
     End Sub
     'Set the priority
     Private Sub SetPriority(ByVal pintPriority As Integer)
+        Me.cboPriority.Items.Clear()
         For intCntr As Integer = 0 To Me.mintCollectionCount - 1 Step 1
             Me.cboPriority.Items.Add(intCntr + 1)
         Next
@@ -218,10 +220,11 @@ Public Class ColorSettingInfo
             lobjColorController = New ColorController(ColorSettingInfo.mlngUserId, "", True)
         End If
         GetValuesFromControl()
-        ' A failed save is written to debug output only. The caller gets no result and the
-        ' user sees no message.
+        ' A failed save is written to debug output and shown to the user. The caller gets no
+        ' result.
         If Not lobjColorController.EditInfo(Me.mobjColorInfo) Then
             System.Diagnostics.Debug.WriteLine(Me.txtDescription.Text & " : - Sorry there has been some error while saving the settings !! ")
+            MessageBox.Show(Me.txtDescription.Text & " : - Sorry there has been some error while saving the settings !! ", Me.Text, MessageBoxButtons.OK, MessageBoxIcon.Error)
         End If
 
     End Sub
