@@ -14,8 +14,9 @@ Public Class ActionMasterCollection
     End Sub
 
     Sub Remove(ByVal pintKey As Integer)
-        If List.Contains(pintKey) Then
-            List.Remove(pintKey)
+        Dim objActionMasterRemove As ActionMaster = Me.ActionMaster(pintKey)
+        If Not objActionMasterRemove Is Nothing Then
+            List.Remove(objActionMasterRemove)
         End If
     End Sub
 
