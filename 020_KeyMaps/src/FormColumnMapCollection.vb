@@ -67,11 +67,12 @@ Public Class FormColumnMapCollection
 
     Default Public ReadOnly Property GetValues(ByVal pintFormID As Integer) As FormColumnMap
         Get
-            If List.Contains(pintFormID) Then
-                Return CType(List(pintFormID), FormColumnMap)
-            Else
-                Return Nothing
-            End If
+            For Each objFormColumnMapTemp As FormColumnMap In List
+                If objFormColumnMapTemp.FormId = pintFormID Then
+                    Return objFormColumnMapTemp
+                End If
+            Next
+            Return Nothing
         End Get
     End Property
 End Class
