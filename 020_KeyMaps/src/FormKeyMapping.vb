@@ -231,7 +231,7 @@ Public Class FormKeyMapping
                 Dim strQuery As String = "Select * from FormKeyMappings where MenuId =" & pintMenuID
                 'Add the check for the already deleted menu records to avoid it being saved in the user's permission file
                 If pblnShowAll = False Then
-                    strQuery = strQuery & " and Upper(Show) = Upper(" & pblnShowAll & ")"
+                    strQuery = strQuery & " and Upper(Show) = 'TRUE'"
                 End If
                 objCommand.CommandText = strQuery
                 objSQLiteReader = objCommand.ExecuteReader
