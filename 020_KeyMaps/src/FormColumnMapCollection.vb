@@ -9,12 +9,11 @@ Public Class FormColumnMapCollection
     Inherits CollectionBase
 
     ''' <summary>
-    ''' The index returned by List.Add becomes the Boolean result, so adding into an empty list
-    ''' gives False and later adds give True.
+    ''' Returns True when the map is added and False when it is already in the list.
     ''' </summary>
     Public Function Add(ByVal pobjFormColumnMap As FormColumnMap) As Boolean
         If Not (List.Contains(pobjFormColumnMap)) Then
-            Return List.Add(pobjFormColumnMap)
+            Return List.Add(pobjFormColumnMap) >= 0
         Else
             Return False
         End If

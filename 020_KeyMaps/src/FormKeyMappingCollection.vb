@@ -7,7 +7,7 @@ Public Class FormKeyMappingCollection
 
     Public Function Add(ByVal pobjFormKeyMapping As FormKeyMapping) As Boolean
         If List.Contains(pobjFormKeyMapping) = False Then
-            Return List.Add(pobjFormKeyMapping)
+            Return List.Add(pobjFormKeyMapping) >= 0
         Else
             Return False
         End If

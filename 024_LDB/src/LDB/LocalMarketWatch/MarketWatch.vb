@@ -658,7 +658,7 @@ Namespace LDB.LocalMarketWatch
         End Function
 
         Public Function Add(ByVal pobjMarketWatch As MarketWatch) As Boolean
-            Return List.Add(pobjMarketWatch)
+            Return List.Add(pobjMarketWatch) >= 0
         End Function
 
         Public Sub Remove(ByVal pobjMarketWatch As MarketWatch)

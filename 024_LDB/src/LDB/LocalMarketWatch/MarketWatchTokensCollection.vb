@@ -104,7 +104,7 @@ Public Class MarketWatchTokensCollection
     End Function
 
     Public Function Add(ByVal pobjMarketWatchToken As MarketWatchToken) As Boolean
-        Return Me.List.Add(pobjMarketWatchToken)
+        Return Me.List.Add(pobjMarketWatchToken) >= 0
     End Function
 
     Public Sub Add(ByVal pobjMaketWatchTokenColl As MarketWatchTokensCollection)
