@@ -505,7 +505,7 @@ Public Class frmRoleUsers
             Dim StrMessageReceived As String = GetDataFromServer(Constants.UserRoleBean.SERVLET_VIEW_USERROLES, VarArray1, VarArray2, False, Nothing, False, "")
             mobjRecordHelper = New RecordSplitter.RecordHelper(StrMessageReceived)
             If mobjRecordHelper.getField(0, 0) <> 0 Then
-                MessageBox.Show(mobjRecordHelper.getField(0, 1).ToString, "frmRoleUsers", MessageBoxButtons.AbortRetryIgnore, MessageBoxIcon.Error)
+                MessageBox.Show(mobjRecordHelper.getField(0, 1).ToString, "frmRoleUsers", MessageBoxButtons.OK, MessageBoxIcon.Error)
             Else
                 Dim intCount As Int32 = Convert.ToInt16(mobjRecordHelper.getField(0, 2).ToString)
                 If intCount > 0 Then

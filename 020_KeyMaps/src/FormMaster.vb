@@ -73,13 +73,15 @@ Public Class FormMaster
                     Return objFormMasterCollection
                 End If
             Catch ex As Exception
-                MessageBox.Show(ex.Message.ToString, "Form Master", MessageBoxButtons.AbortRetryIgnore, MessageBoxIcon.Error)
+                MessageBox.Show(ex.Message.ToString, "Form Master", MessageBoxButtons.OK, MessageBoxIcon.Error)
             Finally
-                While objReader.Read()
-                End While
                 objCommand = Nothing
-                objReader.Close()
-                objReader = Nothing
+                If Not objReader Is Nothing Then
+                    While objReader.Read()
+                    End While
+                    objReader.Close()
+                    objReader = Nothing
+                End If
             End Try
         End If
     End Function
