@@ -15,8 +15,9 @@ Public Class FormMasterCollection
     End Sub
 
     Public Overloads Sub Remove(ByVal pstrFormName As Integer)
-        If MyBase.Contains(pstrFormName) Then
-            MyBase.Remove(pstrFormName)
+        Dim objFormMaster As FormMaster = Me.FormMaster(pstrFormName)
+        If objFormMaster IsNot Nothing Then
+            MyBase.Remove(objFormMaster.Name)
         End If
     End Sub
 
