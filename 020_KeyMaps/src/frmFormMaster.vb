@@ -106,6 +106,11 @@ Public Class frmFormMaster
 
         'As Delete is not allowed, Make That Action Mapping need to be deleted as DBNUll
         Dim mobjFKM As FormKeyMapping = lstFormKeyMapping.SelectedItem
+        If mobjFKM Is Nothing Then Exit Sub
+        If mobjFKM.IsModifiable = False Then
+            MessageBox.Show("This Key Cannot Be Modified", Me.Text, MessageBoxButtons.OK, MessageBoxIcon.Information)
+            Exit Sub
+        End If
         ' The row stays in the list with an empty code and KeyData 0, so a key can be assigned to
         ' the action again later.
         mobjFKM.KeyCode = ""
@@ -121,6 +126,7 @@ Public Class frmFormMaster
             ' Tag was set as Keys on KeyDown and is narrowed to Integer here.
             Dim mintKeyData As Integer = txtNewShortcutKey.Tag
             Dim mobjSelected As FormKeyMapping = lstFormKeyMapping.SelectedItem
+            If mobjSelected Is Nothing Then Exit Sub
             Dim mobjFKM As FormKeyMapping
             For Each mobjFKM In mobjKeyMapController.FormKeyMappingCollection
                 ' Only other actions on the same form are compared, so an action can be given its
@@ -263,6 +269,8 @@ Public Class frmFormMaster
                     ' pressed without a modifier; F4 is refused here.
                     If e.KeyCode <> Keys.F4 Then
                         txtNewShortcutKey.Text = mstrKeyCode
+                    Else
+                        txtNewShortcutKey.Text = ""
                     End If
                 End If
 
