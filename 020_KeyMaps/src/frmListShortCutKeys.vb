@@ -96,12 +96,14 @@ Public Class frmListShortCutKeys
                     End While
                 End If
             Catch ex As Exception
-                MessageBox.Show(ex.Message.ToString, "Form Master", MessageBoxButtons.AbortRetryIgnore, MessageBoxIcon.Error)
+                MessageBox.Show(ex.Message.ToString, "Form Master", MessageBoxButtons.OK, MessageBoxIcon.Error)
             Finally
-                While mobjReader.Read()
-                End While
+                If Not mobjReader Is Nothing Then
+                    While mobjReader.Read()
+                    End While
+                    mobjReader.Close()
+                End If
                 mobjCommand = Nothing
-                mobjReader.Close()
                 mobjReader = Nothing
             End Try
         End If
