@@ -105,7 +105,7 @@ Partial Class InheritedList
         Me.BackColor = System.Drawing.Color.WhiteSmoke
         Me.ContextMenu = Me.cmPersistInfo
         Me.Font = New System.Drawing.Font("Microsoft Sans Serif", 11, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Pixel, CType(0, Byte))
-        Me.ForeColor = System.Drawing.Color.White
+        Me.ForeColor = System.Drawing.Color.Black
         Me.FullRowSelect = True
         Me.HideSelection = False
         Me.HoverSelection = False
