@@ -129,7 +129,9 @@ Public Class InheritedList
                     Dim sbrushBack As New SolidBrush(lobjBrushToPaint)
                     ' Clip is whatever is left after the exclusions, so only the area outside
                     ' the frozen rows gets the solid fill.
-                    lgrapEraseArea.FillRegion(sbrushBack, lgrapEraseArea.Clip)
+                    Using lrgnClip As Region = lgrapEraseArea.Clip
+                        lgrapEraseArea.FillRegion(sbrushBack, lrgnClip)
+                    End Using
                     lgrapEraseArea.Dispose()
                     sbrushBack.Dispose()
 
@@ -450,15 +452,18 @@ Public Class InheritedList
                 ' width adjustment runs last, once there are rows to measure.
                 Me.SuspendLayout()
                 BeginUpdate()
-                Items.Clear()
-                FillListViewColumns()
-                ShowListViewColumns()
-                If mblnAutoAdjustSize Then
-                    SizeToFitGrid()
-                End If
-                AutoAdjustColumns()
-                EndUpdate()
-                Me.ResumeLayout(True)
+                Try
+                    Items.Clear()
+                    FillListViewColumns()
+                    ShowListViewColumns()
+                    If mblnAutoAdjustSize Then
+                        SizeToFitGrid()
+                    End If
+                    AutoAdjustColumns()
+                Finally
+                    EndUpdate()
+                    Me.ResumeLayout(True)
+                End Try
             End If
 
         Catch ex As Exception
@@ -723,6 +728,9 @@ Public Class InheritedList
             ' ###This is used to control  the BOLD font  Total row of the grid
             mobjMySortClass.TotalIncluded = mblnTotalIncluded
             mobjMySortClass.RowIndexOfTotals = mintRowIndexOfTotals
+            If mblnTotalIncluded AndAlso mintRowIndexOfTotals >= 0 AndAlso mintRowIndexOfTotals < Items.Count Then
+                mobjMySortClass.TotalsItem = Items(mintRowIndexOfTotals)
+            End If
 
             ' A second click on the same column turns on AltSort and resets the memory to -1,
             ' so a third click sorts normally again. mintPrevSelectedCol starts at 0, so the
@@ -751,6 +759,9 @@ Public Class InheritedList
             End If
             ' Assigning the sorter sorts the list immediately.
             ListViewItemSorter = mobjMySortClass
+            If mobjMySortClass.TotalsItem IsNot Nothing Then
+                mintRowIndexOfTotals = mobjMySortClass.TotalsItem.Index
+            End If
         Catch ex As Exception
             System.Diagnostics.Debug.WriteLine("Error in ColumnClick : " & ex.Message)
         End Try
@@ -840,6 +851,7 @@ Public Class InheritedList
             lobjFrmSescreenFields.ColumnsForNetPosition = Columns
         End If
         lobjFrmSescreenFields.ShowDialog(Me)
+        lobjFrmSescreenFields.Dispose()
         Me.Parent.Visible = True
         RaiseEvent ColumnResizePositionComplete()
     End Sub
@@ -1015,8 +1027,8 @@ Public Class InheritedList
                                 If lSb.Length > 0 Then
                                     lSb.Append(",")
                                 End If
-                                ' Values are written without quotes or escaping.
-                                lSb.Append(lobjLVI.SubItems(lintCnt).Text)
+                                ' Values that contain a comma, quote or line break are quoted.
+                                lSb.Append(FormatCsvField(lobjLVI.SubItems(lintCnt).Text))
                             End If
                         End If
                     Next
@@ -1059,6 +1071,13 @@ Public Class InheritedList
         End Try
 
     End Sub
+
+    Private Function FormatCsvField(ByVal pstrValue As String) As String
+        If pstrValue.IndexOfAny(New Char() {","c, """"c, ControlChars.Cr, ControlChars.Lf}) >= 0 Then
+            Return """" & pstrValue.Replace("""", """""") & """"
+        End If
+        Return pstrValue
+    End Function
 
     Private Sub mntSaveToTextFile_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles mntSaveToTextFile.Click
         SaveToTextFile()
@@ -1115,13 +1134,14 @@ Public Class InheritedList
         Try
             If rowNum <= Items.Count() Then
                 While lintColCounter < Items(rowNum).SubItems.Count
-                    ' A Nothing Color is Color.Empty, so passing Color.Empty (or a Nothing
-                    ' font) leaves that attribute unchanged.
+                    ' A fore colour of Color.Empty or ARGB 0 (a rule with no fore colour) and a
+                    ' Nothing font leave that attribute unchanged. Equals(Nothing) is False for
+                    ' any Color, so the back colour is always set.
                     If Not pobjBackColor.Equals(Nothing) Then
                         Items(rowNum).SubItems(lintColCounter).BackColor = pobjBackColor
                     End If
 
-                    If Not pobjForeColor.Equals(Nothing) Then
+                    If pobjForeColor.ToArgb <> 0 Then
                         Items(rowNum).SubItems(lintColCounter).ForeColor = pobjForeColor
                     End If
 
@@ -1352,7 +1372,7 @@ Public Class InheritedList
                     For Each lobjColor As MyColorConfiguration.ColorInfo In lobjColorInfoColl
                         ' Each rule goes into the slot matching its Priority. A rule whose
                         ' slot is already taken goes into the queue instead.
-                        If lobjColor.Priority <= larrTempColorArray.Length AndAlso larrTempColorArray(lobjColor.Priority) Is Nothing Then
+                        If lobjColor.Priority >= 0 AndAlso lobjColor.Priority < larrTempColorArray.Length AndAlso larrTempColorArray(lobjColor.Priority) Is Nothing Then
                             larrTempColorArray(lobjColor.Priority) = lobjColor
                         Else
                             If lobjQueue Is Nothing Then
@@ -1403,7 +1423,7 @@ Public Class InheritedList
                                                         Items(i).BackColor = lobjColorProp.BackColor
                                                     End If
 
-                                                    If Not lobjColorProp.Equals(Nothing) Then
+                                                    If lobjColorProp.ForeColor.ToArgb <> 0 Then
                                                         Items(i).ForeColor = lobjColorProp.ForeColor
                                                     End If
 
@@ -1433,7 +1453,7 @@ Public Class InheritedList
                                                 Items(pintRowNum).BackColor = lobjColorProp.BackColor
                                             End If
 
-                                            If Not lobjColorProp.Equals(Nothing) Then
+                                            If lobjColorProp.ForeColor.ToArgb <> 0 Then
                                                 Items(pintRowNum).ForeColor = lobjColorProp.ForeColor
                                             End If
 
@@ -1530,6 +1550,19 @@ Public Class InheritedList
         ' ###This is used to control  the BOLD font  Total row of the grid
         Private mblnTotalIncluded As Boolean
         Private mintRowIndexOfTotals As Integer
+        Private mobjTotalsItem As ListViewItem
+
+        ''' <summary>
+        ''' The totals row itself, so it can be recognised while items move during the sort.
+        ''' </summary>
+        Friend Property TotalsItem() As ListViewItem
+            Get
+                Return mobjTotalsItem
+            End Get
+            Set(ByVal Value As ListViewItem)
+                mobjTotalsItem = Value
+            End Set
+        End Property
 
         Public Property column() As Integer
             Get
@@ -1603,11 +1636,17 @@ Public Class InheritedList
             Dim lobjListViewItemY As ListViewItem = CType(y, ListViewItem)
             ' ###Change pertaining to bugzilla 1081.
             ' ###This is used to control  the BOLD font  Total row of the grid
-            If mblnTotalIncluded Then
-                ' The totals row compares as equal to every other item. It is found by its
-                ' current Index, which RowIndexOfTotals was taken from before sorting.
-                If lobjListViewItemY.Index = mintRowIndexOfTotals Or lobjListViewItemX.Index = mintRowIndexOfTotals Then
-                    Return 0
+            If mblnTotalIncluded AndAlso mobjTotalsItem IsNot Nothing Then
+                ' The totals row sorts after every other item. It is found by reference,
+                ' taken from RowIndexOfTotals before sorting.
+                If lobjListViewItemX Is mobjTotalsItem Then
+                    If lobjListViewItemY Is mobjTotalsItem Then
+                        Return 0
+                    End If
+                    Return 1
+                End If
+                If lobjListViewItemY Is mobjTotalsItem Then
+                    Return -1
                 End If
             End If
             Try
@@ -1703,6 +1742,7 @@ Public Class InheritedList
     End Class
 #Region " Additions "
     Protected Overrides Sub OnParentChanged(ByVal e As System.EventArgs)
+        MyBase.OnParentChanged(e)
         If Not FindForm() Is Nothing Then
             ' Merging on every parent change adds the form's items again. The next popup
             ' clears them and merges once more.
