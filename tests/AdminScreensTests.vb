@@ -143,6 +143,17 @@ Public Class AdminScreensTests
         gblnShowAdminPopUp = True
     End Sub
 
+    ' A menu whose window is open already, as an MDI child outside the tabs, brings it to the front.
+    <Fact>
+    Public Sub MenuOfAWindowOpenAlreadyBringsItToTheFront()
+        Dim lobjMenu = Function(pstrName As String) CType(GetType(frmMDI).GetProperty(pstrName, Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).GetValue(gfrmMDIMain), MenuItem)
+        lobjMenu("mntDownloadBankTransation").PerformClick()
+        lobjMenu("mntIPAddress").PerformClick()
+        Assert.IsType(Of frmListIPAddress)(gfrmMDIMain.ActiveMdiChild)
+        lobjMenu("mntDownloadBankTransation").PerformClick()
+        Assert.IsType(Of frmDownloadBankTransaction)(gfrmMDIMain.ActiveMdiChild)
+    End Sub
+
     <Fact>
     Public Sub ProfileLoadedForEditTakesANewNameIntoTheList()
         Using lobjProfiles As New frmProfile
