@@ -188,4 +188,20 @@ Public Class AdminScreensTests
         Assert.Equal({"User Successfully Updated"}, mobjMessages)
     End Sub
 
+    ' Download Client Master's Fetch (not shown, so the login's Cancel leaves it alone) stores the
+    ' server's users, and the sub-users' back-office ids are theirs, not their login ids.
+    <Fact>
+    Public Sub ClientMasterDownloadKeepsTheSubUsersBackOfficeIds()
+        Using lobjDownload As New frmDownloadClientMaster
+            GetType(frmDownloadClientMaster).GetMethod("btnFetch_Click", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(lobjDownload, {Nothing, EventArgs.Empty})
+        End Using
+        Try
+            Assert.Contains("TRD101", gobjUtilityLoginDetails.SubUserBackOfficeIds)
+        Finally
+            ' The next logins as ADMIN find no downloaded clients, as before.
+            LDB.User.ClearAllUsers(gobjUserTransConn)
+            InitializeAdminJunior()
+        End Try
+    End Sub
+
 End Class
