@@ -67,6 +67,19 @@ Public Class MoneyScreensTests
         Assert.Equal("7", lobjAuctionList.getFieldByName(5, "Short Qty", 1))
     End Sub
 
+    ' The auction market watch shows the same list: one row per auction, one column per field.
+    <Fact>
+    Public Sub AuctionMarketWatchShowsOneRowPerAuction()
+        LogIn("TRADER1", "pass123")
+        Trade(Constants.General.SELL_VALUE, "5", "900.00")
+        Using lobjWatch As New frmNORVEVOAuctionMarketWatch
+            lobjWatch.Show()
+            Dim lobjGrid As MultiLegMW.MultiLegMW = CType(lobjWatch.Controls.Find("ctlNORVEVOAuctionMarketWatch", True)(0), MultiLegMW.MultiLegMW)
+            Assert.Equal({"ACME"}, lobjGrid.MWData_2D_Array.Select(Function(r) r(3).Value))
+            Assert.Equal("Account", lobjGrid.MW_Columns_Array.Last.Name)
+        End Using
+    End Sub
+
     <Fact>
     Public Sub UserBankDetailsAddedIsListed()
         LogIn("ADMIN", "admin123")
