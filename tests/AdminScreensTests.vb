@@ -174,6 +174,39 @@ Public Class AdminScreensTests
         Assert.Equal({"Please fill all the Requirements", "Profile BASIC Successfully Added", "Profile BASICPLUS Successfully Updated"}, mobjMessages)
     End Sub
 
+    ' Role Users: a user taken off a role stays off it when users were searched for before Save.
+    <Fact>
+    Public Sub UserRemovedFromARoleBeforeAUserSearchIsSavedOffIt()
+        GetDataFromServer(Constants.RoleActionBean.SERVLET_ADD_ROLE, {Constants.RoleBean.f_Name, "", ""}, {"DESK", "", ""})
+        Using lobjRoleUsers As New frmRoleUsers
+            lobjRoleUsers.Show()
+            Dim lobjUsers As ListView = Find(Of ListView)(lobjRoleUsers, "lvwAssociatedUsers")
+            Dim LoadRole = Sub()
+                               Find(Of TextBox)(lobjRoleUsers, "txtFindRoles").Text = "DESK"
+                               Click(lobjRoleUsers, "btnFindRoles")
+                               Find(Of ListView)(lobjRoleUsers, "lvwSelectedRoles").Items(0).Selected = True
+                               Click(lobjRoleUsers, "btnFindUserForRole")
+                           End Sub
+            Dim SearchUsers = Sub()
+                                  Find(Of RadioButton)(lobjRoleUsers, "radUserLoginID").Checked = True
+                                  Find(Of TextBox)(lobjRoleUsers, "txtSearchUsersForEdit").Text = "TRADER1"
+                                  Click(lobjRoleUsers, "btnSearchUsersForEdit")
+                              End Sub
+            LoadRole()
+            SearchUsers()
+            Find(Of ListView)(lobjRoleUsers, "lvwSelectedUsers").Items(0).Selected = True
+            Click(lobjRoleUsers, "btnAdd")
+            Click(lobjRoleUsers, "btnSave")
+            LoadRole()
+            lobjUsers.Items(0).Selected = True
+            Click(lobjRoleUsers, "btnRemove")
+            SearchUsers()
+            Click(lobjRoleUsers, "btnSave")
+            LoadRole()
+            Assert.Equal(0, lobjUsers.Items.Count)
+        End Using
+    End Sub
+
     <Fact>
     Public Sub SeededUserSavesWithItsOwner()
         Using lobjUsers As New frmUser
