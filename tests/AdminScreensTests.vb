@@ -237,4 +237,15 @@ Public Class AdminScreensTests
         End Try
     End Sub
 
+    ' Admin > NCDEX Warehouse: the row picked in the list fills the details with its own fields.
+    <Fact>
+    Public Sub WarehousePickedShowsItsOwnDetails()
+        Using lobjWarehouses As New frmWareHouseNCDEX
+            lobjWarehouses.Show()
+            Click(lobjWarehouses, "btnFind")
+            Find(Of ListView)(lobjWarehouses, "ctlInheritedList").Items.Cast(Of ListViewItem).Single(Function(i) i.SubItems(1).Text = "Akola").Selected = True
+            Assert.Equal({"1", "Akola", "COTTON", "W1", "n"}, {"txtWarehouseID", "txtLocationName", "txtSymbol", "txtSeries", "txtDeleteFlag"}.Select(Function(n) Find(Of TextBox)(lobjWarehouses, n).Text))
+        End Using
+    End Sub
+
 End Class
