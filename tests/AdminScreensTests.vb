@@ -237,6 +237,19 @@ Public Class AdminScreensTests
         End Try
     End Sub
 
+    ' Admin > SMS/Mail Alerts: every-transaction SMS alone is saved as every transaction.
+    <Fact>
+    Public Sub EveryTransactionSmsSavedComesBackChecked()
+        Using lobjAlerts As New frmSMSMailUserAlert
+            lobjAlerts.Show()
+            Find(Of LoginBackOfficeIdControl.BackOffice)(lobjAlerts, "ctlBackofficeIdControl").SetTxtBackOfficeId = "TRD101"
+            Find(Of CheckBox)(lobjAlerts, "chkEveryTransactionSMS").Checked = True
+            Click(lobjAlerts, "btnSave")
+            Click(lobjAlerts, "btnRefresh")
+            Assert.True(Find(Of CheckBox)(lobjAlerts, "chkEveryTransactionSMS").Checked)
+        End Using
+    End Sub
+
     ' Admin > NCDEX Warehouse: the row picked in the list fills the details with its own fields.
     <Fact>
     Public Sub WarehousePickedShowsItsOwnDetails()
