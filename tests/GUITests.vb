@@ -153,4 +153,21 @@ Public Class GUITests
         End Using
     End Sub
 
+    <Fact>
+    Public Sub KeyMappingRemoveBeforeAMappingIsChosenDoesNothing()
+        Dim lstrUserFolder As String = Path.Combine(Application.StartupPath, CStr(700000 + Process.GetCurrentProcess().Id Mod 100000))
+        Try
+            Using lobjForm As New KeyMaps.frmFormMaster(CLng(Path.GetFileName(lstrUserFolder)))
+                lobjForm.Show()
+                Dim lobjRemove As Button = CType(lobjForm.Controls.Find("btnRemove", True)(0), Button)
+                ' As clicking into the current-key box does.
+                lobjRemove.Enabled = True
+                lobjRemove.PerformClick()
+                Assert.True(lobjForm.Visible)
+            End Using
+        Finally
+            Directory.Delete(lstrUserFolder, True)
+        End Try
+    End Sub
+
 End Class
