@@ -127,6 +127,20 @@ Public Class OrderScreensTests
     End Sub
 
     <Fact>
+    Public Sub FuturesQuantityWithAThousandsSeparatorIsRefusedWithAMessage()
+        LogIn("TRADER1", "pass123")
+        gobjUtilityScript.Initialize(Constants.General.EX_NORVEVO_VALUE, Constants.General.MKT_DERIVATIVE_VALUE)
+        Dim lobjInfo As New OrderEntry.DerivativesOrderInfo With {.Mode = OrderEntry.DerivativesOrderEntry.MODES.Add, .Exchange = "NORVEVO", .Market = Constants.General.MKT_DERIVATIVE,
+            .InstrumentName = "FUTSTK", .Symbol = "ACME", .ExpiryDate = "26-Dec-2030", .StrikePrice = "", .OptionType = "XX", .Volume = "1,000", .Price = "1000.00",
+            .BuySellIndicator = Constants.General.BUY_VALUE, .BookType = Constants.General.ORDER_TYPE_RL_VALUE, .OrderType = Constants.General.ORDER_TYPE_RL_VALUE, .BackOfficeId = "TRD101"}
+        Dim lobjOrder As New OrderEntry.DerivativesOrderEntry(lobjInfo) With {.BusinessLogic = gobjBusinessLogic,
+            .ContractInfo = gobjUtilityScript.GetScript(Constants.General.EX_NORVEVO_VALUE, Constants.General.MKT_DERIVATIVE_VALUE, "ACME", "FUTSTK", "1608940800", "", "XX")}
+        Dim lstrError As String = ""
+        Assert.False(lobjOrder.SaveOrder(lstrError))
+        Assert.Equal("Volume : Please enter a valid numeric value.", lstrError)
+    End Sub
+
+    <Fact>
     Public Sub FuturesBuyWithTheDefaultProtectionPercentIsPlacedWhileNoLastPriceIsKnown()
         LogIn("TRADER1", "pass123")
         gobjUtilityScript.Initialize(Constants.General.EX_NORVEVO_VALUE, Constants.General.MKT_DERIVATIVE_VALUE)
