@@ -141,6 +141,17 @@ Public Class OrderScreensTests
     End Sub
 
     <Fact>
+    Public Sub AnMcxScripPickedForAnOrderBringsItsContract()
+        LogIn("TRADER1", "pass123")
+        ' The key a market watch row gives the buy key: token ^ exchange ^ market.
+        Using lobjMain As New frmMDI
+            Dim lobjOrders As ArrayList = lobjMain.GetCurrentlySelectedScript("240001^5^3", CInt(Constants.General.BUY_VALUE))
+            Dim lobjContract As Utilities.Contract = CType(lobjOrders(0), OrderEntry.DerivativesOrderInfo).ContractInfo
+            Assert.Equal({"GOLD", "5", "3", "1"}, {lobjContract.Symbol, CStr(lobjContract.ExchangeId), CStr(lobjContract.MarketId), lobjContract.TradingUnit})
+        End Using
+    End Sub
+
+    <Fact>
     Public Sub FuturesBuyWithTheDefaultProtectionPercentIsPlacedWhileNoLastPriceIsKnown()
         LogIn("TRADER1", "pass123")
         gobjUtilityScript.Initialize(Constants.General.EX_NORVEVO_VALUE, Constants.General.MKT_DERIVATIVE_VALUE)
