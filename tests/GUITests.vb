@@ -36,6 +36,17 @@ Public Class GUITests
         End Function
     End Class
 
+    Private Class ClosableTabs
+        Inherits cmpTabControl
+        ' The pointer comes over the selected tab's X and clicks it.
+        Public Sub ClickCloseButton()
+            Dim lobjTab As Rectangle = GetTabRect(SelectedIndex)
+            Dim lobjPoint As New MouseEventArgs(MouseButtons.Left, 1, lobjTab.Right - 10, lobjTab.Height \ 2, 0)
+            OnMouseMove(lobjPoint)
+            OnMouseDown(lobjPoint)
+        End Sub
+    End Class
+
     Private Class KeyedAutoComplete
         Inherits AutoCompleteTextBox
         Public Function TypeKey(pchrKey As Char) As Boolean
@@ -100,6 +111,28 @@ Public Class GUITests
         Finally
             FormDetails.SaveWindowsLocationAndSize = False
         End Try
+    End Sub
+
+    <Fact>
+    Public Sub ClosingATabSelectsTheTabBeforeIt()
+        Using lobjForm As New Form With {.Width = 640}, lobjTabs As New ClosableTabs With {.Dock = DockStyle.Fill}
+            lobjForm.Controls.Add(lobjTabs)
+            For Each lstrTitle As String In {"Orders", "Trades", "Net Position", "Market Watch"}
+                Dim lobjPage As New cmpTabPage With {.ShowCloseButton = True}
+                lobjPage.Text = lstrTitle
+                lobjPage.Parent = lobjTabs
+            Next
+            AddHandler lobjTabs.TabPageRemoved, Sub(ByRef pobjPage As cmpTabPage) lobjTabs.TabPages.Remove(pobjPage)
+            lobjForm.Show()
+
+            ' Closing Trades leaves the tab order of the later pages past their places.
+            lobjTabs.SelectedIndex = 1
+            lobjTabs.ClickCloseButton()
+            lobjTabs.SelectedIndex = 2
+            lobjTabs.ClickCloseButton()
+            Assert.Equal({"Orders", "Net Position"}, lobjTabs.TabPages.Cast(Of cmpTabPage).Select(Function(p) p.MyText))
+            Assert.Equal("Net Position", CType(lobjTabs.SelectedTab, cmpTabPage).MyText)
+        End Using
     End Sub
 
     <Fact>
