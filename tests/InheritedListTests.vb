@@ -175,6 +175,20 @@ Public Class InheritedListTests
         End Using
     End Sub
 
+    ' A row colour rule saved with a bold italic font comes back bold italic from the user's
+    ' UserScreenFields.db.
+    <Fact>
+    Public Sub ARowColourRuleKeepsItsBoldItalicFont()
+        Using lobjScreen As New OrderScreen
+            Dim lobjRule As MyColorConfiguration.ColorInfo = MyColorConfiguration.ColorInfo.GetColorInfo(lobjScreen.UserScreenFields).Cast(Of MyColorConfiguration.ColorInfo)().First()
+            lobjRule.Font = New Font(lobjRule.Font, FontStyle.Bold Or FontStyle.Italic)
+            Assert.True(MyColorConfiguration.ColorInfo.EditInfo(lobjScreen.UserScreenFields, lobjRule))
+
+            lobjRule = MyColorConfiguration.ColorInfo.GetColorInfo(lobjScreen.UserScreenFields).Cast(Of MyColorConfiguration.ColorInfo)().First()
+            Assert.Equal(FontStyle.Bold Or FontStyle.Italic, lobjRule.Font.Style)
+        End Using
+    End Sub
+
     ' Answers the two column-settings servlets and keeps what the save sends.
     Private Class ScreenFieldsServer
         Implements IDisposable
