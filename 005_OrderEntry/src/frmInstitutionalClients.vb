@@ -73,6 +73,7 @@ Partial Public Class frmInstitutionalClients
 
     Private Delegate Sub SetLDBMessageDelegate(ByVal pstrWhereClause As String, ByVal pobjRecordHelper As RecordSplitter.RecordHelper)
     Private Delegate Sub RefreshBook()
+    Private Delegate Sub AddSingleTradeDelegate(ByVal pstrResult As String)
     Public Delegate Sub SetDelegatedMessage(ByVal pobjRecordHelper As RecordSplitter.RecordHelper)
 
     Private mobjScripColl As Utilities.ScriptCollection
@@ -645,7 +646,7 @@ Partial Public Class frmInstitutionalClients
             lintHighLightedRow = ctlInheritedList.Items.Count - 1
             lListQty = Integer.Parse(ctlInheritedList.Items(pintRowNum).SubItems(lintListQtyClm).Text)
             lListValue = CDbl(ctlInheritedList.Items(pintRowNum).SubItems(lintListValueClm).Text)
-            lstrprice = ctlInheritedList.Items(pintRowNum).SubItems(lintLotIndex).Text
+            If lintLotIndex > -1 Then lstrprice = ctlInheritedList.Items(pintRowNum).SubItems(lintLotIndex).Text
             If ctlInheritedList.Items(lintHighLightedRow).SubItems(lintListQtyClm).Text.Length = 0 Then ForceDoEvent()
             lstrTotalQty = ctlInheritedList.Items(lintHighLightedRow).SubItems(lintListQtyClm).Text
             lstrValue = ctlInheritedList.Items(lintHighLightedRow).SubItems(lintListValueClm).Text
@@ -961,9 +962,8 @@ Partial Public Class frmInstitutionalClients
         Dim lobjSetListMessage As SetDelegatedMessage
         If mblnLoadComplete Then
             If mblnisAutoRefresh Then
-                addTrdEntry(pstrResult)
-                Me.Cursor = System.Windows.Forms.Cursors.Default
-                EnabledDisableButton(True)
+                ' The reply comes on the HTTP thread, so the trade is added on the form's thread.
+                Me.BeginInvoke(New AddSingleTradeDelegate(AddressOf AddSingleTrade), New Object() {pstrResult})
             Else
 
 
@@ -1020,6 +1020,12 @@ Partial Public Class frmInstitutionalClients
             End If
         End If
 
+    End Sub
+
+    Private Sub AddSingleTrade(ByVal pstrResult As String)
+        addTrdEntry(pstrResult)
+        Me.Cursor = System.Windows.Forms.Cursors.Default
+        EnabledDisableButton(True)
     End Sub
 #End Region
 
@@ -1112,9 +1118,10 @@ Partial Public Class frmInstitutionalClients
             lintLotIndex = ctlInheritedList.GetColumnIndex("MarketLot")
             lintInstTypeIndex = ctlInheritedList.GetColumnIndex("Inst Type")
             ' Lot size and instrument type come from row 0 only and apply to the averages of all
-            ' rows.
-            lstrLotSize = ctlInheritedList.Items(0).SubItems(lintLotIndex).Text
-            lstrInstrumentype = ctlInheritedList.Items(0).SubItems(lintInstTypeIndex).Text
+            ' rows. A hidden column leaves its value empty.
+            lstrInstrumentype = ""
+            If lintLotIndex > -1 Then lstrLotSize = ctlInheritedList.Items(0).SubItems(lintLotIndex).Text
+            If lintInstTypeIndex > -1 Then lstrInstrumentype = ctlInheritedList.Items(0).SubItems(lintInstTypeIndex).Text
             If lintSideColIndex > -1 AndAlso lintQtyIndex > -1 Then
 
                 For lintLoopVar = 0 To ctlInheritedList.Items.Count - 1

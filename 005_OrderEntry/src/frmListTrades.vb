@@ -45,6 +45,7 @@ Public Class frmListTrades
     Private mobjTradeScreen As LocalDb.ScreenSQL
     Private mblnLoadComplete As Boolean
     Private Delegate Sub RefreshBook()
+    Private Delegate Sub AddSingleTradeDelegate(ByVal pstrResult As String)
     Public Delegate Sub SetDelegatedMessage(ByVal pobjRecordHelper As RecordSplitter.RecordHelper)
     Private Delegate Sub SetLDBMessageDelegate(ByVal pstrWhereClause As String, ByVal pobjRecordHelper As RecordSplitter.RecordHelper)
     ''' <summary>
@@ -1194,7 +1195,7 @@ Public Class frmListTrades
 
             lintQty = Integer.Parse(ctlInheritedList.Items(pintRowNum).SubItems(lshtQtyColumn).Text)
             ldblValue = CDbl(ctlInheritedList.Items(pintRowNum).SubItems(lshtValueColumn).Text)
-            lstrMarketLot = ctlInheritedList.Items(pintRowNum).SubItems(lintMarketLotColumn).Text
+            If lintMarketLotColumn > -1 Then lstrMarketLot = ctlInheritedList.Items(pintRowNum).SubItems(lintMarketLotColumn).Text
 
             ' An empty total cell means the totals row may not be filled yet, so pending events
             ' are processed once before it is read.
@@ -1500,13 +1501,11 @@ Public Class frmListTrades
     Private Sub RefreshForm(ByVal pstrResult As String)
 
         ' Any response that arrives before the form sets mblnLoadComplete at the end of Load is
-        ' dropped. When mblnisAutoRefresh is set, only the one trade in the reply is inserted, and
-        ' the list is not rebuilt.
+        ' dropped. When mblnisAutoRefresh is set, only the one trade in the reply is inserted, on
+        ' the form's thread, and the list is not rebuilt.
         If mblnLoadComplete Then
             If mblnisAutoRefresh Then
-                addTrdEntry(pstrResult, Nothing)
-                Me.Cursor = Cursors.Default
-                EnabledDisableButton(True)
+                Me.BeginInvoke(New AddSingleTradeDelegate(AddressOf AddSingleTrade), New Object() {pstrResult})
             Else
                 Dim lobjAsyncResult As IAsyncResult
                 Dim lobjRecordHelper As RecordSplitter.RecordHelper
@@ -1567,6 +1566,12 @@ Public Class frmListTrades
             End If
         End If
 
+    End Sub
+
+    Private Sub AddSingleTrade(ByVal pstrResult As String)
+        addTrdEntry(pstrResult, Nothing)
+        Me.Cursor = Cursors.Default
+        EnabledDisableButton(True)
     End Sub
 
     Private Sub ClearStatusBar()
@@ -1635,9 +1640,10 @@ Public Class frmListTrades
             lintInstTypeColumn = ctlInheritedList.GetColumnIndex("Inst Type")
 
             ' The market lot and instrument type are taken from the first row only and applied to
-            ' every total.
-            lstrMarketLot = ctlInheritedList.Items(0).SubItems(lintMarketLotColumn).Text
-            lstrInstType = ctlInheritedList.Items(0).SubItems(lintInstTypeColumn).Text
+            ' every total. A hidden column leaves its value empty.
+            lstrInstType = ""
+            If lintMarketLotColumn > -1 Then lstrMarketLot = ctlInheritedList.Items(0).SubItems(lintMarketLotColumn).Text
+            If lintInstTypeColumn > -1 Then lstrInstType = ctlInheritedList.Items(0).SubItems(lintInstTypeColumn).Text
 
             ' Only rows marked BUY or SELL are counted, so the totals row adds nothing as long as
             ' its Buy/Sell cell is blank.
