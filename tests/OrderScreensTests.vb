@@ -81,6 +81,23 @@ Public Class OrderScreensTests
     End Sub
 
     <Fact>
+    Public Sub OrderBookButtonsComeBackAfterTheServerRefusesACancel()
+        LogIn("TRADER1", "pass123")
+        Buy("1", "1100.00", "TRD101")
+        WaitFor(Function() Trades().numberOfRecords > 6)
+        ' The toolbar's Ord opens the order book; its traded order is no longer pending.
+        Find(Of Button)(frmtb, "btnord").PerformClick()
+        Dim lfrmBook As frmListOrders = Application.OpenForms.OfType(Of frmListOrders)().First()
+        Dim lobjList As ListView = Find(Of ListView)(lfrmBook, "ctlInheritedList")
+        WaitFor(Function() lobjList.Items.Count > 1 AndAlso Find(Of Button)(lfrmBook, "btnDelete").Enabled)
+        lobjList.Items(0).Selected = True
+        lobjList.Items(0).Checked = True
+        Find(Of Button)(lfrmBook, "btnDelete").PerformClick()
+        Assert.EndsWith("is not pending", mobjMessages.Last)
+        Assert.True({"btnDelete", "btnDeleteAll", "cmdFind", "btnEditorder"}.All(Function(n) Find(Of Button)(lfrmBook, n).Enabled))
+    End Sub
+
+    <Fact>
     Public Sub UploadBulkOrdersHoldsTheFilesOrdersAsUnsent()
         LogIn("TRADER1", "pass123")
         Dim lstrFile As String = Path.Combine(Path.GetTempPath(), "OrderScreensTests.csv")
