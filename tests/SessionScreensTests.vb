@@ -32,6 +32,20 @@ Public Class SessionScreensTests
         Assert.Equal("Old Password is not correct", GetDataFromServer(Constants.ChangePassword.SERVLET_NAME_PASSWORD, {Constants.ChangePassword.OLD_PASSWORD, Constants.ChangePassword.NEW_PASSWORD, Constants.ChangePassword.CONFIRM_PASSWORD, "", "", ""}, {"pass123", "other12", "other12", "1", "", ""}, False, Nothing, False, "").Split("|"c)(1))
     End Sub
 
+    ' The transaction password box an order asks through (OrderInfo.ValidateTransactionPwd): a
+    ' wrong password leaves it open for another try.
+    <Fact>
+    Public Sub WrongTransactionPasswordLeavesTheBoxOpen()
+        LogIn("TRADER1", "pass123")
+        Using lfrmLock As New frmLockTerminal With {.TransactionPwdValidation = True}
+            lfrmLock.Show()
+            Find(Of TextBox)(lfrmLock, "txtPassword").Text = "wrong1"
+            Find(Of Button)(lfrmLock, "btnLogin").PerformClick()
+            Assert.True(lfrmLock.Visible)
+        End Using
+        Assert.StartsWith("Invalid Transaction Password", mobjMessages.Single)
+    End Sub
+
     ' Job 27: Tools > My History; the address is built on load and sent to the browser when the
     ' window is shown as the menu (frmMDI.OpenMyHistory) shows it.
     <Fact>
