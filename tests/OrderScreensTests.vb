@@ -146,14 +146,8 @@ Public Class OrderScreensTests
     <Fact>
     Public Sub FuturesQuantityWithAThousandsSeparatorIsRefusedWithAMessage()
         LogIn("TRADER1", "pass123")
-        gobjUtilityScript.Initialize(Constants.General.EX_NORVEVO_VALUE, Constants.General.MKT_DERIVATIVE_VALUE)
-        Dim lobjInfo As New OrderEntry.DerivativesOrderInfo With {.Mode = OrderEntry.DerivativesOrderEntry.MODES.Add, .Exchange = "NORVEVO", .Market = Constants.General.MKT_DERIVATIVE,
-            .InstrumentName = "FUTSTK", .Symbol = "ACME", .ExpiryDate = "26-Dec-2030", .StrikePrice = "", .OptionType = "XX", .Volume = "1,000", .Price = "1000.00",
-            .BuySellIndicator = Constants.General.BUY_VALUE, .BookType = Constants.General.ORDER_TYPE_RL_VALUE, .OrderType = Constants.General.ORDER_TYPE_RL_VALUE, .BackOfficeId = "TRD101"}
-        Dim lobjOrder As New OrderEntry.DerivativesOrderEntry(lobjInfo) With {.BusinessLogic = gobjBusinessLogic,
-            .ContractInfo = gobjUtilityScript.GetScript(Constants.General.EX_NORVEVO_VALUE, Constants.General.MKT_DERIVATIVE_VALUE, "ACME", "FUTSTK", "1608940800", "", "XX")}
         Dim lstrError As String = ""
-        Assert.False(lobjOrder.SaveOrder(lstrError))
+        Assert.False(AcmeFutureBuy("1,000").SaveOrder(lstrError))
         Assert.Equal("Volume : Please enter a valid numeric value.", lstrError)
     End Sub
 
@@ -171,25 +165,29 @@ Public Class OrderScreensTests
     <Fact>
     Public Sub FuturesBuyWithTheDefaultProtectionPercentIsPlacedWhileNoLastPriceIsKnown()
         LogIn("TRADER1", "pass123")
-        gobjUtilityScript.Initialize(Constants.General.EX_NORVEVO_VALUE, Constants.General.MKT_DERIVATIVE_VALUE)
         ' As the user settings turn on a default protection percent; no market window gives a last price.
         Dim lblnUse As Boolean = gblnUseDefaultProtectionPercentage
         Dim ldblPercent As Double = glngDefaultProtectionPercentage
         gblnUseDefaultProtectionPercentage = True
         glngDefaultProtectionPercentage = 5
         Try
-            Dim lobjInfo As New OrderEntry.DerivativesOrderInfo With {.Mode = OrderEntry.DerivativesOrderEntry.MODES.Add, .Exchange = "NORVEVO", .Market = Constants.General.MKT_DERIVATIVE,
-                .InstrumentName = "FUTSTK", .Symbol = "ACME", .ExpiryDate = "26-Dec-2030", .StrikePrice = "", .OptionType = "XX", .Volume = "500", .Price = "1000.00",
-                .BuySellIndicator = Constants.General.BUY_VALUE, .BookType = Constants.General.ORDER_TYPE_RL_VALUE, .OrderType = Constants.General.ORDER_TYPE_RL_VALUE, .BackOfficeId = "TRD101"}
-            Dim lobjOrder As New OrderEntry.DerivativesOrderEntry(lobjInfo) With {.BusinessLogic = gobjBusinessLogic,
-                .ContractInfo = gobjUtilityScript.GetScript(Constants.General.EX_NORVEVO_VALUE, Constants.General.MKT_DERIVATIVE_VALUE, "ACME", "FUTSTK", "1608940800", "", "XX")}
             Dim lstrError As String = ""
-            Assert.True(lobjOrder.SaveOrder(lstrError), lstrError)
+            Assert.True(AcmeFutureBuy("500").SaveOrder(lstrError), lstrError)
         Finally
             gblnUseDefaultProtectionPercentage = lblnUse
             glngDefaultProtectionPercentage = ldblPercent
         End Try
     End Sub
+
+    ' A regular-lot buy of the ACME future at 1000.00 for TRD101, as the futures order screen builds it.
+    Private Function AcmeFutureBuy(ByVal pstrVolume As String) As OrderEntry.DerivativesOrderEntry
+        gobjUtilityScript.Initialize(Constants.General.EX_NORVEVO_VALUE, Constants.General.MKT_DERIVATIVE_VALUE)
+        Dim lobjInfo As New OrderEntry.DerivativesOrderInfo With {.Mode = OrderEntry.DerivativesOrderEntry.MODES.Add, .Exchange = "NORVEVO", .Market = Constants.General.MKT_DERIVATIVE,
+            .InstrumentName = "FUTSTK", .Symbol = "ACME", .ExpiryDate = "26-Dec-2030", .StrikePrice = "", .OptionType = "XX", .Volume = pstrVolume, .Price = "1000.00",
+            .BuySellIndicator = Constants.General.BUY_VALUE, .BookType = Constants.General.ORDER_TYPE_RL_VALUE, .OrderType = Constants.General.ORDER_TYPE_RL_VALUE, .BackOfficeId = "TRD101"}
+        Return New OrderEntry.DerivativesOrderEntry(lobjInfo) With {.BusinessLogic = gobjBusinessLogic,
+            .ContractInfo = gobjUtilityScript.GetScript(Constants.General.EX_NORVEVO_VALUE, Constants.General.MKT_DERIVATIVE_VALUE, "ACME", "FUTSTK", "1608940800", "", "XX")}
+    End Function
 
     <Fact>
     Public Sub TwoCashOrdersReplaceBothFuturesFormsOfTheOrderPanelAndClearRemovesAll()
