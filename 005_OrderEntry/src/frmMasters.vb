@@ -406,15 +406,8 @@ Public Class frmMasters
                 ' itself. This way the last visible panel in the column always fills the remaining
                 ' height.
                 If pnlNet.Visible Then
-                    pnlNet.Dock = DockStyle.Top
                     SplitterPnl21.Visible = True
-                    ' Re-docking pnlNet from Fill to Top changes its size. Its form was sized to
-                    ' the old bounds when it was created, so it is disposed and created again. The
-                    ' map entry is removed first because Hashtable.Add throws on a key that
-                    ' already exists.
-                    CType(mPnlFrmRel.Item(pnlNet.Name), GUI.cmpForm).Dispose()
-                    mPnlFrmRel.Remove(pnlNet.Name)
-                    ShowFormInPnl(mstrFormSeqArr(0), pnlNet)
+                    DockTopWithNewForm(pnlNet, mstrFormSeqArr(0))
                 End If
                 pnlTrd.Dock = DockStyle.Fill
                 ShowFormInPnl(mstrFormSeqArr(1), pnlTrd)
@@ -431,15 +424,9 @@ Public Class frmMasters
                 pnlOrd.Visible = True
                 If pnlTrd.Visible Then
                     Splitterpnl22.Visible = True
-                    pnlTrd.Dock = DockStyle.Top
-                    CType(mPnlFrmRel.Item(pnlTrd.Name), GUI.cmpForm).Dispose()
-                    mPnlFrmRel.Remove(pnlTrd.Name)
-                    ShowFormInPnl(mstrFormSeqArr(1), pnlTrd)
+                    DockTopWithNewForm(pnlTrd, mstrFormSeqArr(1))
                 ElseIf pnlNet.Visible Then
-                    pnlNet.Dock = DockStyle.Top
-                    CType(mPnlFrmRel.Item(pnlNet.Name), GUI.cmpForm).Dispose()
-                    mPnlFrmRel.Remove(pnlNet.Name)
-                    ShowFormInPnl(mstrFormSeqArr(0), pnlNet)
+                    DockTopWithNewForm(pnlNet, mstrFormSeqArr(0))
                 End If
                 pnlOrd.Dock = DockStyle.Fill
                 ShowFormInPnl(mstrFormSeqArr(2), pnlOrd)
@@ -456,21 +443,12 @@ Public Class frmMasters
 
                 pnlDP.Visible = True
                 If pnlOrd.Visible Then
-                    pnlOrd.Dock = DockStyle.Top
                     SplitterPnl23.Visible = True
-                    CType(mPnlFrmRel.Item(pnlOrd.Name), GUI.cmpForm).Dispose()
-                    mPnlFrmRel.Remove(pnlOrd.Name)
-                    ShowFormInPnl(mstrFormSeqArr(2), pnlOrd)
+                    DockTopWithNewForm(pnlOrd, mstrFormSeqArr(2))
                 ElseIf pnlTrd.Visible Then
-                    pnlTrd.Dock = DockStyle.Top
-                    CType(mPnlFrmRel.Item(pnlTrd.Name), GUI.cmpForm).Dispose()
-                    mPnlFrmRel.Remove(pnlTrd.Name)
-                    ShowFormInPnl(mstrFormSeqArr(1), pnlTrd)
+                    DockTopWithNewForm(pnlTrd, mstrFormSeqArr(1))
                 ElseIf pnlNet.Visible Then
-                    pnlNet.Dock = DockStyle.Top
-                    CType(mPnlFrmRel.Item(pnlNet.Name), GUI.cmpForm).Dispose()
-                    mPnlFrmRel.Remove(pnlNet.Name)
-                    ShowFormInPnl(mstrFormSeqArr(0), pnlNet)
+                    DockTopWithNewForm(pnlNet, mstrFormSeqArr(0))
                 End If
                 pnlDP.Dock = DockStyle.Fill
                 pnlBool = True
@@ -603,6 +581,18 @@ Public Class frmMasters
 
         End Try
 
+    End Sub
+
+    ''' <summary>
+    ''' Re-docking a panel from Fill to Top changes its size. Its form was sized to the old bounds
+    ''' when it was created, so it is disposed and created again. The map entry is removed first
+    ''' because Hashtable.Add throws on a key that already exists.
+    ''' </summary>
+    Private Sub DockTopWithNewForm(ByVal pobjPanel As GUI.cmpPanel, ByVal pstrForm As String)
+        pobjPanel.Dock = DockStyle.Top
+        CType(mPnlFrmRel.Item(pobjPanel.Name), GUI.cmpForm).Dispose()
+        mPnlFrmRel.Remove(pobjPanel.Name)
+        ShowFormInPnl(pstrForm, pobjPanel)
     End Sub
 
     Private Sub ShowFormInPnl(ByVal pstrForm As String, ByVal pobjPanel As GUI.cmpPanel)
