@@ -77,9 +77,7 @@ Public Class DefaultOrderSettings
                 updateOrderSettings(pobjConnection, pobjScript, pstrDQ, pstrQTY, pstrPrice, pstrProtPer)
             Catch ex As System.Exception
                 Debug.WriteLine("Error while updating ScripWiseOrderValues " & ex.Message)
-                For Each objKey As Object In objPrevSett.Keys
-                    mobjScripWiseOrdSett.Item(objKey) = objPrevSett.Item(objKey)
-                Next
+                mobjScripWiseOrdSett = objPrevSett
                 Return False
             End Try
             Return True

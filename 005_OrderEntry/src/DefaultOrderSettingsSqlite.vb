@@ -97,9 +97,7 @@ Public Class DefaultOrderSettingsSqlite
             Try
                 updateOrderSettings(pobjConnection, pobjScript, pstrDQ, pstrQTY, pstrPrice, pstrProtPer)
             Catch ex As Exception
-                For Each objKey As Object In objPrevSett.Keys
-                    mobjScripWiseOrdSett.Item(objKey) = objPrevSett.Item(objKey)
-                Next
+                mobjScripWiseOrdSett = objPrevSett
                 Return False
             End Try
             Return True
