@@ -202,15 +202,31 @@ Public Class ScreenSQL
             llngFirstInstancetIdx = pstrString.IndexOf("CONVERT(") + 8
             pstrString = pstrString.Remove(llngFirstInstancetIdx - 8, 8)
 
-            pstrString = pstrString.Remove(llngFirstInstancetIdx - 8, pstrString.IndexOf("),") + 2 - (llngFirstInstancetIdx - 8))
+            pstrString = pstrString.Remove(llngFirstInstancetIdx - 8, GetConvertTypeEndIndex(pstrString, llngFirstInstancetIdx - 8) + 1 - (llngFirstInstancetIdx - 8))
 
-            pstrString = ChangeSQlFunctions(pstrString, llngFirstInstancetIdx)
+            pstrString = ChangeSQlFunctions(pstrString, llngFirstInstancetIdx - 8)
 
             If pstrString.IndexOf("CONVERT(") > -1 Then
                 pstrString = ReplaceConvertForSqlite(pstrString)
             End If
 
             Return pstrString
+        End Function
+
+        Private Shared Function GetConvertTypeEndIndex(ByVal pstrString As String, ByVal pintStart As Integer) As Integer
+            Dim lintDepth As Integer
+            Dim i As Integer
+
+            For i = pintStart To pstrString.Length - 1
+                If pstrString.Chars(i) = "("c Then
+                    lintDepth = lintDepth + 1
+                ElseIf pstrString.Chars(i) = ")"c Then
+                    lintDepth = lintDepth - 1
+                ElseIf pstrString.Chars(i) = ","c AndAlso lintDepth = 0 Then
+                    Return i
+                End If
+            Next
+            Return -1
         End Function
 
         Private Shared Function ChangeSQlFunctions(ByVal pstrFunctionString As String, Optional ByVal lintStartIndex As Integer = -1) As String
@@ -231,6 +247,8 @@ Public Class ScreenSQL
             For i = 0 To larrStringTemp.Length - 1
                 If larrStringTemp(i) = "(" Then
                     k = k + 1
+                ElseIf larrStringTemp(i) = ")" Then
+                    lintClosingbracket = lintClosingbracket - 1
                 End If
             Next
 
@@ -604,6 +622,7 @@ Public Class ScreenSQL
                     If mobjRemoveSFIDs Is Nothing Then mobjRemoveSFIDs = New ArrayList
                     If Not mobjRemoveSFIDs.Contains(llngSFId) Then
                         mobjRemoveSFIDs.Add(llngSFId)
+                        mblnColumnsSettings_Changed = True
                     End If
                 End If
             Catch ex As Exception
@@ -655,6 +674,7 @@ Public Class ScreenSQL
                 End If
 
                 GetUserScreenFieldsData()
+                DontShow_UserScreenField()
                 GetHeaderInfo()
                 mblnColumnsSettings_Changed = False
             End If
@@ -850,6 +870,8 @@ Public Class ScreenSQL
                     End If
 
                 Catch ex As Exception
+                    mintDataRows = 0
+                    Throw
                 Finally
                     If Not lobjDataReader Is Nothing Then
                         lobjDataReader.Close()
@@ -976,7 +998,7 @@ Public Class ScreenSQL
                                         lobjScreenField.Value = ldblAggVal
 
                                         If lstrAggFunction = "AVG" OrElse lobjScreenField.Name.Trim.ToUpper = "$AVGPRICE$" Then
-                                            larrSumRowAvgPos(llngCounter) = llngCounter
+                                            larrSumRowAvgPos(llngCounter) = 1
                                             If ldblAggVal <> 0 Then
                                                 larrSumRowAvgCnt(llngCounter) += 1
                                             End If
@@ -1016,6 +1038,9 @@ Public Class ScreenSQL
 
                             lobjStringBuilder.Append("|")
                         End If
+                    Next
+                    For Each lintExceptionCol As Integer In larrExeptions
+                        CType(mobjUserScreenFieldsColl(lintExceptionCol), ScreenField).Field3 = "4"
                     Next
                     mintDataRows = mintDataRows + 1
                 Next
@@ -1203,7 +1228,7 @@ Public Class ScreenSQL
                 Else
                     If Not pobjValue Is Nothing Then
                         larrLTP = pobjValue.Split("^")
-                        If larrLTP.Length >= 2 Then
+                        If larrLTP.Length > 2 Then
                             If CStr(larrLTP(2)) = Constants.General.MKT_CURRENCY_VALUE Then
                                 lstrValue = GetFormattedValue(CDbl(GetValue(larrLTP, True)) * 10000, pobjScreenField.DataType, 4, pobjScreenField.Field3)
                             Else
@@ -1349,7 +1374,7 @@ Public Class ScreenSQL
                                     lstrValue = CStr(llngPrice * CType(lobjScript, Utilities.Contract).BoardLotQuantity / lintPriceDivisor)
                                     lstrValue = CStr(CDbl(lstrValue) / 100)
                                 End If
-                            ElseIf lintMarketId = Constants.General.MKT_EQUITY_VALUE AndAlso lintMarketId = Constants.General.MKT_DERIVATIVE_VALUE Then
+                            ElseIf lintMarketId = Constants.General.MKT_EQUITY_VALUE OrElse lintMarketId = Constants.General.MKT_DERIVATIVE_VALUE Then
                                 lstrValue = CStr(llngPrice / lintPriceDivisor)
                             End If
                         ElseIf lintExchangeId = Constants.General.EX_MCX_VALUE AndAlso lintMarketId = Constants.General.MKT_COMMODITIES_VALUE Then
@@ -1531,6 +1556,7 @@ Public Class ScreenSQL
         Dim lintRecordCount As Integer
         Dim ObjCount As Object
         Dim lstrQuery As String
+        Dim lobjTransaction As SqlTransaction
 
         Try
             lobjRecordHelper = New RecordHelper(pstrUSFRecords)
@@ -1543,6 +1569,9 @@ Public Class ScreenSQL
 
             lobjCmd = mobjUserScreenFieldsConn.CreateCommand()
 
+            lobjTransaction = mobjUserScreenFieldsConn.BeginTransaction()
+            lobjCmd.Transaction = lobjTransaction
+
             lobjCmd.CommandText = " DELETE FROM " & Constants.General.TABLE_USER_SCREEN_FIELDS & _
                 " WHERE " & Constants.UserScreenFieldBean.f_ScrId & " = " & mintScreenId & _
                 " and " & Constants.UserScreenFieldBean.f_UsId & " = " & mlngUsId
@@ -1553,6 +1582,7 @@ Public Class ScreenSQL
                 lobjCmd = mobjUserScreenFieldsConn.CreateCommand()
 
                 lobjCmd.CommandText = lstrQuery
+                lobjCmd.Transaction = lobjTransaction
 
                 ObjCount = lobjCmd.ExecuteScalar()
 
@@ -1588,7 +1618,13 @@ Public Class ScreenSQL
                 lobjCmd.ExecuteNonQuery()
             Next
 
+            lobjTransaction.Commit()
+
         Catch ex As Exception
+            If Not lobjTransaction Is Nothing Then
+                lobjTransaction.Rollback()
+            End If
+            Throw
         End Try
 
     End Sub
