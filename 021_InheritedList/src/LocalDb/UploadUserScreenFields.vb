@@ -45,6 +45,7 @@ Public Class UploadUserScreenFields
     Public Sub New(ByVal plngUserId As Long, ByRef pobjUserScreenFieldsConn As Finisar.SQLite.SQLiteConnection, Optional ByVal pblnCreateNewScreensFile As Boolean = False)
         mlngUserId = plngUserId
         mobjUserScreenFieldsConn = pobjUserScreenFieldsConn
+        mblnCreateNewFile = pblnCreateNewScreensFile
     End Sub
     Public WriteOnly Property CreateNewFile() As Boolean
         Set(ByVal Value As Boolean)
@@ -95,6 +96,8 @@ Public Class UploadUserScreenFields
             If lstrMessage <> "" Then
                 lnRecordsDeleted += 1
                 RaiseEvent DisplayMessage(lstrMessage)
+            Else
+                Return False
             End If
             ' True is returned even if some inserts failed, since the failures appear only in the
             ' message counts.
@@ -249,6 +252,7 @@ Public Class UploadUserScreenFields
 
             Return lstrMessage
         Catch ex As Exception
+            RaiseEvent DisplayMessage(ex.Message)
             If Not lobjSqlCommand Is Nothing Then
                 If Not lobjSqlCommand.Transaction Is Nothing Then
                     Call lobjSqlCommand.Transaction.Rollback()
@@ -367,8 +371,8 @@ Public Class UploadUserScreenFields
                 objDataReader.Close()
                 objDataReader = Nothing
             End If
-            ' An empty string is returned on error instead of a header with a count.
-            Return ""
+            ' The error is passed on to the caller instead of a header with a count.
+            Throw
 
         End Try
     End Function
