@@ -73,7 +73,7 @@ Namespace LocalDb
   End Sub
 
   ''' <summary>
-  ''' Returns True only when the table was recreated; failed rows do not make it False. A non-empty
+  ''' Returns True only when the table was recreated and loaded; failed rows do not make it False. A non-empty
   ''' upload result is raised through DisplayMessage.
   ''' </summary>
   Public Function OnUploadUserScreenFields() As Boolean
@@ -94,6 +94,8 @@ Namespace LocalDb
     If lstrErrorMessage <> "" Then
      lintCtr = lintCtr + 1
      RaiseEvent DisplayMessage(lstrErrorMessage)
+    Else
+     Return False
     End If
     OnUploadUserScreenFields = True
 
@@ -283,8 +285,8 @@ Namespace LocalDb
 
   ''' <summary>
   ''' Packs the rows as "0||" plus the row count, followed by each row prefixed with "~" and its
-  ''' fields joined by "|". For example, two rows give "0||2~...~...". Any failure returns an empty
-  ''' string.
+  ''' fields joined by "|". For example, two rows give "0||2~...~...". Any failure is raised through
+  ''' DisplayMessage and rethrown.
   ''' </summary>
   Private Function GetUserScreenFieldsByCallingServlet(ByVal plngUsId As Long) As String
    Dim lintNoOfRecords As Integer
@@ -316,6 +318,8 @@ Namespace LocalDb
      lobjUsfDataReader = Nothing
     End If
     GetUserScreenFieldsByCallingServlet = ""
+    RaiseEvent DisplayMessage(ex.Message)
+    Throw
    End Try
   End Function
 
