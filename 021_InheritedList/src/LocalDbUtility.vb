@@ -2,7 +2,7 @@ Imports Finisar.SQLite
 Imports System.Text
 Imports System.Globalization
 Public Class LocalDbUtility
-    Private Const DATE_FORMAT As String = "yyyy-MM-dd hh:mm:ss"
+    Private Const DATE_FORMAT As String = "yyyy-MM-dd HH:mm:ss"
     ''' <summary>
     ''' Turns a value into SQL literal text. String, Short, Integer, Long, Date and DBNull are
     ''' handled. Any other type returns Nothing.
@@ -104,7 +104,7 @@ Public Class LocalDbUtility
                     strDataObject = Double.Parse(Convert.ToDouble(strDataObject) / intP1)
                 End If
             Else
-                strDataObject = pobjValue
+                If IsNumeric(pobjValue) Then strDataObject = pobjValue
             End If
 
             If pintDataType = ScreensConstants.DataType.DATA_TYPE_DOUBLE Or pintDataType = ScreensConstants.DataType.DATA_TYPE_INTEGER Then
@@ -382,6 +382,7 @@ Public Class LocalDbUtility
             Return False
         Finally
             If (objCommand Is Nothing = False) Then
+                objCommand.Dispose()
                 objCommand = Nothing
             End If
         End Try
@@ -405,15 +406,16 @@ Public Class LocalDbUtility
 
         Try
             objSqlQuery.Append(" CREATE TABLE " & pstrTableName & " ( ")
+            Dim intHeaderLength As Integer = objSqlQuery.Length
 
             For intArrayIndex = 1 To pintNumberOfColumns
                 If Not pstrNames(intArrayIndex) = "" Then
 
 
-                    objSqlQuery.Append(pstrNames(intArrayIndex))
-                    If Not intArrayIndex = pintNumberOfColumns Then
+                    If objSqlQuery.Length > intHeaderLength Then
                         objSqlQuery.Append(", ")
                     End If
+                    objSqlQuery.Append(pstrNames(intArrayIndex))
                 End If
             Next
             objSqlQuery.Append(" ) ")
@@ -482,15 +484,16 @@ Public Class LocalDbUtility
 
         Try
             objSqlQuery.Append("UPDATE " & pstrTableName & " SET ")
+            Dim intHeaderLength As Integer = objSqlQuery.Length
 
             For intArrayIndex = 1 To pintNumberOfColumns
                 If Not pintUpdateKeyIndex = intArrayIndex Then
 
 
-                    objSqlQuery.Append(pstrNames(intArrayIndex) & "=" & pstrValues(intArrayIndex))
-                    If Not intArrayIndex = pintNumberOfColumns Then
+                    If objSqlQuery.Length > intHeaderLength Then
                         objSqlQuery.Append(", ")
                     End If
+                    objSqlQuery.Append(pstrNames(intArrayIndex) & "=" & pstrValues(intArrayIndex))
                 End If
             Next
             objSqlQuery.Append(" WHERE " & pstrNames(pintUpdateKeyIndex) & "=" & pstrValues(pintUpdateKeyIndex))
@@ -557,6 +560,10 @@ Public Class LocalDbUtility
             Debug.WriteLine("Error in ExecuteInsertQuery : " & ex.Message)
             Debug.WriteLine("Error in ExecuteInsertQuery :  Query : " & pstrInsertQuery)
             Return False
+        Finally
+            If pobjCommand Is Nothing AndAlso objCommand IsNot Nothing Then
+                objCommand.Dispose()
+            End If
         End Try
     End Function
 
@@ -577,6 +584,10 @@ Public Class LocalDbUtility
             Debug.WriteLine("Error in ExecuteUpdateQuery : " & ex.Message)
             Debug.WriteLine("Error in ExecuteUpdateQuery :  Query : " & pstrUpdateQuery)
             Return False
+        Finally
+            If pobjCommand Is Nothing AndAlso objCommand IsNot Nothing Then
+                objCommand.Dispose()
+            End If
         End Try
     End Function
 
