@@ -145,7 +145,7 @@ Public Class BroadcastMessage
             arrColValues(13) = GetSQLNumericValue(CurrentBroadcastMessage(13))
             arrColValues(14) = GetSQLStringValue(CurrentBroadcastMessage(14))
             arrColValues(15) = GetSQLITEDateValue(CurrentBroadcastMessage(15))
-            arrColValues(16) = GetSQLDateValue(CurrentBroadcastMessage(16))
+            arrColValues(16) = GetSQLNumericValue(CurrentBroadcastMessage(16))
             arrColValues(17) = GetSQLITEDateValue(CurrentBroadcastMessage(17))
             arrColValues(18) = GetSQLStringValue(CurrentBroadcastMessage(18))
             arrColValues(19) = GetSQLStringValue(CurrentBroadcastMessage(19))
@@ -256,8 +256,10 @@ Public Class BroadcastMessage
                     End If
                 End If
             Next
+            Return True
         Catch ex As Exception
             Console.WriteLine(ex.Message)
+            Return False
         End Try
     End Function
 #End Region
