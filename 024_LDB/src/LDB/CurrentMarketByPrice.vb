@@ -100,6 +100,8 @@ Public Class CurrentMarketByPrice
                     Else
                         Return True
                     End If
+                Else
+                    Return False
                 End If
             End If
             Return True
@@ -223,6 +225,7 @@ Public Class CurrentMarketByPrice
                 Return strReturn
             End If
         Catch ex As Exception
+            Throw
         End Try
     End Function
     Public Sub SaveLTP_FromBroadCast(ByRef pobjConnection As SqlConnection, ByVal plngUserIdForConnection As Long, ByVal pstrBroadcastMessage() As String)
@@ -341,8 +344,7 @@ Public Class CurrentMarketByPrice
                 Catch ex As Exception
                     ' Only errors whose message contains "NETWORK ERROR" are retried. The retry
                     ' waits 10 ms, reopens the connection only if it is closed, and runs the same
-                    ' lookup once. After any other error objResult stays Nothing, and an insert is
-                    ' built.
+                    ' lookup once. Any other error is passed on, and nothing is saved.
                     If UCase(ex.Message).IndexOf("NETWORK ERROR") > -1 Then
                         System.Diagnostics.Debug.WriteLine("NW Err in currentmarketbyprice")
                         System.Threading.Thread.Sleep(10)
@@ -351,6 +353,8 @@ Public Class CurrentMarketByPrice
                         End If
                         objResult = objCommand.ExecuteScalar
                         System.Diagnostics.Debug.WriteLine("Query Executed after nw err")
+                    Else
+                        Throw
                     End If
 
                 End Try
