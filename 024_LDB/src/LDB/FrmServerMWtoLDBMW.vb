@@ -158,6 +158,7 @@ Namespace LDB
                             ' The existing entry is deleted before the add, so if the add below
                             ' fails, no local list with this ID remains.
                             mobjServerMWToLDBMWController.DeleteEntryFromLDBMW(llngMarketWatchId)
+                            mintNoOfCreatableLocalMW -= 1
                             If mobjServerMWToLDBMWController.AddServerMWToLDBMW(llngMarketWatchId, mobjGetDataForStocks) Then
                                 mintNoOfCreatableLocalMW += 1
                                 mintNoOfCreatableLocalMW = mintNoOfCreatableLocalMW
