@@ -418,11 +418,11 @@ Public Class MarketWatchController
 
     End Function
     Private Sub ADDFormulaANDFields()
-        ' Formula columns are appended without a duplicate check, so each call adds them again
-        ' until GenerateMWFieldList rebuilds the list.
+        ' Formula columns are appended only when the same field object is not already in the
+        ' list.
         If (Not mobjMWSelectedFormulas Is Nothing AndAlso mobjMWSelectedFormulas.Count > 0) Then
             For lintIndex As Integer = 0 To mobjMWSelectedFormulas.Count - 1
-                mobjMWFields.Add(mobjMWSelectedFormulas.Item(lintIndex))
+                If Not mobjMWFields.Contains(mobjMWSelectedFormulas.Item(lintIndex)) Then mobjMWFields.Add(mobjMWSelectedFormulas.Item(lintIndex))
             Next
         End If
     End Sub
@@ -498,9 +498,9 @@ Public Class MarketWatchController
                 MarketWatchToken.DeleteTokens(mobjConnection, lintMarketId)
                 MarketWatchField.DeleteFields(mobjConnection, lintMarketId)
                 MarketWatch.DeleteMarketWatch(mobjConnection, lintMarketId)
-                ' The in-memory state is cleared whenever this controller was opened on a watch,
-                ' even when a different Id was deleted.
-                If mintMarketWatchId > 0 Then
+                ' The in-memory state is cleared only when the deleted watch is this controller's
+                ' own watch.
+                If mintMarketWatchId > 0 AndAlso lintMarketId = mintMarketWatchId Then
                     mobjMWTokens = Nothing
                     mobjMWTokensRowWise = Nothing
                     mobjMWActualFields = Nothing
@@ -676,15 +676,14 @@ Public Class MarketWatchController
     Private Sub FillRowWiseTokens()
         Dim lintMWRows As Integer
         If Not mobjMWTokens Is Nothing AndAlso Not mobjMarketWatch Is Nothing Then
-            ' The division is floating-point and CInt rounds half to even: 5 tokens over 2 legs
-            ' gives 2.5, so 2 rows; 7 over 2 gives 3.5, so 4 rows. NoOfLegs must be above zero,
-            ' and this line runs outside the Try.
-            lintMWRows = CInt(mobjMWTokens.Count / mobjMarketWatch.NoOfLegs)
+            ' The division is floating-point and rounded up: 5 tokens over 2 legs gives 2.5, so 3
+            ' rows; 7 over 2 gives 3.5, so 4 rows. NoOfLegs must be above zero, and this line runs
+            ' outside the Try.
+            lintMWRows = CInt(Math.Ceiling(mobjMWTokens.Count / mobjMarketWatch.NoOfLegs))
             Try
 
-                ' With no rows the array is not resized, so it keeps its previous contents or its
-                ' single empty initial slot.
-                If lintMWRows > 0 Then ReDim mobjMWTokensRowWise(lintMWRows - 1)
+                ' With no rows the array is reset to its single empty initial slot.
+                If lintMWRows > 0 Then ReDim mobjMWTokensRowWise(lintMWRows - 1) Else ReDim mobjMWTokensRowWise(0)
 
                 For lintIndex As Integer = 0 To lintMWRows - 1
                     ' Declaring the sized array inside the loop gives each row its own array, so
@@ -696,9 +695,13 @@ Public Class MarketWatchController
                 For Each lobjToken As MarketWatchToken In mobjMWTokens
                     ' Tokens are placed by RowNumber and LegId used directly as zero-based
                     ' indexes. A RowNumber at or beyond the row count, or a LegId at or beyond
-                    ' NoOfLegs, throws. The Catch below swallows it, and the remaining tokens are
-                    ' not placed.
-                    mobjMWTokensRowWise(lobjToken.RowNumber)(lobjToken.LegId) = lobjToken
+                    ' NoOfLegs, throws. Only that token is skipped, and the remaining tokens are
+                    ' still placed.
+                    Try
+                        mobjMWTokensRowWise(lobjToken.RowNumber)(lobjToken.LegId) = lobjToken
+                    Catch lex As IndexOutOfRangeException
+
+                    End Try
                 Next
             Catch ex As Exception
 
