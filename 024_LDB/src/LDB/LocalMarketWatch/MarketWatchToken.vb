@@ -185,16 +185,17 @@ Public Class MarketWatchToken
 
 #Region "Public Methods"
     ''' <summary>
-    ''' Any AddToken that returns False is ignored and the loop goes on. True only means the loop
-    ''' finished. A Nothing connection or collection returns False.
+    ''' An AddToken that returns False does not stop the loop, but makes the result False. True
+    ''' means every token was inserted. A Nothing connection or collection returns False.
     ''' </summary>
     Public Shared Function AddTokens(ByRef pobjConnection As SQLiteConnection, ByRef pobjTokens As MarketWatchTokensCollection) As Boolean
         If Not pobjConnection Is Nothing And Not pobjTokens Is Nothing Then
+            Dim mblnResult As Boolean = True
             Try
                 For Each mobjToken As MarketWatchToken In pobjTokens
-                    MarketWatchToken.AddToken(pobjConnection, mobjToken)
+                    If Not MarketWatchToken.AddToken(pobjConnection, mobjToken) Then mblnResult = False
                 Next
-                Return True
+                Return mblnResult
             Catch ex As Exception
                 Return False
             Finally
@@ -214,6 +215,7 @@ Public Class MarketWatchToken
             Dim marrValues(MWTAdd.SIZE) As String
             Dim mstrQuery As String
             Dim mintNewId As Integer
+            Dim mintOldId As Integer
             Try
                 mobjCommand = pobjConnection.CreateCommand
                 marrFields(MWTAdd.MWTID) = MarketWatchTokenBean.f_Id
@@ -236,8 +238,9 @@ Public Class MarketWatchToken
                 marrFields(MWTAdd.MWTROWSTATE) = MarketWatchTokenBean.f_RowState
 
                 ' The new Id is the table's highest Id plus one. For example, if the highest Id is
-                ' 41, the token gets 42. The Id is set on the token before the insert runs, so it
-                ' stays set even if the insert then fails.
+                ' 41, the token gets 42. The Id is set on the token before the insert runs, and put
+                ' back if the insert then fails.
+                mintOldId = pobjToken.Id
                 mintNewId = GetMaxId(pobjConnection, "MarketWatchTokens", MarketWatchTokenBean.f_Id) + 1
                 pobjToken.Id = mintNewId
 
@@ -269,6 +272,7 @@ Public Class MarketWatchToken
 
                 Return True
             Catch ex As Exception
+                pobjToken.Id = mintOldId
                 Return False
             Finally
                 If Not mobjCommand Is Nothing Then
@@ -281,20 +285,21 @@ Public Class MarketWatchToken
     ''' <summary>
     ''' An Id of 0 or less means the token has not been stored yet, so it is inserted. Otherwise its
     ''' row is updated. AddToken writes the new Id back, so running this again on the same
-    ''' collection updates those rows instead of inserting them twice. The result of each call is
-    ''' ignored, as in AddTokens.
+    ''' collection updates those rows instead of inserting them twice. As in AddTokens, a call that
+    ''' returns False makes the result False.
     ''' </summary>
     Public Shared Function EditTokens(ByRef pobjConnection As SQLiteConnection, ByRef pobjTokens As MarketWatchTokensCollection) As Boolean
         If Not pobjConnection Is Nothing And Not pobjTokens Is Nothing Then
+            Dim mblnResult As Boolean = True
             Try
                 For Each mobjToken As MarketWatchToken In pobjTokens
                     If mobjToken.Id <= 0 Then
-                        MarketWatchToken.AddToken(pobjConnection, mobjToken)
+                        If Not MarketWatchToken.AddToken(pobjConnection, mobjToken) Then mblnResult = False
                     Else
-                        MarketWatchToken.EditToken(pobjConnection, mobjToken)
+                        If Not MarketWatchToken.EditToken(pobjConnection, mobjToken) Then mblnResult = False
                     End If
                 Next
-                Return True
+                Return mblnResult
             Catch ex As Exception
                 Return False
             Finally
