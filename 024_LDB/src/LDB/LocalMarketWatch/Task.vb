@@ -217,16 +217,17 @@ Namespace LDB.LocalMarketWatch
 		' correct - tested for data
 		Public Shared Function AddFields(ByRef pobjConnection As SQLiteConnection, ByRef pobjMWFields As MarketWatchFieldsCollection) As Boolean
             ' A failed row does not stop the loop. AddField reports failure by returning False,
-            ' which is ignored here, so the result is True unless an exception escapes. With a
+            ' which makes the result False once the loop is done, as does an escaping exception. With a
             ' Nothing connection or collection the result is False.
+            Dim blnResult As Boolean = True
             If Not pobjConnection Is Nothing AndAlso Not pobjMWFields Is Nothing Then
                 Try
 
                     Dim objTaskField As MarketWatchField
                     For Each objTaskField In pobjMWFields
-                        AddField(pobjConnection, objTaskField)
+                        If Not AddField(pobjConnection, objTaskField) Then blnResult = False
                     Next
-                    Return True
+                    Return blnResult
                 Catch objException As Exception
                     Return False
                 Finally
@@ -237,6 +238,7 @@ Namespace LDB.LocalMarketWatch
         Private Shared Function AddField(ByRef pobjConnection As SQLiteConnection, ByRef pobjMWField As MarketWatchField) As Boolean
             If Not pobjConnection Is Nothing AndAlso Not pobjMWField Is Nothing Then
                 Dim intCount As Integer
+                Dim intOldId As Integer = pobjMWField.Id
                 Dim objScreenTaskCommand As SQLiteCommand
                 ' The arrays have an upper bound of 17, so the MWFAdd values 1 to 17 index them
                 ' directly. Slot 0 is never filled.
@@ -307,6 +309,7 @@ Namespace LDB.LocalMarketWatch
 
                     Return True
                 Catch objException As Exception
+                    pobjMWField.Id = intOldId
                     Return False
                 Finally
                     If Not objScreenTaskCommand Is Nothing Then
@@ -323,8 +326,9 @@ Namespace LDB.LocalMarketWatch
 
         ' tested - no checks put to check for sqlcolumn datatype and then characters etc.
         Public Shared Function EditFields(ByRef pobjConnection As SQLiteConnection, ByRef pobjMWFields As MarketWatchFieldsCollection) As Boolean
-            ' The result has the same meaning as in AddFields: True unless an exception escapes,
-            ' and False when the connection or collection is Nothing.
+            ' The result has the same meaning as in AddFields: False when any row fails or an
+            ' exception escapes, and False when the connection or collection is Nothing.
+            Dim blnResult As Boolean = True
             If Not pobjConnection Is Nothing AndAlso Not pobjMWFields Is Nothing Then
                 Try
 
@@ -335,15 +339,15 @@ Namespace LDB.LocalMarketWatch
                         ' 0 the stored row is deleted. An unselected column with Id <= 0 is left
                         ' alone.
                         If objTaskField.Selected AndAlso objTaskField.Id > 0 Then
-                            EditField(pobjConnection, objTaskField)
+                            If Not EditField(pobjConnection, objTaskField) Then blnResult = False
                         ElseIf objTaskField.Selected AndAlso objTaskField.Id <= 0 Then
-                            AddField(pobjConnection, objTaskField)
+                            If Not AddField(pobjConnection, objTaskField) Then blnResult = False
                         ElseIf objTaskField.Selected = False AndAlso objTaskField.Id > 0 Then
-                            DeleteField(pobjConnection, objTaskField.Id)
+                            If Not DeleteField(pobjConnection, objTaskField.Id) Then blnResult = False
                         End If
 
                     Next
-                    Return True
+                    Return blnResult
                 Catch objException As Exception
                     Return False
                 Finally
