@@ -712,6 +712,7 @@ Namespace LDB
                 Catch ex As Exception
                     Console.WriteLine(ex.Message)
                     mstrErrorMessage = ex.Message
+                    blnSuccess = False
                 End Try
             End SyncLock
             Return blnSuccess
@@ -763,6 +764,7 @@ Namespace LDB
                     LocalDbUtilitySQL.ExecuteInsertQuery(pobjConnection, lstrQuery, pobjCommand, False)
 
                     plngCount += 1
+                    InsertValuesToDB = True
                 Else
                     Console.WriteLine("Unable to save data to DB Insert/Update query not formed.")
                 End If
@@ -1029,18 +1031,18 @@ Namespace LDB
 
                         lobjRecord = New RecordSplitter.RecordHelper(lstrResponseData)
                         lintTriesCount = modGlobal.gintDeltaMaxTries
-                        ' A first field of "0" marks a good reply. Anything else stops the loop
-                        ' and returns False, even after earlier batches were stored.
+                        ' A first field of "0" marks a good reply. Anything else, or a reply
+                        ' that could not be stored, stops the loop and returns False, even after
+                        ' earlier batches were stored.
                         If lobjRecord.getField(0, 0).Equals("0") Then
-                            SetMarginPosition(pobjConnection, plngUserId, lstrResponseData, plngCount)
-                            blnDownloadSuccess = True
+                            blnDownloadSuccess = SetMarginPosition(pobjConnection, plngUserId, lstrResponseData, plngCount)
                             ' Field 2 of the first record is the number of rows in this batch, and
                             ' fewer rows than the batch size means this was the last one. With a
                             ' batch size of 500, a count of 500 asks again and a count of 120
                             ' stops. A batch size of 0 always stops after one request. Tries were
                             ' just reset, so lintTriesCount is 0 here only when gintDeltaMaxTries
                             ' is 0.
-                            If modGlobal.gintDeltaBatchSize = 0 Or Integer.Parse(lobjRecord.getField(0, 2)) < modGlobal.gintDeltaBatchSize Or lintTriesCount = 0 Then
+                            If Not blnDownloadSuccess Or modGlobal.gintDeltaBatchSize = 0 Or Integer.Parse(lobjRecord.getField(0, 2)) < modGlobal.gintDeltaBatchSize Or lintTriesCount = 0 Then
                                 blnIsEnd = True
                             Else
                                 ' The next request starts from the sequence id of the last row
@@ -1104,7 +1106,7 @@ Namespace LDB
                 While lobjReader.Read()
                     lstrMarginPosition = New String(NUMBER_OF_COLUMNS) {}
                     For i = 1 To NUMBER_OF_COLUMNS
-                        lstrMarginPosition(i) = LocalDbUtilitySQL.GetStringValue(lobjReader.GetString(i - 1))
+                        lstrMarginPosition(i) = LocalDbUtilitySQL.GetStringValue(Convert.ToString(lobjReader.GetValue(i - 1)))
                     Next
                     Try
                         larrMarginPositions.Add(lstrMarginPosition)
