@@ -32,11 +32,12 @@ Public Class NetPositions
                 If pobjConnection Is Nothing Then OpenUserSpecificDatabase(pobjConnection, plngUserIdForConnection, Constants.General.DATABASE_TRANSACTION, pstrAppPath, "")
                 If Not (pobjConnection Is Nothing) Then
                     lintCount = 0
+                    lblnCheckTableValue = True
                     ' VVNetPosition is checked first because the script-wise and client-wise views
                     ' select from it, and creating them before it exists fails.
                     If Not DoesViewExist(VIEW_VVNETPOSITON, pobjConnection) Then
                         If pintRecordType = 0 OrElse pintRecordType = VIEW_VVNETPOSITON_ID Then
-                            lblnCheckTableValue = CreateView(pobjConnection, VIEW_VVNETPOSITON)
+                            lblnCheckTableValue = CreateView(pobjConnection, VIEW_VVNETPOSITON) AndAlso lblnCheckTableValue
                         End If
                         lintCount += 1
                         ' Returning here skips the checks of the later views.
@@ -47,7 +48,7 @@ Public Class NetPositions
                     End If
                     If Not DoesViewExist(VIEW_VVSCRIPTWISENETPOSITION, pobjConnection) Then
                         If pintRecordType = 0 OrElse pintRecordType = VIEW_VVSCRIPTWISENETPOSITION_ID Then
-                            lblnCheckTableValue = CreateView(pobjConnection, VIEW_VVSCRIPTWISENETPOSITION)
+                            lblnCheckTableValue = CreateView(pobjConnection, VIEW_VVSCRIPTWISENETPOSITION) AndAlso lblnCheckTableValue
                         End If
                         lintCount += 1
                         If pintRecordType = VIEW_VVSCRIPTWISENETPOSITION_ID Then Return lblnCheckTableValue
@@ -57,7 +58,7 @@ Public Class NetPositions
                     End If
                     If Not DoesViewExist(VIEW_VVCLIENTWISENETPOSITION, pobjConnection) Then
                         If pintRecordType = 0 OrElse pintRecordType = VIEW_VVCLIENTWISENETPOSITION_ID Then
-                            lblnCheckTableValue = CreateView(pobjConnection, VIEW_VVCLIENTWISENETPOSITION)
+                            lblnCheckTableValue = CreateView(pobjConnection, VIEW_VVCLIENTWISENETPOSITION) AndAlso lblnCheckTableValue
                         End If
                         lintCount += 1
                         If pintRecordType = VIEW_VVCLIENTWISENETPOSITION_ID Then Return lblnCheckTableValue
@@ -66,7 +67,7 @@ Public Class NetPositions
 
                     End If
                     If lintCount = 3 Then
-                        Return True
+                        Return lblnCheckTableValue
                     End If
                 End If
                 ' Reached when no connection could be opened.
@@ -185,8 +186,8 @@ Public Class NetPositions
                     " MPBuyDepositAmount -ISNULL(StartOfDayPositions.SDBuyAmount, 0) AS BuyAmount, " & _
                     " MPSellDepositQuantity - ISNULL(StartOfDayPositions.SDSellQuantity, 0) AS SellQuantity, " & _
                     " MPSellDepositAmount - ISNULL(StartOfDayPositions.SDSellAmount, 0)AS SellAmount, " & _
-                    " MPBuyDepositQuantity - MPSellDepositQuantity + ISNULL(SDNetQuantity, 0) AS NetQuantity, " & _
-                    " MPSellDepositAmount - MPBuyDepositAmount + ISNULL(SDNetAmount, 0) AS NetAmount, " & _
+                    " MPBuyDepositQuantity - MPSellDepositQuantity - ISNULL(SDNetQuantity, 0) AS NetQuantity, " & _
+                    " MPSellDepositAmount - MPBuyDepositAmount - ISNULL(SDNetAmount, 0) AS NetAmount, " & _
                     " MPSellDepositAmount - MPBuyDepositAmount - MPProfitLoss AS MTMAmt, " & _
                     " MPSellDepositQuantity - MPBuyDepositQuantity AS MTMQty, " & _
                     " MPBuyDepositQuantity - MPSellDepositQuantity AS TotalNetQuantity, " & _
@@ -221,7 +222,7 @@ Public Class NetPositions
                     " MPSellTradingLimitQuantity - ISNULL(StartOfDayPositions.SDSellQuantity, 0) AS SellQuantity, " & _
                     " MPSellTradingLimitAmount - ISNULL(StartOfDayPositions.SDSellAmount, 0) AS SellAmount, " & _
                     " MPBuyTradingLimitQuantity - MPSellTradingLimitQuantity - ISNULL(SDNetQuantity, 0) AS NetQuantity, " & _
-                    " MPSellTradingLimitAmount - MPBuyTradingLimitAmount + ISNULL(SDNetAmount, 0) AS NetAmount, " & _
+                    " MPSellTradingLimitAmount - MPBuyTradingLimitAmount - ISNULL(SDNetAmount, 0) AS NetAmount, " & _
                     " MPSellTradingLimitAmount - MPBuyTradingLimitAmount - MPProfitLoss AS MTMAmt, " & _
                     " MPSellTradingLimitQuantity - MPBuyTradingLimitQuantity AS MTMQty, " & _
                     " MPBuyTradingLimitQuantity - MPSellTradingLimitQuantity AS TotalNetQuantity, " & _
