@@ -181,7 +181,7 @@ Namespace LDB
                 strValues(Security_By_Minute.PercentageChangeInPrice) = LocalDbUtilitySQL.GetSQLNumericValue(CurrentRecord(Security_By_Minute.PercentageChangeInPrice))
                 strValues(Security_By_Minute.NumberOfTradesToday) = LocalDbUtilitySQL.GetSQLNumericValue(CurrentRecord(Security_By_Minute.NumberOfTradesToday))
                 strValues(Security_By_Minute.CreatedBy) = LocalDbUtilitySQL.GetSQLNumericValue(CurrentRecord(Security_By_Minute.CreatedBy))
-                strValues(Security_By_Minute.CreatedAt) = LocalDbUtilitySQL.GetSQLITEDateValue(CurrentRecord(Security_By_Minute.CreatedAt))
+                strValues(Security_By_Minute.CreatedAt) = LocalDbUtilitySQL.GetSQLNumericValue(CurrentRecord(Security_By_Minute.CreatedAt))
                 strValues(Security_By_Minute.LastUpdatedBy) = LocalDbUtilitySQL.GetSQLNumericValue(CurrentRecord(Security_By_Minute.LastUpdatedBy))
                 strValues(Security_By_Minute.LastUpdatedAt) = LocalDbUtilitySQL.GetSQLITEDateValue(CurrentRecord(Security_By_Minute.LastUpdatedAt))
                 strValues(Security_By_Minute.FIELD1) = LocalDbUtilitySQL.GetSQLNumericValue(CurrentRecord(Security_By_Minute.FIELD1))
@@ -296,9 +296,10 @@ Namespace LDB
 						End If
 					End If
 				Next
-
+				Return True
 			Catch ex As Exception
 				Console.WriteLine(ex.Message)
+				Return False
 			End Try
 		End Function
 
