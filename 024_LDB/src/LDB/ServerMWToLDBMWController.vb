@@ -132,6 +132,7 @@ Public Class ServerMWToLDBMWController
         ' are not written again.
         mobjMWFields = New LocalMarketWatch.MarketWatchFieldsCollection()
         mobjMWTokens = New LocalMarketWatch.MarketWatchTokensCollection
+        mobjMarketWatch = Nothing
 
         ' The Fill functions stamp this Id on every field and token instead of taking an Id from
         ' the server rows.
