@@ -1402,36 +1402,38 @@ Public Class Trade
                             ElseIf CDbl(lobjRecordHelper.getField(i, 1)) = TRADE_MODIFICATION_REQUEST Then
                                 ' This loads into CurrentTrade the newest live row with
                                 ' transaction code 2222 for the same order number, exchange,
-                                ' market and token. The fields set below are laid over whatever
-                                ' CurrentTrade holds after this call, and the rest of that row is
+                                ' market and token. The fields set below are laid over that row
+                                ' only when it was found, and the rest of that row is
                                 ' inserted unchanged.
                                 lstrTradeMessage = GetTrade(pobjConnection, plngUserIdForConnection, CLng(lobjRecordHelper.getField(i, 8)), CLng(lobjRecordHelper.getField(i, 11)), lobjRecordHelper.getField(i, 3), lobjRecordHelper.getField(i, 4), lobjRecordHelper.getField(i, 5), "2222")
-                                ' CurrentTrade still holds the row GetTrade loaded. The old
-                                ' participant code and back-office id are copied into the Old
-                                ' slots here, before the lines below overwrite them with the
-                                ' message's new values.
-                                CurrentTrade(53) = CurrentTrade(54) 'OldParticipantsCode
-                                CurrentTrade(52) = CurrentTrade(22) 'OldUSBackOfficeId
-                                CurrentTrade(1) = lobjRecordHelper.getField(i, 2)
-                                CurrentTrade(19) = lobjRecordHelper.getField(i, 1)
-                                CurrentTrade(21) = lobjRecordHelper.getField(i, 31) 'USID 
-                                CurrentTrade(54) = lobjRecordHelper.getField(i, 34) 'NewParticipantsCode
-                                CurrentTrade(22) = lobjRecordHelper.getField(i, 32) 'NewUSBackOfficeId
-                                CurrentTrade(38) = lobjRecordHelper.getField(i, 16) 'AdminUSID
-                                CurrentTrade(39) = lobjRecordHelper.getField(i, 17) 'AdminUSBackOfficeId
-                                CurrentTrade(42) = lobjRecordHelper.getField(i, 20) 'CreatedAt
-                                CurrentTrade(40) = lobjRecordHelper.getField(i, 18) 'CreatedBy
-                                CurrentTrade(41) = lobjRecordHelper.getField(i, 19) 'CreatedByLoginId
-                                CurrentTrade(46) = lobjRecordHelper.getField(i, 24)
+                                If lstrTradeMessage IsNot Nothing AndAlso lstrTradeMessage.Length = 0 Then
+                                    ' CurrentTrade still holds the row GetTrade loaded. The old
+                                    ' participant code and back-office id are copied into the Old
+                                    ' slots here, before the lines below overwrite them with the
+                                    ' message's new values.
+                                    CurrentTrade(53) = CurrentTrade(54) 'OldParticipantsCode
+                                    CurrentTrade(52) = CurrentTrade(22) 'OldUSBackOfficeId
+                                    CurrentTrade(1) = lobjRecordHelper.getField(i, 2)
+                                    CurrentTrade(19) = lobjRecordHelper.getField(i, 1)
+                                    CurrentTrade(21) = lobjRecordHelper.getField(i, 31) 'USID 
+                                    CurrentTrade(54) = lobjRecordHelper.getField(i, 34) 'NewParticipantsCode
+                                    CurrentTrade(22) = lobjRecordHelper.getField(i, 32) 'NewUSBackOfficeId
+                                    CurrentTrade(38) = lobjRecordHelper.getField(i, 16) 'AdminUSID
+                                    CurrentTrade(39) = lobjRecordHelper.getField(i, 17) 'AdminUSBackOfficeId
+                                    CurrentTrade(42) = lobjRecordHelper.getField(i, 20) 'CreatedAt
+                                    CurrentTrade(40) = lobjRecordHelper.getField(i, 18) 'CreatedBy
+                                    CurrentTrade(41) = lobjRecordHelper.getField(i, 19) 'CreatedByLoginId
+                                    CurrentTrade(46) = lobjRecordHelper.getField(i, 24)
 
-                                ' Inserts a second row under the message's TRID. The matched trade
-                                ' row stays in place with its own transaction code.
-                                lstrInsertQuery = GetInsertQuery()
-                                If lstrInsertQuery <> "" Then
-                                    If Not ExecuteInsertQuery(pobjConnection, lstrInsertQuery, pobjCommand, False) Then
-                                        Debug.WriteLine("For TransactionCode 5445, TRId = " & _
-                                            lobjRecordHelper.getField(i, 2) & _
-                                             "  INSERT Failed ")
+                                    ' Inserts a second row under the message's TRID. The matched trade
+                                    ' row stays in place with its own transaction code.
+                                    lstrInsertQuery = GetInsertQuery()
+                                    If lstrInsertQuery <> "" Then
+                                        If Not ExecuteInsertQuery(pobjConnection, lstrInsertQuery, pobjCommand, False) Then
+                                            Debug.WriteLine("For TransactionCode 5445, TRId = " & _
+                                                lobjRecordHelper.getField(i, 2) & _
+                                                 "  INSERT Failed ")
+                                        End If
                                     End If
                                 End If
                             ElseIf CDbl(lobjRecordHelper.getField(i, 1)) = TRADE_MODIFICATION_CONFIRMATION Then
@@ -1440,9 +1442,9 @@ Public Class Trade
                                 lstrTradeMessage = GetTrade(pobjConnection, plngUserIdForConnection, CLng(lobjRecordHelper.getField(i, 8)), CLng(lobjRecordHelper.getField(i, 11)), lobjRecordHelper.getField(i, 3), lobjRecordHelper.getField(i, 4), lobjRecordHelper.getField(i, 5), "2222")
                                 ' GetTrade returns an empty string when it found and loaded a row.
                                 ' It returns the not-found text when nothing matched, and Nothing
-                                ' when its query threw. So this branch runs on a match (or a
-                                ' failed query), not on a miss.
-                                If lstrTradeMessage Is Nothing OrElse lstrTradeMessage.Trim.Length = 0 Then
+                                ' when its query threw. So this branch runs only on a match,
+                                ' not on a miss or a failed query.
+                                If lstrTradeMessage IsNot Nothing AndAlso lstrTradeMessage.Trim.Length = 0 Then
                                     If DoesTradeExist(pobjConnection, Long.Parse(CurrentTrade(1))) Then
                                         Dim lstrFieldName(1), lstrFieldValue(1) As String
                                         lstrFieldName(0) = TradeBean.f_Id
@@ -1848,13 +1850,12 @@ Public Class Trade
                     ' A reply whose first field is "0" is accepted. SetTrade strips that header
                     ' record before parsing.
                     If lobjRecordHelper.getField(0, 0).Equals("0") Then
-                        SetTrade(pobjConnection, plngUserId, lstrResult, plngCount)
-                        lblnReturnValue = True
+                        lblnReturnValue = SetTrade(pobjConnection, plngUserId, lstrResult, plngCount)
                         ' The loop ends when batching is off (size 0) or the header count in field
                         ' 2 is below the batch size. It also ends when gintDeltaMaxTries is 0,
                         ' since the try counter was just reset to it. Example: with batch size
                         ' 500, a count of 500 asks for another batch and 120 ends the loop.
-                        If gintDeltaBatchSize = 0 Or Integer.Parse(lobjRecordHelper.getField(0, 2)) < gintDeltaBatchSize Or lintNoOfTries = 0 Then
+                        If Not lblnReturnValue Or gintDeltaBatchSize = 0 Or Integer.Parse(lobjRecordHelper.getField(0, 2)) < gintDeltaBatchSize Or lintNoOfTries = 0 Then
                             lblnDeltaComplete = True
                         Else
                             ' The next batch starts from the TRID of the last record SetTrade
