@@ -94,6 +94,7 @@ Public Class TradeMessageProcessor
             mstrOrderNo = LocalDbUtilitySQL.GetStringValue(pstrTradeMsgArr(27))
 
             mstrOrderTime = LocalDbUtilitySQL.GetStringValue(pstrTradeMsgArr(35))
+            mstrTradeTime = mstrOrderTime
 
             mstrErrorMsg = LocalDbUtilitySQL.GetStringValue(pstrTradeMsgArr(51))
 
