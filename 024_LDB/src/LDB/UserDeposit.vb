@@ -181,8 +181,8 @@ Namespace LDB
                 lstrDBColumnValues(UserDepositColumn.UDLastUpdatedAt) = LocalDbUtilitySQL.GetSQLITEDateValue(CurrentUserDeposit(UserDepositColumn.UDLastUpdatedAt))
                 lstrDBColumnValues(UserDepositColumn.UDFIELD1) = LocalDbUtilitySQL.GetSQLNumericValue(CurrentUserDeposit(UserDepositColumn.UDFIELD1))
                 lstrDBColumnValues(UserDepositColumn.UDFIELD2) = LocalDbUtilitySQL.GetSQLITEDateValue(CurrentUserDeposit(UserDepositColumn.UDFIELD2))
-                lstrDBColumnValues(UserDepositColumn.UDFIELD3) = LocalDbUtilitySQL.GetSQLNumericValue(CurrentUserDeposit(UserDepositColumn.UDFIELD3))
-                lstrDBColumnValues(UserDepositColumn.UDFIELD4) = LocalDbUtilitySQL.GetSQLNumericValue(CurrentUserDeposit(UserDepositColumn.UDFIELD4))
+                lstrDBColumnValues(UserDepositColumn.UDFIELD3) = LocalDbUtilitySQL.GetSQLStringValue(CurrentUserDeposit(UserDepositColumn.UDFIELD3))
+                lstrDBColumnValues(UserDepositColumn.UDFIELD4) = LocalDbUtilitySQL.GetSQLStringValue(CurrentUserDeposit(UserDepositColumn.UDFIELD4))
                 lstrDBColumnValues(UserDepositColumn.UDROWSTATE) = LocalDbUtilitySQL.GetSQLNumericValue(CurrentUserDeposit(UserDepositColumn.UDROWSTATE))
                 If pblnInsert Then
                     Return LocalDbUtilitySQL.GetInsertQuery(General.TABLE_USER_DEPOSITS, lstrDBColumnNames, lstrDBColumnValues, NUMBER_OF_COLUMNS, True)
@@ -322,6 +322,7 @@ Namespace LDB
                             CurrentUserDeposit(UserDepositColumn.UDROWSTATE) = lobjRecordSplitter.getField(lintIndex, UserDepositColumn.UDROWSTATE)
                             lstrGetQuery = "SELECT " & UserDepositBean.f_Id & " FROM " & General.TABLE_USER_DEPOSITS & " WHERE " & UserDepositBean.f_Id & " = @Id"
                             lobjSqlCommand = pobjConnection.CreateCommand
+                            lobjSqlCommand.Transaction = lobjSqlTrans
                             lobjSqlCommand.CommandText = lstrGetQuery.ToString()
                             ' The ID is passed as a parameter, not concatenated into the SELECT
                             ' text.
@@ -345,7 +346,8 @@ Namespace LDB
                             ' A query that could not be built is logged and its row is skipped.
                             ' The transaction continues and can still commit the other rows.
                             If lstrQuery <> "" Then
-                                LocalDbUtilitySQL.ExecuteInsertQuery(pobjConnection, lstrQuery)
+                                ' Through the lookup's command, which carries the transaction.
+                                LocalDbUtilitySQL.ExecuteInsertQuery(pobjConnection, lstrQuery, lobjSqlCommand)
                                 ' plngCount is ByRef and is never reset here, so it accumulates
                                 ' across calls and across delta batches. It counts each executed
                                 ' insert or update.
@@ -524,16 +526,15 @@ Namespace LDB
                         lintMaxTries = gintDeltaMaxTries
                         Dim lobjRecordSplitter As New RecordSplitter.RecordHelper(lstrResult)
                         ' Only a reply whose first field is "0" is stored; any other reply ends
-                        ' the download unsaved. SetUserDeposit's return value is ignored here, so
-                        ' a failed save shows only through getErrorMessage.
+                        ' the download unsaved. A failed save also ends the download, and its
+                        ' reason is available through getErrorMessage.
                         If lobjRecordSplitter.getField(0, 0).Equals("0") Then
-                            SetUserDeposit(pobjConnection, plngUserId, lstrResult, plngCount, "")
-                            lblnDeltaFailed = True
+                            lblnDeltaFailed = SetUserDeposit(pobjConnection, plngUserId, lstrResult, plngCount, "")
                             ' The loop stops when batching is off (batch size 0), when the third
                             ' header field is below the batch size, or when no retries are
                             ' configured. For example, with gintDeltaBatchSize = 50, a header
                             ' reporting 50 asks for another batch, while 37 ends the loop.
-                            If gintDeltaBatchSize = 0 Or Integer.Parse(lobjRecordSplitter.getField(0, 2)) < gintDeltaBatchSize Or lintMaxTries = 0 Then
+                            If Not lblnDeltaFailed Or gintDeltaBatchSize = 0 Or Integer.Parse(lobjRecordSplitter.getField(0, 2)) < gintDeltaBatchSize Or lintMaxTries = 0 Then
                                 lblnStopDownload = True
                             Else
                                 ' The next batch starts from the sequence ID of the last record
@@ -559,8 +560,8 @@ Namespace LDB
                 mstrErrorMessage = ex.Message
             End Try
             ' The result comes from the last reply that was parsed: True for one starting with
-            ' "0", False otherwise. It stays False when no reply was ever parsed, and it keeps its
-            ' last value when retries run out.
+            ' "0" that was saved, False otherwise. It stays False when no reply was ever parsed,
+            ' and it keeps its last value when retries run out.
             Return lblnDeltaFailed
         End Function
 
