@@ -531,9 +531,10 @@ Public Class User
             Next
         Catch ex As Exception
             mstrErrorMessage = ex.Message
+            Return False
         End Try
-        ' True comes back whatever happened in the loop; a caught exception's message is left in
-        ' mstrErrorMessage.
+        ' True comes back when the loop finished; after a caught exception False is returned and
+        ' its message is left in mstrErrorMessage.
         Return True
     End Function
 
