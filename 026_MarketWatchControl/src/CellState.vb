@@ -48,6 +48,9 @@ Public Class MWData
                     If (mstrValue Is Nothing) Then
                         mstrValue = "0"
                     End If
+                    If (mstrValue = "") Then
+                        mstrValue = "0"
+                    End If
                     ' A blank or Nothing update keeps the previous value, so State becomes SAME.
                     ' For example, "100" followed by "" stays "100" with SAME, and "100" followed
                     ' by "101.5" gives UP.
@@ -55,9 +58,6 @@ Public Class MWData
                         Value = mstrValue
                     ElseIf Value.Trim.Length = 0 Then
                         Value = mstrValue
-                    End If
-                    If (mstrValue = "") Then
-                        mstrValue = "0"
                     End If
                     Dim dblNewValue As Double = Convert.ToDouble(Value)
                     If dblNewValue > Convert.ToDouble(mstrValue) Then
