@@ -555,8 +555,10 @@ Public Class MarketWatchControl
         pntMouseLocation = PointToClient(pntScreen)
         ' The drop point arrives in screen coordinates. It goes through the same row formula as
         ' MouseDown to give the new position.
-        intOldPos = CInt(e.Data.GetData(DataFormats.Text))
+        If Not Integer.TryParse(CStr(e.Data.GetData(DataFormats.Text)), intOldPos) OrElse intOldPos < 0 OrElse intOldPos > mobjCellData.Length - 1 Then Exit Sub
         intNewPos = CInt(Math.Floor((pntMouseLocation.Y + mlngYOffset - mlngHeaderHeight) / mintRowHeight))
+        If intNewPos > mobjCellData.Length - 1 Then intNewPos = mobjCellData.Length - 1
+        If intNewPos < 0 Then intNewPos = 0
         If Not intOldPos = intNewPos Then
             OnRowShifted(intOldPos, intNewPos)
             DeselectRow(intOldPos)
@@ -641,7 +643,10 @@ Public Class MarketWatchControl
     Private Sub ColumnButtonDragDrop(ByVal sender As Object, ByVal e As DragEventArgs)
         ' The drag data is the dragged header's text, and the target is the label it is dropped
         ' on. Both become indexes by name, so column names are expected to be unique.
-        OnColumnShifted(e.Data.GetData(DataFormats.Text).ToString(), CShort(GetColumnIndexFromName(e.Data.GetData(DataFormats.Text).ToString())), CShort(GetColumnIndexFromName(CType(sender, Label).Text)))
+        Dim intOldCol As Integer = GetColumnIndexFromName(e.Data.GetData(DataFormats.Text).ToString())
+        Dim intNewCol As Integer = GetColumnIndexFromName(CType(sender, Label).Text)
+        If intOldCol < 0 Or intNewCol < 0 Then Exit Sub
+        OnColumnShifted(e.Data.GetData(DataFormats.Text).ToString(), CShort(intOldCol), CShort(intNewCol))
     End Sub
     Private Sub ColumnButtonDragEnter(ByVal sender As Object, ByVal e As DragEventArgs)
         If e.Data.GetDataPresent(DataFormats.Text) Then
@@ -1334,6 +1339,7 @@ Public Class MarketWatchControl
 
             For intCtr = 0 To mobjButtons.Length - 1
                 If pblnColor Then
+                    mobjButtons(intCtr).BackgroundImage = Nothing
                     mobjButtons(intCtr).BackColor = mobjColumnBGColor
                     mobjButtons(intCtr).ForeColor = mobjColumnFGColor
                 Else
@@ -1711,12 +1717,12 @@ Public Class MarketWatchControl
         mobjMWRows(mobjMWRows.Length - 1) = New MWRow
         mobjMWRows(mobjMWRows.Length - 1).Key = pstrKey
         ' The new row starts at the bottom and is then moved just after the current row, or onto
-        ' the current row's index when pblnFocusOnRowAdded is True. It is drawn in place only when
-        ' its index already equals mintCurRow, as with the first row added to an empty grid while
+        ' the current row's index when pblnFocusOnRowAdded is True. It is drawn in place when its
+        ' index already equals that target, as with the first row added to an empty grid while
         ' row 0 is current.
         mblnFirstTime = True
         ' If row added at the bottom, normal redraw done to increase the performance.
-        If mobjCellData.Length - 1 = mintCurRow Then
+        If mobjCellData.Length - 1 = mintCurRow OrElse (Not pblnFocusOnRowAdded AndAlso mobjCellData.Length - 2 = mintCurRow) Then
             FillData()
         Else
             If pblnFocusOnRowAdded Then
@@ -1839,6 +1845,7 @@ Public Class MarketWatchControl
     Private Sub ReArrangeControl()
 
         GetGraphics(11)
+        If Not mobjGraphics Is Nothing Then mobjGraphics.Dispose()
         mobjGraphics = Me.CreateGraphics()
         ReleaseGraphics(11)
 
@@ -1877,9 +1884,9 @@ Public Class MarketWatchControl
 
     Private Sub OnRowShifted(ByVal pintOldPosition As Integer, ByVal pintNewPosition As Integer)
         ShuffleRows(CShort(pintOldPosition), CShort(pintNewPosition))
-        ' The key is read after ShuffleRows, so it is the key of the row that now sits at the old
-        ' position.
-        RaiseEvent GridRowShifted(mobjMWRows(pintOldPosition).Key, pintOldPosition, pintNewPosition)
+        ' The key is read after ShuffleRows at the new position, so it is the key of the moved
+        ' row.
+        RaiseEvent GridRowShifted(mobjMWRows(pintNewPosition).Key, pintOldPosition, pintNewPosition)
     End Sub
 
     ''' <summary>
@@ -2322,8 +2329,9 @@ Public Class MarketWatchControl
 #End Region
 
     ''' <summary>
-    ''' Builds one header Label per column and then draws the data. On the first show, all child
-    ''' Labels are removed and both offsets are reset to 0 before the new headers are made.
+    ''' Builds one header Label per column and then draws the data. The previous header Labels are
+    ''' removed first. On the first show, all other child Labels except the scroll-corner patch are
+    ''' removed and both offsets are reset to 0 before the new headers are made.
     ''' </summary>
     Public Sub ShowMW()
         Dim intColCounter As Integer
@@ -2334,10 +2342,19 @@ Public Class MarketWatchControl
         If (mobjMWColumns Is Nothing) Then Exit Sub
 
         lngXAcc = 0
+        If Not mobjButtons Is Nothing Then
+            RemoveColumnHeaderHandlers()
+            For Each objOldButton As Label In mobjButtons
+                If Not objOldButton Is Nothing Then
+                    Me.Controls.Remove(objOldButton)
+                    objOldButton.Dispose()
+                End If
+            Next
+        End If
         If mblnFirstTime Then
             intChildIndex = Me.Controls.Count - 1
             While intChildIndex >= 0
-                If (Me.Controls.Item(intChildIndex).GetType() Is GetType(Label)) Then
+                If (Me.Controls.Item(intChildIndex).GetType() Is GetType(Label)) AndAlso Not (Me.Controls.Item(intChildIndex) Is lblScrollPatch) Then
                     Me.Controls.RemoveAt(intChildIndex)
                 End If
                 intChildIndex = intChildIndex - 1
@@ -2593,6 +2610,7 @@ Public Class MarketWatchControl
         End If
 
         If pblnReAdjustControl Then
+            Me.ResumeLayout(True)
             Me.Invalidate()
         Else
             'it is used when we manually really Draw Data Elements( No Scrolling, No Increments, No Resize)
