@@ -124,7 +124,7 @@ Public Class MWRef
         Dim lintStart As Integer, lintEnd As Integer, lintIndex As Integer
         Dim lobjMWRow As MWRef
         If mobjMWData Is Nothing Then
-            mobjMWData(lstrNewBroadCast.Length) = New MWData("0", Constant.GridConstants.DataType.NUMBER)
+            mobjMWData = New MWRef(lstrNewBroadCast).mobjMWData
         Else
 
             ' A longer record rebuilds every cell from it. lintLoop then stays 0, so no comparison
@@ -184,13 +184,13 @@ Public Class MWRef
                                 'For pc and Z
                                 If lstrNewBroadCast(lintIndex).Trim.Length Then
                                     If mobjMWData.Length >= 21 Then
-                                        If Not mobjMWData(21) Is Nothing AndAlso mobjMWData(21).Value.Trim.Length > 0 Then
+                                        If Not mobjMWData(21) Is Nothing AndAlso mobjMWData(21).Value.Trim.Length > 0 AndAlso IsNumeric(mobjMWData(21).Value) AndAlso IsNumeric(lstrNewBroadCast(lintIndex)) Then
                                             'For pc and X
-                                            If lstrNewBroadCast(lintIndex) > mobjMWData(21).Value Then
+                                            If CDbl(lstrNewBroadCast(lintIndex)) > CDbl(mobjMWData(21).Value) Then
                                                 mobjMWData(37).State = 1 'Constant.GridConstants.CellState.CELL_COLOR_UP
-                                            ElseIf lstrNewBroadCast(lintIndex) < mobjMWData(21).Value Then
+                                            ElseIf CDbl(lstrNewBroadCast(lintIndex)) < CDbl(mobjMWData(21).Value) Then
                                                 mobjMWData(37).State = 2 'Constant.GridConstants.CellState.CELL_COLOR_DOWN
-                                            ElseIf lstrNewBroadCast(lintIndex) = mobjMWData(21).Value Then
+                                            ElseIf CDbl(lstrNewBroadCast(lintIndex)) = CDbl(mobjMWData(21).Value) Then
                                                 mobjMWData(37).State = 3 'Constant.GridConstants.CellState.CELL_COLOR_NOCHANGE
                                             End If
                                         End If
