@@ -641,13 +641,15 @@ Public Class MarketWatchHelper
                 lstrTokenDataRecord = lobjRecordHelper.getRecord(pintReocrdPointer)
 
                 ' A key of 0^0^0 cannot identify a quote, so the record's field 57 is used as the
-                ' key instead.
+                ' key instead; a record without field 57 is skipped.
                 If CDbl(lstrTokenDataRecord(4)) = 0 AndAlso CDbl(lstrTokenDataRecord(2)) = 0 AndAlso CDbl(lstrTokenDataRecord(3)) = 0 Then
                     Debug.WriteLine("Possible mis-match of Scrips on the server and client side. Or the scrip has changed.")
-                    If (lstrTokenDataRecord.Length >= 57) Then
+                    If (lstrTokenDataRecord.Length > 57) Then
                         lstrTEMKey = lstrTokenDataRecord(57).Trim()
                     Else
                         Debug.WriteLine("Corrupt 61 Message from the server .")
+                        pintReocrdPointer += 1
+                        Continue For
                     End If
                 Else
                     lstrTEMKey = lstrTokenDataRecord(4) & "^" & lstrTokenDataRecord(2) & "^" & lstrTokenDataRecord(3)
@@ -716,9 +718,9 @@ Public Class MarketWatchHelper
                 For lintKeysLegIndex = 0 To lintRowIndex
                     lstrToken = lobjMWRow.KeysTEM(lintKeysLegIndex)
                     lobjMWRef = CType(mDatahash.Item(lstrToken), MWRef)
-                    larrRowStorer = lobjMWRef.Rows
-                    larrLegIDStorer = lobjMWRef.LegIDs
                     If Not lobjMWRef Is Nothing Then
+                        larrRowStorer = lobjMWRef.Rows
+                        larrLegIDStorer = lobjMWRef.LegIDs
                         ' A multi-leg row is always linked to each of its leg quotes. A single-leg
                         ' row is linked only when the quote has no rows yet, so a quote shown in
                         ' several single-leg rows ticks only the first of them.
@@ -960,17 +962,17 @@ Public Class MarketWatchHelper
         For lintIndex = 0 To CType(lintTotalLeg - 1, Int16)
             lstrhtkeyTEM = lobjSelectedRow.KeysTEM(lintIndex)
             lobjRef = CType(mDatahash.Item(lstrhtkeyTEM), MWRef)
-            larrRowStorer = lobjRef.Rows
-            larrLegIDStorer = lobjRef.LegIDs
             Dim lintRowPosition As Integer = pintRowIndex
             If Not lobjRef Is Nothing Then
+                larrRowStorer = lobjRef.Rows
+                larrLegIDStorer = lobjRef.LegIDs
                 Dim lintIndex1 As Int16
                 ' The lists are walked backwards so RemoveAt keeps valid indices. Rows and LegIDs
                 ' are parallel lists and must lose the same entry.
                 For lintIndex1 = CType(larrRowStorer.Count - 1, Int16) To 0 Step -1
                     Dim lobjMWRow As MWRow = CType(larrRowStorer.Item(lintIndex1), MWRow)
                     If lobjMWRow.PositionOnScreen = lintRowPosition Then
-                        larrRowStorer.Remove(lobjMWRow)
+                        larrRowStorer.RemoveAt(lintIndex1)
                         larrLegIDStorer.RemoveAt(lintIndex1)
                     End If
                 Next
@@ -1012,9 +1014,13 @@ Public Class MarketWatchHelper
 
                 ' As we get new row ahs to be added/inserted at the end
                 ' so optimal way would be append the MWRow Array, instead of appending the complete array
+                Dim lintFirstNewRow As Int16 = 0
+                If Not mobjMarketWatchControl.MW_Rows_Array Is Nothing Then
+                    lintFirstNewRow = CType(mobjMarketWatchControl.MW_Rows_Array.Length, Int16)
+                End If
                 FillRows(lintCurrRecord)
                 '--- FillDataHash ---
-                FillDatahash_Rows_And_Legids()
+                FillDatahash_Rows_And_Legids(lintFirstNewRow)
                 FillLegWiseCols()
                 InitializeEvaluator()
                 InitializeCellData()
@@ -1177,7 +1183,7 @@ Public Class MarketWatchHelper
                                 ' LegIDs runs parallel to Rows, so this matches the legs at which
                                 ' this quote sits in the row; a quote used on two legs of one row
                                 ' fills both legs' columns.
-                                If larrLegIDStorer(lintLeg) = lintThisRowMaxLegs Then
+                                If larrRowStorer(lintLeg) Is lobjMWRow AndAlso larrLegIDStorer(lintLeg) = lintThisRowMaxLegs Then
                                     larrLeg = CType(marrLegWiseCols(CInt(larrLegIDStorer(lintLeg))).ToArray(GetType(MWColumn)), MWColumn())
                                     larrRefData = lobjMWRef.MWDataArray
                                     Dim lintColLoop As Int16
@@ -1472,8 +1478,8 @@ Public Class MarketWatchHelper
     Public Function getPrice(ByVal PintExchange As Integer, ByVal PintMarket As Integer, ByVal PintToken As Integer, ByVal pblnIsBuy As Boolean) As Double
         Dim lstrKeyEMT As String
         Dim lstrret As Double = 0
-        ' Key built as exchange^market^token.
-        lstrKeyEMT = PintExchange & "^" & PintMarket & "^" & PintToken
+        ' Key built as token^exchange^market.
+        lstrKeyEMT = PintToken & "^" & PintExchange & "^" & PintMarket
         lstrret = getPrice(lstrKeyEMT, pblnIsBuy)
         Return lstrret
     End Function
@@ -1505,7 +1511,7 @@ Public Class MarketWatchHelper
     Public Function getQuantity(ByVal PintExchange As Integer, ByVal PintMarket As Integer, ByVal PintToken As Integer, ByVal pblnIsBuy As Boolean) As Integer
         Dim lstrKeyEMT As String
         Dim lintret As Integer
-        lstrKeyEMT = PintExchange & "^" & PintMarket & "^" & PintToken
+        lstrKeyEMT = PintToken & "^" & PintExchange & "^" & PintMarket
         lintret = 0
         lintret = getQuantity(lstrKeyEMT, pblnIsBuy)
         Return lintret
@@ -1604,7 +1610,7 @@ Public Class MarketWatchHelper
     End Function    ' getCurrentlySelectedLegsKey
 
     Public Function getCurrentTokens() As String()
-        Dim larrReturn() As Integer
+        Dim larrReturn() As String
         Dim larrCurrentKeys() As String = getCurrentKeys()
         Dim larrKeySplit As String()
         If IsNothing(larrCurrentKeys) Then
@@ -1614,9 +1620,9 @@ Public Class MarketWatchHelper
         Dim lintInd As Int16
         For lintInd = 0 To CType(larrCurrentKeys.Length - 1, Int16)
             larrKeySplit = Split(larrCurrentKeys(lintInd), "^")
-            larrReturn(lintInd) = CType(larrKeySplit(0), Int32)
+            larrReturn(lintInd) = CStr(CType(larrKeySplit(0), Int32))
         Next lintInd
-        Return larrKeySplit
+        Return larrReturn
     End Function    ' getCurrentTokens
 
     ''' <summary>
