@@ -494,11 +494,13 @@ Public Class MultiLegMW
         pntPoint.X = e.X
         pntPoint.Y = e.Y
         lpntConvertedPoint = Me.PointToClient(pntPoint)
-        lintOldPosition = Convert.ToInt16(e.Data.GetData(DataFormats.Text))
+        If Not Integer.TryParse(CStr(e.Data.GetData(DataFormats.Text)), lintOldPosition) Then
+            Return
+        End If
         lintNewPosition = CType(Math.Floor((lpntConvertedPoint.Y + mlngYOffset - mlngHeaderHeight) / mintRowHeight), Integer)
 
         If Not lintOldPosition = lintNewPosition Then
-            If lintNewPosition <= mobjMWRows.Length - 1 Then
+            If lintOldPosition >= 0 AndAlso lintOldPosition <= mobjMWRows.Length - 1 AndAlso lintNewPosition >= 0 AndAlso lintNewPosition <= mobjMWRows.Length - 1 Then
                 OnRowShifted(lintOldPosition, lintNewPosition)
                 DeselectRow(lintOldPosition)
                 SelectRow(lintNewPosition)
@@ -600,7 +602,7 @@ Public Class MultiLegMW
         lintStartRow = CType(Math.Floor((mlngYOffset + e.ClipRectangle.Top - mlngHeaderHeight) / (mintRowHeight)), Short)
         lintStartCol = GetColNoFromPixelPosition(mlngXOffset + e.ClipRectangle.Left)
         If mobjHScroll.Visible = False Then
-            lintEndRow = CType(Math.Ceiling((mlngYOffset + e.ClipRectangle.Top + e.ClipRectangle.Height - mlngHeaderHeight - HEIGHT_OF_HSCROLL) / mintRowHeight), Short)
+            lintEndRow = CType(Math.Ceiling((mlngYOffset + e.ClipRectangle.Top + e.ClipRectangle.Height - mlngHeaderHeight) / mintRowHeight), Short)
         Else
             lintEndRow = CType(Math.Ceiling((mlngYOffset + e.ClipRectangle.Top + e.ClipRectangle.Height - mlngHeaderHeight - HEIGHT_OF_HSCROLL) / mintRowHeight), Short)
         End If
@@ -909,6 +911,8 @@ Public Class MultiLegMW
         If Not mobjMWRows Is Nothing AndAlso Not mobjMWRows(pintRow).KeysTEM Is Nothing Then
 
         ElseIf Not mlbnUsedForIndices Then
+            lintTop = (pintRow * mintRowHeight) - mlngYOffset + mlngHeaderHeight
+            lintHeight = mintRowHeight
             GoTo DrawGridLines
         End If
 
@@ -1310,6 +1314,7 @@ DrawGridLines:
             If mobjButtons.Length > 0 Then
                 For intCounter = 0 To mobjButtons.Length - 1
                     If pblnColor Then
+                        mobjButtons(intCounter).BackgroundImage = Nothing
                         mobjButtons(intCounter).BackColor = mobjColumnBGColor
                         mobjButtons(intCounter).ForeColor = mobjColumnFGColor
                     Else
@@ -1506,6 +1511,7 @@ DrawGridLines:
             Dim lstrKeys() As String
             For lintCounter = 0 To mobjMWRows.Length - 1
                 lstrKeys = mobjMWRows(lintCounter).KeysTEM
+                If lstrKeys Is Nothing Then Continue For
                 For i = 0 To lstrKeys.Length - 1
                     If lstrKeys(i).ToUpper = Key.ToUpper Then
                         Return lintCounter
@@ -1680,6 +1686,7 @@ DrawGridLines:
             lintSource = CType(mlngSourceButton, Integer)
             lintTarget = GetColumnIndexFromName(lstrText)
             If lintSource > lintTarget Then
+                mblnResize = False
                 Return
             End If
             lintNewWidth = CType(mobjMWColumns(lintTarget).StartingPosition - mobjMWColumns(lintSource).StartingPosition + CType(e.X, Integer), Integer)
@@ -1688,6 +1695,7 @@ DrawGridLines:
             End If
             If lintNewWidth < mobjMWColumns(lintSource).MinWidth Then
                 If mobjMWColumns(lintSource).Type = Constant.GridConstants.DataType.INTEGERS_AND_FLOATS Then
+                    mblnResize = False
                     Return
                 End If
             End If
@@ -1697,9 +1705,12 @@ DrawGridLines:
             mobjMWColumns(lintSource).Width = lintNewWidth
         Else
             lintSource = mlngSourceButton
-            ' From the grid surface, this expression reduces to e.X minus the source column's
-            ' starting position.
-            mobjMWColumns(lintSource).Width = mobjMWColumns(mobjMWColumns.Length - 1).StartingPosition - mobjMWColumns(lintSource).StartingPosition + (e.X - mobjMWColumns(mobjMWColumns.Length - 1).StartingPosition)
+            ' From the grid surface, the width is the content x-position (e.X plus the horizontal
+            ' offset) minus the source column's starting position.
+            mobjMWColumns(lintSource).Width = e.X + mlngXOffset - mobjMWColumns(lintSource).StartingPosition
+            If mobjMWColumns(lintSource).Width < MINIMUM_HEADER_WIDTH Then
+                mobjMWColumns(lintSource).Width = MINIMUM_HEADER_WIDTH
+            End If
         End If
         FillHeader()
         ReArrangeControl()
@@ -2021,6 +2032,7 @@ DrawGridLines:
     ''' </summary>
     Private Sub ReArrangeControl()
         GetGraphics(11)
+        If Not mobjGraphics Is Nothing Then mobjGraphics.Dispose()
         mobjGraphics = Me.CreateGraphics
         ReleaseGraphics(11)
         mobjHScroll.Visible = False
@@ -2047,8 +2059,8 @@ DrawGridLines:
 
     Public Sub OnRowShifted(ByVal pintOldPosition As Integer, ByVal pintNewPosition As Integer)
         ShuffleRows(CType(pintOldPosition, Short), CType(pintNewPosition, Short))
-        ' The keys are read after ShuffleRows, so they belong to the row now at the old position.
-        RaiseEvent GridRowShifted(mobjMWRows(pintOldPosition).KeysTEM, pintOldPosition, pintNewPosition)
+        ' The keys are read after ShuffleRows from the new position, where the moved row now sits.
+        RaiseEvent GridRowShifted(mobjMWRows(pintNewPosition).KeysTEM, pintOldPosition, pintNewPosition)
         RaiseEvent RowsShuffled(mobjMWRows)
     End Sub
 
@@ -2062,6 +2074,9 @@ DrawGridLines:
         Dim lintCounter, lintCounter1 As Integer
         Dim lshtCounter, i As Short
         Dim tmp() As MWData
+        If pintOldPosition < 0 OrElse pintOldPosition > MaxRow - 1 OrElse pintNewPosition < 0 OrElse pintNewPosition > MaxRow - 1 Then
+            Throw New ArgumentOutOfRangeException("pintNewPosition")
+        End If
         Try
             tmp = New MWData(MaxCol - 1) {}
             For lintCounter = 0 To MaxCol - 1
@@ -2577,7 +2592,7 @@ DrawGridLines:
                     Next
                 End If
             Case Constant.GridConstants.SortDirection.DESCENDING
-                For K = MaxRow - 1 To mintCurRow - lintRowCheck Step -1
+                For K = MaxRow - 1 To Math.Max(0, mintCurRow - lintRowCheck) Step -1
                     If mobjCellData(K)(lintCurrentColumn).Value.ToUpper.StartsWith(mstrSearchKeyPressed.ToUpper) = True Then
                         OnItemClicked(K, lintCurrentColumn)
                         lblnFound = True
@@ -2626,7 +2641,9 @@ DrawGridLines:
         If mblnFirstTime Then
             For lintCounter = Me.Controls.Count - 1 To 0 Step -1
                 If Me.Controls(lintCounter).GetType Is GetType(Label) Then
+                    Dim lobjRemoved As Label = CType(Me.Controls(lintCounter), Label)
                     Me.Controls.RemoveAt(lintCounter)
+                    DisposeHeaderLabel(lobjRemoved)
                 End If
             Next
             mlngXOffset = 0
@@ -2654,7 +2671,9 @@ DrawGridLines:
         RemoveColumnHeaderHandlers()
         For lintCounter = Me.Controls.Count - 1 To 0 Step -1
             If Me.Controls(lintCounter).GetType Is GetType(Label) Then
+                Dim lobjRemoved As Label = CType(Me.Controls(lintCounter), Label)
                 Me.Controls.RemoveAt(lintCounter)
+                DisposeHeaderLabel(lobjRemoved)
             End If
         Next
         ReDim mobjButtons(mobjMWColumns.Length - 1)
@@ -2706,6 +2725,18 @@ DrawGridLines:
         Next
     End Sub
 
+
+    ''' <summary>
+    ''' Disposes a removed label and its font when it is one of the current header labels.
+    ''' </summary>
+    Private Sub DisposeHeaderLabel(ByVal pobjLabel As Label)
+        If mobjButtons Is Nothing OrElse Array.IndexOf(mobjButtons, pobjLabel) < 0 Then
+            Return
+        End If
+        Dim lobjFont As Font = pobjLabel.Font
+        pobjLabel.Dispose()
+        lobjFont.Dispose()
+    End Sub
 
     ''' <summary>
     ''' Setting True makes the next FillData recalculate the scroll bars and visible area.
