@@ -286,6 +286,7 @@ Public Class frmFormulaBuilder
                     End If
                 Catch ex As Exception
                     Me.Cursor = Cursors.Default
+                    MessageBox.Show("Error : " & ex.Message & " occured while saving the Formula", Me.Text, MessageBoxButtons.OK, MessageBoxIcon.Error)
                     Me.Close()
                 Finally
                     Me.Cursor = Cursors.Default
@@ -319,6 +320,9 @@ Public Class frmFormulaBuilder
                 ' Record 1 holds the formula: field 0 id, 2 name, 3 formula text, 4 highest leg,
                 ' 13 row state, 14 back-office id.
                 lstrRowData = lrecSelectedTradesread.getRecord(1)
+                mstrFormula = lstrRowData(3)
+                mstrFormulaName = lstrRowData(2)
+                mstrBackOfficeId = lstrRowData(14)
                 Me.txtFormula.Text = lstrRowData(3)
                 Me.txtFormulaName.Text = lstrRowData(2)
                 ' The leg list is rebuilt as 0 to the stored highest leg, replacing the 0 to 9
@@ -327,13 +331,13 @@ Public Class frmFormulaBuilder
                 For lintIndex = 0 To CInt(lstrRowData(4))
                     Me.cboLegs.Items.Add(lintIndex)
                 Next
-                ' Int16 conversions throw on values outside its range. The catch then returns
-                ' False and Load closes the form.
+                ' The Int16 conversion throws on row states outside its range. The catch then
+                ' returns False and Load closes the form.
                 mintRowState = Convert.ToInt16(lstrRowData(13))
-                mIntFormulaID = Convert.ToInt16(lstrRowData(0))
+                mIntFormulaID = Convert.ToInt32(lstrRowData(0))
                 Me.BackOffice1.SetTxtBackOfficeId = lstrRowData(14)
+                lblnFlag = True
             End If
-            lblnFlag = True
         Catch ex As Exception
             Me.Cursor = Cursors.Default
             MessageBox.Show("Error : " & ex.Message & " occured trying to get list of Formulas", Me.Text, MessageBoxButtons.OK, MessageBoxIcon.Error)
@@ -580,7 +584,9 @@ Public Class frmFormulaBuilder
     Private Sub frmFormulaBuilder_Closing(ByVal sender As Object, ByVal e As System.ComponentModel.CancelEventArgs) Handles MyBase.Closing
         ' Raised on every close, including after a successful save.
         RaiseEvent Cancel()
-        RemoveHandler mobjFrmUserSearch.SelectionFinished, AddressOf ReceiveSelectedUser
+        If Not mobjFrmUserSearch Is Nothing Then
+            RemoveHandler mobjFrmUserSearch.SelectionFinished, AddressOf ReceiveSelectedUser
+        End If
     End Sub
 
 #End Region
