@@ -24,6 +24,10 @@ Partial Public Class frmPortfolio
     ''' The record last loaded for editing. Its fixed fields are reused when the edit is saved.
     ''' </summary>
     Private mobjArbitragePortfolioDetails As ArbitragePortfolioDetails
+    ''' <summary>
+    ''' True once SavePortfolioDetails has stored an edited record.
+    ''' </summary>
+    Private mblnRecordSaved As Boolean
 
 #End Region
 
@@ -173,7 +177,9 @@ Partial Public Class frmPortfolio
         ' PreEditPortfolioDetails and is being changed. "&Edit" means no edit is in progress.
         If btnEditRecord.Text = "&Save" Then
             SavePortfolioDetails()
-            FillPortfolios(True)
+            If mblnRecordSaved Then
+                FillPortfolios(True)
+            End If
         ElseIf btnEditRecord.Text = "&Edit" Then
             PreEditPortfolioDetails()
             ' If PreEditPortfolioDetails throws because no row is selected, this line is
@@ -253,7 +259,7 @@ Partial Public Class frmPortfolio
                 mobjArbitragePortfolioDetails = lobjArbitragePortfolioDetails
                 cboPContract.SelectedIndex = Convert.ToInt16(lobjArbitragePortfolio.FutureLeg)
             Catch ex As Exception
-                MessageBox.Show(ex.Message, Me.Text, MessageBoxButtons.OK, MessageBoxIcon.Error)
+                Throw
             End Try
         Else
             ' Thrown rather than shown so that SetRecord skips FillPortfolios(False) and does
@@ -266,6 +272,7 @@ Partial Public Class frmPortfolio
     ''' Save an Record in the given Portfolio
     ''' </summary>
     Private Sub SavePortfolioDetails()
+        mblnRecordSaved = False
         ' txtSeries is hidden but keeps its designer default "EQ", so this check passes for
         ' new records unless the series was changed by an edit.
         If cboPortfolios.SelectedIndex = -1 Or cboPContract.SelectedIndex = -1 Or txtSeries.Text.Trim = "" Or txtSymbolIndex.Text.Trim = "" Or txtWeightage.Text.Trim = "" Then
@@ -300,7 +307,7 @@ Partial Public Class frmPortfolio
                     ' The edited row is removed and then re-added from the result of Edit, not
                     ' updated in place. If the selection has moved, the row is found by its ID
                     ' in the first column.
-                    If CDbl(lstPortfolioDetails.SelectedItems.Item(0).Text.Trim) = mobjArbitragePortfolioDetails.mintID Then
+                    If lstPortfolioDetails.SelectedItems.Count > 0 AndAlso CDbl(lstPortfolioDetails.SelectedItems.Item(0).Text.Trim) = mobjArbitragePortfolioDetails.mintID Then
                         lstPortfolioDetails.SelectedItems.Item(0).Remove()
                     Else
                         For intLoopCounter As Integer = lstPortfolioDetails.Items.Count - 1 To 0 Step -1
@@ -311,6 +318,7 @@ Partial Public Class frmPortfolio
                         Next
                     End If
                     lstPortfolioDetails.AddListViewRows(lstrResult)
+                    mblnRecordSaved = True
 
                 Else
                     ' A new record passes zero for the exchange, market, ID, segment, token
@@ -357,6 +365,8 @@ Partial Public Class frmPortfolio
             ElseIf mobjArbitragePortfolioDetails.mintIndexStockFlag = 1 Then
                 optSymbol.Checked = True
             End If
+            ' Checking an option above can replace the symbol, so it is set again.
+            txtSymbolIndex.Text = mobjArbitragePortfolioDetails.mstrSysmbolIndex
             btnAddRecord.Visible = False
         End If
     End Sub
@@ -435,9 +445,7 @@ Partial Public Class frmPortfolio
 
     Private Sub cboPortfolios_SelectedIndexChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cboPortfolios.SelectedIndexChanged
         Dim lobjArbitragePortfolio As ArbitragePortfolio = CType(cboPortfolios.SelectedItem, ArbitragePortfolio)
-        If lobjArbitragePortfolio Is Nothing Then
-            MessageBox.Show("Please select portfolio to Delete", Me.Text, MessageBoxButtons.OK, MessageBoxIcon.Error)
-        Else
+        If lobjArbitragePortfolio IsNot Nothing Then
             cboPContract.SelectedIndex = lobjArbitragePortfolio.FutureLeg
         End If
     End Sub
@@ -462,7 +470,7 @@ Partial Public Class frmPortfolio
 
     Private Sub txtName_KeyDown(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles txtName.KeyDown
         If e.KeyCode = Windows.Forms.Keys.Enter Then
-            FillPortfolioDetails(True)
+            btnSavePortfolio_Click(btnSavePortfolio, EventArgs.Empty)
         End If
     End Sub
 
