@@ -104,6 +104,7 @@ Partial Public Class frmPortfolioMapping
             lIsEquity = True
             txtQuantity.Clear()
             txtAmount.Clear()
+            lblCashPriceVal.Text = "0"
             Dim lPortfolio1Id As String
             Dim lPortfolio As ArbitragePortfolio = CType(cboPortfolios1.SelectedItem, ArbitragePortfolio)
             If lPortfolio Is Nothing Then
@@ -125,6 +126,9 @@ Partial Public Class frmPortfolioMapping
                 Throw New Exception("Please select Diffrent Portfolio.")
             End If
 
+            ' The map is cleared before the lists are loaded, so any load forces tokens to be
+            ' collected again.
+            mTEMKeyHash.Clear()
             Dim mMessage As RecordHelper = ArbitrageTransaction.List(lPortfolio1Id)
             lstPortfolio1.SetMessage(mMessage)
             If CType(mMessage.getField(5, 11), Double) = 2 Then
@@ -136,7 +140,7 @@ Partial Public Class frmPortfolioMapping
             If CType(mMessage.getField(5, 11), Double) = 2 Then
                 lIsEquity = True
                 ' The quantity is filled in before the exception is thrown, so it stays in the box
-                ' after the error. The panels stay hidden and the token map is not cleared.
+                ' after the error. The panels stay hidden.
                 txtQuantity.Text = mMessage.getField(5, 2)
                 Throw New Exception("You can not select 2Ed Portfolio as Nifty.")
             End If
@@ -165,9 +169,6 @@ Partial Public Class frmPortfolioMapping
             pnlPortfolio2.Visible = True
             pnlCalculatedPrice.Visible = True
             Me.Height = 456
-            ' The map is cleared last, so only a successful load forces tokens to be collected
-            ' again.
-            mTEMKeyHash.Clear()
         Catch ex As Exception
             MessageBox.Show(ex.Message, Me.Text, MessageBoxButtons.OK, MessageBoxIcon.Error)
         Finally
@@ -184,19 +185,19 @@ Partial Public Class frmPortfolioMapping
             End If
             Dim j As Int16
             Dim lListViewItem As ListViewItem
-            For j = 0 To lstPortfolio2.Items.Count - 1
-                lListViewItem = lstPortfolio2.Items(j)
-                ' Column 8 holds actual lots. Portfolio 2's lots are zeroed before its next
-                ' recalculation.
-                lListViewItem.SubItems(8).Text = 0 'reset lots to 0
-            Next
             If CheckSelectedRowIsTotalRow(lstPortfolio1) Then
-                ' CInt rounds the weightage before formatting, so "12.6" becomes "13.00".
-                ' Portfolio 2 uses CDbl and keeps "12.60".
-                lstPortfolio1.SelectedItems(0).SubItems.Item(3).Text = Format(CInt(txtWeightage1.Text), ".00")
+                ' CDbl keeps the fraction before formatting, so "12.6" becomes "12.60",
+                ' as portfolio 2 does.
+                lstPortfolio1.SelectedItems(0).SubItems.Item(3).Text = Format(CDbl(txtWeightage1.Text), ".00")
                 ' The total row is removed first so recalculation does not treat it as a holding.
                 RemoveTotal(lstPortfolio1)
                 If txtAmount.Text.Trim <> "" Then
+                    For j = 0 To lstPortfolio1.Items.Count - 1
+                        lListViewItem = lstPortfolio1.Items(j)
+                        ' Column 8 holds actual lots. Portfolio 1's lots are zeroed before its next
+                        ' recalculation.
+                        lListViewItem.SubItems(8).Text = 0 'reset lots to 0
+                    Next
                     txtTotal1.Text = CalculatePortfolio(lstPortfolio1, -1).ToString
                 End If
             End If
