@@ -464,12 +464,11 @@ Partial Public Class frmPortfolioMapping
             Dim lstrSplitRows() As String
 
             ' Buy tags lstPortfolio1 rows "1" and lstPortfolio2 rows "2", and sell swaps the tags.
-            ' Only the sell path passes pEnumPrice on, and only for lstPortfolio2, so on a buy the
-            ' price choice does not reach the order text.
+            ' Both paths pass pEnumPrice on, and only for lstPortfolio2.
             If pblnIsBuy Then ' = true then only pick it as BUY otherwie pick it as SELL
 
                 lstrLeft = getListviewValues(lstPortfolio1, "1", 0, txtClientCode.Text)
-                lstrRight = getListviewValues(lstPortfolio2, "2", 0, txtClientCode.Text)
+                lstrRight = getListviewValues(lstPortfolio2, "2", pEnumPrice, txtClientCode.Text)
                 lstrBuyOrSell = "BuyOrders"
                 lstrOpposite = "SellOrders"
             Else
@@ -483,7 +482,7 @@ Partial Public Class frmPortfolioMapping
             ' The index comes from the current culture's long date and short time text, so its
             ' shape follows the culture. Fewer than four space-separated parts throw here.
             lstrDate = (Date.Now.ToLongDateString & "," & Date.Now.ToShortTimeString).Split(" ")
-            lstrDateIndex = lstrDate(2) & lstrDate(1) & lstrDate(3).Remove(0, 4)
+            lstrDateIndex = lstrDate(2) & lstrDate(1) & lstrDate(3) & String.Join("", lstrDate, 4, lstrDate.Length - 4)
             lstrDateIndex = lstrDateIndex.Replace(",", "")
             lstrDateIndex = lstrDateIndex.Replace(":", "")
             lstrFileName = lstrLeft & vbNewLine & lstrRight
