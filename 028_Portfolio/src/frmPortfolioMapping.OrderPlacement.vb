@@ -148,19 +148,19 @@ Partial Public Class frmPortfolioMapping
                     ' on spaces. A format with fewer than four parts throws here, and the error is
                     ' swallowed.
                     Dim lstrTime As String() = (Date.Now.ToLongDateString + "," + Date.Now.ToShortTimeString()).Split(" ")
-                    Dim lstrdatetime As String = (lstrTime(2) & lstrTime(1) & lstrTime(3).Remove(0, 4)).Replace(",", "").Replace(":", "")
+                    Dim lstrdatetime As String = (lstrTime(2) & lstrTime(1) & lstrTime(3) & String.Join("", lstrTime, 4, lstrTime.Length - 4)).Replace(",", "").Replace(":", "")
                     Dim lstrbuysell As String = "SellOrders"
                     ' "1" is the buy code, and every other value is filed as a sell.
                     If pstrBuySell.Trim = "1" Then
                         lstrbuysell = "BuyOrders"
                     End If
                     mstrFileName = strAppPath + lstrbuysell + lstrdatetime + "_Err.txt"
-                    ' The StreamWriter(path) constructor overwrites any file of the same name.
-                    Dim strview As New IO.StreamWriter(mstrFileName)
-                    strview.WriteLine(pstrAllValues & "Error -" & lobjRecordHelper.getField(1, 0))
-                    strview.Close()
-                    strview = Nothing
                 End If
+                ' The StreamWriter(path, True) constructor appends to any file of the same name.
+                Dim strview As New IO.StreamWriter(mstrFileName, True)
+                strview.WriteLine(pstrAllValues & "Error -" & lobjRecordHelper.getField(1, 0))
+                strview.Close()
+                strview = Nothing
             End If
             lobjRecordHelper = Nothing
         Catch ex As Exception
