@@ -134,6 +134,8 @@ Partial Public Class frmContract
                 strResult = mobjGetDataForStock.GetDataFromServer(Constants.NORVEVOContractBean.SERVLET_NAME_LIST_NORVEVO_CONTRACT, strFieldNames, strFieldValues, False, Nothing)
             Catch Ex As Exception
                 Diagnostics.Debug.WriteLine("Error in frmContract in FetchAllData", Ex.Message)
+                ResetAllControls()
+                MessageBox.Show(Ex.Message, Me.Text, MessageBoxButtons.OK, MessageBoxIcon.Error)
                 ' The reply is never read on this path, and mobjRecordHelper keeps the previous
                 ' contract's data.
                 Return False
@@ -266,6 +268,9 @@ Partial Public Class frmContract
 
             Catch Ex As Exception
                 Diagnostics.Debug.WriteLine("Error in frmContract inside btnFind_Click", Ex.Message)
+                lstContract.Items.Clear()
+                MessageBox.Show(Ex.Message, Me.Text, MessageBoxButtons.OK, MessageBoxIcon.Error)
+                Exit Sub
             Finally
                 Cursor = Cursors.Default
             End Try
@@ -290,9 +295,8 @@ Partial Public Class frmContract
                 MessageBox.Show(strResult.Substring(2), Me.Text, MessageBoxButtons.OK, MessageBoxIcon.Error)
             End If
         Catch Ex As Exception
-            ' Also reached when strResult is Nothing after a failed call, or is too short for the
-            ' checks above, or has no "~". These cases are only logged, and the list keeps its
-            ' previous rows.
+            ' Also reached when strResult is too short for the checks above, or has no "~".
+            ' These cases are only logged, and the list keeps its previous rows.
             Diagnostics.Debug.WriteLine("Error in frmContract inside  btnFind_Click", Ex.Message)
         Finally
             Cursor = Cursors.Default
