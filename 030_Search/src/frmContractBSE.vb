@@ -159,6 +159,8 @@ Public Class frmContractBSE
             Catch exp As Exception
                 Me.Cursor = Cursors.Default
                 Debug.WriteLine("Error in frmContractBSE inside FetchAllData", exp.Message)
+                ResetAllControls()
+                MessageBox.Show(exp.Message, Me.Text, MessageBoxButtons.OK, MessageBoxIcon.Error)
                 Return False
             Finally
                 Me.Cursor = Cursors.Default
