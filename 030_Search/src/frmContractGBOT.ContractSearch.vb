@@ -77,6 +77,8 @@ Partial Public Class frmContractGBOT
             lstrResult = mobjGetDataForStock.GetDataFromServer(GBOTContractBean.SERVLET_NAME_GET_GBOT_CONTRACT_DETAILS, lstrFetchParamsArr, lstrFetchParamsValueArr, False, Nothing)
         Catch ex As Exception
             Debug.WriteLine("Error in frmContrctGBOT while FetchAllData", ex.Message)
+            ResetAllControls()
+            MessageBox.Show(ex.Message, Me.Text, MessageBoxButtons.OK, MessageBoxIcon.Error)
             Return (False)
         Finally
             Me.Cursor = Cursors.Default
@@ -243,6 +245,9 @@ Partial Public Class frmContractGBOT
                 strGBOTContract = mobjGetDataForStock.GetDataFromServer(GBOTContractBean.SERVLET_NAME_GBOT_CONTRACTS_SEARCH, lstrFetchParamsArr, lstrFetchParamsValueArr, False, Nothing)
             Catch ex As Exception
                 Debug.WriteLine("Error in FillListView in frmContractGBOT ", ex.Message)
+                lstContract.Items.Clear()
+                MessageBox.Show(ex.Message, Me.Text, MessageBoxButtons.OK, MessageBoxIcon.Error)
+                Exit Sub
             Finally
                 Me.Cursor = Cursors.Default
             End Try
