@@ -1668,7 +1668,7 @@ Partial Public Class frmContractMCXCurrency
         Me.lblMaxOrderSize.FlatStyle = System.Windows.Forms.FlatStyle.Flat
         Me.lblMaxOrderSize.Font = New System.Drawing.Font("Microsoft Sans Serif", 8.25!)
         Me.lblMaxOrderSize.ForeColor = System.Drawing.SystemColors.ControlText
-        Me.lblMaxOrderSize.Location = New System.Drawing.Point(336, 453)
+        Me.lblMaxOrderSize.Location = New System.Drawing.Point(336, 475)
         Me.lblMaxOrderSize.Name = "lblMaxOrderSize"
         Me.lblMaxOrderSize.Size = New System.Drawing.Size(83, 16)
         Me.lblMaxOrderSize.SkipBackColorOverride = False
@@ -1684,7 +1684,7 @@ Partial Public Class frmContractMCXCurrency
         Me.lblMaxOrderValue.FlatStyle = System.Windows.Forms.FlatStyle.Flat
         Me.lblMaxOrderValue.Font = New System.Drawing.Font("Microsoft Sans Serif", 8.25!)
         Me.lblMaxOrderValue.ForeColor = System.Drawing.SystemColors.ControlText
-        Me.lblMaxOrderValue.Location = New System.Drawing.Point(336, 475)
+        Me.lblMaxOrderValue.Location = New System.Drawing.Point(336, 453)
         Me.lblMaxOrderValue.Name = "lblMaxOrderValue"
         Me.lblMaxOrderValue.Size = New System.Drawing.Size(90, 16)
         Me.lblMaxOrderValue.SkipBackColorOverride = False
