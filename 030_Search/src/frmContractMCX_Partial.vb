@@ -101,6 +101,8 @@ Partial Public Class frmContractMCX
 
 		Catch ex As Exception
 			Debug.WriteLine("Error in frmContractMCX inside FetchAllData", ex.Message)
+			ResetAllControls()
+			MessageBox.Show(ex.Message, Me.Text, MessageBoxButtons.OK, MessageBoxIcon.Error)
 			Return False
 		Finally
 			Me.Cursor = Cursors.Default
@@ -303,14 +305,16 @@ Partial Public Class frmContractMCX
 
 
 
-			' If the call throws, strReply stays Nothing, and the check below raises in turn; the
-			' outer Catch only logs it, so no message is shown.
+			' If the call throws, the error is shown to the user and the search ends here.
 			Try
 
 				strReply = mobjGetDataForStock.GetDataFromServer(MCXContractBean.SERVLET_NAME_MCX_CONTRACTS_SEARCH, larrStrFieldNames, larrStrFieldValues, False, Nothing)
 
 			Catch ex As Exception
 				Debug.WriteLine("Error in frmContractMCX inside btnFind_Click", ex.Message)
+				lstContract.Items.Clear()
+				MessageBox.Show(ex.Message, Me.Text, MessageBoxButtons.OK, MessageBoxIcon.Error)
+				Exit Sub
 			Finally
 				Me.Cursor = Cursors.Default
 			End Try
