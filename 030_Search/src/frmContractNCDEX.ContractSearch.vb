@@ -132,6 +132,8 @@ Partial Public Class frmContractNCDEX
             Catch ex As Exception
                 Me.Cursor = Cursors.Default
                 Debug.WriteLine("Error in frmContractNCDEX inside FetchAllData", ex.Message)
+                ResetAllControls()
+                MessageBox.Show(ex.Message(), Me.Text, MessageBoxButtons.OK, MessageBoxIcon.Error)
                 Return False
             Finally
                 Me.Cursor = Cursors.Default
