@@ -36,7 +36,7 @@ Partial Public Class frmContractNorvevoCurrency
         Me.ctlExpiryDate.ExpiryDates = mobjUtilityScrip.FetchScriptExpiryDates(General.EX_NORVEVO_VALUE, General.MKT_CURRENCY_VALUE)
 
         '-- Load all symbol
-        Me.txtSymbol.Choices = mobjUtilityScrip.GetScriptSymbols(General.EX_NORVEVO_VALUE, General.MKT_DERIVATIVE_VALUE, "", "")
+        Me.txtSymbol.Choices = mobjUtilityScrip.GetScriptSymbols(General.EX_NORVEVO_VALUE, General.MKT_CURRENCY_VALUE, "", "")
 
         ' The detail page stays disabled so contract details are read-only.
         Call EnableDisableControls(Me.tapNORVEVOContract.Controls, False)
@@ -91,7 +91,7 @@ Partial Public Class frmContractNorvevoCurrency
 
         '-- Reset the search panel
         Me.txtSymbol.Text = ""
-        Me.txtSymbol.Choices = mobjUtilityScrip.GetScriptSymbols(General.EX_NORVEVO_VALUE, General.MKT_DERIVATIVE_VALUE, "", "")
+        Me.txtSymbol.Choices = mobjUtilityScrip.GetScriptSymbols(General.EX_NORVEVO_VALUE, General.MKT_CURRENCY_VALUE, "", "")
         Me.txtInstrumentName.Text = ""
         Me.txtOptionType.Text = ""
         Me.txtToken.Text = ""
@@ -121,6 +121,8 @@ Partial Public Class frmContractNorvevoCurrency
             strData = mobjGetDataForStock.GetDataFromServer("ListNORVEVOCurrencyContract", arrstrFields, arrstrValues, False, Nothing)
         Catch Excp As Exception
             Debug.WriteLine("Error in frmContractNORVEVOCurrency inside  FetchAllData", Excp.Message)
+            Call ResetAllControls()
+            MessageBox.Show(Excp.Message, Me.Text, MessageBoxButtons.OK, MessageBoxIcon.Error)
             FetchAllData = False
             Exit Function
         Finally
@@ -252,6 +254,9 @@ Partial Public Class frmContractNorvevoCurrency
                 strData = mobjGetDataForStock.GetDataFromServer("NorvevoCurrencyContractSearch", arrstrFields, arrstrValues, False, Nothing)
             Catch e1 As Exception
                 Debug.WriteLine("Error in frmContractNORVEVOCurrency inside  btnFind_Click", e1.Message)
+                Me.lstContract.Items.Clear()
+                MessageBox.Show(e1.Message, Me.Text, MessageBoxButtons.OK, MessageBoxIcon.Error)
+                Exit Sub
             Finally
                 Me.Cursor = Cursors.Default
             End Try
@@ -348,7 +353,9 @@ Partial Public Class frmContractNorvevoCurrency
                 Call btnClearAll_Click(Me, System.EventArgs.Empty)
             End If
 
-            mlngNORVEVOContractId = plngToken
+            If lstContract.Items.Count = 0 Then
+                mlngNORVEVOContractId = plngToken
+            End If
             ' The search panels are hidden only when the details load; otherwise the user can
             ' still search.
             If FetchAllData() Then
