@@ -496,8 +496,8 @@ Partial Public Class frmSecurity
             btnFindSymbol.Enabled = True
 
             flgEdit = True
-            btnAddSecurity.Enabled = True
-            btnEditSecurity.Enabled = True
+            btnAddSecurity.Enabled = False
+            btnEditSecurity.Enabled = False
             btnFindSymbol.Enabled = True
             btnGetSelectedSecurity.Enabled = False
         End If
@@ -539,17 +539,17 @@ Partial Public Class frmSecurity
 
     Private Sub btnFindSymbol_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles btnFindSymbol.Click
         Try
-            Dim mobjSearchContracts As frmSearchContracts = New frmSearchContracts()
-            mobjSearchContracts.ExchangeId = CInt(EX_BSE_VALUE)
-            mobjSearchContracts.MarketId = CInt(MKT_EQUITY_VALUE)
-            ' Each click creates a new search form and subscribes to it. The form is only hidden
-            ' after a selection, not closed.
-            mobjSearchContracts.FindScrip("", "", "", "", "", True)
-            AddHandler mobjSearchContracts.SelectionFinished, AddressOf ReceiveSelectedSecurity
-            Call mobjSearchContracts.Show()
+            ' The search form made and subscribed in the constructor serves every click; it is
+            ' only hidden after a selection.
+            mobjFrmSecuritySearch.ExchangeId = CInt(EX_BSE_VALUE)
+            mobjFrmSecuritySearch.MarketId = CInt(MKT_EQUITY_VALUE)
+            mobjFrmSecuritySearch.FindScrip("", "", "", "", "", True)
+            Call mobjFrmSecuritySearch.Show()
         Catch ex As Exception
-            ' Failures here are only written to debug output; the user sees nothing.
+            ' Failures here are written to debug output and shown to the user.
             Debug.WriteLine(" Error while searching scrip .")
+            MessageBox.Show(ex.Message, Me.Text, MessageBoxButtons.OK, _
+                        MessageBoxIcon.Error)
         End Try
 
     End Sub
