@@ -198,12 +198,13 @@ Partial Public Class frmSecurity
                                     Nothing)
         Catch ex As Exception
             MessageBox.Show(ex.Message, Me.Text, MessageBoxButtons.OK, MessageBoxIcon.Error)
+            Me.Cursor = Cursors.Default
+            Exit Sub
         End Try
         Try
             ' A reply counts as a match list only when its first character is not "1" and
             ' characters 2 to 5 are not "NULL". "And" evaluates both Substring calls, so a
-            ' reply under six characters, or Nothing after a failed server call, throws into
-            ' the Catch below.
+            ' reply under six characters throws into the Catch below.
             If (mstrResult.Substring(0, 1) <> "1" And Not (mstrResult.Substring(2, 4).ToUpper = "NULL")) Then
                 ' Inserts a column header block ("6" columns, then their names) after the text
                 ' before the first "~", so "A~B" becomes
@@ -222,6 +223,7 @@ Partial Public Class frmSecurity
             End If
             Me.Cursor = Cursors.Default
         Catch ex As Exception
+            Me.Cursor = Cursors.Default
             MessageBox.Show(ex.Message, Me.Text, MessageBoxButtons.OK, MessageBoxIcon.Error)
         End Try
     End Sub
@@ -266,6 +268,8 @@ Partial Public Class frmSecurity
                                     Nothing)
         Catch ex As Exception
             MessageBox.Show(ex.Message, Me.Text, MessageBoxButtons.OK, MessageBoxIcon.Error)
+            Me.Cursor = Cursors.Default
+            Exit Sub
         End Try
         Try
             If (mstrResult.Substring(0, 1) <> "1" And Not (mstrResult.Substring(2, 4).ToUpper = "NULL")) Then
@@ -283,6 +287,7 @@ Partial Public Class frmSecurity
 
             Me.Cursor = Cursors.Default
         Catch ex As Exception
+            Me.Cursor = Cursors.Default
             MessageBox.Show(ex.Message, Me.Text, MessageBoxButtons.OK, MessageBoxIcon.Error)
         End Try
     End Sub
