@@ -328,8 +328,8 @@ Public Class frmSecurityGroupDetails
         ' mode compares the list box against it to work out what to add and delete. It is replaced
         ' before the status check, so an error reply leaves it empty.
         mobjSecurityContractCollection = New Collection
-        ' On a non-zero status no message is shown and the list box stays empty, because it was
-        ' cleared before the call.
+        ' On a non-zero status the server message is shown and the list box stays empty, because it
+        ' was cleared before the call.
         If CDbl(mobjRecordHelper.getField(0, 0)) = 0 Then
             mstrGroupName = objSecurityGroup.SecurityGroupName
             txtSGName.Text = objSecurityGroup.SecurityGroupName
@@ -380,6 +380,7 @@ Public Class frmSecurityGroupDetails
             Me.Cursor = Cursors.Default
         Else
             Me.Cursor = Cursors.Default
+            MessageBox.Show(mobjRecordHelper.getField(0, 1), MyText, MessageBoxButtons.OK, MessageBoxIcon.Error)
         End If
     End Sub
 
@@ -697,11 +698,11 @@ Public Class frmSecurityGroupDetails
                         Call EnableDisableSelectionButtons(False)
                     End If
                 Case CStr(UserBean.USER_TYPE_EMPLOYEE)
-                    If Not (CDbl(mobjUtilityLoginDetails.UserType) = UserBean.USER_TYPE_ADMINISTRATOR) Or Not (CDbl(mobjUtilityLoginDetails.UserType) = UserBean.USER_TYPE_EMPLOYEE) Then
+                    If Not (CDbl(mobjUtilityLoginDetails.UserType) = UserBean.USER_TYPE_ADMINISTRATOR) And Not (CDbl(mobjUtilityLoginDetails.UserType) = UserBean.USER_TYPE_EMPLOYEE) Then
                         MessageBox.Show("Loggedin User can not Modify Selected Group", MyText, MessageBoxButtons.OK, MessageBoxIcon.Information)
                         Me.btnSaveSecurityGroupDetails.Enabled = False
                         Call EnableDisableSelectionButtons(False)
-                        'Administrator and employee can not modify Employee  Created Group
+                        'Only administrator and employee can modify Employee  Created Group
                     End If
             End Select
         End If
@@ -902,9 +903,9 @@ Public Class frmSecurityGroupDetails
         Dim counter As Integer
         For counter = 0 To Me.lbxAssignedSecurities.Items.Count - 1
             objContract = DirectCast(Me.lbxAssignedSecurities.Items(counter), SecurityContractItem)
-            ' This matches on Id alone, across markets. Both assign buttons use it to skip
+            ' This matches on Id and market together. Both assign buttons use it to skip
             ' anything already in the list box.
-            If objContract.Id = pobjSecurity.Id Then
+            If objContract.Id = pobjSecurity.Id And objContract.MarketId = pobjSecurity.MarketId Then
                 found = True
                 Exit For
             End If
