@@ -40,9 +40,10 @@ Module modGeneric
                 End If
             Next
         Catch err As Exception
-            ' Failures only go to debug output. The caller gets no signal that the form is partly
-            ' filled.
+            ' Failures go to debug output and are shown to the user, since the form may be only
+            ' partly filled.
             Debug.WriteLine("Error in FillControlsWithValues", err.Message)
+            MessageBox.Show(pobjForm, "The form could not be filled completely: " & err.Message, pobjForm.Text, MessageBoxButtons.OK, MessageBoxIcon.Warning)
         Finally
             ' The cursor is set back to Default whether or not filling succeeded.
             pobjForm.Cursor = Cursors.Default
