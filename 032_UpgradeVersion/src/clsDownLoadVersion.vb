@@ -112,6 +112,10 @@ Public Class clsDownLoadVersion
         Catch ex As Exception
             RaiseEvent EShowDownLoadStatus(False, "Error While Downloading ")
             Debug.WriteLine("Error while Unzip Application_Version.zip " & ex.Message.ToString)
+        Finally
+            If mobjFtp IsNot Nothing Then
+                mobjFtp.Disconnect()
+            End If
         End Try
     End Sub
 
@@ -179,6 +183,7 @@ Public Class clsDownLoadVersion
         Dim blnSuccess As Boolean
         Dim intCount As Integer
         Dim intTotalCount As Integer
+        Dim blnFileFailed As Boolean
         Dim objFtp As New Chilkat.Ftp2
 
         Try
@@ -218,16 +223,23 @@ Public Class clsDownLoadVersion
                     Try
                         If objFtp.GetIsDirectory(intCount) = False Then
                             strFileName = objFtp.GetFilename(intCount)
-                            objFtp.GetFile(strFileName, strFileName)
-
-                            RaiseEvent EshowIndividualFileDownloadProgrs(CShort(intCount))
+                            If objFtp.GetFile(strFileName, strFileName) = False Then
+                                blnFileFailed = True
+                                Debug.WriteLine("Unable to copy file :- " & strFileName & " from FTPDir: " & mstrFTPDirectory & objFtp.LastErrorText)
+                            Else
+                                RaiseEvent EshowIndividualFileDownloadProgrs(CShort(intCount))
+                            End If
                         End If
                     Catch ex As Exception
                         Debug.WriteLine("Unable to copy file :- " & strFileName & " from FTPDir: " & mstrFTPDirectory & objFtp.LastErrorText)
                     End Try
                 Next
-                mblnSuccessFullDownload = True
-                RaiseEvent EShowDownLoadStatus(True, "File Downloaded Successfully")
+                If blnFileFailed Then
+                    RaiseEvent EShowDownLoadStatus(False, "Error Occurred While Downloading... ")
+                Else
+                    mblnSuccessFullDownload = True
+                    RaiseEvent EShowDownLoadStatus(True, "File Downloaded Successfully")
+                End If
             Else
                 Debug.WriteLine("Unable to Download Individual files from FTPDir as file count is Zero")
             End If
