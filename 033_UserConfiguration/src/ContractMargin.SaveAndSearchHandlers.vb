@@ -201,6 +201,8 @@ Partial Public Class ContractMargin
 
             Catch lobjException As Exception
                 MessageBox.Show(lobjException.Message, Me.Text, MessageBoxButtons.OK, MessageBoxIcon.Error)
+                mblnLoading = False
+                Exit Sub
             End Try
             ' The record helper object for parsing the string.
             mobjRecordHelper = New RecordSplitter.RecordHelper(lstrDataString)
@@ -307,7 +309,7 @@ Partial Public Class ContractMargin
                 End If
 
                 'If symbol is Empty then make Strike price Empty
-                If txtCMSymbol.Text.Trim = "" Then
+                If ctlContractSelector.Symbol.Trim = "" Then
                     txtCMStrikePrice.Text = ""
                 End If
                 txtCMOptionType.Text = ctlContractSelector.OptionType
