@@ -46,10 +46,10 @@ Partial Public Class ContractMargin
                 ShowScripSearchForm(mobjUtilityScript, pintExchangeId, pintMarketId, mobjSearchedScriptSearchForm, Me, mobjGetControlParent.MdiParent, "ReceiveSelectedScript", Me.ctlContractSelector.Symbol, Me.ctlContractSelector.InstrumentName, Me.ctlContractSelector.OptionType, Me.ctlContractSelector.ExpiryDate, "", True)
             End If
         Catch ex As Exception
-            mobjGetControlParent.Parent.Cursor = Cursors.Default
+            If mobjGetControlParent.Parent IsNot Nothing Then mobjGetControlParent.Parent.Cursor = Cursors.Default
             MessageBox.Show(ex.Message, mobjGetControlParent.Text, MessageBoxButtons.OK, MessageBoxIcon.Error)
         Finally
-            mobjGetControlParent.Parent.Cursor = Cursors.Default
+            If mobjGetControlParent.Parent IsNot Nothing Then mobjGetControlParent.Parent.Cursor = Cursors.Default
         End Try
     End Sub
 
@@ -234,8 +234,9 @@ Partial Public Class ContractMargin
             End If
             Me.cboUserProfilelevel.SelectedIndex = 0
         Catch ex As Exception
-            ' Errors go only to debug output, so a failed load shows the operator no message.
+            ' Errors go to debug output and are shown to the operator.
             Debug.WriteLine("Error in ContractMargin_load " & ex.Message)
+            MessageBox.Show(ex.Message, Me.Name, MessageBoxButtons.OK, MessageBoxIcon.Error)
         End Try
     End Sub
 
