@@ -283,12 +283,12 @@ Public Class ListContractMargin
             mstrListContractMarginValues(CONTRACT_MARGIN.Market) = ctlSearchControl.SelectedMarketId
         End If
 
-        ' UserId is never filled here, so it is always sent empty.
         mstrListContractMarginValues(CONTRACT_MARGIN.Symbol) = ctlSearchControl.SelectedSymbol
         mstrListContractMarginValues(CONTRACT_MARGIN.Series) = ctlSearchControl.SelectedSeries
         mstrListContractMarginValues(CONTRACT_MARGIN.BuySell) = ctlSearchControl.SelectedBuySell
         mstrListContractMarginValues(CONTRACT_MARGIN.InstrumentName) = ctlSearchControl.SelectedInstrumentName
         mstrListContractMarginValues(CONTRACT_MARGIN.OptionType) = ctlSearchControl.SelectedOptionType
+        mstrListContractMarginValues(CONTRACT_MARGIN.UserId) = ctlSearchControl.SelectedLoginId
         mstrListContractMarginValues(CONTRACT_MARGIN.BackOfficeId) = ctlSearchControl.SelectedAccount
         mstrListContractMarginValues(CONTRACT_MARGIN.ProfileName) = ctlSearchControl.SelectedProfileName
         mstrListContractMarginValues(CONTRACT_MARGIN.ProfileId) = mstrProfileId
@@ -304,19 +304,22 @@ Public Class ListContractMargin
     ''' RefreshForm.
     ''' </summary>
     Private Function GetDataByCallingServlet() As Boolean
+        Dim blnSent As Boolean = False
         Try
             Dim objResponseReturned As New HTTPRequestHelper.HTTPHelper.ResponseReturned(AddressOf RefreshForm)
             Me.Cursor = Cursors.WaitCursor
             ' mobjGetDataFromServer is set in Load, so a search started before Load throws here
             ' and returns False.
             mobjGetDataFromServer.GetDataFromServer(ContractMarginBean.SERVLET_NAME_LIST_CONTRACT_MARGIN, mstrListContractMarginParameters, mstrListContractMarginValues, False, objResponseReturned)
+            blnSent = True
             Return True
         Catch objException As Exception
             Trace.WriteLine("frmListActivityLog GetDataByCallingServlet Exception " & objException.Message)
             Return False
         Finally
-            ' The wait cursor stays on until RefreshForm puts it back to the default.
-            Me.Cursor = Cursors.WaitCursor
+            ' The wait cursor stays on until RefreshForm puts it back to the default. If the request
+            ' was not sent, it is put back here.
+            Me.Cursor = If(blnSent, Cursors.WaitCursor, Cursors.Default)
         End Try
     End Function
 
@@ -335,7 +338,7 @@ Public Class ListContractMargin
                 ' A positive value in field (0,0) marks an error reply, and field (0,1) holds the
                 ' message. Zero or less is treated as data for the list.
                 If CInt(objRecordHelper.getField(0, 0)) > 0 Then
-                    Me.Cursor = Cursors.Default
+                    ResetCursor()
                     MessageBox.Show(objRecordHelper.getField(0, 1) & "", Me.Text, MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
                     Dim dlgSetHeader As System.Delegate
                     Dim oSetHeader As SetDelegatedMessage
@@ -366,13 +369,25 @@ Public Class ListContractMargin
             Catch objException As Exception
                 Trace.WriteLine("frmListOrders RefreshForm Exception" & objException.Message)
             Finally
-                Me.Cursor = Cursors.Default
+                ResetCursor()
             End Try
         End SyncLock
     End Sub
 
     Private Sub ClearList(ByVal pobjDumpVariable As RecordSplitter.RecordHelper)
         ctlInheritedList.Items.Clear()
+    End Sub
+
+    ''' <summary>
+    ''' Puts the default cursor back, on the UI thread when called from the server callback's
+    ''' thread once the window exists.
+    ''' </summary>
+    Private Sub ResetCursor()
+        If Me.InvokeRequired AndAlso Me.IsHandleCreated Then
+            Me.BeginInvoke(New MethodInvoker(AddressOf ResetCursor))
+        Else
+            Me.Cursor = Cursors.Default
+        End If
     End Sub
 
     Public Sub RefreshMe()
