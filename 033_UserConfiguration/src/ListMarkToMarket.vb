@@ -216,19 +216,17 @@ Public Class ListMarkToMarket
         mobjRecordhelper = New RecordHelper(lstrResponse)
         Dim lstrString As String
 
-        ' Field (0,2) holds the record count, and data rows start at row 5. With a count of 3,
-        ' rows 5, 6 and 7 are rewritten in column 8. This runs before the status check in field
-        ' (0,0), so a non-numeric count throws here; btnRefresh_Click catches it and shows the
-        ' message.
-        For lintCounter = 4 To Convert.ToInt16(mobjRecordhelper.getField(0, 2)) + 3
-            lstrString = mobjRecordhelper.getField(lintCounter + 1, CInt(MTMPERCENTAGE.MTMPId) + 2)
-            lstrString = GetWarningPercentString(lstrString)
-            mobjRecordhelper.setField(lintCounter + 1, CInt(MTMPERCENTAGE.MTMPId) + 2, lstrString)
-        Next
-
         ' A status of 0 in field (0,0) means success; any other value puts the error text in field
         ' (0,1).
         If Convert.ToInt16(mobjRecordhelper.getField(0, 0)) = 0 Then
+            ' Field (0,2) holds the record count, and data rows start at row 5. With a count of 3,
+            ' rows 5, 6 and 7 are rewritten in column 8. A non-numeric count throws here;
+            ' btnRefresh_Click catches it and shows the message.
+            For lintCounter = 4 To Convert.ToInt16(mobjRecordhelper.getField(0, 2)) + 3
+                lstrString = mobjRecordhelper.getField(lintCounter + 1, CInt(MTMPERCENTAGE.MTMPId) + 2)
+                lstrString = GetWarningPercentString(lstrString)
+                mobjRecordhelper.setField(lintCounter + 1, CInt(MTMPERCENTAGE.MTMPId) + 2, lstrString)
+            Next
             ctlInheritedList.AutoAdjustSize = False
             Call FillInheritedListView(mobjRecordhelper)
         Else
@@ -496,6 +494,7 @@ Public Class ListMarkToMarket
                 lobjRecordHelper = New RecordHelper(lstrResponse)
 
                 If Convert.ToInt16(lobjRecordHelper.getField(0, 0)) = SUCCESS_FLAG Then
+                    lobjRecordHelper = Nothing
                     Call FillInheritedListView()
                 Else
                     MessageBox.Show(lobjRecordHelper.getField(0, 1), MY_TITLE, MessageBoxButtons.OK, MessageBoxIcon.Error)
@@ -505,8 +504,8 @@ Public Class ListMarkToMarket
             If lobjRecordHelper Is Nothing Then
                 MessageBox.Show(ex.Message, MY_TITLE, MessageBoxButtons.OK, MessageBoxIcon.Error)
             Else
-                ' Once the response has been parsed, the server's message in field (0,1) is shown
-                ' instead of the exception text.
+                ' When the response has been parsed but the delete did not succeed, the server's
+                ' message in field (0,1) is shown instead of the exception text.
                 MessageBox.Show(lobjRecordHelper.getField(0, 1), MY_TITLE, MessageBoxButtons.OK, MessageBoxIcon.Error)
             End If
         End Try
