@@ -263,6 +263,7 @@ Public Class ListRightLimits
         mstrListRightLimitsValues(RIGHT_LIMITS.BuySell) = ctlLimitsSearchControl.SelectedBuySell
         mstrListRightLimitsValues(RIGHT_LIMITS.InstrumentName) = ctlLimitsSearchControl.SelectedInstrumentName
         mstrListRightLimitsValues(RIGHT_LIMITS.OptionType) = ctlLimitsSearchControl.SelectedOptionType
+        mstrListRightLimitsValues(RIGHT_LIMITS.UserId) = ctlLimitsSearchControl.SelectedLoginId
         mstrListRightLimitsValues(RIGHT_LIMITS.BackOfficeId) = ctlLimitsSearchControl.SelectedAccount
         mstrListRightLimitsValues(RIGHT_LIMITS.ProfileName) = ctlLimitsSearchControl.SelectedProfileName
         mstrListRightLimitsValues(RIGHT_LIMITS.ProfileId) = mstrProfileId
@@ -499,14 +500,16 @@ Public Class ListRightLimits
                 ' The first field is parsed as Integer and compared with SUCCESS_FLAG as Double. A
                 ' non-numeric first field throws here and ends in the Catch below.
                 If CInt(lobjRecordHelper.getField(0, 0)) = CDbl(Constants.General.SUCCESS_FLAG) Then
+                    lobjRecordHelper = Nothing
                     FillListView()
                 Else
                     MessageBox.Show(lobjRecordHelper.getField(0, 1), MY_TITLE, MessageBoxButtons.OK, MessageBoxIcon.Error)
                 End If
             End If
         Catch ex As Exception
-            ' lobjRecordHelper is Nothing until the server reply is parsed. Once it exists, the
-            ' server's text in field (0, 1) is shown instead of the exception message.
+            ' lobjRecordHelper is Nothing until the server reply is parsed, and again once the
+            ' delete succeeded. While it holds a failed reply, the server's text in field (0, 1) is
+            ' shown instead of the exception message.
             If lobjRecordHelper Is Nothing Then
                 MessageBox.Show(ex.Message, MY_TITLE, MessageBoxButtons.OK, MessageBoxIcon.Error)
             Else
