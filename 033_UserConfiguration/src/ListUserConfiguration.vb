@@ -127,9 +127,8 @@ Partial Public Class ListUserConfiguration
                     mobjCalledForm.Show()
                     If Not mobjUserConfiguration Is Nothing Then
                         mobjUserConfiguration.CallingForm = Me.mobjGetControlParent
-                        ' Convert.ToInt16 accepts ids only up to 32767; the reuse path above uses
-                        ' CInt.
-                        mobjUserConfiguration.Id = Convert.ToInt16(ctlInheritedList.SelectedItems(0).Text)
+                        ' CInt is used here as on the reuse path above.
+                        mobjUserConfiguration.Id = CInt(ctlInheritedList.SelectedItems(0).Text)
                         ' This is set only on first show; the reuse path above keeps the value set
                         ' here.
                         mobjUserConfiguration.ListUserConfiguration = Me
@@ -204,14 +203,15 @@ Partial Public Class ListUserConfiguration
                 ' Field (0,0) is the status and field (0,1) is the server message. A non-numeric
                 ' status throws and is reported by the Catch.
                 If Convert.ToInt16(objRecordsHelper.getField(0, 0)) = CDbl(Constants.General.SUCCESS_FLAG) Then
+                    objRecordsHelper = Nothing
                     FillListView()
                 Else
                     MessageBox.Show(objRecordsHelper.getField(0, 1), GUI.Constants.MY_TITLE, MessageBoxButtons.OK, MessageBoxIcon.Error)
                 End If
             End If
         Catch ex As Exception
-            ' No helper means the failure came from the call or from parsing the reply, so the
-            ' exception text is shown; otherwise the server's message is shown.
+            ' No helper means the failure came from the call, from parsing the reply or from the
+            ' list refresh, so the exception text is shown; otherwise the server's message is shown.
             If objRecordsHelper Is Nothing Then
                 MessageBox.Show(ex.Message, GUI.Constants.MY_TITLE, MessageBoxButtons.OK, MessageBoxIcon.Error)
             Else
