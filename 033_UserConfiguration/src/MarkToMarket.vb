@@ -230,7 +230,7 @@ Public Class MarkToMarket
 
                     mobjfrmSearchProfile.Clear()
                     If mblnMDIChild = True Then
-                        mobjfrmSearchUsers.MdiParent = Me.mobjGetControlParent.MdiParent
+                        mobjfrmSearchProfile.MdiParent = Me.mobjGetControlParent.MdiParent
                     End If
 
                     mobjfrmSearchProfile.MultiSelect = False
@@ -471,6 +471,7 @@ Public Class MarkToMarket
         With cboLevel
             .Items.Clear()
             .Items.Add("User")
+            .Items.Add("Profile")
             .Sorted = False
         End With
     End Function
@@ -663,7 +664,7 @@ Public Class MarkToMarket
         pdeMTMCutOffPercent = Convert.ToDecimal((Trim(Me.txtCutOffPercentage.Text))) * 10000
 
         pstrSendString(0) = f_MTMPLevel
-        pstrSendValues(0) = "1"
+        pstrSendValues(0) = IIf(cboMTMLevel.SelectedIndex >= 0, CStr(mintMTMLevel), "1")
 
         Select Case Me.cboLevel.SelectedIndex
             Case 0
