@@ -324,6 +324,7 @@ Partial Public Class RightsLimits
                 strResult = mobjGetDataFromServer.GetDataFromServer(Constants.RightsLimits.SERVLET_NAME_PREEDIT_RIGHTSLIMITS, pstrKey, pstrValue, False, Nothing)
             Catch ex As Exception
                 MessageBox.Show(ex.Message, Me.Text, MessageBoxButtons.OK, MessageBoxIcon.Error)
+                Exit Sub
             End Try
             mobjRecordHelper = New RecordSplitter.RecordHelper(strResult)
             ' Must run before FillintoUserControl, which reads the text boxes filled here.
