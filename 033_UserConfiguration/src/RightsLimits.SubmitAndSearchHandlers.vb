@@ -96,7 +96,9 @@ Partial Public Class RightsLimits
         If mstrArrResultRows(0) <> SUCCESS_FLAG Then
             MessageBox.Show(mstrArrResultRows(1).ToString, Me.mobjGetControlParent.Text, MessageBoxButtons.OK, MessageBoxIcon.Error)
             ' The list is not refreshed after a failed submit.
-            mobjListRightLimits.DoRefresh = False
+            If Not mobjListRightLimits Is Nothing Then
+                mobjListRightLimits.DoRefresh = False
+            End If
         Else
             If mlngId = ADD_MODE Then
                 MessageBox.Show("Successfully Added", mobjGetControlParent.Text, MessageBoxButtons.OK, MessageBoxIcon.Information)
@@ -228,10 +230,14 @@ Partial Public Class RightsLimits
                 ShowScripSearchForm(mobjUtilityScript, pintExchangeId, pintMarketId, mobjSearchedScriptSearchForm, Me, mobjGetControlParent.MdiParent, "ReceiveSelectedScript", ctlContractSelector.Symbol, ctlContractSelector.InstrumentName, ctlContractSelector.OptionType, ctlContractSelector.ExpiryDate, "", True)
             End If
         Catch objException As Exception
-            mobjGetControlParent.Parent.Cursor = Cursors.Default
+            If Not mobjGetControlParent.Parent Is Nothing Then
+                mobjGetControlParent.Parent.Cursor = Cursors.Default
+            End If
             MessageBox.Show(objException.Message, mobjGetControlParent.Text, MessageBoxButtons.OK, MessageBoxIcon.Error)
         Finally
-            mobjGetControlParent.Parent.Cursor = Cursors.Default
+            If Not mobjGetControlParent.Parent Is Nothing Then
+                mobjGetControlParent.Parent.Cursor = Cursors.Default
+            End If
         End Try
     End Sub
 
@@ -332,7 +338,7 @@ Partial Public Class RightsLimits
                 objProfile = colProfile.Item(1)
                 mblnFillingFromSearch = True
                 txtUSProfileId.Text = CType(objProfile, SearchedProfile).ProfileName
-                txtRLUSID.Text = CType(objProfile, SearchedProfile).ProfileId
+                txtRLPFID.Text = CType(objProfile, SearchedProfile).ProfileId
                 mblnFillingFromSearch = False
             End If
         End If
