@@ -519,7 +519,7 @@ Partial Public Class TradingRights
             If strResponseArray(0) <> General.SUCCESS_FLAG Then
                 MessageBox.Show(strResponseArray(1).ToString(), mobjGetControlParent.Text, MessageBoxButtons.OK, MessageBoxIcon.Error)
                 If strResponseArray.Length >= 3 Then
-                    If strResponseArray(2).ToUpper() <> "null" And strResponseArray(2).ToUpper() <> "" Then
+                    If strResponseArray(2).ToUpper() <> "NULL" And strResponseArray(2).ToUpper() <> "" Then
                         ' This id becomes the current record before the user answers, so it
                         ' also decides which servlet a later save calls.
                         mlngId = CType(strResponseArray(2).ToString(), Long)
@@ -550,10 +550,12 @@ Partial Public Class TradingRights
                                         SetUserProfile(cboUserLevel, "1")
                                     End If
                                 End If
+                                mblnLoading = False
 
                             Else
                                 ResetControls(Me.Controls)
                                 mobjRecordHelper = Nothing
+                                mlngId = 0
                                 If Not (mobjListTradingRights Is Nothing) Then
                                     mobjListTradingRights.ShowTradingRights = False
                                 End If
