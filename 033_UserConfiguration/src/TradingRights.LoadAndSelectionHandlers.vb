@@ -85,10 +85,10 @@ Partial Public Class TradingRights
                 ShowScripSearchForm(Me.mobjUtilityScript, pintExchangeId, pintMarketId, Me.mobjSearchedScriptSearchForm, Me, Me.mobjGetControlParent.MdiParent, "ReceiveSelectedScript", Me.ctlContractSelector.Symbol, Me.ctlContractSelector.InstrumentName, Me.ctlContractSelector.OptionType, Me.ctlContractSelector.ExpiryDate, "", True)
             End If
         Catch objException As Exception
-            Me.mobjGetControlParent.Parent.Cursor = Cursors.Default
+            If Me.mobjGetControlParent.Parent IsNot Nothing Then Me.mobjGetControlParent.Parent.Cursor = Cursors.Default
             MessageBox.Show(objException.Message, Me.mobjGetControlParent.Text, MessageBoxButtons.OK, MessageBoxIcon.Error)
         Finally
-            Me.mobjGetControlParent.Parent.Cursor = Cursors.Default
+            If Me.mobjGetControlParent.Parent IsNot Nothing Then Me.mobjGetControlParent.Parent.Cursor = Cursors.Default
         End Try
     End Sub
 
@@ -179,7 +179,7 @@ Partial Public Class TradingRights
                 cboUserLevel.Enabled = True
             End If
         Catch objException As Exception
-
+            MessageBox.Show(objException.Message, Me.Text, MessageBoxButtons.OK, MessageBoxIcon.Error)
         End Try
     End Sub
 
