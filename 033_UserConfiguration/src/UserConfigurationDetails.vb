@@ -429,6 +429,10 @@ Public Class UserConfigurationDetails
                 If lobjControl.GetType.ToString = Constants.General.TYPE_PANEL OrElse lobjControl.GetType.ToString = Constants.General.TYPE_GROUP_BOX Then
                     FillValuesFromControl(lobjControl.Controls)
                 End If
+            Catch ex As FormatException
+                Throw
+            Catch ex As InvalidCastException
+                Throw
             Catch ex As Exception
             End Try
         Next
@@ -490,7 +494,12 @@ Public Class UserConfigurationDetails
         If txtUCId.Text.Trim = "" AndAlso txtUCROWSTATE.Text.Trim = "" Then
             mobjRecordHelper = New RecordHelper(MakeDataString)
         End If
-        FillValuesFromControl(Me.Controls)
+        Try
+            FillValuesFromControl(Me.Controls)
+        Catch ex As Exception
+            MessageBox.Show(ex.Message, GUI.Constants.MY_TITLE, MessageBoxButtons.OK, MessageBoxIcon.Error)
+            Return
+        End Try
 
         larrColumn = mobjRecordHelper.getRecord(Constants.General.ROW_COLUMN_NAME)
         larrData = mobjRecordHelper.getRecord(Constants.General.ROW_DATA_START)
@@ -550,6 +559,8 @@ Public Class UserConfigurationDetails
         Try
             lstrResult = mobjGetDataFromServer.GetDataFromServer(Constants.UserConfigurationBean.SERVLET_NAME_PREEDIT_USERCONFIGURATION, larrKeys, larrValues, False, Nothing)
         Catch ex As Exception
+            MessageBox.Show(ex.Message, GUI.Constants.MY_TITLE, MessageBoxButtons.OK, MessageBoxIcon.Error)
+            Return
         End Try
         mobjRecordHelper = New RecordHelper(lstrResult)
         If Convert.ToInt16(mobjRecordHelper.getField(0, 0)) = 0 Then
@@ -611,7 +622,7 @@ Public Class UserConfigurationDetails
                 ' Setting Text can raise SelectedIndexChanged, which clears the profile fields
                 ' before the user fields below are filled.
                 cboUserProfileLevel.Text = Constants.General.LEVEL_USER
-                txtUCUsId.Text = mstrUCId
+                txtUCUsId.Text = mstrUserId
                 txtUSBackOfficeId.Text = mstrUSBackofficeId
                 txtUSLOGINID.Text = mstrUSLoginId
 
