@@ -478,7 +478,7 @@ Public Class Screen
 
                   'if the function is AVG then mark the column and count it
                   If lstrFunctionType = "AVG" Then
-                    lintIsAVG(lintCount) = lintCount
+                    lintIsAVG(lintCount) = 1
                     lintAvgCount = lintAvgCount + 1
                   End If
 
@@ -534,7 +534,7 @@ Public Class Screen
               lstrRowData = lstrRowData & " "
             Else
               If lintIsAVG(lintCounter) Then
-                lstrRowData = lstrRowData & Convert.ToDouble(lstrAggregateValues(lintCounter) / lintAvgCount)
+                lstrRowData = lstrRowData & Convert.ToDouble(lstrAggregateValues(lintCounter) / mintDataRows)
               Else
                 lstrRowData = lstrRowData & lstrAggregateValues(lintCounter)
               End If
@@ -554,6 +554,8 @@ Public Class Screen
       If Not mstrScreenQuery Is Nothing AndAlso mstrScreenQuery.Trim.Length > 0 Then
         System.Diagnostics.Trace.WriteLine("Error in GetDataString() - ScreenQuery : " & mstrScreenQuery)
       End If
+      mintDataRows = 0
+      Return ""
 
     Finally
       If Not lobjDataReader Is Nothing Then
@@ -682,6 +684,8 @@ Public Class Screen
       lobjDataReader = lobjCommand.ExecuteReader()
       If Not lobjDataReader Is Nothing Then
         While lobjDataReader.Read
+          lobjScreenField = CType(mobjScreenFieldsHashColl(lobjDataReader(Constants.UserScreenFieldBean.f_SfId)), ScreenField)
+          If lobjScreenField Is Nothing Then Continue While
           lintLoopCount = lobjDataReader.FieldCount
           If lstrReturnValue.Length > 0 Then
             lstrReturnValue.Append(Constants.StockConstants.RECORDSEPARATOR)
@@ -691,7 +695,6 @@ Public Class Screen
 
             lstrReturnValue.Append(Constants.StockConstants.COLUMNSEPARATOR)
           Next
-          lobjScreenField = CType(mobjScreenFieldsHashColl(lobjDataReader(Constants.UserScreenFieldBean.f_SfId)), ScreenField)
           lstrReturnValue.Append(lobjScreenField.DisplayName)
           lstrReturnValue.Append(Constants.StockConstants.COLUMNSEPARATOR)
           ' whether the column is removable , if n true then Y else N
@@ -760,7 +763,7 @@ Public Class Screen
       Return "0||" & lintFieldCount & Constants.StockConstants.RECORDSEPARATOR & lstrReturnValue.ToString
     Catch ex As Exception
       System.Diagnostics.Trace.WriteLine("Error in GetPreEditUserScreenFields() : " & ex.Message)
-      Return False
+      Return "1|" & ex.Message & "|0"
     Finally
       If Not lobjDataReader Is Nothing Then
         If Not lobjDataReader.IsClosed Then
