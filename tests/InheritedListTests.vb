@@ -175,6 +175,52 @@ Public Class InheritedListTests
         End Using
     End Sub
 
+    Private Shared Sub Execute(pobjConnection As SQLiteConnection, pstrSql As String)
+        Using lobjCommand As SQLiteCommand = pobjConnection.CreateCommand()
+            lobjCommand.CommandText = pstrSql
+            lobjCommand.ExecuteNonQuery()
+        End Using
+    End Sub
+
+    ' A summary screen: Qty (first) and Price shown, both averaged in the totals row.
+    <Fact>
+    Public Sub TheTotalsRowAveragesEachAverageColumn()
+        Using lobjScreen As New OrderScreen
+            Execute(lobjScreen.Screens, "ALTER TABLE Screens ADD SCRSUMMARYTYPE INTEGER; UPDATE Screens SET SCRSUMMARYTYPE = 1;" &
+                "ALTER TABLE ScreenFields ADD SFAggregateFunction VARCHAR(10); UPDATE ScreenFields SET SFAggregateFunction = 'AVG' WHERE SFID IN (2, 4);" &
+                "UPDATE ScreenFields SET SFPosition = 0 WHERE SFID = 2; UPDATE ScreenFields SET SFType = 1011 WHERE SFID = 4;")
+            Using lobjList As InheritedList.InheritedList = lobjScreen.Show()
+                Assert.Equal({"Qty", "Symbol", "Id", "Price"}, lobjList.Columns.Cast(Of ColumnHeader)().Select(Function(c) c.Text))
+                Assert.Equal({"62.975", "99.75"}, {Texts(lobjList, 0)(2), Texts(lobjList, 3)(2)})
+            End Using
+        End Using
+    End Sub
+
+    ' A column the user had, since taken off the screen, is left out of the column choice.
+    <Fact>
+    Public Sub TheColumnChoiceLeavesOutAColumnTakenOffTheScreen()
+        Using lobjScreen As New OrderScreen
+            lobjScreen.Show().Dispose()
+            Execute(lobjScreen.Screens, "UPDATE ScreenFields SET SFROWSTATE = 0 WHERE SFID = 2")
+            Dim lobjChoice As New RecordSplitter.RecordHelper(lobjScreen.Screen.GetPreEditUserScreenFields())
+            Assert.Equal("3", lobjChoice.getField(0, 2))
+            Assert.Equal({"Symbol|Y|Y", "Id|N|Y", "Price|Y|N"},
+                         Enumerable.Range(1, 3).Select(Function(r) String.Join("|", lobjChoice.getRecord(r).Skip(15))))
+        End Using
+    End Sub
+
+    ' The screen's table gone (a query error): the list is empty, not the last rows' count.
+    <Fact>
+    Public Sub AScreenWhoseQueryFailsShowsNoRows()
+        Using lobjScreen As New OrderScreen
+            lobjScreen.Show().Dispose()
+            Execute(lobjScreen.Data, "DROP TABLE Orders")
+            Using lobjList As InheritedList.InheritedList = lobjScreen.Show()
+                Assert.Equal(0, lobjList.Items.Count)
+            End Using
+        End Using
+    End Sub
+
     ' A row colour rule saved with a bold italic font comes back bold italic from the user's
     ' UserScreenFields.db.
     <Fact>
