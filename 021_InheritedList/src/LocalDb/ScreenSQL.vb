@@ -1459,6 +1459,8 @@ Public Class ScreenSQL
 
             If Not lobjDataReader Is Nothing Then
                 While lobjDataReader.Read()
+                    lobjScreenField = CType(mobjScreenFieldsHashColl.Item(lobjDataReader(Constants.UserScreenFieldBean.f_SfId)), ScreenField)
+                    If lobjScreenField Is Nothing Then Continue While
 
                     lintColumnCount = lobjDataReader.FieldCount()
 
@@ -1471,7 +1473,6 @@ Public Class ScreenSQL
                         lstrPreEditFields.Append(Constants.StockConstants.COLUMNSEPARATOR)
                     Next
 
-                    lobjScreenField = CType(mobjScreenFieldsHashColl.Item(lobjDataReader(Constants.UserScreenFieldBean.f_SfId)), ScreenField)
                     lstrPreEditFields.Append(lobjScreenField.DisplayName)
                     lstrPreEditFields.Append(Constants.StockConstants.COLUMNSEPARATOR)
                     If lobjScreenField.IsRemovable() Then
@@ -1538,7 +1539,7 @@ Public Class ScreenSQL
 
         Catch ex As Exception
             Trace.WriteLine("Error in GetPreEditUserScreenFields() : " & ex.Message)
-            Return CStr(False)
+            Return "1|" & ex.Message & "|0"
         Finally
             If Not lobjDataReader Is Nothing Then
                 lobjDataReader.Close()
