@@ -307,15 +307,29 @@ Public Class ScreenSQL
             pstrString = pstrString.Trim
             lintConvertIndex = pstrString.IndexOf("CONVERT(") + 8
             pstrString = pstrString.Remove(lintConvertIndex - 8, 8)
-            pstrString = pstrString.Remove(lintConvertIndex - 8, (pstrString.IndexOf("),") + 2) - (lintConvertIndex - 8))
+            pstrString = pstrString.Remove(lintConvertIndex - 8, GetConvertTypeEndIndex(pstrString, lintConvertIndex - 8) + 1 - (lintConvertIndex - 8))
 
-            pstrString = ChangeSQlFunctions(pstrString, lintConvertIndex)
+            pstrString = ChangeSQlFunctions(pstrString, lintConvertIndex - 8)
 
             If pstrString.IndexOf("CONVERT(") > -1 Then
                 pstrString = ReplaceConvertForSqlite(pstrString)
             End If
             
             Return pstrString
+        End Function
+
+        Private Shared Function GetConvertTypeEndIndex(ByVal pstrString As String, ByVal pintStart As Integer) As Integer
+            Dim lintDepth As Integer
+            For lintIndex As Integer = pintStart To pstrString.Length - 1
+                If pstrString.Chars(lintIndex) = "("c Then
+                    lintDepth = lintDepth + 1
+                ElseIf pstrString.Chars(lintIndex) = ")"c Then
+                    lintDepth = lintDepth - 1
+                ElseIf pstrString.Chars(lintIndex) = ","c AndAlso lintDepth = 0 Then
+                    Return lintIndex
+                End If
+            Next
+            Return -1
         End Function
 
         Private Shared Function ChangeSQlFunctions(ByVal pstrFunctionString As String, Optional ByVal lintStartIndex As Integer = -1) As String
@@ -331,6 +345,8 @@ Public Class ScreenSQL
             For i As Integer = 0 To lstrChar2.Length - 1
                 If lstrChar2(i) = "(" Then
                     lintRedundantCount = lintRedundantCount + 1
+                ElseIf lstrChar2(i) = ")" Then
+                    lintClosingBracketCount = lintClosingBracketCount - 1
                 End If
             Next
 
@@ -548,6 +564,7 @@ Public Class ScreenSQL
                     End If
                     If Not mobjRemoveSFIDs.Contains(lintSfId) Then
                         mobjRemoveSFIDs.Add(lintSfId)
+                        mblnColumnsSettings_Changed = True
                     End If
                 End If
 
@@ -670,6 +687,7 @@ Public Class ScreenSQL
                 End If
 
                 lblnResult = GetUserScreenFieldsData()
+                DontShow_UserScreenField()
 
                 lblnResult = GetHeaderInfo()
 
@@ -1913,6 +1931,8 @@ Public Class ScreenSQL
 
             If Not lobjDataReader Is Nothing Then
                 While lobjDataReader.Read
+                    lobjSF = CType(mobjScreenFieldsHashColl.Item(CStr(lobjDataReader(Constants.UserScreenFieldBean.f_SfId))), ScreenSQL.ScreenField)
+                    If lobjSF Is Nothing Then Continue While
 
                     lintColCount = lobjDataReader.FieldCount
                     ' check condition to add || field separator.
@@ -1927,7 +1947,6 @@ Public Class ScreenSQL
 
                     Next
                     'append display name from screen fields.
-                    lobjSF = CType(mobjScreenFieldsHashColl.Item(CStr(lobjDataReader(Constants.UserScreenFieldBean.f_SfId))), ScreenSQL.ScreenField)
 
                     lsbUSFRecs.Append(lobjSF.DisplayName)
                     lsbUSFRecs.Append(Constants.StockConstants.COLUMNSEPARATOR)
@@ -2003,7 +2022,7 @@ Public Class ScreenSQL
 
         Catch Ex As Exception
             Trace.WriteLine("Error in GetPreEditUserScreenFields() : " & Ex.Message)
-            Return False
+            Return "1|" & Ex.Message & "|0"
         Finally
 
             If lobjDataReader IsNot Nothing Then
