@@ -21,6 +21,7 @@ Public Class UploadUserScreenFields
     Public Sub New(ByVal plngUserId As Long, ByRef pobjUserScreenFieldsConn As Finisar.SQLite.SQLiteConnection, Optional ByVal pblnCreateNewScreensFile As Boolean = False)
         mlngUserId = plngUserId
         mobjUserScreenFieldsConn = pobjUserScreenFieldsConn
+        mblnCreateNewFile = pblnCreateNewScreensFile
     End Sub
 
 #End Region
@@ -91,9 +92,11 @@ Public Class UploadUserScreenFields
             If strRetVal <> "" Then
                 intCompleteCounter = intCompleteCounter + 1
                 RaiseEvent DisplayMessage(strRetVal)
+            Else
+                Return False
             End If
-            ' True only means the table was rebuilt. Rows that failed to insert are reported in
-            ' the summary, not here.
+            ' True means the rows were loaded. Rows that failed to insert are reported in the
+            ' summary, not here.
             OnUploadUserScreenFields = True
         Else
         End If
@@ -208,6 +211,7 @@ Public Class UploadUserScreenFields
             lstrReturnValue = lstrMessage
             CreateUserScreenFieldsData = lstrReturnValue
         Catch ex As Exception
+            RaiseEvent DisplayMessage(ex.Message)
             ' Only the open batch is rolled back. Batches committed earlier stay in the table.
             If Not lobjDataCommand Is Nothing Then
                 If Not lobjDataCommand.Transaction Is Nothing Then lobjDataCommand.Transaction.Rollback()
@@ -263,7 +267,7 @@ Public Class UploadUserScreenFields
 
     ''' <summary>
     ''' Returns "0||&lt;row count&gt;" followed by "~" and the "|"-joined fields of each row. For
-    ''' example, two rows give "0||2~f1|...|f15~f1|...|f15". Returns "" on any failure.
+    ''' example, two rows give "0||2~f1|...|f15~f1|...|f15". A failure is passed on to the caller.
     ''' </summary>
     Private Function GetUserScreenFieldsByCallingServlet(ByVal plngUsId As Long) As String
         Dim lintRowCount As Integer
@@ -295,7 +299,7 @@ Public Class UploadUserScreenFields
                 lobjOdbcReader.Close()
                 lobjOdbcReader = Nothing
             End If
-            Return ""
+            Throw
         End Try
     End Function
 
