@@ -750,7 +750,7 @@ Imports ScreensConstants
             Return False
 
         Finally
-            If Not _objCommand Is Nothing Then _objCommand = Nothing
+            If Not _objCommand Is Nothing Then _objCommand.Dispose()
         End Try
 
     End Function
@@ -1015,6 +1015,8 @@ Imports ScreensConstants
             Debug.WriteLine("Error in ExecuteInsertQuery :  Query : " & pstrInsertQuery)
             Debug.WriteLine("Error in ExecuteInsertQuery : " & ex.Message)
             Return False
+        Finally
+            If pobjCommand Is Nothing AndAlso _objCommand IsNot Nothing Then _objCommand.Dispose()
         End Try
 
     End Function
@@ -1037,6 +1039,8 @@ Imports ScreensConstants
             Debug.WriteLine("Error in ExecuteUpdateQuery :  Query : " & pstrUpdateQuery)
             Debug.WriteLine("Error in ExecuteUpdateQuery : " & ex.Message)
             Return False
+        Finally
+            If pobjCommand Is Nothing AndAlso _objCommand IsNot Nothing Then _objCommand.Dispose()
         End Try
 
     End Function
