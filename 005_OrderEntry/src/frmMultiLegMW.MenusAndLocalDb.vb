@@ -456,9 +456,10 @@ Partial Public Class frmMultiLegMW
         Try
             If pobjMWTokensRowWise Is Nothing Then
                 lobjMarketWatch = mobjMarketWatchController.MWTokensRowWise
-                ' VB "/" divides as Double and CInt rounds half to even, e.g. 7 tokens over 2 legs
-                ' gives 3.5 and then 4 rows. Zero legs makes CInt throw.
-                llngRows = CInt(mobjMarketWatchController.MarketWatchTokens.Count / mobjMarketWatchController.MarketWatch.NoOfLegs)
+                ' VB "/" divides as Double and the result is rounded up, as in the controller's
+                ' FillRowWiseTokens, e.g. 5 tokens over 2 legs gives 2.5 and then 3 rows. Zero legs
+                ' makes CInt throw.
+                llngRows = CInt(Math.Ceiling(mobjMarketWatchController.MarketWatchTokens.Count / mobjMarketWatchController.MarketWatch.NoOfLegs))
             Else
                 lobjMarketWatch = pobjMWTokensRowWise
                 llngRows = pobjMWTokensRowWise.Length
