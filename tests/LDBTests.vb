@@ -105,4 +105,23 @@ Public Class LDBTests
         End Using
     End Sub
 
+    <Fact>
+    Public Sub LocalWatchWithAnOddTokenCountKeepsTheTokenOfItsLastRow()
+        Using lobjDatabase As New LocalDatabase()
+            lobjDatabase.Execute(File.ReadAllText(Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "..", "005_OrderEntry", "data", "UserScreenFields.sql")))
+            Dim lobjMarketWatch As New LDB.LocalMarketWatch.MarketWatch With {.UserId = 7, .Name = "Pairs", .NoOfLegs = 2}
+            Assert.True(LDB.LocalMarketWatch.MarketWatch.AddMarketWatch(lobjDatabase.Connection, lobjMarketWatch))
+            ' Five tokens over two legs: rows 0 and 1 full, row 2 with its first leg only.
+            Dim lobjTokens As New LDB.LocalMarketWatch.MarketWatchTokensCollection
+            For lintIndex As Integer = 0 To 4
+                lobjTokens.Add(New LDB.LocalMarketWatch.MarketWatchToken With {.MarketWatchId = lobjMarketWatch.Id, .RowNumber = lintIndex \ 2, .LegId = lintIndex Mod 2, .ExchangeId = 2, .SegmentId = 1, .Token = 21 + lintIndex})
+            Next
+            Assert.True(LDB.LocalMarketWatch.MarketWatchToken.AddTokens(lobjDatabase.Connection, lobjTokens))
+
+            Dim lobjController As New LDB.LocalMarketWatch.MarketWatchController(lobjDatabase.UserId, lobjDatabase.Connection, lobjMarketWatch.Id)
+            Assert.Equal(3, lobjController.MWTokensRowWise.Length)
+            Assert.Equal(25, lobjController.MWTokensRowWise(2)(0).Token)
+        End Using
+    End Sub
+
 End Class
