@@ -33,6 +33,19 @@ Public Class LDBTests
     End Class
 
     <Fact>
+    Public Sub TradeConfirmationNoticeGivesTheTradeTime()
+        ' A stored trade row as SetTrade passes it on: slot 35 is the trade time.
+        Dim lstrTrade(51) As String
+        lstrTrade(1) = "101" : lstrTrade(2) = "2" : lstrTrade(3) = "1" : lstrTrade(4) = "1" : lstrTrade(11) = "ACME" : lstrTrade(12) = "EQ"
+        lstrTrade(19) = CStr(Constants.StockConstants.TRADE_CONFIRMATION) : lstrTrade(22) = "TRADER1" : lstrTrade(23) = "9001" : lstrTrade(24) = "1"
+        lstrTrade(25) = "10" : lstrTrade(26) = "123.45" : lstrTrade(27) = "5001" : lstrTrade(30) = "10" : lstrTrade(34) = "10" : lstrTrade(35) = "10:15:02"
+        LDB.PoplulateGlobal.Ems = UtilityEMS.GetInstance
+        Dim lobjProcessor As New LDB.TradeMessageProcessor
+        lobjProcessor.SetTradeMessage(lstrTrade)
+        Assert.Contains("Ord No. : 5001 placed at 10:15:02 Traded : 10", lobjProcessor.GetMessage())
+    End Sub
+
+    <Fact>
     Public Sub ClientMasterGivesSubUsersInstitutionalClientsAndUserIds()
         Using lobjDatabase As New LocalDatabase()
             LDB.User.LoginDetails = UtilityLoginDetails.GETInstance()
