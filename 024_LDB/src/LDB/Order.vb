@@ -377,7 +377,7 @@ Public Class Order
     ''' <summary>
     ''' Asks the server for the orders after pstrStartOrderIndex in batches of gintDeltaBatchSize
     ''' and stores each batch, as Trade.PerformDeltaDownload does for trades. True once a batch is
-    ''' accepted.
+    ''' accepted; False, and the download ends, when a batch cannot be stored.
     ''' </summary>
     Public Function PerformDeltaDownload(ByRef pobjConnection As SqlConnection, ByRef pobjGetDataForStocks As DataForStocks.GetDataForStocks, ByVal plngUserId As Long, ByVal pstrStartOrderIndex As String, ByRef plngCount As Long) As Boolean
         Dim lstrParameterNames() As String = {OrderBean.f_Id, PARAMDELTABATCHSIZE}
@@ -391,7 +391,7 @@ Public Class Order
                 lstrResult = pobjGetDataForStocks.GetDataFromServer(OrderConstants.URL_DELTA_DOWNLOAD_ORDERS, lstrParameterNames, lstrParameterValues, False, Nothing)
                 lobjRecordHelper = New RecordSplitter.RecordHelper(lstrResult)
                 If lobjRecordHelper.getField(0, 0) <> "0" Then Return lblnReturnValue
-                SetOrder(pobjConnection, plngUserId, lstrResult, plngCount)
+                If Not SetOrder(pobjConnection, plngUserId, lstrResult, plngCount) Then Return False
                 lblnReturnValue = True
                 lintTries = gintDeltaMaxTries
                 If gintDeltaBatchSize = 0 OrElse CInt(lobjRecordHelper.getField(0, 2)) < gintDeltaBatchSize Then Return True
