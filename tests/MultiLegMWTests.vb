@@ -127,4 +127,18 @@ Public Class MultiLegMWTests
         End Using
     End Sub
 
+    <Fact>
+    Public Sub AddingARowWithTheLegsSwappedKeepsEachRowsLegPrices()
+        Dim lobjHelper As MultiLegMW.MarketWatchHelper = Nothing
+        Using lobjForm As Form = OpenWatch(WatchReply(SPREAD), lobjHelper)
+            ' The add reply as /AddArbitrageMarketWatchTokens gives it: the quotes, then the row
+            ' 102 (leg 0) with 101 (leg 1), added at the end as in a multi-scrip add.
+            lobjHelper.AddRow(String.Join("~", {"0||2|58", Quote("102", "98.25"), Quote("101", "100.50"),
+                "0||1|10", "3|2|1|102|1|4|2|1|101|1|"}), True)
+            Dim lobjCells As MultiLegMW.MWData()() = lobjHelper.getMarketWatchControl.MWData_2D_Array
+            Assert.Equal({"100.50", "98.25"}, {lobjCells(0)(1).Value, lobjCells(0)(2).Value})
+            Assert.Equal({"98.25", "100.50"}, {lobjCells(1)(1).Value, lobjCells(1)(2).Value})
+        End Using
+    End Sub
+
 End Class
