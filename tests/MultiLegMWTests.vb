@@ -141,4 +141,16 @@ Public Class MultiLegMWTests
         End Using
     End Sub
 
+    <Fact>
+    Public Sub AQuoteWithoutKeyOrField57InTheReplyStillOpensTheWatch()
+        ' A 0^0^0 quote of 57 fields, as the server sends for a scrip it no longer knows.
+        Dim lstrUnknown As String = String.Join("|", Enumerable.Repeat("0", 57))
+        Dim lobjHelper As MultiLegMW.MarketWatchHelper = Nothing
+        Using lobjForm As Form = OpenWatch(WatchReply(SPREAD).Replace("0||2|58~", "0||3|58~" & lstrUnknown & "~"), lobjHelper)
+            Dim lobjCells As MultiLegMW.MWData()() = lobjHelper.getMarketWatchControl.MWData_2D_Array
+            Assert.Equal("100.50", lobjCells(0)(1).Value)
+            Assert.Equal("98.25", lobjCells(0)(2).Value)
+        End Using
+    End Sub
+
 End Class
