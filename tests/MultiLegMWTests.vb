@@ -153,4 +153,15 @@ Public Class MultiLegMWTests
         End Using
     End Sub
 
+    <Fact>
+    Public Sub DeletingARowWhoseTwoLegsAreOneScripUnlinksIt()
+        Dim lstrReply As String = WatchReply(SPREAD).Replace("1|2|1|101|1|2|2|1|102|1|", "1|2|1|101|1|2|2|1|101|1|")
+        Dim lobjHelper As MultiLegMW.MarketWatchHelper = Nothing
+        Using lobjForm As Form = OpenWatch(lstrReply, lobjHelper)
+            lobjHelper.GetDataFromServer = New DataForStocks.GetDataForStocks With {.ConnectionParameters = Utilities.UtilitiesHelper.UtilityConnParameters.GetInstance()}
+            ' As the Delete key in a local market watch: the helper unlinks the row first.
+            Assert.True(lobjHelper.DeleteRow(0, True))
+        End Using
+    End Sub
+
 End Class
