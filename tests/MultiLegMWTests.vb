@@ -56,6 +56,23 @@ Public Class MultiLegMWTests
     End Sub
 
     <Fact>
+    Public Sub ARowDroppedOnTheHeaderBandLeavesTheRowsAsTheyWere()
+        Dim lobjHelper As MultiLegMW.MarketWatchHelper = Nothing
+        Dim lstrReply As String = WatchReply(SPREAD).Replace("0||1|10", "0||2|10") & "~2|2|1|102|1|2|2|1|101|1|"
+        Using lobjForm As Form = OpenWatch(lstrReply, lobjHelper)
+            Dim lobjGrid As MultiLegMW.MultiLegMW = lobjHelper.getMarketWatchControl
+            Dim lobjCells As MultiLegMW.MWData()() = lobjGrid.MWData_2D_Array
+            Assert.Equal("SYM102", lobjCells(1)(0).Value)
+            ' The second row, dragged as MouseDown hands it on, let go over the column headers.
+            Dim lobjDrop As Drawing.Point = lobjGrid.PointToScreen(New Drawing.Point(5, 5))
+            GetType(Control).GetMethod("OnDragDrop", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(lobjGrid,
+                {New DragEventArgs(New DataObject(DataFormats.Text, "1"), 0, lobjDrop.X, lobjDrop.Y, DragDropEffects.Move, DragDropEffects.Move)})
+            Assert.Equal("SYM101", lobjCells(0)(0).Value)
+            Assert.Equal("SYM102", lobjCells(1)(0).Value)
+        End Using
+    End Sub
+
+    <Fact>
     Public Sub AQuoteForATokenInTheGridUpdatesItsLtpCell()
         Dim lobjHelper As MultiLegMW.MarketWatchHelper = Nothing
         Using lobjForm As Form = OpenWatch(WatchReply(SPREAD), lobjHelper)
@@ -161,6 +178,37 @@ Public Class MultiLegMWTests
             lobjHelper.GetDataFromServer = New DataForStocks.GetDataForStocks With {.ConnectionParameters = Utilities.UtilitiesHelper.UtilityConnParameters.GetInstance()}
             ' As the Delete key in a local market watch: the helper unlinks the row first.
             Assert.True(lobjHelper.DeleteRow(0, True))
+        End Using
+    End Sub
+
+End Class
+
+' The formula builder (027) in server mode, as View > List Formula opens it, against the back-end
+' stand-in.
+Public Class MultiLegMWFormulaServerTests
+    Inherits LoggedInScreenTests
+
+    <Fact>
+    Public Sub EditOpensAServerFormulaWithItsStoredText()
+        LogIn("TRADER1", "pass123")
+        Using lobjBuilder As New MultiLegMW.frmFormulaBuilder With {.LoadFromLocal = False}
+            lobjBuilder.Show()
+            Find(Of TextBox)(lobjBuilder, "txtFormula").Text = "0.LastTradePrice-1.LastTradePrice"
+            Find(Of TextBox)(lobjBuilder, "txtFormulaName").Text = "Spread"
+            Find(Of Button)(lobjBuilder, "btnSave").PerformClick()
+        End Using
+        ' The stand-in's ids, like the server's, run past 32767.
+        Using lobjList As New frmListFormula
+            lobjList.Show()
+            Assert.Equal(1, lobjList.ctlInheritedList.Items.Count)
+            lobjList.ctlInheritedList.Items(0).Selected = True
+            mobjMessages.Clear()
+            lobjList.cmdEdit.PerformClick()
+            Dim lobjEdit As MultiLegMW.frmFormulaBuilder = Application.OpenForms.OfType(Of MultiLegMW.frmFormulaBuilder)().SingleOrDefault()
+            Assert.Empty(mobjMessages)
+            Assert.NotNull(lobjEdit)
+            Assert.Equal("0.LastTradePrice-1.LastTradePrice", Find(Of TextBox)(lobjEdit, "txtFormula").Text)
+            lobjEdit.Close()
         End Using
     End Sub
 
