@@ -77,6 +77,45 @@ Public Class PortfolioTests
         Assert.Equal("PF1", ArbitragePortfolio.ListShared(Nothing, New ArrayList From {ArbitragePortfolio.CHECK_WEIGHTAGE}, New ArrayList From {1}).Values.Cast(Of ArbitragePortfolio).Single.Name)
     End Sub
 
+    ''' <summary>frmPortfolio with the portfolio PF1 added, holding ACME at 60 %, its record selected.</summary>
+    Private Function PortfolioWithAStock() As frmPortfolio
+        Dim lobjForm As New frmPortfolio(gobjGetDataForStocks)
+        lobjForm.Show()
+        Click(lobjForm, "btnAddPortfolio")
+        Find(Of Control)(lobjForm, "txtName").Text = "PF1"
+        Click(lobjForm, "btnSavePortfolio")
+        Find(Of ComboBox)(lobjForm, "cboPortfolios").SelectedIndex = 0
+        Find(Of Control)(lobjForm, "txtSymbolIndex").Text = "ACME"
+        Find(Of Control)(lobjForm, "txtWeightage").Text = "60"
+        Click(lobjForm, "btnAddRecord")
+        Find(Of ListView)(lobjForm, "lstPortfolioDetails").Items(0).Selected = True
+        Return lobjForm
+    End Function
+
+    <Fact>
+    Public Sub AnEditRefusedForItsWeightStaysOpenToBeCorrected()
+        Using lobjForm As frmPortfolio = PortfolioWithAStock()
+            Click(lobjForm, "btnEditRecord")
+            Find(Of Control)(lobjForm, "txtWeightage").Text = "120"
+            Click(lobjForm, "btnEditRecord")
+            Find(Of Control)(lobjForm, "txtWeightage").Text = "100"
+            Click(lobjForm, "btnEditRecord")
+            Click(lobjForm, "btnFatchPortfolioDetails")
+            Assert.Equal({"ACME|100.00"}, Rows(Find(Of ListView)(lobjForm, "lstPortfolioDetails"), 7, 11))
+        End Using
+        Assert.Equal({"Successfully added", "Weightage should not be more then 100%?"}, mobjMessages)
+    End Sub
+
+    <Fact>
+    Public Sub AStockLoadedForEditWhileIndexIsChosenKeepsItsSymbol()
+        Using lobjForm As frmPortfolio = PortfolioWithAStock()
+            ' Index chosen for a next record fills in its own name; Edit then loads the stock.
+            Find(Of RadioButton)(lobjForm, "optIndex").Checked = True
+            Click(lobjForm, "btnEditRecord")
+            Assert.Equal("ACME", Find(Of Control)(lobjForm, "txtSymbolIndex").Text)
+        End Using
+    End Sub
+
     <Fact>
     Public Sub TheMappingWorksOutTheLotsOfAQuantityAndPlacesTheIndexPortfoliosOrders()
         ' An index portfolio and a stock one, each of 100 %, as frmPortfolio saves them.
@@ -105,6 +144,56 @@ Public Class PortfolioTests
         Assert.Empty(mobjMessages)
         Dim lobjOrders As New RecordHelper(GetDataFromServer(Constants.OrderConstants.URL_LIST_ORDER, {"", ""}, {"", ""}))
         Assert.Equal("NVX50|Buy|200", String.Join("|", {"Symbol", "Buy/Sell", "Quantity"}.Select(Function(n) lobjOrders.getFieldByName(5, n, 1))))
+    End Sub
+
+    ''' <summary>The two portfolios of 100 % as frmPortfolio saves them, and the mapping of the index one to the stock one, calculated for a quantity of 2.</summary>
+    Private Function CalculatedMapping() As frmPortfolioMapping
+        Portfolio.Portfolio.GetDataForStocks = gobjGetDataForStocks
+        For Each lstrLeg As String() In {({"Index", "2", "NVX50"}), ({"Stocks", "1", "ACME"})}
+            Dim lobjPortfolio As New ArbitragePortfolio(lstrLeg(0), 1)
+            lobjPortfolio.Add()
+            Call New ArbitragePortfolioDetails(lobjPortfolio.ID, CInt(lstrLeg(1)), 0, 0, 0, 0, 0, lstrLeg(2), "EQ", 100, 0, 1).Add()
+        Next
+        Dim lobjForm As New frmPortfolioMapping(gobjGetDataForStocks)
+        lobjForm.Show()
+        Find(Of ComboBox)(lobjForm, "cboPortfolios1").SelectedIndex = 0
+        Find(Of ComboBox)(lobjForm, "cboPortfolios2").SelectedIndex = 1
+        Click(lobjForm, "btnFetchPortfolioDetails")
+        Click(lobjForm, "btnFatchPrices")
+        Find(Of Control)(lobjForm, "txtQuantity").Text = "2"
+        Click(lobjForm, "btnCalculate")
+        Return lobjForm
+    End Function
+
+    <Fact>
+    Public Sub AWeightChangedInTheFirstPortfolioWorksOutItsLotsAgain()
+        Using lobjForm As frmPortfolioMapping = CalculatedMapping()
+            Dim lobjIndex As ListView = Find(Of ListView)(lobjForm, "lstPortfolio1")
+            Dim lstrStockLots As String = Find(Of ListView)(lobjForm, "lstPortfolio2").Items(0).SubItems(8).Text
+            lobjIndex.Items(0).Selected = True
+            Find(Of Control)(lobjForm, "txtWeightage1").Text = "50"
+            Click(lobjForm, "ChangWeightAge1")
+            ' Half of the amount of 2 x 100 at the futures price is 100 of the index: 2 lots of 50. The stock's lots stay.
+            Assert.Equal({"50.00|2.00"}, Rows(lobjIndex, 3, 8).Take(1))
+            Assert.Equal(lstrStockLots, Find(Of ListView)(lobjForm, "lstPortfolio2").Items(0).SubItems(8).Text)
+        End Using
+        Assert.Empty(mobjMessages)
+    End Sub
+
+    <Fact>
+    Public Sub BuyAtTheLastPriceSendsTheSecondPortfoliosOrdersAtIt()
+        Using lobjForm As frmPortfolioMapping = CalculatedMapping()
+            Dim lstrLtp As String = Find(Of ListView)(lobjForm, "lstPortfolio2").Items(0).SubItems(2).Text
+            Find(Of ComboBox)(lobjForm, "cboChoice").SelectedItem = "LTP"
+            Click(lobjForm, "btnBuy")
+            ' The order file it writes: the stock's futures are sold at that price (field 15), the index bought at the market.
+            Dim lstrRows As String() = File.ReadAllLines(Directory.GetFiles(mstrBin, "BuyOrders*.txt").OrderBy(Function(f) File.GetLastWriteTime(f)).Last)
+            For Each lstrFile As String In Directory.GetFiles(mstrBin, "*Orders*.txt")
+                File.Delete(lstrFile)
+            Next
+            Assert.Equal({"0", lstrLtp}, {"NVX50", "ACME"}.Select(Function(s) lstrRows.Single(Function(r) r.Contains("," & s & ",")).Split(","c)(15)))
+        End Using
+        Assert.Empty(mobjMessages)
     End Sub
 
 End Class
