@@ -133,6 +133,8 @@ Partial Public Class frmContractBSECurrency
         Catch ex As Exception
             Cursor = Cursors.Default
             Debug.WriteLine("Error in frmContractBSECurrency inside FetchAllData", ex.Message)
+            ResetAllControls()
+            MessageBox.Show(ex.Message, Me.Text, MessageBoxButtons.OK, MessageBoxIcon.Error)
             Return False
         Finally
             ' This runs on every path, including the early return, so the wait cursor never stays
