@@ -140,6 +140,8 @@ Partial Public Class frmContractMCXCurrency
             lstrData = mobjGetDataForStock.GetDataFromServer(Constants.MCXCurrencyContractBean.SERVLET_NAME_GET_MCX_CURRENCY_CONTRACT_DETAILS, larrStrFieldNames, larrStrFieldValues, False, Nothing)
         Catch ex As Exception
             Debug.WriteLine("Error in frmContractMCXCurrency inside FetchAllData", ex.Message)
+            ResetAllControls()
+            MessageBox.Show(ex.Message, Me.Text, MessageBoxButtons.OK, MessageBoxIcon.Error)
             Return False
         Finally
             Me.Cursor = Cursors.Default
@@ -286,6 +288,9 @@ Partial Public Class frmContractMCXCurrency
                 lstrReply = mobjGetDataForStock.GetDataFromServer(Constants.MCXCurrencyContractBean.SERVLET_NAME_MCX_CURRENCY_CONTRACTS_SEARCH, larrStrFieldNames, larrStrFieldValues, False, Nothing)
             Catch ex As Exception
                 Debug.WriteLine("Error in frmContractMCXCurrency inside FillListView", ex.Message)
+                lstContract.Items.Clear()
+                MessageBox.Show(ex.Message, Me.Text, MessageBoxButtons.OK, MessageBoxIcon.Error)
+                Exit Sub
             Finally
                 Me.Cursor = Cursors.Default
             End Try
