@@ -129,6 +129,8 @@ Public Class frmContractNMCE
         Catch e As Exception
             Me.Cursor = Cursors.Default
             Debug.WriteLine("Error in frmContractNMCE inside " & CONST_METHODNAME, e.Message)
+            ResetAllControls()
+            MessageBox.Show(e.Message, Me.Text, MessageBoxButtons.OK, MessageBoxIcon.Error)
             Return False
         Finally
             Me.Cursor = Cursors.Default
