@@ -219,10 +219,10 @@ Public Class frmSearchContracts
                     ' mobjSecurities is appended to by AddToSelectedSecurities and is emptied only
                     ' here, after a successful hand-back.
                     mobjSecurities.Clear()
-                    ' Close leads to the Closing handler, which clicks btnClose. That raises both
-                    ' events a second time with a Nothing collection and hides the form. Receivers
-                    ' therefore see the chosen scripts first and then an empty notification.
-                    Me.Close()
+                    ' The form is hidden directly. The Nothing notification raised by btnClose is
+                    ' meant only for a window closed without a selection.
+                    Cursor = Cursors.Default
+                    Me.Hide()
                 Else
                     MessageBox.Show("Select a Security", Me.Text, MessageBoxButtons.OK, MessageBoxIcon.Information)
                 End If
@@ -234,7 +234,8 @@ Public Class frmSearchContracts
                     RaiseEvent SelectionFinished(Me, lobjEventArgs)
                     RaiseEvent SelectionFinishedOnInterface(Me, lobjEventArgs)
                     mobjContracts.Clear()
-                    Me.Close()
+                    Cursor = Cursors.Default
+                    Me.Hide()
                 End If
             End If
             txtSymbol.Text = ""
@@ -615,6 +616,7 @@ Public Class frmSearchContracts
                     lvwSearchedContracts.Items.Add(lobjListViewItem)
                 End While
             Catch ex As Exception
+                MessageBox.Show(ex.Message, Me.Text, MessageBoxButtons.OK, MessageBoxIcon.Error)
             Finally
                 If Not lobjSqlLiteDataReader Is Nothing Then
                     lobjSqlLiteDataReader.Close()
@@ -700,6 +702,7 @@ Public Class frmSearchContracts
                 End While
 
             Catch ex As Exception
+                MessageBox.Show(ex.Message, Me.Text, MessageBoxButtons.OK, MessageBoxIcon.Error)
             Finally
                 If Not lobjSQLDataReader Is Nothing Then
                     lobjSQLDataReader.Close()
@@ -809,6 +812,7 @@ Public Class frmSearchContracts
                     lvwSearchedContracts.Items.Add(lobjListViewItem)
                 End While
             Catch ex As Exception
+                MessageBox.Show(ex.Message, Me.Text, MessageBoxButtons.OK, MessageBoxIcon.Error)
             Finally
                 If Not lobjSqlLiteDataReader Is Nothing Then
                     lobjSqlLiteDataReader.Close()
@@ -910,6 +914,7 @@ Public Class frmSearchContracts
                     lvwSearchedContracts.Items.Add(lobjListViewItem)
                 End While
             Catch ex As Exception
+                MessageBox.Show(ex.Message, Me.Text, MessageBoxButtons.OK, MessageBoxIcon.Error)
             Finally
                 If Not lobjSQLDataReader Is Nothing Then
                     lobjSQLDataReader.Close()
@@ -1182,7 +1187,7 @@ Public Class frmSearchContracts
     End Property
 
     ''' <summary>
-    ''' Resets the wait cursor left by btnAdd before closing. Closing is then cancelled and the form
+    ''' Resets the wait cursor before closing. Closing is then cancelled and the form
     ''' hidden.
     ''' </summary>
     Public Shadows Sub Close() Implements ISearchedScriptSearchForm.Close
@@ -1195,7 +1200,7 @@ Public Class frmSearchContracts
     End Sub
 
     Public Overloads Function Focus() As Boolean Implements ISearchedScriptSearchForm.Focus
-        MyBase.Focus()
+        Return MyBase.Focus()
     End Function
 
     ''' <summary>
