@@ -1,3 +1,5 @@
+Imports Utilities.UtilitiesHelper
+
 ' The 030 contract search screens as the Admin menu opens them, against the back-end stand-in and
 ' the shipped Masters.db, logged in as ADMIN.
 Public Class SearchTests
@@ -41,6 +43,66 @@ Public Class SearchTests
             End If
         End Using
         Assert.Equal({"No records found for XYZ"}, mobjMessages)
+    End Sub
+
+    <Fact>
+    Public Sub AddHandsTheChosenScripBackOnceAndHidesTheSearch()
+        ' File > Add Scrip's search form: ACME found and added. Receivers get the chosen scrip and
+        ' no second, empty notification after it.
+        Dim lobjReceived As New List(Of Integer)
+        Using lobjForm As New Search.frmSearchContracts
+            AddHandler lobjForm.SelectionFinished, Sub(s, e) lobjReceived.Add(If(e.Script Is Nothing, -1, e.Script.Count))
+            lobjForm.Show()
+            lobjForm.ExchangeId = CInt(Constants.General.EX_NORVEVO_VALUE)
+            lobjForm.MarketId = CInt(Constants.General.MKT_EQUITY_VALUE)
+            lobjForm.FindScrip("ACME", "", "", "", "EQ", True)
+            Find(Of ListView)(lobjForm, "lvwSearchedContracts").Items(0).Selected = True
+            Find(Of Button)(lobjForm, "btnAdd").PerformClick()
+            Assert.Equal({1}, lobjReceived)
+            Assert.False(lobjForm.Visible)
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub AdministratorMayEditAnEmployeeCreatedSecurityGroup()
+        ' Admin > Security Group Details: a group of type employee (2) is saved, found, loaded and
+        ' edited by ADMIN, who may change it.
+        Using lobjForm As New Search.frmSecurityGroupDetails
+            lobjForm.Show()
+            Find(Of Button)(lobjForm, "btnAddSecurityGroup").PerformClick()
+            Find(Of Control)(lobjForm, "txtSGName").Text = "H7EMPLOYEE"
+            Find(Of Control)(lobjForm, "txtSGForLimits").Text = CStr(Constants.UserBean.USER_TYPE_EMPLOYEE)
+            Find(Of Button)(lobjForm, "btnSaveSecurityGroupDetails").PerformClick()
+            Find(Of Control)(lobjForm, "txtSecurityGroupName").Text = "H7EMPLOYEE"
+            Find(Of Button)(lobjForm, "btnFindSecurityGroups").PerformClick()
+            Find(Of ListView)(lobjForm, "lvwSecurityGroup").Items(0).Selected = True
+            Find(Of Button)(lobjForm, "btnGetSecurityGroupDetails").PerformClick()
+            Find(Of Button)(lobjForm, "btnEditSecurityGroup").PerformClick()
+            Assert.DoesNotContain("Loggedin User can not Modify Selected Group", mobjMessages)
+            Assert.True(Find(Of Button)(lobjForm, "btnSaveSecurityGroupDetails").Enabled)
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub FailedContractSearchIsShownAndEmptiesTheList()
+        ' A search the server cannot be reached for: its error is shown and the earlier rows go,
+        ' so ShowContracts cannot pick a stale one.
+        Dim lobjParameters As UtilityConnParameters = UtilityConnParameters.GetInstance
+        Dim lstrServer As String = lobjParameters.SERVER
+        Using lobjForm As New Search.frmContractMCX
+            lobjForm.Show()
+            Find(Of Control)(lobjForm, "txtSymbol").Text = "GOLD"
+            Find(Of Button)(lobjForm, "btnFind").PerformClick()
+            Assert.Equal(1, Find(Of ListView)(lobjForm, "lstContract").Items.Count)
+            Try
+                lobjParameters.SERVER = "127.0.0.1:1"
+                Find(Of Button)(lobjForm, "btnFind").PerformClick()
+            Finally
+                lobjParameters.SERVER = lstrServer
+            End Try
+            Assert.Equal(0, Find(Of ListView)(lobjForm, "lstContract").Items.Count)
+        End Using
+        Assert.Single(mobjMessages)
     End Sub
 
 End Class
