@@ -84,6 +84,19 @@ Public Class UserConfigurationTests
         Return CType(pobjParent.Controls.Find(pstrName, True).First(), T)
     End Function
 
+    ''' <summary>Runs pobjAction with each message box it shows answered OK.</summary>
+    Private Shared Sub AnsweringMessages(pobjAction As System.Action)
+        Using lobjAnswer As New System.Windows.Forms.Timer With {.Interval = 50}
+            AddHandler lobjAnswer.Tick, Sub()
+                                            For Each lobjForm As Form In Application.OpenForms.Cast(Of Form)().Where(Function(f) f.GetType().Name = "MessageBoxForm" AndAlso f.Visible).ToArray()
+                                                lobjForm.DialogResult = DialogResult.OK
+                                            Next
+                                        End Sub
+            lobjAnswer.Start()
+            pobjAction()
+        End Using
+    End Sub
+
     <Fact>
     Public Sub SearchControlFindsAUserAndHandsBackHisAccount()
         WithServer(New Dictionary(Of String, String) From {
@@ -141,6 +154,31 @@ Public Class UserConfigurationTests
                 Finally
                     Utilities.UtilitiesHelper.UtilityEMS.GetInstance.InitializeEMS(Nothing, Nothing, Nothing, 0, 0)
                 End Try
+            End Sub)
+    End Sub
+
+    ' The user configuration tab of frmUser (UserId set, Id "0" from its designer) saves the
+    ' configuration for that user.
+    <Fact>
+    Public Sub UserConfigurationOfAUserIsSavedForThatUser()
+        WithServer(New Dictionary(Of String, String) From {
+                       {Constants.UserConfigurationBean.SERVLET_NAME_PREEDIT_USERCONFIGURATION, "1|No configuration saved"},
+                       {Constants.UserConfigurationBean.SERVLET_NAME_EDIT_USERCONFIGURATION, "0|User Configuration Successfully Added"}},
+            Sub(pobjServer)
+                Using lobjForm As New Form
+                    Dim lobjDetails As New UserConfiguration.UserConfigurationDetails With {.Id = "0", .GetDataFromServer = DataForStocks.GetDataForStocks.GetInstance()}
+                    lobjForm.Controls.Add(lobjDetails)
+                    lobjForm.Show()
+                    lobjDetails.GetParentForm = lobjForm
+                    lobjDetails.UserId = "7"
+                    lobjDetails.LoginId = "RAVI"
+                    lobjDetails.BackofficeId = "A100"
+                    lobjDetails.SetUserConfigurationDetails()
+                    AnsweringMessages(Sub() Find(Of Button)(lobjDetails, "btnSave").PerformClick())
+
+                    Dim lobjSaved As NameValueCollection = pobjServer.Requests.First(Function(r) r.Key = Constants.UserConfigurationBean.SERVLET_NAME_EDIT_USERCONFIGURATION).Value
+                    Assert.Equal("7", lobjSaved(Constants.UserConfigurationBean.f_UsId))
+                End Using
             End Sub)
     End Sub
 
