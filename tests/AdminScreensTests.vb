@@ -174,6 +174,21 @@ Public Class AdminScreensTests
         Assert.Equal({"Please fill all the Requirements", "Profile BASIC Successfully Added", "Profile BASICPLUS Successfully Updated"}, mobjMessages)
     End Sub
 
+    ' Profiles: the Mark to Market tab of a profile just added opens its editor at profile level.
+    <Fact>
+    Public Sub ProfileMarkToMarketOpensAtProfileLevel()
+        Using lobjProfiles As New frmProfile
+            lobjProfiles.Show()
+            Click(lobjProfiles, "btnAddProfile")
+            Find(Of TextBox)(lobjProfiles, "txtPFName").Text = "BASIC"
+            Find(Of TextBox)(lobjProfiles, "txtPFDescription").Text = "Basic rights"
+            Click(lobjProfiles, "btnSaveProfile")
+            Find(Of TabControl)(lobjProfiles, "TabProfile").SelectedTab = Find(Of TabPage)(lobjProfiles, "TabPageMarkToMarket")
+            Dim lobjMarkToMarket As Control = Find(Of Control)(lobjProfiles, "ctlMarkToMarket")
+            Assert.Equal({"Profile", "BASIC"}, {Find(Of ComboBox)(lobjMarkToMarket, "cboLevel").Text, Find(Of TextBox)(lobjMarkToMarket, "txtBackOfficeID").Text})
+        End Using
+    End Sub
+
     ' Role Users: a user taken off a role stays off it when users were searched for before Save.
     <Fact>
     Public Sub UserRemovedFromARoleBeforeAUserSearchIsSavedOffIt()
