@@ -84,12 +84,12 @@ Public Class UserConfigurationTests
         Return CType(pobjParent.Controls.Find(pstrName, True).First(), T)
     End Function
 
-    ''' <summary>Runs pobjAction with each message box it shows answered OK.</summary>
-    Private Shared Sub AnsweringMessages(pobjAction As System.Action)
+    ''' <summary>Runs pobjAction with each message box it shows answered pintAnswer (OK by default).</summary>
+    Private Shared Sub AnsweringMessages(pobjAction As System.Action, Optional pintAnswer As DialogResult = DialogResult.OK)
         Using lobjAnswer As New System.Windows.Forms.Timer With {.Interval = 50}
             AddHandler lobjAnswer.Tick, Sub()
                                             For Each lobjForm As Form In Application.OpenForms.Cast(Of Form)().Where(Function(f) f.GetType().Name = "MessageBoxForm" AndAlso f.Visible).ToArray()
-                                                lobjForm.DialogResult = DialogResult.OK
+                                                lobjForm.DialogResult = pintAnswer
                                             Next
                                         End Sub
             lobjAnswer.Start()
@@ -179,6 +179,37 @@ Public Class UserConfigurationTests
                     Dim lobjSaved As NameValueCollection = pobjServer.Requests.First(Function(r) r.Key = Constants.UserConfigurationBean.SERVLET_NAME_EDIT_USERCONFIGURATION).Value
                     Assert.Equal("7", lobjSaved(Constants.UserConfigurationBean.f_UsId))
                 End Using
+            End Sub)
+    End Sub
+
+    ' A trading right refused as a duplicate whose existing record is not fetched (No): the next
+    ' save adds again and does not edit the existing record.
+    <Fact>
+    Public Sub TradingRightRefusedAsADuplicateIsNotSavedOverTheExistingOne()
+        WithServer(New Dictionary(Of String, String) From {
+                       {Constants.TradingRights.SERVLET_NAME_ADD_TRADING_RIGHT, "1|A Trading Right already exists for this user and contract|5"},
+                       {Constants.TradingRights.SERVLET_NAME_EDIT_TRADING_RIGHT, "0|Trading Right Successfully Updated"}},
+            Sub(pobjServer)
+                InitializeEMS()
+                Try
+                    Using lobjForm As New Form
+                        Dim lobjRights As New UserConfiguration.TradingRights With {.Dock = DockStyle.Fill}
+                        lobjForm.Controls.Add(lobjRights)
+                        lobjForm.Show()
+                        lobjRights.GetParentForm = lobjForm
+                        For lintSave As Integer = 1 To 2
+                            Find(Of TextBox)(lobjRights, "txtUSLOGINID").Text = "RAVI"
+                            Find(Of ComboBox)(lobjRights, "cboTRGCategory").Text = Constants.General.CTGRY_SECURITIES
+                            Find(Of ComboBox)(lobjRights, "cboTRGExchange").Text = Constants.General.EX_NORVEVO
+                            AnsweringMessages(Sub() Find(Of Button)(lobjRights, "btnSave").PerformClick(), DialogResult.No)
+                        Next
+
+                        Assert.Equal({Constants.TradingRights.SERVLET_NAME_ADD_TRADING_RIGHT, Constants.TradingRights.SERVLET_NAME_ADD_TRADING_RIGHT},
+                                     pobjServer.Requests.Select(Function(r) r.Key).Where(Function(k) k.EndsWith("TradingRight")))
+                    End Using
+                Finally
+                    Utilities.UtilitiesHelper.UtilityEMS.GetInstance.InitializeEMS(Nothing, Nothing, Nothing, 0, 0)
+                End Try
             End Sub)
     End Sub
 
