@@ -118,21 +118,7 @@ Public Class PortfolioTests
 
     <Fact>
     Public Sub TheMappingWorksOutTheLotsOfAQuantityAndPlacesTheIndexPortfoliosOrders()
-        ' An index portfolio and a stock one, each of 100 %, as frmPortfolio saves them.
-        Portfolio.Portfolio.GetDataForStocks = gobjGetDataForStocks
-        For Each lstrLeg As String() In {({"Index", "2", "NVX50"}), ({"Stocks", "1", "ACME"})}
-            Dim lobjPortfolio As New ArbitragePortfolio(lstrLeg(0), 1)
-            lobjPortfolio.Add()
-            Call New ArbitragePortfolioDetails(lobjPortfolio.ID, CInt(lstrLeg(1)), 0, 0, 0, 0, 0, lstrLeg(2), "EQ", 100, 0, 1).Add()
-        Next
-        Using lobjForm As New frmPortfolioMapping(gobjGetDataForStocks)
-            lobjForm.Show()
-            Find(Of ComboBox)(lobjForm, "cboPortfolios1").SelectedIndex = 0
-            Find(Of ComboBox)(lobjForm, "cboPortfolios2").SelectedIndex = 1
-            Click(lobjForm, "btnFetchPortfolioDetails")
-            Click(lobjForm, "btnFatchPrices")
-            Find(Of Control)(lobjForm, "txtQuantity").Text = "2"
-            Click(lobjForm, "btnCalculate")
+        Using lobjForm As frmPortfolioMapping = CalculatedMapping()
             ' 2 x 100 of the index are 4 lots of 50; the stock's lots at its futures price make its amount.
             Dim lobjIndex As ListView = Find(Of ListView)(lobjForm, "lstPortfolio1")
             Assert.Equal({"200|4"}, Rows(lobjIndex, 12, 8))
