@@ -120,9 +120,8 @@ Public Class InheritedListTests
         End Sub
     End Class
 
-    ' Screen.vb finds a user's column by USFSFID in a table keyed by SFID: Screens.sql declares SFID
-    ' INTEGER (read back as Long) and UserScreenFields.sql USFSFID int (Integer), so no key matches.
-    ' With "SFID int" in Screens.sql both tests pass.
+    ' Screen.vb finds a user's column by USFSFID in a table keyed by SFID, so both are read back as
+    ' Integer: Screens.sql declares SFID int and UserScreenFields.sql USFSFID int.
     <Fact>
     Public Sub BuildsTheListOfALocalScreenFromItsDefaultColumns()
         Using lobjScreen As New OrderScreen, lobjList As InheritedList.InheritedList = lobjScreen.Show()
