@@ -557,16 +557,17 @@ Namespace OrderEntry
                 Return False
             End If
 
-            ' Both prices are scaled by 100 (10000 for currency) and rounded before comparing, and llngTotalQuantity
-            ' holds the price here. A buy trigger may not exceed the price, and a sell trigger may
-            ' not be below it. Equal values pass. A zero trigger skips the check.
+            ' Both prices are scaled by 100 (10000 for currency) and rounded before comparing, and
+            ' llngTotalQuantity holds the price here. A buy trigger may not exceed the price, and a sell
+            ' trigger may not be below it. Equal values pass. A zero trigger skips the check.
             If mobjBusinessLogic.EMS.GetExchangeId(Exchange) <> Constants.General.EX_NMCE_VALUE AndAlso mobjBusinessLogic.EMS.GetExchangeId(Exchange) <> Constants.General.EX_BSE_VALUE AndAlso
                 mobjBusinessLogic.EMS.GetExchangeId(Exchange) <> mobjBusinessLogic.EMS.GetExchangeId(Constants.General.EX_USE) Then
                 If TriggerPrice.Length > 0 Then
-                    llngTriggerPrice = CLng(CDbl(TriggerPrice) * If(mobjBusinessLogic.EMS.GetMarketId(Market) = Constants.General.MKT_CURRENCY_VALUE, 10000, 100))
+                    Dim lintPriceScale As Integer = If(mobjBusinessLogic.EMS.GetMarketId(Market) = Constants.General.MKT_CURRENCY_VALUE, 10000, 100)
+                    llngTriggerPrice = CLng(CDbl(TriggerPrice) * lintPriceScale)
                     If llngTriggerPrice > 0 Then
                         If Price.Length > 0 Then
-                            llngTotalQuantity = CLng(CDbl(Price) * If(mobjBusinessLogic.EMS.GetMarketId(Market) = Constants.General.MKT_CURRENCY_VALUE, 10000, 100))
+                            llngTotalQuantity = CLng(CDbl(Price) * lintPriceScale)
                             If BuySellIndicator.ToUpper() = Constants.General.BUY.ToUpper() Then
                                 If llngTriggerPrice > llngTotalQuantity Then
                                     lstrReturn = "The Trigger Price should be less than the Price."
