@@ -146,20 +146,29 @@ Public Class frmLogin
                 .Maximum = 100
                 While (True)
                     Try
-                    .PerformStep()
+                    OnProgressBar(AddressOf .PerformStep)
                     System.Threading.Thread.Sleep(10)
                     If .Value = .Maximum Then
-                        .Value = 0
+                        OnProgressBar(Sub() CType(Me.Owner, frmMDI).prgbarLoginStatus.Value = 0)
                         ForceDoEvent()
                     End If
                     Catch ex As Exception
-                        ' Mono only: this thread's redraw of the bar can meet the UI thread's own and throw (an abort still ends the thread).
+                        ' The bar went with its window before the thread's abort.
                     End Try
                 End While
             End With
         End If
     End Sub
 
+
+    ''' <summary>
+    ''' A change of the login's progress bar from its thread. Windows makes the change on the window's
+    ''' own thread; Mono makes it on the calling one, where its redraw can meet the window's own and
+    ''' corrupt the bar's region, so there it is handed to the window's thread.
+    ''' </summary>
+    Private Sub OnProgressBar(ByVal pobjChange As MethodInvoker)
+        If Type.GetType("Mono.Runtime") Is Nothing Then pobjChange() Else CType(Me.Owner, frmMDI).prgbarLoginStatus.Invoke(pobjChange)
+    End Sub
 
     Private Sub cmdLogin_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmdLogin.Click
         Dim mblnLoggedIn As Boolean
