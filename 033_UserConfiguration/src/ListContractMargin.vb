@@ -324,6 +324,7 @@ Public Class ListContractMargin
     End Function
 
     Public Delegate Sub SetDelegatedMessage(ByVal pobjRecordHelper As RecordSplitter.RecordHelper)
+    Private ReadOnly mobjRefreshLock As New Object
     Private Sub RefreshForm(ByVal pstrResult As String)
         ' Responses that arrive before Load has finished are dropped. Load sets this flag last,
         ' after the parameter names and the server helper are ready.
@@ -332,7 +333,8 @@ Public Class ListContractMargin
         End If
         ' RefreshForm is a server callback. It may run off the UI thread, so list updates are
         ' marshalled with BeginInvoke and the lock is held until the UI thread has finished them.
-        SyncLock Me
+        ' The lock is not Me, which Dispose takes on the UI thread while these wait for it.
+        SyncLock mobjRefreshLock
             Try
                 Dim objRecordHelper As New RecordSplitter.RecordHelper(pstrResult)
                 ' A positive value in field (0,0) marks an error reply, and field (0,1) holds the
