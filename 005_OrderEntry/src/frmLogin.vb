@@ -149,7 +149,7 @@ Public Class frmLogin
                     OnProgressBar(AddressOf .PerformStep)
                     System.Threading.Thread.Sleep(10)
                     If .Value = .Maximum Then
-                        OnProgressBar(Sub() CType(Me.Owner, frmMDI).prgbarLoginStatus.Value = 0)
+                        OnProgressBar(Sub() .Value = 0)
                         ForceDoEvent()
                     End If
                     Catch ex As Exception
