@@ -141,3 +141,27 @@ Public MustInherit Class LoggedInScreenTests
     End Sub
 
 End Class
+
+''' <summary>Answers pintAnswer (Yes by default) to each message box the code shows on this thread while it lives.</summary>
+Public Class MessageBoxAnswer
+    Implements IDisposable
+
+    Public Count As Integer
+    Private ReadOnly mobjTimer As New Timer With {.Interval = 50}
+
+    Public Sub New(Optional pintAnswer As DialogResult = DialogResult.Yes)
+        AddHandler mobjTimer.Tick, Sub()
+                                       For Each lobjForm As Form In Application.OpenForms.Cast(Of Form)().ToArray()
+                                           If lobjForm.GetType().Name = "MessageBoxForm" AndAlso lobjForm.Visible Then
+                                               Count += 1
+                                               lobjForm.DialogResult = pintAnswer
+                                           End If
+                                       Next
+                                   End Sub
+        mobjTimer.Start()
+    End Sub
+
+    Public Sub Dispose() Implements IDisposable.Dispose
+        mobjTimer.Dispose()
+    End Sub
+End Class

@@ -57,30 +57,6 @@ Public Class DownloadsTests
         End Sub
     End Class
 
-    ''' <summary>Answers Yes to each message box the code shows on this thread while it lives.</summary>
-    Private Class MessageBoxAnswer
-        Implements IDisposable
-
-        Public Count As Integer
-        Private ReadOnly mobjTimer As New Timer With {.Interval = 50}
-
-        Public Sub New()
-            AddHandler mobjTimer.Tick, Sub()
-                                           For Each lobjForm As Form In Application.OpenForms.Cast(Of Form)().ToArray()
-                                               If lobjForm.GetType().Name = "MessageBoxForm" AndAlso lobjForm.Visible Then
-                                                   Count += 1
-                                                   lobjForm.DialogResult = DialogResult.Yes
-                                               End If
-                                           Next
-                                       End Sub
-            mobjTimer.Start()
-        End Sub
-
-        Public Sub Dispose() Implements IDisposable.Dispose
-            mobjTimer.Dispose()
-        End Sub
-    End Class
-
     Private Function ReadScalar(pobjConnection As SQLiteConnection, pstrQuery As String) As Object
         Dim lobjCommand As SQLiteCommand = pobjConnection.CreateCommand()
         lobjCommand.CommandText = pstrQuery

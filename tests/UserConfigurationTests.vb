@@ -84,19 +84,6 @@ Public Class UserConfigurationTests
         Return CType(pobjParent.Controls.Find(pstrName, True).First(), T)
     End Function
 
-    ''' <summary>Runs pobjAction with each message box it shows answered pintAnswer (OK by default).</summary>
-    Private Shared Sub AnsweringMessages(pobjAction As System.Action, Optional pintAnswer As DialogResult = DialogResult.OK)
-        Using lobjAnswer As New System.Windows.Forms.Timer With {.Interval = 50}
-            AddHandler lobjAnswer.Tick, Sub()
-                                            For Each lobjForm As Form In Application.OpenForms.Cast(Of Form)().Where(Function(f) f.GetType().Name = "MessageBoxForm" AndAlso f.Visible).ToArray()
-                                                lobjForm.DialogResult = pintAnswer
-                                            Next
-                                        End Sub
-            lobjAnswer.Start()
-            pobjAction()
-        End Using
-    End Sub
-
     <Fact>
     Public Sub SearchControlFindsAUserAndHandsBackHisAccount()
         WithServer(New Dictionary(Of String, String) From {
@@ -174,7 +161,9 @@ Public Class UserConfigurationTests
                     lobjDetails.LoginId = "RAVI"
                     lobjDetails.BackofficeId = "A100"
                     lobjDetails.SetUserConfigurationDetails()
-                    AnsweringMessages(Sub() Find(Of Button)(lobjDetails, "btnSave").PerformClick())
+                    Using lobjAnswer As New MessageBoxAnswer(DialogResult.OK)
+                        Find(Of Button)(lobjDetails, "btnSave").PerformClick()
+                    End Using
 
                     Dim lobjSaved As NameValueCollection = pobjServer.Requests.First(Function(r) r.Key = Constants.UserConfigurationBean.SERVLET_NAME_EDIT_USERCONFIGURATION).Value
                     Assert.Equal("7", lobjSaved(Constants.UserConfigurationBean.f_UsId))
@@ -201,7 +190,9 @@ Public Class UserConfigurationTests
                             Find(Of TextBox)(lobjRights, "txtUSLOGINID").Text = "RAVI"
                             Find(Of ComboBox)(lobjRights, "cboTRGCategory").Text = Constants.General.CTGRY_SECURITIES
                             Find(Of ComboBox)(lobjRights, "cboTRGExchange").Text = Constants.General.EX_NORVEVO
-                            AnsweringMessages(Sub() Find(Of Button)(lobjRights, "btnSave").PerformClick(), DialogResult.No)
+                            Using lobjAnswer As New MessageBoxAnswer(DialogResult.No)
+                                Find(Of Button)(lobjRights, "btnSave").PerformClick()
+                            End Using
                         Next
 
                         Assert.Equal({Constants.TradingRights.SERVLET_NAME_ADD_TRADING_RIGHT, Constants.TradingRights.SERVLET_NAME_ADD_TRADING_RIGHT},
