@@ -343,12 +343,12 @@ Partial Public Class frmMDI
 
     Private Sub AddUseFullLinkToMenu(ByVal pstrLinkName As String, ByVal pstrLinkUrl As String)
         Dim e As New EventHandler(AddressOf HandleUsefullMenuClicks)
-        Dim lsmCountrariais As New cmpMenuItem(StrConv(pstrLinkName, VbStrConv.ProperCase), pstrLinkUrl, e)
+        Dim lobjLinkMenuItem As New cmpMenuItem(StrConv(pstrLinkName, VbStrConv.ProperCase), pstrLinkUrl, e)
         ' The new link becomes the only checked item, which makes it the target of Remove.
         RemoveAllCheckBox_UsefullLink()
-        lsmCountrariais.Checked = True
-        mnuUseFullLinks.MenuItems.Add(lsmCountrariais)
-        AddHandler lsmCountrariais.Select, AddressOf HandleSelect
+        lobjLinkMenuItem.Checked = True
+        mnuUseFullLinks.MenuItems.Add(lobjLinkMenuItem)
+        AddHandler lobjLinkMenuItem.Select, AddressOf HandleSelect
     End Sub
 
     Private Sub HandleUsefullMenuClicks(ByVal sender As Object, ByVal e As System.EventArgs)
