@@ -313,9 +313,9 @@ Public Class ConnectionSettings
     Private Sub SaveToConnSettings()
         Dim lstrPort As String
 
-        gstrCurrSettingsFile = CStr(Me.cboConnType.Text)
+        gstrCurrSettingsFile = Me.cboConnType.Text
 
-        mobjConnSettings.Server = CStr(txtMainServerIP1.Text)
+        mobjConnSettings.Server = txtMainServerIP1.Text
         If txtProxyServerIP1.Text.Trim.Length > 0 Then
             mobjConnSettings.ProxyServer = txtProxyServerIP1.Text & "." & txtProxyServerIP2.Text & "." & _
                                             txtProxyServerIP3.Text & "." & txtProxyServerIP4.Text
@@ -352,7 +352,7 @@ Public Class ConnectionSettings
             mobjConnSettings.SocketCompression = CType(Me.cboSocketCompression.SelectedItem, SocketCompressionItem).SocketConnectionType
         End If
         mobjConnSettings.CombinedMBP = Me.chkCombinedMBP.Checked
-        mobjConnSettings.UseSecureHTTP = CBool(chkUseSecureHTTP.Checked)
+        mobjConnSettings.UseSecureHTTP = chkUseSecureHTTP.Checked
         mobjConnSettings.SaveSettings(modMDI.gstrCurrSettingsFile)
         setCurrSettingsFile()
 
@@ -368,27 +368,27 @@ Public Class ConnectionSettings
         ' type is checked, mode and addresses keep their earlier values.
         If optVSAT.Checked Then
             mobjConnPorts.ConnectionMode = "VSAT"
-            mobjConnPorts.BroadcastServerIP = CStr(txtServerIP1.Text)
-            mobjConnPorts.BroadcastReceiveIP = CStr(txtReceiveIP1.Text)
+            mobjConnPorts.BroadcastServerIP = txtServerIP1.Text
+            mobjConnPorts.BroadcastReceiveIP = txtReceiveIP1.Text
             mobjConnPorts.BroadcastMode = "UDP"
         ElseIf optDialUp.Checked Then
             mobjConnPorts.ConnectionMode = "DIALUP"
-            mobjConnPorts.BroadcastServerIP = CStr(txtServerIP1.Text)
-            mobjConnPorts.BroadcastReceiveIP = CStr(txtReceiveIP1.Text)
+            mobjConnPorts.BroadcastServerIP = txtServerIP1.Text
+            mobjConnPorts.BroadcastReceiveIP = txtReceiveIP1.Text
             mobjConnPorts.BroadcastMode = "TCP"
         ElseIf optLeasedLine.Checked Then
             mobjConnPorts.ConnectionMode = "LEASEDLINE"
-            mobjConnPorts.BroadcastServerIP = CStr(txtServerIP1.Text)
-            mobjConnPorts.BroadcastReceiveIP = CStr(txtReceiveIP1.Text)
+            mobjConnPorts.BroadcastServerIP = txtServerIP1.Text
+            mobjConnPorts.BroadcastReceiveIP = txtReceiveIP1.Text
             mobjConnPorts.BroadcastMode = "UDP"
         ElseIf optLocalLAN.Checked Then
             mobjConnPorts.ConnectionMode = "LOCALLAN"
             If mobjConnPorts.BroadcastMode = "MULTICAST" Then
-                mobjConnPorts.BroadcastServerIP = CStr(txtServerIP1.Text)
+                mobjConnPorts.BroadcastServerIP = txtServerIP1.Text
             Else
-                mobjConnPorts.BroadcastServerIP = CStr(txtServerIP1.Text)
+                mobjConnPorts.BroadcastServerIP = txtServerIP1.Text
             End If
-            mobjConnPorts.BroadcastReceiveIP = CStr(txtReceiveIP1.Text)
+            mobjConnPorts.BroadcastReceiveIP = txtReceiveIP1.Text
             If optUDP.Checked Then
                 mobjConnPorts.BroadcastMode = "UDP"
             Else
@@ -396,8 +396,8 @@ Public Class ConnectionSettings
             End If
         End If
 
-        mobjConnPorts.InteractiveIP = CStr(txtInteractiveIP1.Text)
-        mobjConnPorts.BroadCastOverHTTP = CBool(chkBroadcastoverHTTP.Checked)
+        mobjConnPorts.InteractiveIP = txtInteractiveIP1.Text
+        mobjConnPorts.BroadCastOverHTTP = chkBroadcastoverHTTP.Checked
 
         mobjConnPorts.SavePorts(modMDI.gstrCurrSettingsFile)
 
