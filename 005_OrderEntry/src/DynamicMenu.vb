@@ -495,7 +495,7 @@ Public Class MyMenuCollection
                 lpjbjMenu = CType(MyBase.List.Item(lpintIndex), DynamicMenu)
                 ' The configured key is stored as a Long and compared with the Shortcut enum
                 ' value.
-                If CType(pobjShortcut, System.Windows.Forms.Shortcut) = lpjbjMenu.ShortCutKey Then
+                If pobjShortcut = lpjbjMenu.ShortCutKey Then
                     Return True
                 End If
             Next
