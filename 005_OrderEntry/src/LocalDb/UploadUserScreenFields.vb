@@ -181,7 +181,7 @@ Public Class UploadUserScreenFields
                 ' lintCount counts only successful inserts, so failures can re-enter this block at
                 ' the same count. With 10 successes, each following failed row commits and reports
                 ' again, and a failing first row commits at 0.
-                If CInt(lintCount) Mod 10 = 0 Then
+                If lintCount Mod 10 = 0 Then
                     Try
                         lobjDataCommand.Transaction.Commit()
                         mobjUserScreenFieldsConn.BeginTransaction()
