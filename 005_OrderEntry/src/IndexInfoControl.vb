@@ -132,7 +132,7 @@ Public Class IndexInfoControl
             Return CStr(lblIndexName.Tag)
         End Get
         Set(ByVal Value As String)
-            lblIndexName.Tag = CStr(Value)
+            lblIndexName.Tag = Value
         End Set
     End Property
     Public Property IndiceNameText() As String
