@@ -363,14 +363,14 @@ Partial Public Class BuySellControl
             ' OrderInfo type the panel is left empty.
             If pobjOrderInfo.GetType Is GetType(CashOrderInfo) Then
                 Dim lobjOrd As New BuySellCashControl
-                CType(lobjOrd, BuySellCashControl).EditOrder(CType(pobjOrderInfo, CashOrderInfo), "")
+                lobjOrd.EditOrder(CType(pobjOrderInfo, CashOrderInfo), "")
                 lobjOrd.Dock = DockStyle.Top
                 Me.Controls.Add(lobjOrd)
                 Me.Visible = True
                 Me.Focus()
             ElseIf pobjOrderInfo.GetType Is GetType(DerivativesOrderInfo) Then
                 Dim lobjOrd As New BuySellFuturesControl
-                CType(lobjOrd, BuySellFuturesControl).EditOrder(CType(pobjOrderInfo, DerivativesOrderInfo), "")
+                lobjOrd.EditOrder(CType(pobjOrderInfo, DerivativesOrderInfo), "")
                 lobjOrd.Dock = DockStyle.Top
                 Me.Controls.Add(lobjOrd)
                 Me.Visible = True
