@@ -1305,9 +1305,9 @@ Partial Public Class BuySellCashControl
 
             ' This applies the same rounded-up percentage as SetValuesToControl, so the disclosed
             ' quantity follows each arrow-key step. For example, 100 at 15 percent gives 15.
-            If gblnUseDefaultDQPercent AndAlso CType(sender, TextBox).Name = "txtVolume" Then
-                If IsNumeric(CType(sender, TextBox).Text.Trim) AndAlso CLng(CType(sender, TextBox).Text.Trim) > 0 Then
-                    Dim llngQuantity As Long = CLng(CType(sender, TextBox).Text.Trim)
+            If gblnUseDefaultDQPercent AndAlso ltxtbxText.Name = "txtVolume" Then
+                If IsNumeric(ltxtbxText.Text.Trim) AndAlso CLng(ltxtbxText.Text.Trim) > 0 Then
+                    Dim llngQuantity As Long = CLng(ltxtbxText.Text.Trim)
                     txtDisclosedVolume.Text = Math.Ceiling(llngQuantity * glngDQPercentage / 100)
                 End If
             End If
