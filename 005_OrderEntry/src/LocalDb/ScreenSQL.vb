@@ -296,8 +296,7 @@ Public Class ScreenSQL
         End Function
 
         Private Shared Function ReplaceSQLConvertFunctionForSqlite(ByVal pstrString As String) As String
-            Dim lstrString As String = ReplaceConvertForSqlite(pstrString)
-            Return lstrString
+            Return ReplaceConvertForSqlite(pstrString)
         End Function
 
         Private Shared Function ReplaceConvertForSqlite(ByVal pstrString As String) As String
