@@ -128,7 +128,6 @@ Public Class MessageConverter
         ' This array has 59 slots, 0 to 58. Positions not in the layout stay empty between the
         ' pipes.
         Dim arrFull61Message(58) As String
-        Dim lstrFull61Message As String
 
         aryNewBroadcast = pstrSmallMessage.Trim.Split("|")
         aryCurrentMsgStruct = mstrCurrentMsgStructure.Trim.Split("~")
@@ -156,8 +155,7 @@ Public Class MessageConverter
                 End If
             End If
         Next
-        lstrFull61Message = String.Join("|", arrFull61Message)
-        Return lstrFull61Message
+        Return String.Join("|", arrFull61Message)
     End Function
 
 End Class
