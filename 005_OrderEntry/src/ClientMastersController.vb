@@ -47,7 +47,6 @@ Public Class ClientMastersController
     ''' the old data.
     ''' </summary>
     Public Shared Function GetclientMastersInfo(ByRef pobjConnection As SQLite.SQLiteConnection) As ClientMastersHash
-        Dim lobjClientMastersHash As ClientMastersHash
         Dim lobjCommand As SQLite.SQLiteCommand
         Dim lobjReader As SQLite.SQLiteDataReader
         Dim lobjClientMastersInfo As ClientMastersInfo
@@ -107,8 +106,7 @@ Public Class ClientMastersController
 
                     End While
                 End If
-                lobjClientMastersHash = mobjClientMastersCollection
-                Return lobjClientMastersHash
+                Return mobjClientMastersCollection
 
             Catch e As Exception
                 Debug.WriteLine("Error in ClientMasterForm forFunction GetClientMastersInfo: " & e.Message)
