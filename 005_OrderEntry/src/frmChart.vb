@@ -503,8 +503,7 @@ Public Class frmChart
             ' opens inside the form.
             mblnOpenReportsInBrowser = CBool(objAppsettingReader.GetValue("OpenReportsInBrowser", GetType(Boolean)))
         Catch ex As Exception
-            Dim myException As Exception = ex
-            Diagnostics.Debug.WriteLine("There was some error fetching OpenReportsInBrowser from config file from frm Chart", myException.Message)
+            Diagnostics.Debug.WriteLine("There was some error fetching OpenReportsInBrowser from config file from frm Chart", ex.Message)
         End Try
 
     End Sub
