@@ -315,19 +315,18 @@ Public Class frmExerciseNCDEX
                 End If
                 Dim strUrl As String
 
-                ' The literal indexes 0 to 9 line up with EXToken through EXQuantity. Slot 0 gets
-                ' the contract Id and slot 1 gets its token.
-                mstrParameterValues(0) = CStr(objContract.Id)
-                mstrParameterValues(1) = CStr(objContract.Token)
+                ' The EXToken slot gets the contract Id and the EXNSEToken slot gets its token.
+                mstrParameterValues(EXERCISE.EXToken) = CStr(objContract.Id)
+                mstrParameterValues(EXERCISE.EXNSEToken) = CStr(objContract.Token)
                 ' The BSE token slot is always sent as "-1".
-                mstrParameterValues(2) = "-1"
-                mstrParameterValues(3) = objContract.InstrumentName
-                mstrParameterValues(4) = objContract.Symbol
-                mstrParameterValues(5) = CStr(objContract.ExpiryDate)
-                mstrParameterValues(6) = Utilities.UtilitiesHelper.UtilityScript.GetActualStrikePrice(CStr(objContract.StrikePrice))
-                mstrParameterValues(7) = objContract.OptionType
-                mstrParameterValues(8) = GetFlagId(mstrStatus)
-                mstrParameterValues(9) = txtEXQuantity.Text
+                mstrParameterValues(EXERCISE.EXBSEToken) = "-1"
+                mstrParameterValues(EXERCISE.EXInstrumentName) = objContract.InstrumentName
+                mstrParameterValues(EXERCISE.EXSymbol) = objContract.Symbol
+                mstrParameterValues(EXERCISE.EXExpiryDate) = CStr(objContract.ExpiryDate)
+                mstrParameterValues(EXERCISE.EXStrikePrice) = Utilities.UtilitiesHelper.UtilityScript.GetActualStrikePrice(CStr(objContract.StrikePrice))
+                mstrParameterValues(EXERCISE.EXOptionType) = objContract.OptionType
+                mstrParameterValues(EXERCISE.EXFlag) = GetFlagId(mstrStatus)
+                mstrParameterValues(EXERCISE.EXQuantity) = txtEXQuantity.Text
 
                 mstrParameterValues(EXERCISE.USBackOfficeId) = CStr(ctlBackOffice.SubUserBackOfficeId)
                 mstrParameterValues(EXERCISE.USLOGINID) = ""
