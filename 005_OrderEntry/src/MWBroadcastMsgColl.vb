@@ -104,15 +104,15 @@ Public Class MWBroadcastMsgColl
             If mobjMWBroadcastMsgColl Is Nothing = False AndAlso mobjMWBroadcastMsgColl.Count > 0 Then
                 ' Starts as Nothing so the overload below creates the Hashtable only when a
                 ' message is found.
-                Dim hsDeviatedStocks As Hashtable
+                Dim lobjTokenMsgColl As Hashtable
 
                 Dim lintIndex As Integer = 0
-                If GetBroadcastMessages(pstrKey, hsDeviatedStocks) = True Then
-                    If hsDeviatedStocks Is Nothing = False AndAlso hsDeviatedStocks.Count > 0 Then
+                If GetBroadcastMessages(pstrKey, lobjTokenMsgColl) = True Then
+                    If lobjTokenMsgColl Is Nothing = False AndAlso lobjTokenMsgColl.Count > 0 Then
                         ' Sizes the array to the count. For example, two matches give two slots.
-                        ReDim pstrReturnValues(hsDeviatedStocks.Count - 1)
-                        For Each lobjPadNORVEVOMsg As MWBroadcastMsg In hsDeviatedStocks.Values
-                            pstrReturnValues(lintIndex) = lobjPadNORVEVOMsg.BroadcastMessageString
+                        ReDim pstrReturnValues(lobjTokenMsgColl.Count - 1)
+                        For Each lobjMWBroadcastMsg As MWBroadcastMsg In lobjTokenMsgColl.Values
+                            pstrReturnValues(lintIndex) = lobjMWBroadcastMsg.BroadcastMessageString
                             lintIndex += 1
                         Next
                         If lintIndex > 0 Then
