@@ -30,15 +30,15 @@ Public Class frmClientMasters
 
     End Sub
     Public Sub ListClientMasterDetailsAll()
-        Dim hshAsk As ClientMastersHash
+        Dim hshClientMasters As ClientMastersHash
         Dim objItem As ListViewItem
         Dim objClientMasterBean As ClientMastersInfo
 
         ' When the cached collection is Nothing, both the filter boxes and the grid are left as
         ' they were.
-        hshAsk = ClientMastersController.mobjClientMastersCollection
+        hshClientMasters = ClientMastersController.mobjClientMastersCollection
         Try
-            If Not hshAsk Is Nothing Then
+            If Not hshClientMasters Is Nothing Then
 
                 ' The filter boxes are emptied so they do not suggest that the full list is
                 ' filtered.
@@ -46,7 +46,7 @@ Public Class frmClientMasters
                 ctlInheritedList.Items.Clear()
                 ' Hashtable enumeration order is unspecified, so rows are sorted after they are
                 ' all added.
-                Dim enumator As IDictionaryEnumerator = hshAsk.GetEnumerator()
+                Dim enumator As IDictionaryEnumerator = hshClientMasters.GetEnumerator()
                 While enumator.MoveNext
                     objClientMasterBean = CType(enumator.Value, ClientMastersInfo)
                     objItem = New ListViewItem
@@ -86,16 +86,16 @@ Public Class frmClientMasters
     End Sub
 
     Private Sub btnSearch_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnSearch.Click
-        Dim hshAsk As ClientMastersHash
+        Dim hshClientMasters As ClientMastersHash
         Dim objItem As ListViewItem
         Dim objClientMasterBean As ClientMastersInfo
 
         Try
-            hshAsk = ClientMastersController.SearchClientMaster(txtLoginID.Text, txtBackOfficeID.Text, txtFirstName.Text, txtLastName.Text, txtUSstatus.Text, txtUSType.Text, txtUSCreatedAt.Text)
+            hshClientMasters = ClientMastersController.SearchClientMaster(txtLoginID.Text, txtBackOfficeID.Text, txtFirstName.Text, txtLastName.Text, txtUSstatus.Text, txtUSType.Text, txtUSCreatedAt.Text)
             ' A Nothing result means the search failed; the old rows are cleared and a message shown.
-            If Not hshAsk Is Nothing Then
+            If Not hshClientMasters Is Nothing Then
                 ctlInheritedList.Items.Clear()
-                Dim enumator As IDictionaryEnumerator = hshAsk.GetEnumerator()
+                Dim enumator As IDictionaryEnumerator = hshClientMasters.GetEnumerator()
                 While enumator.MoveNext
                     objClientMasterBean = CType(enumator.Value, ClientMastersInfo)
                     objItem = New ListViewItem
