@@ -488,14 +488,14 @@ Public Class MyMenuCollection
 
     Public Function ShortcutItem(ByVal pobjShortcut As System.Windows.Forms.Shortcut) As Boolean
         Dim lpintIndex As Integer
-        Dim lpjbjMenu As DynamicMenu
+        Dim lpobjMenu As DynamicMenu
 
         If MyBase.List.Count > 0 Then
             For lpintIndex = 0 To MyBase.List.Count - 1
-                lpjbjMenu = CType(MyBase.List.Item(lpintIndex), DynamicMenu)
+                lpobjMenu = CType(MyBase.List.Item(lpintIndex), DynamicMenu)
                 ' The configured key is stored as a Long and compared with the Shortcut enum
                 ' value.
-                If pobjShortcut = lpjbjMenu.ShortCutKey Then
+                If pobjShortcut = lpobjMenu.ShortCutKey Then
                     Return True
                 End If
             Next
