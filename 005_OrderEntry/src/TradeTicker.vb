@@ -241,7 +241,7 @@ Public Class TradeInfoRetriever
             'Checking for fields in record
             If mrecords.getRecord(i).Length > 1 Then
                 Select Case mrecords.getField(i, 0)
-                    Case "51"
+                    Case MessageIdentifiers.MESSAGE_TRADE_STREAM
                         ' Gives 55 slots, indexes 0 to 54; any extra fields are dropped. This
                         ' record type alone never produces ticker data.
                         ReDim CurrentTrade(54)
@@ -254,7 +254,7 @@ Public Class TradeInfoRetriever
                         ' Zero is passed on as the user id, so the order query leaves out the user
                         ' filter.
                         myOrderId = 0
-                        If mrecords.getField(i, 1) = "2222" Then
+                        If mrecords.getField(i, 1) = CStr(StockConstants.TRADE_CONFIRMATION) Then
                             ' A non-numeric field throws here, and the exception reaches the
                             ' caller's handler.
                             myExchange = Integer.Parse(mrecords.getField(i, 3))
