@@ -656,9 +656,9 @@ Partial Public Class frmMDI
     ''' Always an MDI child whatever gblnMDIChild is, and a new chart opens on every call.
     ''' </summary>
     Public Sub OpenCharts(ByVal pobjEvents As KeyEventArgs)
-        Dim numbers As New frmChart
-        numbers.MdiParent = Me
-        numbers.Show()
+        Dim lfrmChart As New frmChart
+        lfrmChart.MdiParent = Me
+        lfrmChart.Show()
     End Sub
 #End Region
 
