@@ -1816,12 +1816,12 @@ Partial Public Class frmInstitutionalClients
     ''' of each column array is checked for Nothing.
     ''' </summary>
     Private Function PopulateScripColl() As Utilities.ScriptCollection
-        Dim larrRicks As New ArrayList
+        Dim larrAddedKeys As New ArrayList
 
         Dim lstrFormatString As String
         Dim lstrMarket(), lstrToken() As String
-        Dim lstrRIC As String
-        Dim lstrRICKCode As String
+        Dim lstrMarketId As String
+        Dim lstrExchId As String
         Dim lstrExchangeId() As String
         Dim lobjScript As Utilities.IScript
 
@@ -1836,13 +1836,13 @@ Partial Public Class frmInstitutionalClients
 
             For i As Integer = 0 To lstrExchangeId.Length - 1
                 If lstrExchangeId(i).Trim.Length > 0 AndAlso lstrMarket(i).Trim.Length > 0 AndAlso lstrToken(i).Trim.Length > 0 Then
-                    lstrRICKCode = gobjUtilityEMS.GetExchangeId(lstrExchangeId(i).Trim)
-                    lstrRIC = gobjUtilityEMS.GetMarketId(lstrMarket(i).Trim)
-                    lstrFormatString = lstrToken(i).Trim & "^" & lstrRICKCode & "^" & lstrRIC
-                    If Not larrRicks.Contains(lstrFormatString) Then
-                        larrRicks.Add(lstrFormatString)
+                    lstrExchId = gobjUtilityEMS.GetExchangeId(lstrExchangeId(i).Trim)
+                    lstrMarketId = gobjUtilityEMS.GetMarketId(lstrMarket(i).Trim)
+                    lstrFormatString = lstrToken(i).Trim & "^" & lstrExchId & "^" & lstrMarketId
+                    If Not larrAddedKeys.Contains(lstrFormatString) Then
+                        larrAddedKeys.Add(lstrFormatString)
 
-                        lobjScript = gobjUtilityScript.GetScript(CInt(lstrRICKCode), CLng(lstrToken(i).Trim), CInt(lstrRIC))
+                        lobjScript = gobjUtilityScript.GetScript(CInt(lstrExchId), CLng(lstrToken(i).Trim), CInt(lstrMarketId))
                         If Not lobjScript Is Nothing Then
                             mobjScripColl.Add(lobjScript)
                         End If
