@@ -327,7 +327,7 @@ Public Class frmListExercise
         Dim lstrMsg As String
         Try
             Dim lstrMarket As String
-            Dim lstrOURLExercise As Long
+            Dim llngToken As Long
             lstrMsg = GetDataFromServer(Constants.Exercise.SERVLET_NAME_PRE_EDIT_EXERCISE, mstrOrderControlParameters, mstrOrderControlValues)
             objOrderRecordHelper = New RecordSplitter.RecordHelper(lstrMsg)
             If objOrderRecordHelper.getField(0, 0) <> Constants.General.SUCCESS_FLAG Then
@@ -339,7 +339,7 @@ Public Class frmListExercise
             lstrMarket = objOrderRecordHelper.getFieldByName(Constants.General.ROW_DATA_START, Constants.ExerciseBean.f_Market)
             ' The field text is converted to Long implicitly. A non-numeric value throws and is
             ' shown by the Catch below.
-            lstrOURLExercise = objOrderRecordHelper.getFieldByName(Constants.General.ROW_DATA_START, Constants.ExerciseBean.f_Token)
+            llngToken = objOrderRecordHelper.getFieldByName(Constants.General.ROW_DATA_START, Constants.ExerciseBean.f_Token)
             If Not lstrMarket Is Nothing AndAlso lstrMarket.Trim = Constants.General.MKT_COMMODITIES_VALUE Then
                 Dim lfrmExerciseNCDEX As frmExerciseNCDEX
 
@@ -354,7 +354,7 @@ Public Class frmListExercise
                 lfrmExerciseNCDEX = New frmExerciseNCDEX
                 lfrmExerciseNCDEX.Modify = True
                 lfrmExerciseNCDEX.RecordHelper = objOrderRecordHelper
-                lfrmExerciseNCDEX.Token = lstrOURLExercise
+                lfrmExerciseNCDEX.Token = llngToken
                 ' Opens inside the same MDI container as this list.
                 lfrmExerciseNCDEX.MdiParent = Me.MdiParent
                 lfrmExerciseNCDEX.Show()
@@ -371,7 +371,7 @@ Public Class frmListExercise
                 lfrmExercise = New frmExercise
                 lfrmExercise.Modify = True
                 lfrmExercise.RecordHelper = objOrderRecordHelper
-                lfrmExercise.Token = lstrOURLExercise
+                lfrmExercise.Token = llngToken
                 lfrmExercise.MdiParent = Me.MdiParent
                 lfrmExercise.Show()
                 lfrmExercise.Focus()
