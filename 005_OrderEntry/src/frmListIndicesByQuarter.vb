@@ -29,7 +29,7 @@ Public Class frmListIndicesByQuarter : Inherits GUI.cmpForm
     End Class
 
     Private Sub btnQuery_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnQuery.Click
-        Dim objRecordBand As RecordSplitter.RecordHelper
+        Dim objRecordHelper As RecordSplitter.RecordHelper
         Dim strData As String
         Try
             If cmbExchange.SelectedIndex < 0 Then
@@ -55,17 +55,17 @@ Public Class frmListIndicesByQuarter : Inherits GUI.cmpForm
 
             strData = GetDataFromServer(MarketConstants.URL_LIST_INDICES_BY_QUARTER, mstrListIndicesByQuarterParameters, mstrListIndicesByQuarterValues, False, Nothing, False, "")
 
-            objRecordBand = New RecordSplitter.RecordHelper(strData)
+            objRecordHelper = New RecordSplitter.RecordHelper(strData)
 
             ' The first field of row 0 is a status code; above zero means the server failed, and
             ' field 1 holds its message. A non-numeric code throws and is reported by the Catch.
-            If Convert.ToInt16(objRecordBand.getField(0, 0)) > 0 Then
+            If Convert.ToInt16(objRecordHelper.getField(0, 0)) > 0 Then
                 ' The cursor is reset before the modal message so the wait cursor is not left
                 ' showing while it is open.
                 Cursor = Cursors.Default
-                MessageBox.Show(objRecordBand.getField(0, 1), Me.Text, MessageBoxButtons.OK, MessageBoxIcon.Error)
+                MessageBox.Show(objRecordHelper.getField(0, 1), Me.Text, MessageBoxButtons.OK, MessageBoxIcon.Error)
             Else
-                ctlInheritedList.SetMessage(objRecordBand)
+                ctlInheritedList.SetMessage(objRecordHelper)
             End If
 
         Catch exp As Exception

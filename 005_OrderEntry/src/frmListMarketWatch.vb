@@ -345,7 +345,7 @@ Public Class frmListMarketWatch
     ''' than thrown.
     ''' </summary>
     Private Shared Sub SetDefaultMW(ByRef pcmbMW As ComboBox, Optional ByVal pintMarketWatchId As Integer = -1)
-        Dim objRecordLibrary As RecordSplitter.RecordHelper
+        Dim objRecordHelper As RecordSplitter.RecordHelper
         Dim strPipeDelimitedOutput As String
         Dim strActualFields(3) As String
         Dim strActualValues(3) As String
@@ -360,9 +360,9 @@ Public Class frmListMarketWatch
         Try
             If gblnMarketWatchLocal = False Then
                 strPipeDelimitedOutput = GetDataFromServer(MarketwatchConstants.URL_SAVE_DEFAULT_MARKET_WATCH, strActualFields, strActualValues, False, Nothing, False, "")
-                objRecordLibrary = New RecordSplitter.RecordHelper(strPipeDelimitedOutput)
-                MessageBox.Show(objRecordLibrary.getField(0, 1), gstrMyTitle, MessageBoxButtons.OK, MessageBoxIcon.Information)
-                If objRecordLibrary.getField(0, 0) = 0 Then
+                objRecordHelper = New RecordSplitter.RecordHelper(strPipeDelimitedOutput)
+                MessageBox.Show(objRecordHelper.getField(0, 1), gstrMyTitle, MessageBoxButtons.OK, MessageBoxIcon.Information)
+                If objRecordHelper.getField(0, 0) = 0 Then
                     gobjUtilityLoginDetails.DefaultMWID = strMarketWatchID
                 End If
             Else
@@ -478,7 +478,7 @@ Public Class frmListMarketWatch
         Dim strActualValues(4) As String
         Dim strPipeDelimitedOutput As String = Nothing
         Dim strFormName As String = ""
-        Dim objRecordProcess As RecordSplitter.RecordHelper
+        Dim objRecordHelper As RecordSplitter.RecordHelper
         Try
             Me.Cursor = Cursors.WaitCursor
             ' Names are compared in upper case, so callers may pass any casing.
@@ -547,12 +547,12 @@ Public Class frmListMarketWatch
                 Exit Sub
             End If
 
-            objRecordProcess = New RecordSplitter.RecordHelper(strPipeDelimitedOutput)
+            objRecordHelper = New RecordSplitter.RecordHelper(strPipeDelimitedOutput)
             ' A non-numeric status makes Convert.ToInt16 throw, and the exception is only logged.
-            If Convert.ToInt16(objRecordProcess.getField(0, 0)) = 0 Then
-                If CInt(objRecordProcess.getField(0, 2)) > pintMimDtRowCnt Then
+            If Convert.ToInt16(objRecordHelper.getField(0, 0)) = 0 Then
+                If CInt(objRecordHelper.getField(0, 2)) > pintMimDtRowCnt Then
 
-                    PopulateScripColl(objRecordProcess, strFormName)
+                    PopulateScripColl(objRecordHelper, strFormName)
 
                     If mobjScripColl IsNot Nothing AndAlso mobjScripColl.Count > 0 Then
                         mobjSearchEventArg = New Search.SearchEventArgs(mobjScripColl, Nothing, "")
@@ -565,11 +565,11 @@ Public Class frmListMarketWatch
                     MessageBox.Show("No data is available", gstrMyTitle, MessageBoxButtons.OK, MessageBoxIcon.Error)
                 End If
             Else
-                MessageBox.Show(objRecordProcess.getField(0, 1), gstrMyTitle, MessageBoxButtons.OK, MessageBoxIcon.Error)
+                MessageBox.Show(objRecordHelper.getField(0, 1), gstrMyTitle, MessageBoxButtons.OK, MessageBoxIcon.Error)
 
             End If
 
-            objRecordProcess = Nothing
+            objRecordHelper = Nothing
             strActualFields = Nothing
             strActualValues = Nothing
 
