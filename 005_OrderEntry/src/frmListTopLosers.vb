@@ -39,24 +39,24 @@ Partial Public Class frmListTopLosers
 
     Public Sub FillListView()
 
-        ' Slots 0 to 2 are filled through Parameters: field names in lstrMessage and values at the
-        ' same index in lstrField. The other slots stay Nothing.
-        Dim lstrMessage(5) As String
-        Dim lstrField(5) As String
+        ' Slots 0 to 2 are filled through Parameters: field names in lstrFieldNames and values
+        ' at the same index in lstrFieldValues. The other slots stay Nothing.
+        Dim lstrFieldNames(5) As String
+        Dim lstrFieldValues(5) As String
 
-        lstrMessage(Parameters.ExchangeId) = Constants.TopLoserBean.f_ExId
-        lstrField(Parameters.ExchangeId) = modMDI.gobjUtilityEMS.GetExchangeId(cboExchange)
+        lstrFieldNames(Parameters.ExchangeId) = Constants.TopLoserBean.f_ExId
+        lstrFieldValues(Parameters.ExchangeId) = modMDI.gobjUtilityEMS.GetExchangeId(cboExchange)
 
-        lstrMessage(Parameters.SegmentId) = Constants.TopLoserBean.f_SegmentId
-        lstrField(Parameters.SegmentId) = modMDI.gobjUtilityEMS.GetSegmentId(cboSegment)
+        lstrFieldNames(Parameters.SegmentId) = Constants.TopLoserBean.f_SegmentId
+        lstrFieldValues(Parameters.SegmentId) = modMDI.gobjUtilityEMS.GetSegmentId(cboSegment)
 
-        lstrMessage(Parameters.Market) = Constants.TopLoserBean.f_Market
-        lstrField(Parameters.Market) = modMDI.gobjUtilityEMS.GetMarketId(cboMarket)
+        lstrFieldNames(Parameters.Market) = Constants.TopLoserBean.f_Market
+        lstrFieldValues(Parameters.Market) = modMDI.gobjUtilityEMS.GetMarketId(cboMarket)
 
 
         Try
 
-            Dim lstrData As String = modMDI.GetDataFromServer(Constants.TopLoserBean.SERVLET_NAME_LIST_TOP_LOSERS, lstrMessage, lstrField, False, Nothing, False, "")
+            Dim lstrData As String = modMDI.GetDataFromServer(Constants.TopLoserBean.SERVLET_NAME_LIST_TOP_LOSERS, lstrFieldNames, lstrFieldValues, False, Nothing, False, "")
 
             Dim lobjRecordHandler As New RecordSplitter.RecordHelper(lstrData)
 
