@@ -178,10 +178,10 @@ Partial Public Class frmListTopLosers
                     If Not lstrAllValues.Contains(lstrKey) Then
                         lstrAllValues.Add(lstrKey)
 
-                        Dim pobjLightScript As Utilities.IScript = modMDI.gobjUtilityScript.GetScript(pstrExchangeID, pstrTokenID, pstrSegmentID)
+                        Dim lobjScript As Utilities.IScript = modMDI.gobjUtilityScript.GetScript(pstrExchangeID, pstrTokenID, pstrSegmentID)
                         ' Scrips that cannot be resolved are left out.
-                        If Not pobjLightScript Is Nothing Then
-                            mobjScripColl.Add(pobjLightScript)
+                        If Not lobjScript Is Nothing Then
+                            mobjScripColl.Add(lobjScript)
                         End If
 
                     End If
