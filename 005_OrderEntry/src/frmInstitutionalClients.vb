@@ -1985,10 +1985,10 @@ Partial Public Class frmInstitutionalClients
 
                 ' The modal dialog reports the reason through its Reason event into mintReason. A
                 ' value of 0 or less means no reason was given.
-                Dim lfrmbank As New frmInstitutionalReason
-                AddHandler lfrmbank.Reason, AddressOf AcceptReason
-                lfrmbank.ShowDialog()
-                RemoveHandler lfrmbank.Reason, AddressOf AcceptReason
+                Dim lfrmReason As New frmInstitutionalReason
+                AddHandler lfrmReason.Reason, AddressOf AcceptReason
+                lfrmReason.ShowDialog()
+                RemoveHandler lfrmReason.Reason, AddressOf AcceptReason
 
                 If mintReason > 0 Then
                     lstrActionValue(2) = CStr(mintReason)
