@@ -133,7 +133,7 @@ Partial Public Class frmListNetPosition
                     ' From here lDblCFQTY holds the scaled LTP, not a quantity. Currency rows
                     ' scale by 0.001 and divide by the lot, so a raw 1234500 with lot 1 shows as
                     ' 1,234.5000.
-                    lDblCFQTY = CDbl(lDblCFQTY) * 0.001 / CDbl(mlngBroadLot)
+                    lDblCFQTY = lDblCFQTY * 0.001 / CDbl(mlngBroadLot)
                     ' A zero quantity leaves MTM at 0, so MTM+PL shows mdblPL alone.
                     If lLngCFQTY <> 0 Then
                         If lLngCFQTY > 0 Then
@@ -158,7 +158,7 @@ Partial Public Class frmListNetPosition
                 Else
                     ' Other markets scale by 0.0001 and show two decimals, so a raw 1234500 with
                     ' lot 1 shows as 123.45.
-                    lDblCFQTY = CDbl(lDblCFQTY) * 0.0001 / CDbl(mlngBroadLot)
+                    lDblCFQTY = lDblCFQTY * 0.0001 / CDbl(mlngBroadLot)
 
                     ' As above, a zero quantity leaves MTM at 0 and MTM+PL equal to mdblPL.
                     If lLngCFQTY <> 0 Then

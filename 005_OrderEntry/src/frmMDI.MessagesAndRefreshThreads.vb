@@ -106,8 +106,8 @@ Partial Public Class frmMDI
                             If Not gfrmPopupWinColl Is Nothing Then
                                 frmWin = gfrmPopupWinColl.Item("frmListOrders")
                                 If Not frmWin Is Nothing Then
-                                    If CType(frmWin, Form).Visible Then
-                                        CType(frmWin, Form).Focus()
+                                    If frmWin.Visible Then
+                                        frmWin.Focus()
                                     End If
                                 End If
                                 ' This exits whenever the popup collection exists, even if the
@@ -277,7 +277,7 @@ Partial Public Class frmMDI
                         objStr.Append(objRecordHelper.getField(0, 4))
                         strMessage = objStr.ToString
 
-                    ElseIf CStr(strMsg.Substring(0, 2)).Equals("59") Then
+                    ElseIf strMsg.Substring(0, 2).Equals("59") Then
 
                         objStr.Append(objRecordHelper.getField(0, 1))
                         objStr.Append(" ")
@@ -287,7 +287,7 @@ Partial Public Class frmMDI
                         objStr.Append(" ")
                         objStr.Append(objRecordHelper.getField(0, 4))
                         strMessage = objStr.ToString
-                    ElseIf CStr(strMsg.Substring(0, 2)).Equals("78") Then
+                    ElseIf strMsg.Substring(0, 2).Equals("78") Then
                         ' If field 9 is missing, strMessage stays Nothing and the message is not
                         ' shown.
                         If objRecordHelper.getField(0, 9) IsNot Nothing Then

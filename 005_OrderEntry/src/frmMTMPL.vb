@@ -1308,7 +1308,7 @@ Public Class frmMTMPL
                                 End If
                                 'any previous changes should be carried on
 
-                                mdblM2MTotal = mdblM2MTotal + CDbl(ldblMTM)
+                                mdblM2MTotal = mdblM2MTotal + ldblMTM
                                 mdblPLTotal = mdblPLTotal + ldblPL
 
                                 ' Leaves early with the totals only partly summed. The labels keep

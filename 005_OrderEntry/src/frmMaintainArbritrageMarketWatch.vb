@@ -1475,7 +1475,7 @@ Public Class frmMaintainArbritrageMarketWatch
         Dim mlstrvwColumns As ListView
         Dim mstrIndex As String
         Dim marrchar() As Char = New Char() {"0"c, "1"c, "2"c, "3"c, "4"c, "5"c, "6"c, "7"c, "8"c, "9"c}
-        Dim mlstrIndex As String = CStr(DirectCast(sender, Button).Name.Trim.ToUpper)
+        Dim mlstrIndex As String = DirectCast(sender, Button).Name.Trim.ToUpper
 
         If mlstrIndex.IndexOfAny(marrchar) >= 0 Then mstrIndex = mlstrIndex.Substring(mlstrIndex.IndexOfAny(marrchar), 1)
 
