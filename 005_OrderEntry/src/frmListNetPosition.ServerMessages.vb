@@ -431,8 +431,7 @@ Partial Public Class frmListNetPosition
                 For intCount = 0 To mobjTokenColl.Count - 1
                     strBuffer.Append(mobjTokenColl(intCount) & "~")
                 Next intCount
-                Dim strTotalMsg As String = "OPENMBP|" & CStr(gobjUtilityLoginDetails.UserId) & "|" & gobjUtilityConnParameters.LoginKeyValue & "|" & strBuffer.ToString
-                Return strTotalMsg
+                Return "OPENMBP|" & CStr(gobjUtilityLoginDetails.UserId) & "|" & gobjUtilityConnParameters.LoginKeyValue & "|" & strBuffer.ToString
             Else
                 Return ""
             End If

@@ -183,7 +183,6 @@ Public Class frmMTMPL
     ''' </summary>
     Private Function getWhereClause(Optional ByVal pstrUsID As String = "", Optional ByVal pstrToken As String = "", Optional ByVal pstrExch As String = "") As String
         Try
-            Dim lstrTemp As String = ""
             Dim lobjStringBuilder As New System.Text.StringBuilder
             lobjStringBuilder.Append("(  StartOfDayNetQuantity <> 0 OR BuyQuantity <> 0 OR SellQuantity <> 0  ) ")
 
@@ -196,9 +195,7 @@ Public Class frmMTMPL
                 lobjStringBuilder.Append(" AND " & SearchConstants.PARAMTOKEN & " = " & CLng(pstrToken).ToString)
             End If
 
-            lstrTemp = lobjStringBuilder.ToString
-
-            Return lstrTemp
+            Return lobjStringBuilder.ToString
         Catch ex As Exception
             'Continue
 
