@@ -93,9 +93,9 @@ Partial Public Class frmMDI
                                     ' flipped watch side.
                                     strValueKey = gfrmMarketByPrice.GetPrice(CLng(strToken), gobjUtilityEMS.GetExchangeString(strExchange), CInt(strMarket), intBuySellIndicator)
                                 Else
-                                    ' Watch type 2 receives the exchange string in its expiry
-                                    ' argument. Other watch types pass an empty string.
-                                    If gfrmActiveMarketWatch.MarketWatchType = 2 Then
+                                    ' A fixed-row watch receives the exchange string in its
+                                    ' expiry argument. Other watch types pass an empty string.
+                                    If gfrmActiveMarketWatch.MarketWatchType = MultiLegMW.MultilegMarketWatchType.FixedRowMarketWatch Then
                                         strExpiryDate = gobjUtilityEMS.GetExchangeString(strExchange)
                                     Else
                                         strExpiryDate = ""
