@@ -120,7 +120,7 @@ Partial Public Class frmMDI
             'Continue.
         End Try
 
-        'Added for fixing the issue of multiple DP screen
+        ' An already open DP screen is shown again instead of a second one being opened.
         lfrmUserStocks = CType(GetHandleFormAlreadyOpen(GetType(frmUserStocks)), frmUserStocks)
         Me.Cursor = Cursors.WaitCursor
 
