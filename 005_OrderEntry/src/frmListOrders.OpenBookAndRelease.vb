@@ -317,7 +317,6 @@ Partial Public Class frmListOrders
                             Dim strSegment As String = ctlInheritedList.GetSelectedValue(lstrKey)
                             lobjValue = gobjUtilityEMS.GetSegmentId(strSegment)
 
-                            'Defect no. 1776
                         Case KeyMaps.KeyMapConstants.TOKEN.ToUpper
                             Dim pstrToken As String = ctlInheritedList.GetSelectedValue(lstrKey)
                             lobjValue = pstrToken

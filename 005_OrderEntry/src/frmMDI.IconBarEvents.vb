@@ -346,7 +346,7 @@ Partial Public Class frmMDI
 
             End If
 
-        ElseIf gintCurrentSegment = CDbl(MKT_CURRENCY_VALUE) Then   'BugID:11135
+        ElseIf gintCurrentSegment = CDbl(MKT_CURRENCY_VALUE) Then
 
             'If a valid exchange token is there then open
             If Not gfrmActiveMarketWatch Is Nothing Then
