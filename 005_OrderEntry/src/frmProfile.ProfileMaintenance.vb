@@ -490,7 +490,7 @@ Partial Public Class frmProfile
             objListItem = CType(lstProfiles.SelectedItems(0), ProfileItem)
 
             Dim intYesno As System.Windows.Forms.DialogResult
-            intYesno = MessageBox.Show("Delete Profile:" + CType(objListItem, ProfileItem).PFName, _
+            intYesno = MessageBox.Show("Delete Profile:" + objListItem.PFName, _
                                                 Me.Text, MessageBoxButtons.YesNo, MessageBoxIcon.Question)
 
             If intYesno = DialogResult.Yes Then
@@ -500,7 +500,7 @@ Partial Public Class frmProfile
                 Me.Cursor = Cursors.WaitCursor
 
                 strKeys(0) = f_Id
-                strValues(0) = CType(objListItem, ProfileItem).PFID
+                strValues(0) = objListItem.PFID
 
                 Try
                     strResponse = GetDataFromServer(SERVLET_DELETE_PROFILE, strKeys, strValues, False, Nothing, False, "")

@@ -51,7 +51,7 @@ Partial Public Class frmUserAlerts
                     MessageBox.Show("Please select a valid Security", MyText, MessageBoxButtons.OK, MessageBoxIcon.Information)
                     Exit Sub
                 End If
-                Dim objSymbol As Utilities.Security = gobjUtilityScript.GetScript(CInt(gobjUtilityEMS.GetExchangeId(CStr(cboUAEXID.Text.ToUpper))), CInt(gobjUtilityEMS.GetMarketId(CStr(cboUASegmentId.Text.ToUpper))), txtUASymbol.Text, txtUASeries.Text)
+                Dim objSymbol As Utilities.Security = gobjUtilityScript.GetScript(CInt(gobjUtilityEMS.GetExchangeId(cboUAEXID.Text.ToUpper)), CInt(gobjUtilityEMS.GetMarketId(cboUASegmentId.Text.ToUpper)), txtUASymbol.Text, txtUASeries.Text)
                 ' Tokens are cleared before the lookup so a token from an earlier selection is not
                 ' sent. If no security is found, they stay empty and the save continues.
                 txtUAToken.Text = ""

@@ -192,7 +192,7 @@ Module modGeneralUtility
 
         ' The text is upper-cased and compared with the constants as they stand, so a constant
         ' with lower-case letters can never match.
-        strMarginName = CStr(pcboMarginType.Text).ToUpper
+        strMarginName = pcboMarginType.Text.ToUpper
 
         If strMarginName = General.MARGIN_TYPE_BOARDLOTAMT Then
             Return General.MARGIN_TYPE_BOARDLOTAMT_VALUE
@@ -231,7 +231,7 @@ Module modGeneralUtility
             Case Else
                 strName = ""
         End Select
-        pcboMarginType.Text = CStr(strName)
+        pcboMarginType.Text = strName
     End Sub
 
 End Module
