@@ -91,9 +91,7 @@ Partial Public Class frmMypf
         mstrValueParameters(4) = todate.Text
         mstrValueParameters(5) = cmbMarket.SelectedIndex + 1
 
-        Dim strData As String = GetDataFromServer(Constants.UserConstants.SERVLET_PORTFOLIO, mstrNameParameters, mstrValueParameters)
-
-        Return strData
+        Return GetDataFromServer(Constants.UserConstants.SERVLET_PORTFOLIO, mstrNameParameters, mstrValueParameters)
 
     End Function
     ''' <summary>
@@ -101,10 +99,8 @@ Partial Public Class frmMypf
     ''' parts throws.
     ''' </summary>
     Private Function setDate1(ByVal pstrDate As String)
-        Dim pdate As String = pstrDate
-        Dim ArrDate() As String = pdate.Split("/")
-        Dim strdate As String = ArrDate(1) & "-" & ArrDate(0) & "-" & ArrDate(2)
-        Return strdate
+        Dim ArrDate() As String = pstrDate.Split("/")
+        Return ArrDate(1) & "-" & ArrDate(0) & "-" & ArrDate(2)
     End Function
 
     Private Sub btnRefresh_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles btnRefresh.Click
@@ -188,10 +184,8 @@ Partial Public Class frmMypf
     ''' Same swap as setDate1, but keeps "/" as the separator.
     ''' </summary>
     Private Function setDate(ByVal pstrDate As String)
-        Dim pdate As String = pstrDate
-        Dim ArrDate() As String = pdate.Split("/")
-        Dim strdate As String = ArrDate(1) & "/" & ArrDate(0) & "/" & ArrDate(2)
-        Return strdate
+        Dim ArrDate() As String = pstrDate.Split("/")
+        Return ArrDate(1) & "/" & ArrDate(0) & "/" & ArrDate(2)
     End Function
 
 #End Region
@@ -494,7 +488,6 @@ Partial Public Class frmMypf
         Dim lvItem As ListViewItem
         Dim symbolstring As String
         Dim OrdTyp As String = 1
-        Dim symbol As String
         symbolstring = Nothing
         If ctlInheritedList.Items.Count = 0 Then
             Exit Function
@@ -508,14 +501,12 @@ Partial Public Class frmMypf
         End If
         Dim str As String = mstrValueParameters(0)
         Me.curtotalqty = totalqty(lvItem.Index + 5).Split("|"c)
-        symbol = curtotalqty(1)
 
-        Return symbol
+        Return curtotalqty(1)
     End Function
     Private Function GetEditItems()
         Dim lvItem As ListViewItem
         Dim symbolstring As String
-        Dim insttype As String
         ' Returns Nothing after the message when no row is checked.
         If ctlInheritedList.CheckedItems.Count = 0 Then
             MessageBox.Show("Please select the Symbol which is to modify!!", gstrMyTitle, MessageBoxButtons.OK, MessageBoxIcon.Information)
@@ -538,9 +529,8 @@ Partial Public Class frmMypf
             gintCurrentSegment = 1
             Dim str1 As String = mstrValueParameters(0)
             Me.curtotalqty = totalqty(lvItem.Index + 5).Split("|"c)
-            insttype = curtotalqty(0)
 
-            Return insttype
+            Return curtotalqty(0)
         End If
 
     End Function
