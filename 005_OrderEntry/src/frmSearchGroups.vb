@@ -50,7 +50,7 @@ Public Class frmSearchGroups
 
             ' Records 0 to 2 of the reply are not listed, and items start at record 3. Record 0
             ' field 0 holds the success flag.
-            For lintLoopIndex = 3 To pobjRecordHelper.numberOfRecords - 1
+            For lintLoopIndex = Constants.General.ROW_DATA_START To pobjRecordHelper.numberOfRecords - 1
                 lstrGroupNo = pobjRecordHelper.getField(lintLoopIndex, 0)
                 lstrGroupName = pobjRecordHelper.getField(lintLoopIndex, 1)
                 ' CLng throws if the group number field is not numeric.
@@ -62,7 +62,7 @@ Public Class frmSearchGroups
             Dim lstrLoginID, lstrFirstName, lstrLastName, lstrBackOfficeID, lstrTraderId As String
 
 
-            For lintLoopIndex = 3 To pobjRecordHelper.numberOfRecords - 1
+            For lintLoopIndex = Constants.General.ROW_DATA_START To pobjRecordHelper.numberOfRecords - 1
                 lstrTraderId = pobjRecordHelper.getFieldByName(lintLoopIndex, Constants.UserBean.f_Id)
                 lstrFirstName = pobjRecordHelper.getFieldByName(lintLoopIndex, Constants.UserBean.f_FirstName)
                 lstrLastName = pobjRecordHelper.getFieldByName(lintLoopIndex, Constants.UserBean.f_LastName)
