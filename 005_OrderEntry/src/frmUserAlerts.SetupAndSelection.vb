@@ -175,7 +175,7 @@ Partial Public Class frmUserAlerts
     Private Sub NumericKeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs)
 
         e.Handled = True
-        If IsNumeric(e.KeyChar) OrElse e.KeyChar = Chr(8) OrElse e.KeyChar = "."c OrElse e.KeyChar = ControlChars.Tab Then
+        If IsNumeric(e.KeyChar) OrElse e.KeyChar = ControlChars.Back OrElse e.KeyChar = "."c OrElse e.KeyChar = ControlChars.Tab Then
             e.Handled = False
             If e.KeyChar = "."c AndAlso InStr(CType(sender, TextBox).Text, ".") > 0 Then
                 e.Handled = True
