@@ -129,8 +129,8 @@ Public Class frmOrdSettingsForScrips
             ' there are fewer than three parts, an index exception is swallowed by the Catch and
             ' the controls keep their previous values.
             lstrToken = pstrKey.Split("^"c)
-            Dim lstrScrzrip, lstrExch, lstrMkt As String
-            lstrScrzrip = lstrToken(0)
+            Dim lstrScrip, lstrExch, lstrMkt As String
+            lstrScrip = lstrToken(0)
             lstrExch = lstrToken(1)
             lstrMkt = lstrToken(2)
 
@@ -153,9 +153,9 @@ Public Class frmOrdSettingsForScrips
             Else
                 Dim lobjContract As Utilities.Contract
                 If gblnLDBSelf OrElse gblnLDBAll Then
-                    lobjContract = gobjUtilitySQLScript.GetScript(CInt(lstrExch), CLng(lstrScrzrip), CInt(lstrMkt))
+                    lobjContract = gobjUtilitySQLScript.GetScript(CInt(lstrExch), CLng(lstrScrip), CInt(lstrMkt))
                 Else
-                    lobjContract = gobjUtilityScript.GetScript(CInt(lstrExch), CLng(lstrScrzrip), CInt(lstrMkt))
+                    lobjContract = gobjUtilityScript.GetScript(CInt(lstrExch), CLng(lstrScrip), CInt(lstrMkt))
                 End If
                 If Not lobjContract Is Nothing Then
                     cboExchange.Text = gobjBusinessLogic.EMS.GetExchangeString(lstrExch)
