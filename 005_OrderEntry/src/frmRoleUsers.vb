@@ -588,9 +588,9 @@ Public Class frmRoleUsers
 
                     suser = CType(lobjEnumerator.Current, Search.SearchedUser)
 
-                    Dim lobjSMesgUserId As New SearchedUsers(suser.Id, suser.FirstName & " " & suser.LastName)
+                    Dim lobjSearchedUsers As New SearchedUsers(suser.Id, suser.FirstName & " " & suser.LastName)
                     If CheckGenericUserExistsOrNot(suser.Id) = False Then
-                        lvwSelectedUsers.Items.Add(lobjSMesgUserId)
+                        lvwSelectedUsers.Items.Add(lobjSearchedUsers)
                     End If
                 End While
             End If
