@@ -1,9 +1,0 @@
-Partial Public Class frmContractNorvevoCurrency
-    Inherits GUI.cmpForm
-
-#Region " Windows Form Designer generated code "
-
-#End Region
-
-
-End Class
