@@ -1,6 +1,0 @@
-Imports GUI
-
-Partial Public Class frmContractMCX
-    Inherits cmpForm
-
-End Class
