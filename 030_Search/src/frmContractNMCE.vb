@@ -154,13 +154,13 @@ Public Class frmContractNMCE
         Const CONST_METHODNAME As String = "FillContractListBox"
         Dim lintLoopCount As Integer
         Dim llngRecordCount As Integer
-        Dim CONTRACTMONTH As String
-        Dim INSTRUMENT_TYPE_STRING As String
-        Dim NEAR_MONTH_SERIES_ID As String
-        Dim FAR_MONTH_SERIES_ID As String
-        Dim CONTRACT_ID As String
-        Dim SCRIPT_ID As String
-        Dim TOKEN As String
+        Dim lstrSeriesCode As String
+        Dim lstrInstrumentType As String
+        Dim lstrExpiryDate As String
+        Dim lstrStrikePrice As String
+        Dim lstrContractId As String
+        Dim lstrToken As String
+        Dim lstrOptionStyle As String
         Me.lstContract.SuspendLayout()
         Dim lstObjContract As ListViewItem
         lstContract.Items.Clear()
@@ -173,18 +173,16 @@ Public Class frmContractNMCE
                 llngRecordCount = pobjRecordHelper.numberOfRecords()
                 ' With n records, rows ROW_DATA_START to n - 1 become items.
                 For lintLoopCount = Constants.General.ROW_DATA_START To (llngRecordCount - 1)
-                    ' The local names do not match the fields they hold. What matters is the
-                    ' argument order of ContractItem, which follows the FillUserHeader columns:
-                    ' id, series code, instrument type, expiry date, strike price, option style,
-                    ' token.
-                    CONTRACT_ID = pobjRecordHelper.getFieldByName(lintLoopCount, Constants.NMCEContractBean.f_Id)
-                    SCRIPT_ID = pobjRecordHelper.getFieldByName(lintLoopCount, Constants.NMCEContractBean.f_Token)
-                    INSTRUMENT_TYPE_STRING = pobjRecordHelper.getFieldByName(lintLoopCount, Constants.NMCEContractBean.f_InstrumentType)
-                    CONTRACTMONTH = pobjRecordHelper.getFieldByName(lintLoopCount, Constants.NMCEContractBean.f_SeriesCode)
-                    NEAR_MONTH_SERIES_ID = pobjRecordHelper.getFieldByName(lintLoopCount, Constants.NMCEContractBean.f_ExpiryDate)
-                    FAR_MONTH_SERIES_ID = pobjRecordHelper.getFieldByName(lintLoopCount, Constants.NMCEContractBean.f_StrikePrice)
-                    TOKEN = pobjRecordHelper.getFieldByName(lintLoopCount, Constants.NMCEContractBean.f_OptionStyle)
-                    lstObjContract = New ContractItem(CONTRACT_ID, CONTRACTMONTH, INSTRUMENT_TYPE_STRING, NEAR_MONTH_SERIES_ID, FAR_MONTH_SERIES_ID, TOKEN, SCRIPT_ID)
+                    ' The argument order of ContractItem follows the FillUserHeader columns: id,
+                    ' series code, instrument type, expiry date, strike price, option style, token.
+                    lstrContractId = pobjRecordHelper.getFieldByName(lintLoopCount, Constants.NMCEContractBean.f_Id)
+                    lstrToken = pobjRecordHelper.getFieldByName(lintLoopCount, Constants.NMCEContractBean.f_Token)
+                    lstrInstrumentType = pobjRecordHelper.getFieldByName(lintLoopCount, Constants.NMCEContractBean.f_InstrumentType)
+                    lstrSeriesCode = pobjRecordHelper.getFieldByName(lintLoopCount, Constants.NMCEContractBean.f_SeriesCode)
+                    lstrExpiryDate = pobjRecordHelper.getFieldByName(lintLoopCount, Constants.NMCEContractBean.f_ExpiryDate)
+                    lstrStrikePrice = pobjRecordHelper.getFieldByName(lintLoopCount, Constants.NMCEContractBean.f_StrikePrice)
+                    lstrOptionStyle = pobjRecordHelper.getFieldByName(lintLoopCount, Constants.NMCEContractBean.f_OptionStyle)
+                    lstObjContract = New ContractItem(lstrContractId, lstrSeriesCode, lstrInstrumentType, lstrExpiryDate, lstrStrikePrice, lstrOptionStyle, lstrToken)
                     lstContract.Items.Add(lstObjContract)
                 Next
             End If
