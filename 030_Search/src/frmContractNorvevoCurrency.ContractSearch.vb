@@ -147,7 +147,7 @@ Partial Public Class frmContractNorvevoCurrency
     End Function
 
     Private Sub FillContractListBox(ByRef pobjRecordHelper As RecordHelper)
-        Dim lngTokenId As Integer
+        Dim intRowIndex As Integer
         Dim lobjContractItem As ContractItem
         Dim strExpiryDate, strInstType, strId, strOptionType, strStrikePrice, strSymbol, strToken As String
 
@@ -161,14 +161,14 @@ Partial Public Class frmContractNorvevoCurrency
             ' Rows before ROW_DATA_START are header rows, so the loop runs only when real data
             ' rows follow.
             If pobjRecordHelper.numberOfRecords > General.ROW_DATA_START Then
-                For lngTokenId = General.ROW_DATA_START To pobjRecordHelper.numberOfRecords - 1
-                    strId = pobjRecordHelper.getFieldByName(lngTokenId, NORVEVOContractBean.f_Id)
-                    strToken = pobjRecordHelper.getFieldByName(lngTokenId, NORVEVOContractBean.f_Token)
-                    strInstType = pobjRecordHelper.getFieldByName(lngTokenId, NORVEVOContractBean.f_InstrumentType)
-                    strSymbol = pobjRecordHelper.getFieldByName(lngTokenId, NORVEVOContractBean.f_Symbol)
-                    strExpiryDate = pobjRecordHelper.getFieldByName(lngTokenId, NORVEVOContractBean.f_ExpiryDate)
-                    strStrikePrice = pobjRecordHelper.getFieldByName(lngTokenId, NORVEVOContractBean.f_StrikePrice)
-                    strOptionType = pobjRecordHelper.getFieldByName(lngTokenId, NORVEVOContractBean.f_OptionType)
+                For intRowIndex = General.ROW_DATA_START To pobjRecordHelper.numberOfRecords - 1
+                    strId = pobjRecordHelper.getFieldByName(intRowIndex, NORVEVOContractBean.f_Id)
+                    strToken = pobjRecordHelper.getFieldByName(intRowIndex, NORVEVOContractBean.f_Token)
+                    strInstType = pobjRecordHelper.getFieldByName(intRowIndex, NORVEVOContractBean.f_InstrumentType)
+                    strSymbol = pobjRecordHelper.getFieldByName(intRowIndex, NORVEVOContractBean.f_Symbol)
+                    strExpiryDate = pobjRecordHelper.getFieldByName(intRowIndex, NORVEVOContractBean.f_ExpiryDate)
+                    strStrikePrice = pobjRecordHelper.getFieldByName(intRowIndex, NORVEVOContractBean.f_StrikePrice)
+                    strOptionType = pobjRecordHelper.getFieldByName(intRowIndex, NORVEVOContractBean.f_OptionType)
                     ' The argument order matches the column order set in FillUserHeader.
                     lobjContractItem = New ContractItem(strId, strSymbol, strInstType, strExpiryDate, strStrikePrice, strOptionType, strToken)
                     lstContract.Items.Add(lobjContractItem)
