@@ -166,7 +166,7 @@ Partial Public Class frmContractNCDEX
         Dim ilngCounter As Integer
         Try
             Dim lintNoOfRows As Integer
-            Dim lstrContractName As String
+            Dim lstrContractId As String
             Dim lstrInstrumentName As String
             Dim lstrExpiryDate As String
             Dim lstrOptionType As String
@@ -183,7 +183,7 @@ Partial Public Class frmContractNCDEX
                 lintNoOfRows = pobjRecordHelper.numberOfRecords()
                 'fill the listbox
                 For ilngCounter = CInt(Constants.General.ROW_DATA_START) To lintNoOfRows - 1
-                    lstrContractName = pobjRecordHelper.getFieldByName(ilngCounter, Constants.NCDEXContractBean.f_Id)
+                    lstrContractId = pobjRecordHelper.getFieldByName(ilngCounter, Constants.NCDEXContractBean.f_Id)
                     lstrToken = pobjRecordHelper.getFieldByName(ilngCounter, Constants.NCDEXContractBean.f_Token)
                     lstrInstrumentName = pobjRecordHelper.getFieldByName(ilngCounter, Constants.NCDEXContractBean.f_InstrumentType)
                     lstrSymbol = pobjRecordHelper.getFieldByName(ilngCounter, Constants.NCDEXContractBean.f_Symbol)
@@ -193,7 +193,7 @@ Partial Public Class frmContractNCDEX
                     ' The ContractItem arguments must stay in the same order as the columns
                     ' built in FillUserHeader: Id, Symbol, Instrument, Expiry Date, Strike
                     ' Price, Option Type, Token.
-                    lstContract.Items.Add(New ContractItem(lstrContractName, lstrSymbol, lstrInstrumentName, lstrExpiryDate, lstrStrikePrice, lstrOptionType, lstrToken))
+                    lstContract.Items.Add(New ContractItem(lstrContractId, lstrSymbol, lstrInstrumentName, lstrExpiryDate, lstrStrikePrice, lstrOptionType, lstrToken))
                 Next
             End If
 
