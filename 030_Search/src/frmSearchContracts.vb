@@ -990,12 +990,12 @@ Public Class frmSearchContracts
         Dim lintExchangeID As Integer = CInt(mobjBusinessLogic.EMS.GetExchangeId(cboExchange.Text))
         Dim lintMarketID As Integer = CInt(mobjBusinessLogic.EMS.GetMarketId(cboMarket.Text))
         For Each lobjItem As ListViewItem In lvwSearchedContracts.SelectedItems
-            Dim lstrSymbol As String = lobjItem.Text.Trim
+            Dim lstrScriptId As String = lobjItem.Text.Trim
             Dim lobjNewSecurity As New Utilities.Security
             If Not mblnIsLDB Then
-                lobjNewSecurity = mobjBusinessLogic.ScriptDetails.GetScript(lintExchangeID, CLng(lstrSymbol), lintMarketID)
+                lobjNewSecurity = mobjBusinessLogic.ScriptDetails.GetScript(lintExchangeID, CLng(lstrScriptId), lintMarketID)
             Else
-                lobjNewSecurity = mobjUtilityScripSQL.GetScript(lintExchangeID, CLng(lstrSymbol), lintMarketID)
+                lobjNewSecurity = mobjUtilityScripSQL.GetScript(lintExchangeID, CLng(lstrScriptId), lintMarketID)
             End If
 
             If Not lobjNewSecurity Is Nothing Then
@@ -1014,12 +1014,12 @@ Public Class frmSearchContracts
         ' A new collection for every Add, so contracts from an earlier Add are never carried over.
         mobjContracts = New Utilities.ScriptCollection
         For Each lobjItem As ListViewItem In lvwSearchedContracts.SelectedItems
-            Dim lstrSymbol As String = lobjItem.Text.Trim
+            Dim lstrScriptId As String = lobjItem.Text.Trim
             lobjContract = New Utilities.Contract
             If Not mblnIsLDB Then
-                lobjContract = mobjBusinessLogic.ScriptDetails.GetScript(lintExchangeID, CLng(lstrSymbol), lintMarketID)
+                lobjContract = mobjBusinessLogic.ScriptDetails.GetScript(lintExchangeID, CLng(lstrScriptId), lintMarketID)
             Else
-                lobjContract = mobjUtilityScripSQL.GetScript(lintExchangeID, CLng(lstrSymbol), lintMarketID)
+                lobjContract = mobjUtilityScripSQL.GetScript(lintExchangeID, CLng(lstrScriptId), lintMarketID)
             End If
 
             If Not lobjContract Is Nothing Then
