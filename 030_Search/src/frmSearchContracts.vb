@@ -328,7 +328,7 @@ Public Class frmSearchContracts
         Dim lblnIsTableExists As Boolean
         Dim lobjFieldName As Utilities.MyContractFieldName
         Dim lstrSelect As New Text.StringBuilder
-        Dim lstrFrom As New Text.StringBuilder
+        Dim lstrWhere As New Text.StringBuilder
 
         If Not mblnIsLDB Then
             If mobjSQLLiteCon Is Nothing Then
@@ -360,44 +360,44 @@ Public Class frmSearchContracts
             lstrSelect.Append("SELECT * FROM  " & lobjFieldName.TableName & " WHERE 1=1 ")
 
             If pstrInstType.Trim.Length > 0 AndAlso pstrInstType.Trim <> "" Then
-                lstrFrom.Append(" AND ")
-                lstrFrom.Append(lobjFieldName.InstrumentName)
-                lstrFrom.Append("  = '" & EscapeSql(pstrInstType) & "' ")
+                lstrWhere.Append(" AND ")
+                lstrWhere.Append(lobjFieldName.InstrumentName)
+                lstrWhere.Append("  = '" & EscapeSql(pstrInstType) & "' ")
             End If
 
             If pstrOptionType.Trim.Length > 0 AndAlso pstrOptionType.Trim <> "" Then
-                lstrFrom.Append(" AND ")
-                lstrFrom.Append(lobjFieldName.OptionType)
+                lstrWhere.Append(" AND ")
+                lstrWhere.Append(lobjFieldName.OptionType)
 
                 ''Added for extreemme buying of DJ options 
                 'Where We Canceled The Extreme Buy Buy selecting the options that are not DJ or MCX options
                 'We should handle such entries that are having Option Types as Blank in the SQL where condition, hence include the blank option type also 
                 If pstrOptionType.Trim.ToUpper = "XX" Then
-                    lstrFrom.Append("  IN ( '" & EscapeSql(pstrOptionType) & "', '') ")
+                    lstrWhere.Append("  IN ( '" & EscapeSql(pstrOptionType) & "', '') ")
                 Else
-                    lstrFrom.Append("  = '" & EscapeSql(pstrOptionType) & "' ")
+                    lstrWhere.Append("  = '" & EscapeSql(pstrOptionType) & "' ")
                 End If
             End If
 
             If pstrExpiryDate.Trim.Length > 0 AndAlso pstrExpiryDate.Trim <> "" Then
-                lstrFrom.Append(" AND ")
-                lstrFrom.Append(lobjFieldName.ExpiryDate)
+                lstrWhere.Append(" AND ")
+                lstrWhere.Append(lobjFieldName.ExpiryDate)
                 ' The entered expiry is converted to its long form for this exchange and market
                 ' and appended without quotes.
                 If Not mblnIsLDB Then
-                    lstrFrom.Append(" = " & mobjBusinessLogic.ScriptDetails.GetLongExpiryDateForScript(pintExchangeID, pstrExpiryDate.Trim, pintMarketId))
+                    lstrWhere.Append(" = " & mobjBusinessLogic.ScriptDetails.GetLongExpiryDateForScript(pintExchangeID, pstrExpiryDate.Trim, pintMarketId))
                 Else
-                    lstrFrom.Append(" = " & mobjUtilityScripSQL.GetLongExpiryDateForScript(pintExchangeID, pstrExpiryDate.Trim, pintMarketId))
+                    lstrWhere.Append(" = " & mobjUtilityScripSQL.GetLongExpiryDateForScript(pintExchangeID, pstrExpiryDate.Trim, pintMarketId))
                 End If
             End If
 
             If pstrSymbol.Trim.Length > 0 AndAlso pstrSymbol.Trim <> "" Then
-                lstrFrom.Append(" AND ")
-                lstrFrom.Append(lobjFieldName.Symbol)
+                lstrWhere.Append(" AND ")
+                lstrWhere.Append(lobjFieldName.Symbol)
                 ' Prefix match: "NIF" matches every symbol that starts with NIF.
-                lstrFrom.Append("  LIKE '" & EscapeSql(pstrSymbol) & "%' ")
+                lstrWhere.Append("  LIKE '" & EscapeSql(pstrSymbol) & "%' ")
             End If
-            lstrSelect.Append(lstrFrom)
+            lstrSelect.Append(lstrWhere)
             ' DESC applies only to the strike price. Rows are ordered by symbol and expiry
             ' ascending, with the highest strike first inside each group.
             lstrSelect.Append(" order by  " & lobjFieldName.Symbol & " , " & lobjFieldName.ExpiryDate & " , " & lobjFieldName.StrikePrice & " desc")
