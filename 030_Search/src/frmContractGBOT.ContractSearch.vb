@@ -256,16 +256,16 @@ Partial Public Class frmContractGBOT
             If strGBOTContract.Substring(0, 1) = "1" OrElse strGBOTContract.Substring(2, 4).ToUpper = "NULL" Then
                 MessageBox.Show(strGBOTContract.Substring(2), Me.Text, MessageBoxButtons.OK, MessageBoxIcon.Error)
             Else
-                Dim strParamList As String
+                Dim strGBOTContractData As String
                 ' Splices a header block in after the first segment so RecordHelper can look
                 ' fields up by name. For example, "A~rows" becomes
                 ' "A~7|~GBID|GBToken|...|MCOptionType~rows". The count 7 must match the number of
                 ' names that follow.
-                strParamList = strGBOTContract.Substring(0, strGBOTContract.IndexOf("~")) & _
+                strGBOTContractData = strGBOTContract.Substring(0, strGBOTContract.IndexOf("~")) & _
                                 "~7|~GBID|GBToken|GBInstrumentName|GBContractCode|GBExpiryDate|GBStrikePrice|MCOptionType" & _
                                 strGBOTContract.Substring(strGBOTContract.IndexOf("~"))
 
-                lobjRecordHelper = New RecordHelper(strParamList)
+                lobjRecordHelper = New RecordHelper(strGBOTContractData)
                 btnGetSelectedContract.Enabled = True
                 FillContractListBox(lobjRecordHelper)
             End If
