@@ -124,7 +124,7 @@ Public Class ArbitragePortfolio
     ''' </summary>
     Public Shared Function ListShared(Optional ByRef pobjCombobox As cmpCombobox = Nothing, Optional ByVal pParamNamesList As ArrayList = Nothing, Optional ByVal pParamValuesList As ArrayList = Nothing) As Hashtable
         Try
-            Dim addressBook As New Hashtable
+            Dim lobjArbitragePortfolioHash As New Hashtable
             Dim lobjRecordhelper As RecordHelper = getRecordHelperShared(URL_List_ArbitragePortfolio, pParamNamesList, pParamValuesList)
             Dim lobjArbitragePortfolio As ArbitragePortfolio
 
@@ -141,12 +141,12 @@ Public Class ArbitragePortfolio
             For lintCounter = CInt(lobjRecordhelper.numberOfRecords() - lilngSizeOfRequiredData) To CInt(lobjRecordhelper.numberOfRecords() - 1)
                 lobjArbitragePortfolio = New ArbitragePortfolio(CInt(lobjRecordhelper.getField(lintCounter, 0)), lobjRecordhelper.getField(lintCounter, 1), CInt(lobjRecordhelper.getField(lintCounter, 2)), 0)
                 ' A repeated ID makes Hashtable.Add throw.
-                addressBook.Add(lobjArbitragePortfolio.mintID, lobjArbitragePortfolio)
+                lobjArbitragePortfolioHash.Add(lobjArbitragePortfolio.mintID, lobjArbitragePortfolio)
                 If Not pobjCombobox Is Nothing Then
                     pobjCombobox.Items.Add(lobjArbitragePortfolio)
                 End If
             Next
-            Return addressBook
+            Return lobjArbitragePortfolioHash
         Catch ex As Exception
             Throw
         End Try
