@@ -453,7 +453,7 @@ Partial Public Class frmPortfolioMapping
             Cursor = Cursors.WaitCursor
             Dim lstrBuyOrSell As String
             Dim lstrOpposite As String
-            Dim lstrFileName As String
+            Dim lstrFileText As String
             Dim lstrDate() As String
             Dim lstrDateIndex As String
             Dim lstrFile As String
@@ -485,18 +485,18 @@ Partial Public Class frmPortfolioMapping
             lstrDateIndex = lstrDate(2) & lstrDate(1) & lstrDate(3) & String.Join("", lstrDate, 4, lstrDate.Length - 4)
             lstrDateIndex = lstrDateIndex.Replace(",", "")
             lstrDateIndex = lstrDateIndex.Replace(":", "")
-            lstrFileName = lstrLeft & vbNewLine & lstrRight
+            lstrFileText = lstrLeft & vbNewLine & lstrRight
 
             ' The buy and sell files share the index, so they pair up by name. StreamWriter(path)
             ' overwrites, so a later click that yields the same index replaces both files.
             lWriter = New StreamWriter(lstrFile & lstrBuyOrSell & lstrDateIndex & ".txt")
-            lWriter.WriteLine(lstrFileName)
+            lWriter.WriteLine(lstrFileText)
             lWriter.Close()
 
             ' Rows were joined with vbNewLine (CR LF). Splitting on CR leaves a leading LF, which
             ' Trim removes.
-            lstrAllRows = lstrFileName.Split(vbCr)
-            lstrFileName = ""
+            lstrAllRows = lstrFileText.Split(vbCr)
+            lstrFileText = ""
 
             For lintCnt = 0 To lstrAllRows.Length - 1
                 lstrSplitRows = lstrAllRows(lintCnt).Trim.Split(",")
@@ -509,13 +509,13 @@ Partial Public Class frmPortfolioMapping
                     ElseIf lstrSplitRows(5) = "2" Then
                         lstrSplitRows(5) = "1"
                     End If
-                    lstrFileName = lstrFileName & String.Join(",", lstrSplitRows)
-                    lstrFileName = lstrFileName & vbNewLine
+                    lstrFileText = lstrFileText & String.Join(",", lstrSplitRows)
+                    lstrFileText = lstrFileText & vbNewLine
                 End If
             Next
 
             lWriter = New StreamWriter(lstrFile & lstrOpposite & lstrDateIndex & ".txt")
-            lWriter.WriteLine(lstrFileName)
+            lWriter.WriteLine(lstrFileText)
             lWriter.Close()
         Catch ex As Exception
             MessageBox.Show(ex.Message, Me.Text, MessageBoxButtons.OK, MessageBoxIcon.Error)
