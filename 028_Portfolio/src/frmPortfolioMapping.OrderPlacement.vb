@@ -157,10 +157,10 @@ Partial Public Class frmPortfolioMapping
                     mstrFileName = strAppPath + lstrbuysell + lstrdatetime + "_Err.txt"
                 End If
                 ' The StreamWriter(path, True) constructor appends to any file of the same name.
-                Dim strview As New IO.StreamWriter(mstrFileName, True)
-                strview.WriteLine(pstrAllValues & "Error -" & lobjRecordHelper.getField(1, 0))
-                strview.Close()
-                strview = Nothing
+                Dim lobjErrorWriter As New IO.StreamWriter(mstrFileName, True)
+                lobjErrorWriter.WriteLine(pstrAllValues & "Error -" & lobjRecordHelper.getField(1, 0))
+                lobjErrorWriter.Close()
+                lobjErrorWriter = Nothing
             End If
             lobjRecordHelper = Nothing
         Catch ex As Exception
