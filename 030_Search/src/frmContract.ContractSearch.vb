@@ -46,7 +46,7 @@ Partial Public Class frmContract
         ' Detail fields start disabled; btnGetSelectedContract_Click enables the tab page once a
         ' contract is chosen.
         Call EnableDisableControls(tapNORVEVOContract.Controls, False)
-        ShowDockableMsgPnl(Me, pnlFindContract, "NORVEVOContract Search.", 3, pnlAllControls, dockmanger)
+        ShowDockableMsgPnl(Me, pnlFindContract, "NORVEVOContract Search.", Constants.General.DISPLAY_PANEL_FIND, pnlAllControls, dockmanger)
     End Sub
 
 #End Region

@@ -78,7 +78,7 @@ Public Class frmContractBSE
         'Call the Procedure for Showing the Message Text
 
         modGeneric.ShowDockableMsgPnl(Me, pnlFindContract, strExchange & " Contract Search", _
-             3, pnlAllControls, dockmanger)
+             Constants.General.DISPLAY_PANEL_FIND, pnlAllControls, dockmanger)
 
     End Sub
 #End Region

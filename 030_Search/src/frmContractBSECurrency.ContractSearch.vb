@@ -53,7 +53,7 @@ Partial Public Class frmContractBSECurrency
         lstrBSECurrencyExchange = mobjUtilityEMS.GetExchangeString(mobjUtilityEMS.GetExchangeId(EX_USE))
         Me.tabBSECurrencyContract.Text = lstrBSECurrencyExchange & " Currency Contract "
 
-        ShowDockableMsgPnl(Me, Me.pnlFindContract, lstrBSECurrencyExchange.ToUpper + " Currency Contract", 3, Me.pnlAllControls, dockmanger)
+        ShowDockableMsgPnl(Me, Me.pnlFindContract, lstrBSECurrencyExchange.ToUpper + " Currency Contract", DISPLAY_PANEL_FIND, Me.pnlAllControls, dockmanger)
 
     End Sub
 

@@ -28,7 +28,7 @@ Partial Public Class frmContractGBOT
         ' Detail fields stay read-only until a contract is loaded.
         EnableDisableControls(tapGBOTContract.Controls, False)
         ' Docks the search panel so the filters show when the form opens.
-        ShowDockableMsgPnl(Me, pnlFindContract, "GBOTContracts Search", 3, pnlAllControls, dockmanger)
+        ShowDockableMsgPnl(Me, pnlFindContract, "GBOTContracts Search", General.DISPLAY_PANEL_FIND, pnlAllControls, dockmanger)
     End Sub
     Public Property Id() As Long
         Get

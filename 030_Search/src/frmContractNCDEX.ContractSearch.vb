@@ -32,7 +32,7 @@ Partial Public Class frmContractNCDEX
         ' returns results.
         EnableDisableControls(tapNCDEXContract.Controls, False)
         btnGetSelectedContract.Enabled = False
-        ShowDockableMsgPnl(Me, pnlFindContract, mstrFormNameUse & " Search", 3, pnlAllControls, DockManger)
+        ShowDockableMsgPnl(Me, pnlFindContract, mstrFormNameUse & " Search", Constants.General.DISPLAY_PANEL_FIND, pnlAllControls, DockManger)
     End Sub
 
     ''' <summary>

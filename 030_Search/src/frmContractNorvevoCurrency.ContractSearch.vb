@@ -40,7 +40,7 @@ Partial Public Class frmContractNorvevoCurrency
 
         ' The detail page stays disabled so contract details are read-only.
         Call EnableDisableControls(Me.tapNORVEVOContract.Controls, False)
-        Call ShowDockableMsgPnl(Me, Me.pnlFindContract, "NORVEVOCurrency Contract", 3, Me.pnlAllControls, Me.dockmanger)
+        Call ShowDockableMsgPnl(Me, Me.pnlFindContract, "NORVEVOCurrency Contract", General.DISPLAY_PANEL_FIND, Me.pnlAllControls, Me.dockmanger)
     End Sub
 
     Public Property Id() As Long

@@ -581,7 +581,7 @@ Partial Public Class frmSecurity
         txtSymbol.Choices = mobjUtilityScrip.GetScriptSymbols(0, CInt(MKT_EQUITY_VALUE), "", "")
         Dim strTapText As String
 
-        ShowDockableMsgPnl(Me, pnlFindSecurity, "Security Search.", 3, pnlAllControls, dockmanger)
+        ShowDockableMsgPnl(Me, pnlFindSecurity, "Security Search.", DISPLAY_PANEL_FIND, pnlAllControls, dockmanger)
 
         ' If the tab is not enabled for a particular exchange do not show the tab
         If Not mobjUitlityEMS.IsValidExchange(EX_NORVEVO_VALUE) Then
