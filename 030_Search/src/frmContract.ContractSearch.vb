@@ -69,23 +69,23 @@ Partial Public Class frmContract
 
     Private Sub InitializeComponentCustom()
         ' Add Numeric TAG to some the text box for KeyPress event
-        CType(txtNCNToken, Control).Tag = Constants.General.NUMERIC_TAG
-        CType(txtNCNCALevel, Control).Tag = Constants.General.NUMERIC_TAG
-        CType(txtNCNPermittedToTrade, Control).Tag = Constants.General.NUMERIC_TAG
-        CType(txtNCNWarningPercent, Control).Tag = Constants.General.NUMERIC_TAG
-        CType(txtNCNFreezePercent, Control).Tag = Constants.General.NUMERIC_TAG
-        CType(txtNCNNormalStatus, Control).Tag = Constants.General.NUMERIC_TAG
-        CType(txtNCNOddlotStatus, Control).Tag = Constants.General.NUMERIC_TAG
-        CType(txtNCNAuctionStatus, Control).Tag = Constants.General.NUMERIC_TAG
-        CType(txtNCNIssueRate, Control).Tag = Constants.General.NUMERIC_TAG
-        CType(txtNCNBoardLotQuantity, Control).Tag = Constants.General.NUMERIC_TAG
-        CType(txtNCNTickSize, Control).Tag = Constants.General.NUMERIC_TAG
-        CType(txtNCNEligibilityIndicator, Control).Tag = Constants.General.NUMERIC_TAG
-        CType(txtNCNOldToken, Control).Tag = Constants.General.NUMERIC_TAG
-        CType(txtNCNAssetToken, Control).Tag = Constants.General.NUMERIC_TAG
-        CType(txtNCNPurpose, Control).Tag = Constants.General.NUMERIC_TAG
-        CType(txtNCNSCID, Control).Tag = Constants.General.NUMERIC_TAG
-        CType(btnGetSelectedContract, Control).Enabled = False
+        txtNCNToken.Tag = Constants.General.NUMERIC_TAG
+        txtNCNCALevel.Tag = Constants.General.NUMERIC_TAG
+        txtNCNPermittedToTrade.Tag = Constants.General.NUMERIC_TAG
+        txtNCNWarningPercent.Tag = Constants.General.NUMERIC_TAG
+        txtNCNFreezePercent.Tag = Constants.General.NUMERIC_TAG
+        txtNCNNormalStatus.Tag = Constants.General.NUMERIC_TAG
+        txtNCNOddlotStatus.Tag = Constants.General.NUMERIC_TAG
+        txtNCNAuctionStatus.Tag = Constants.General.NUMERIC_TAG
+        txtNCNIssueRate.Tag = Constants.General.NUMERIC_TAG
+        txtNCNBoardLotQuantity.Tag = Constants.General.NUMERIC_TAG
+        txtNCNTickSize.Tag = Constants.General.NUMERIC_TAG
+        txtNCNEligibilityIndicator.Tag = Constants.General.NUMERIC_TAG
+        txtNCNOldToken.Tag = Constants.General.NUMERIC_TAG
+        txtNCNAssetToken.Tag = Constants.General.NUMERIC_TAG
+        txtNCNPurpose.Tag = Constants.General.NUMERIC_TAG
+        txtNCNSCID.Tag = Constants.General.NUMERIC_TAG
+        btnGetSelectedContract.Enabled = False
         Call EnableDisableControls(tapNORVEVOContract.Controls, False)
         Utilities.UtilityKeyEvents.MapSpecialKeyPressEvent(Controls)
     End Sub
