@@ -12,8 +12,7 @@ Public Class SearchedUser
     End Sub
     Public Property Id() As String
         Get
-            ' CStr on a String field returns it unchanged, so an unset Id still returns Nothing.
-            Return CStr(mstrId)
+            Return mstrId
         End Get
         Set(ByVal Value As String)
             mstrId = Value

@@ -182,7 +182,7 @@ Partial Public Class frmContractNCDEX
             If pobjRecordHelper.numberOfRecords() > Constants.General.ROW_DATA_START Then
                 lintNoOfRows = pobjRecordHelper.numberOfRecords()
                 'fill the listbox
-                For ilngCounter = CInt(Constants.General.ROW_DATA_START) To lintNoOfRows - 1
+                For ilngCounter = Constants.General.ROW_DATA_START To lintNoOfRows - 1
                     lstrContractId = pobjRecordHelper.getFieldByName(ilngCounter, Constants.NCDEXContractBean.f_Id)
                     lstrToken = pobjRecordHelper.getFieldByName(ilngCounter, Constants.NCDEXContractBean.f_Token)
                     lstrInstrumentName = pobjRecordHelper.getFieldByName(ilngCounter, Constants.NCDEXContractBean.f_InstrumentType)

@@ -72,7 +72,7 @@ Public Class frmSearchWareHouse
             ' message shown below. The list is built only when field (0,2) is a positive
             ' count.
             If Convert.ToInt16(mobjRecordHelper.getField(0, 0)) = 0 Then
-                If CStr(mobjRecordHelper.getField(0, 2)).Trim.Length > 0 Then
+                If mobjRecordHelper.getField(0, 2).Trim.Length > 0 Then
                     If Convert.ToInt16(mobjRecordHelper.getField(0, 2).Trim) > 0 Then
                         Dim strLine As String
                         strLine = strLine.Substring(strLine.IndexOf("~"))

@@ -398,8 +398,8 @@ Partial Public Class frmSecurity
 
             ' Grows each array by three trailing Nothing entries before sending. For example, 10
             ' values become 13.
-            ReDim Preserve strCopyTypes(CInt(strCopyTypes.Length) + 2)
-            ReDim Preserve strCopyVals(CInt(strCopyVals.Length) + 2)
+            ReDim Preserve strCopyTypes(strCopyTypes.Length + 2)
+            ReDim Preserve strCopyVals(strCopyVals.Length + 2)
 
             Try
                 If txtSCID.Text.Trim() = "" Then

@@ -134,7 +134,7 @@ Partial Public Class frmSecurity
                     ' CLng throws if SCId is not numeric. The Catch below reports it and the
                     ' remaining steps still run.
                     Me.mlngSecurityId = CLng(item.SCId)
-                    Dim oScript As Utilities.Security = DirectCast(mobjUtilityScrip.GetScript(0, Me.mlngSecurityId, CType(CInt(Constants.General.MKT_EQUITY_VALUE), Integer)), Utilities.Security)
+                    Dim oScript As Utilities.Security = DirectCast(mobjUtilityScrip.GetScript(0, Me.mlngSecurityId, CInt(Constants.General.MKT_EQUITY_VALUE)), Utilities.Security)
                     If (Me.FetchAllData(oScript.ISIN, CStr(oScript.ExchangeId))) Then
 
                         Me.FillConrolsWithValues(tapSecurity.Controls, CType(NameValueIndexes.SecurityValueIndex, Integer), CType(NameValueIndexes.SecurityNameIndex, Integer))
