@@ -193,7 +193,7 @@ Public Class ArbitragePortfolioDetails
         Try
             If lstrAPID.Length > 0 Then
                 Dim lobjArbitragePortfolioDetails As New ArbitragePortfolioDetails
-                lobjArbitragePortfolioDetails.mintID = CInt(lstrAPID.ToString)
+                lobjArbitragePortfolioDetails.mintID = CInt(lstrAPID)
                 Return lobjArbitragePortfolioDetails.List
             Else
                 Return ListShared()

@@ -401,7 +401,7 @@ Partial Public Class frmPortfolioMapping
         llngCol = pobjListView.Items(0).SubItems.Count - 1
         ' A last row whose key cell is blank or missing, such as the Total row, is left out.
         If pobjListView.Items(llngRows).SubItems.Count >= llngCol Then
-            If pobjListView.Items(llngRows).SubItems(llngCol).Text.ToString.Trim = "" Then
+            If pobjListView.Items(llngRows).SubItems(llngCol).Text.Trim = "" Then
                 llngRows = llngRows - 1
             End If
         End If
