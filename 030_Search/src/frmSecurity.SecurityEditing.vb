@@ -49,7 +49,7 @@ Partial Public Class frmSecurity
                 objCtl.GetType().ToString() = TYPE_COMBO_BOX Then
                 ' Field names are derived from control names, so renaming a control renames the
                 ' field. A control name shorter than three characters makes Substring throw.
-                strDataString = strDataString & objCtl.Name.ToString().Substring(3) & _
+                strDataString = strDataString & objCtl.Name.Substring(3) & _
                        "|"
                 strHeaderString = strHeaderString & "|"
             End If
@@ -75,20 +75,20 @@ Partial Public Class frmSecurity
         For Each objCtl In pobjControls
             If objCtl.GetType().ToString() = TYPE_TEXT_BOX Then
                 pobjRecordHelper.setFieldByName(pintRecordNumber, _
-                   objCtl.Name.ToString().Substring(3), objCtl.Text.Trim, pintNameRow)
+                   objCtl.Name.Substring(3), objCtl.Text.Trim, pintNameRow)
             End If
 
             If objCtl.GetType().ToString() = TYPE_DATE_TIME_PICKER Then
-                pobjRecordHelper.setFieldByName(pintRecordNumber, objCtl.Name.ToString().Substring(3), _
+                pobjRecordHelper.setFieldByName(pintRecordNumber, objCtl.Name.Substring(3), _
                                      Format(CType(objCtl, DateTimePicker).Value, CUSTOM_DATE_FORMAT), pintNameRow)
             End If
 
             If objCtl.GetType().ToString() = TYPE_CHECK_BOX Then
                 If CType(objCtl, CheckBox).Checked Then
-                    pobjRecordHelper.setFieldByName(pintRecordNumber, objCtl.Name.ToString().Substring(3), _
+                    pobjRecordHelper.setFieldByName(pintRecordNumber, objCtl.Name.Substring(3), _
                                           "Y", pintNameRow)
                 Else
-                    pobjRecordHelper.setFieldByName(pintRecordNumber, objCtl.Name.ToString().Substring(3), _
+                    pobjRecordHelper.setFieldByName(pintRecordNumber, objCtl.Name.Substring(3), _
                                           "N", pintNameRow)
                 End If
             End If
@@ -409,7 +409,7 @@ Partial Public Class frmSecurity
                 End If
 
             Catch pobjException As Exception
-                MessageBox.Show(pobjException.Message.ToString(), Me.Text, MessageBoxButtons.OK, _
+                MessageBox.Show(pobjException.Message, Me.Text, MessageBoxButtons.OK, _
                                 MessageBoxIcon.Error)
                 ' The add and edit flags stay set after a failed call, so Save can be pressed
                 ' again with the same input.
@@ -422,7 +422,7 @@ Partial Public Class frmSecurity
             ' second part is shown as the message.
             strParts = strData.Split("|"c)
             If strParts(0) <> SUCCESS_FLAG Then
-                MessageBox.Show(strParts(1).ToString(), Me.Text, MessageBoxButtons.OK, MessageBoxIcon.Error)
+                MessageBox.Show(strParts(1), Me.Text, MessageBoxButtons.OK, MessageBoxIcon.Error)
                 Exit Sub
             End If
 
