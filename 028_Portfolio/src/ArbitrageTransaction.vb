@@ -38,8 +38,7 @@ Public Class ArbitrageTransaction
             Dim strAllValues As New ArrayList
             strAllnames.Add(ArbitragePortfolioDetails.f_ApId)
             strAllValues.Add(pstrId)
-            Dim lobjRecordhelper As RecordHelper = getRecordHelperShared(URL_List_ArbitrageTransaction, strAllnames, strAllValues)
-            Return lobjRecordhelper
+            Return getRecordHelperShared(URL_List_ArbitrageTransaction, strAllnames, strAllValues)
         Catch ex As Exception
             Throw
         End Try
@@ -57,8 +56,7 @@ Public Class ArbitrageTransaction
             strAllValues.Add(pstrCSVTokens)
             ' A server error comes back as an exception from getRecordHelperShared, not as a
             ' reply.
-            Dim lobjRecordhelper As RecordHelper = getRecordHelperShared(URL_List_Cash_And_FuturePrice, strAllnames, strAllValues)
-            Return lobjRecordhelper
+            Return getRecordHelperShared(URL_List_Cash_And_FuturePrice, strAllnames, strAllValues)
         Catch ex As Exception
             Throw
         End Try
