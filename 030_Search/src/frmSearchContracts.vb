@@ -413,7 +413,6 @@ Public Class frmSearchContracts
     ''' true and each condition is joined with AND.
     ''' </summary>
     Private Function GetSecurities(ByVal pintExchangeID As Integer, ByVal pstrSymbol As String, ByVal pstrSeries As String, Optional ByVal pstrBSEGroupName As String = "", Optional ByVal pstrCompanyName As String = "") As String
-        Dim lstrSQL As String
         Dim lblnIsTableExists As Boolean
         Dim lstrSelect As New Text.StringBuilder
         Dim lstrWhere As New Text.StringBuilder
@@ -514,9 +513,8 @@ Public Class frmSearchContracts
                 End If
 
                 lstrSelect.Append(lstrWhere)
-                lstrSQL = lstrSelect.ToString
 
-                Return lstrSQL
+                Return lstrSelect.ToString
             Else
                 Return Nothing
             End If
