@@ -32,7 +32,6 @@ Public Class InheritedList
         mntCopy.Visible = True
         'moved from form load
         Dim objAppReader As AppSettingsReader = New AppSettingsReader()
-        'Date :2008.02.19 Reason :  Resolve the BugNo:6245
         Try
             ' If the key is missing or is not an integer, mintAutoAdjust stays 0 and columns
             ' are never auto-sized.
@@ -55,7 +54,6 @@ Public Class InheritedList
 #End Region
     '-----------------------------------------------------------------
     ' Resolves the flickering happening when a listview is refreshed
-    'Reference---Bugzilla No:3672
     Private mblnStopFlicker As Boolean = False
     ''' <summary>
     ''' Rows whose area is left unerased while stopFlicker is on. Nothing means no row is
@@ -82,14 +80,12 @@ Public Class InheritedList
             mblnStopFlicker = Value
         End Set
     End Property
-    '---Reference---Bugzilla No:4437
     Public WriteOnly Property ItemToFreeze() As ListViewItem
         Set(ByVal Value As ListViewItem)
             mobjItemToFreeze = Value
 
         End Set
     End Property
-    '---Reference---Bugzilla No:4437
     Public WriteOnly Property LastItemToFreeze() As ListViewItem
         Set(ByVal Value As ListViewItem)
             mobjLastItem = Value
@@ -380,7 +376,6 @@ Public Class InheritedList
         End Set
     End Property
 
-    ' ###Change pertaining to bugzilla 1081.
     ' ###This is used to control  the BOLD font  Total row of the grid
     Private mblnTotalIncluded As Boolean
     Public Property TotalIncluded() As Boolean
@@ -426,7 +421,6 @@ Public Class InheritedList
 
                 mintNumberOfRecords = Convert.ToInt32(mobjRecordHelper.getField(0, 2))
                 mintNumberOfColumns = Convert.ToInt16(mobjRecordHelper.getField(0, 3))
-                ' ###Change pertaining to bugzilla 1081.
                 ' ###This is used to control  the BOLD font  Total row of the grid
                 If mobjRecordHelper.getRecord(0).Length > 4 Then
                     ' A blank totals field is rewritten as "-1" in the record, so the
@@ -578,7 +572,7 @@ Public Class InheritedList
                             Else
                                 Items(Items.Count - 1).SubItems.Add("")
                             End If
-                            '  Bug No : 0006973. Be Bold any 'total' and 'sub total (column) written to the blotter.
+                            '  Be Bold any 'total' and 'sub total (column) written to the blotter.
                             If mblnTotalIncluded AndAlso Items.Count - 1 = mintRowIndexOfTotals AndAlso Items(Items.Count - 1).SubItems(lintCol).Text <> "" Then
 
                                 ' Without this, the item-level font would override the bold
@@ -586,7 +580,6 @@ Public Class InheritedList
                                 Items(Items.Count - 1).UseItemStyleForSubItems = False
                                 Items(Items.Count - 1).SubItems(lintCol).Font = New Font(Items(Items.Count - 1).SubItems(lintCol).Font, FontStyle.Bold)
                             End If
-                            ' ... Bug No : 0006973. Coding ends here.
                         Next
                     End If
                 Next
@@ -598,7 +591,7 @@ Public Class InheritedList
         ' This runs after every fill, including when the Try exits early or fails.
         ApplyColorToListView()
     End Sub
-#Region "Bugzilla 2795"
+#Region "Column Headers"
     Public Function GetColumnHeaders() As String()
         If Not mobjRecordHelper Is Nothing Then
             Dim lstrActualData As String
@@ -724,7 +717,6 @@ Public Class InheritedList
             mobjMySortClass = New SortClass
             mobjMySortClass.column = e.Column
 
-            ' ###Change pertaining to bugzilla 1081.
             ' ###This is used to control  the BOLD font  Total row of the grid
             mobjMySortClass.TotalIncluded = mblnTotalIncluded
             mobjMySortClass.RowIndexOfTotals = mintRowIndexOfTotals
@@ -746,12 +738,12 @@ Public Class InheritedList
             If Not mobjColumnDetails Is Nothing Then
                 lstrDataType = mobjColumnDetails(e.Column).DataType
 
-                '  Bug No : 0006862. Be able to sort 'number'.
+                '  Be able to sort 'number'.
                 '  Handle different sorting type.
                 If lstrDataType = "N" Then
                     mobjMySortClass.Numeric = True
                 ElseIf lstrDataType = "A" Then
-                    '  Bug No : 0006862. Be able to sort characters.
+                    '  Be able to sort characters.
                 ElseIf lstrDataType = "D" Then
                     ' Sort by date
                     mobjMySortClass.Dates = True
@@ -774,7 +766,6 @@ Public Class InheritedList
                 e.NewValue = Windows.Forms.CheckState.Unchecked
             End If
         End If
-        ' Bug ID 6185 
         Dim lobjLVI As ListViewItem
         ' With checkboxes on and single selection, checking one row unchecks all the others,
         ' so they behave like radio buttons.
@@ -828,10 +819,8 @@ Public Class InheritedList
         End If
 
         lobjFrmSescreenFields = Nothing
-        '------Start of folloup no:3388-------------
         If lstrReturnVal <> "" Or lstrReturnVal = "NULL" Then
             RaiseEvent ColumnResizePositionComplete()
-            '-----------End of folloup no:3388---------------
         End If
     End Sub
 
@@ -906,7 +895,7 @@ Public Class InheritedList
         mntSaveSettings.Visible = mblnSaveSettings
         mntSelectColumns.Visible = mblnSelectColumns
         mntGetColumnsWidth.Visible = mblnGetColumnsWidth
-        mntSaveSettings.Visible = mblnSaveSettings         ' Bug ID 6185
+        mntSaveSettings.Visible = mblnSaveSettings
         mntSaveToTextFile.Visible = mblnSaveToTextFile
         mntCopy.Visible = True
 
@@ -1234,7 +1223,7 @@ Public Class InheritedList
 #End Region
 
 #End Region ' METHODS 
-    '  Bug No : 0006246. Be able to populate dialogues automatically by highlighting a row in a listbox.
+    '  Be able to populate dialogues automatically by highlighting a row in a listbox.
     ' Return the text of the selected row, for the selected column
     Public Function GetSelectedValue(ByVal pstrColumnHeader As String) As String
         Try
@@ -1271,7 +1260,7 @@ Public Class InheritedList
         Try
             ' -999 means no header matched.
             Dim lintSelectedColumnIndex As Integer = -999
-            '  Bug No : 0006246. Be able to populate selected values in dialogues.
+            '  Be able to populate selected values in dialogues.
             For Each lobjColumnHeader As ColumnHeader In Me.Columns
                 If lobjColumnHeader.Text.Trim.ToUpper = pstrColumnHeader.Trim.ToUpper OrElse lobjColumnHeader.Text.Trim.ToUpper = pstrAlternateNM.Trim.ToUpper Then
                     lintSelectedColumnIndex = lobjColumnHeader.Index
@@ -1288,7 +1277,7 @@ Public Class InheritedList
     Public Function GetColumnIndex(ByVal pstrColumnHeader As String) As Integer
         Try
             Dim lintSelectedColumnIndex As Integer = -999
-            '  Bug No : 0006246. Be able to populate selected values in dialogues.
+            '  Be able to populate selected values in dialogues.
             For Each lobjColumnHeader As ColumnHeader In Me.Columns
                 If lobjColumnHeader.Text.Trim.ToUpper = pstrColumnHeader.Trim.ToUpper Then
                     lintSelectedColumnIndex = lobjColumnHeader.Index
@@ -1302,7 +1291,7 @@ Public Class InheritedList
         End Try
     End Function
 
-    '  Bug No : 0006246. Be able to populate selected values in dialogues.
+    '  Be able to populate selected values in dialogues.
     ' Return the text of all the rows, for the selected column
     Public Function GetAllTheSelectedValues(ByVal pstrColumnHeader As String) As String()
         ' Despite the name, this returns a value for every row, not only the selected rows. An
@@ -1546,7 +1535,6 @@ Public Class InheritedList
         Private mDates As Boolean
         Private m_bAltSort As Boolean
 
-        ' ###Change pertaining to bugzilla 1081.
         ' ###This is used to control  the BOLD font  Total row of the grid
         Private mblnTotalIncluded As Boolean
         Private mintRowIndexOfTotals As Integer
@@ -1574,7 +1562,7 @@ Public Class InheritedList
             End Set
         End Property
 
-        '  Bug No : 0006862. Be able to sort 'number'.
+        '  Be able to sort 'number'.
         '  Handle different sorting type.
         Public Property Numeric() As Boolean
             Get
@@ -1608,7 +1596,6 @@ Public Class InheritedList
             End Set
         End Property
 
-        ' ###Change pertaining to bugzilla 1081.
         ' ###This is used to control  the BOLD font  Total row of the grid
         Public Property TotalIncluded() As Boolean
             Get
@@ -1634,7 +1621,6 @@ Public Class InheritedList
             Dim RetVal As Integer
             Dim lobjListViewItemX As ListViewItem = CType(x, ListViewItem)
             Dim lobjListViewItemY As ListViewItem = CType(y, ListViewItem)
-            ' ###Change pertaining to bugzilla 1081.
             ' ###This is used to control  the BOLD font  Total row of the grid
             If mblnTotalIncluded AndAlso mobjTotalsItem IsNot Nothing Then
                 ' The totals row sorts after every other item. It is found by reference,
@@ -1651,7 +1637,7 @@ Public Class InheritedList
             End If
             Try
                 If mNumeric Then
-                    '  Bug No : 0006862. Be able to sort 'number'.
+                    '  Be able to sort 'number'.
                     '  Handle different sorting type.
                     If CType(y, ListViewItem).SubItems(mColumn).Text = "" Or CType(y, ListViewItem).SubItems(mColumn).Text Is Nothing Or CType(x, ListViewItem).SubItems(mColumn).Text = "" _
                       Or CType(x, ListViewItem).SubItems(mColumn).Text Is Nothing Then
