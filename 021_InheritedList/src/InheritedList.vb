@@ -1639,62 +1639,62 @@ Public Class InheritedList
                 If mNumeric Then
                     '  Be able to sort 'number'.
                     '  Handle different sorting type.
-                    If CType(y, ListViewItem).SubItems(mColumn).Text = "" Or CType(y, ListViewItem).SubItems(mColumn).Text Is Nothing Or CType(x, ListViewItem).SubItems(mColumn).Text = "" _
-                      Or CType(x, ListViewItem).SubItems(mColumn).Text Is Nothing Then
+                    If lobjListViewItemY.SubItems(mColumn).Text = "" Or lobjListViewItemY.SubItems(mColumn).Text Is Nothing Or lobjListViewItemX.SubItems(mColumn).Text = "" _
+                      Or lobjListViewItemX.SubItems(mColumn).Text Is Nothing Then
                         ' If either cell is empty, the method returns 0 and the two items are
                         ' treated as equal.
                         Return RetVal
                     Else
                         If (m_bAltSort) Then
-                            If (Convert.ToDouble(CType(y, ListViewItem).SubItems(mColumn).Text) = Convert.ToDouble(CType(x, ListViewItem).SubItems(mColumn).Text)) Then
+                            If (Convert.ToDouble(lobjListViewItemY.SubItems(mColumn).Text) = Convert.ToDouble(lobjListViewItemX.SubItems(mColumn).Text)) Then
                                 Return 0
                             End If
 
-                            If (Convert.ToDouble(CType(y, ListViewItem).SubItems(mColumn).Text) > Convert.ToDouble(CType(x, ListViewItem).SubItems(mColumn).Text)) Then
+                            If (Convert.ToDouble(lobjListViewItemY.SubItems(mColumn).Text) > Convert.ToDouble(lobjListViewItemX.SubItems(mColumn).Text)) Then
                                 Return -1
                             End If
 
-                            If (Convert.ToDouble(CType(y, ListViewItem).SubItems(mColumn).Text) < Convert.ToDouble(CType(x, ListViewItem).SubItems(mColumn).Text)) Then
+                            If (Convert.ToDouble(lobjListViewItemY.SubItems(mColumn).Text) < Convert.ToDouble(lobjListViewItemX.SubItems(mColumn).Text)) Then
                                 Return 1
                             End If
                         Else
                             ' With AltSort off, the numeric order is descending: x is placed
                             ' after y when y is larger. AltSort reverses this to ascending.
-                            If (Convert.ToDouble(CType(y, ListViewItem).SubItems(mColumn).Text) = Convert.ToDouble(CType(x, ListViewItem).SubItems(mColumn).Text)) Then
+                            If (Convert.ToDouble(lobjListViewItemY.SubItems(mColumn).Text) = Convert.ToDouble(lobjListViewItemX.SubItems(mColumn).Text)) Then
                                 Return 0
                             End If
 
-                            If (Convert.ToDouble(CType(y, ListViewItem).SubItems(mColumn).Text) > Convert.ToDouble(CType(x, ListViewItem).SubItems(mColumn).Text)) Then
+                            If (Convert.ToDouble(lobjListViewItemY.SubItems(mColumn).Text) > Convert.ToDouble(lobjListViewItemX.SubItems(mColumn).Text)) Then
                                 Return 1
                             End If
 
-                            If (Convert.ToDouble(CType(y, ListViewItem).SubItems(mColumn).Text) < Convert.ToDouble(CType(x, ListViewItem).SubItems(mColumn).Text)) Then
+                            If (Convert.ToDouble(lobjListViewItemY.SubItems(mColumn).Text) < Convert.ToDouble(lobjListViewItemX.SubItems(mColumn).Text)) Then
                                 Return -1
                             End If
                         End If
                     End If
                 Else
                     If mDates Then
-                        If CType(y, ListViewItem).SubItems(mColumn).Text = "" Or CType(y, ListViewItem).SubItems(mColumn).Text Is Nothing Or CType(x, ListViewItem).SubItems(mColumn).Text = "" _
-                        Or CType(x, ListViewItem).SubItems(mColumn).Text Is Nothing Then
+                        If lobjListViewItemY.SubItems(mColumn).Text = "" Or lobjListViewItemY.SubItems(mColumn).Text Is Nothing Or lobjListViewItemX.SubItems(mColumn).Text = "" _
+                        Or lobjListViewItemX.SubItems(mColumn).Text Is Nothing Then
                             Return RetVal
                         Else
                             ' Dates are compared as plain text, so the order is chronological
                             ' only when the text sorts that way. Without AltSort the order is
                             ' descending, and with AltSort it is ascending.
                             If (m_bAltSort) Then
-                                Return String.Compare(CType(x, ListViewItem).SubItems(mColumn).Text, CType(y, ListViewItem).SubItems(mColumn).Text)
+                                Return String.Compare(lobjListViewItemX.SubItems(mColumn).Text, lobjListViewItemY.SubItems(mColumn).Text)
                             Else
-                                Return String.Compare(CType(y, ListViewItem).SubItems(mColumn).Text, CType(x, ListViewItem).SubItems(mColumn).Text)
+                                Return String.Compare(lobjListViewItemY.SubItems(mColumn).Text, lobjListViewItemX.SubItems(mColumn).Text)
                             End If
                         End If
                     Else
                         ' Text columns are ascending by default and descending with AltSort.
                         ' This is the opposite of the default for numbers and dates.
                         If (m_bAltSort) Then
-                            Return String.Compare(CType(y, ListViewItem).SubItems(mColumn).Text, CType(x, ListViewItem).SubItems(mColumn).Text)
+                            Return String.Compare(lobjListViewItemY.SubItems(mColumn).Text, lobjListViewItemX.SubItems(mColumn).Text)
                         Else
-                            Return String.Compare(CType(x, ListViewItem).SubItems(mColumn).Text, CType(y, ListViewItem).SubItems(mColumn).Text)
+                            Return String.Compare(lobjListViewItemX.SubItems(mColumn).Text, lobjListViewItemY.SubItems(mColumn).Text)
                         End If
                     End If
                 End If
