@@ -543,7 +543,7 @@ Public Class frmScreenFields
                 ' Values are copied from the fetched row at the same position, not the one with
                 ' the same SFId. Any field not overwritten below keeps that row's value.
                 If mintNumberOfRecords > lintLCount Then
-                    strParameterValues(lintLCount * lintTotalFields + lintColCol) = CStr(mobjRecordHelper.getField(lintLCount + 1, lintColCol))
+                    strParameterValues(lintLCount * lintTotalFields + lintColCol) = mobjRecordHelper.getField(lintLCount + 1, lintColCol)
                 End If
             Next lintColCol
             If lintLCount <= mintNumberOfRecords Then
@@ -552,8 +552,8 @@ Public Class frmScreenFields
                 strParameterValues(lintLCount * lintTotalFields + UserScreenFields.USFSCRID) = CStr(mlngScreenId)
                 ' The position is the item's place among checked items in the current list order,
                 ' so Up and Down moves decide the saved order.
-                strParameterValues(lintLCount * lintTotalFields + UserScreenFields.USFPosition) = CInt(lintLCount)
-                strParameterValues(lintLCount * lintTotalFields + UserScreenFields.USFFIELD3) = CInt(Me.GetWidth(Me.lvwScreenFields.Items(Me.lvwScreenFields.CheckedIndices(lintLCount)).SubItems(2).Text))
+                strParameterValues(lintLCount * lintTotalFields + UserScreenFields.USFPosition) = lintLCount
+                strParameterValues(lintLCount * lintTotalFields + UserScreenFields.USFFIELD3) = Me.GetWidth(Me.lvwScreenFields.Items(Me.lvwScreenFields.CheckedIndices(lintLCount)).SubItems(2).Text)
                 ' An empty id marks a row to be inserted. Its width then comes from the list's
                 ' hidden Width column.
                 If strParameterValues(lintLCount * lintTotalFields + UserScreenFields.USFID).Trim().Length = 0 Then
@@ -585,7 +585,7 @@ Public Class frmScreenFields
                 Else
                     ' A blank display name gets position 0 and width 10.
                     strParameterValues(lintLCount * lintTotalFields + UserScreenFields.USFPosition) = 0
-                    strParameterValues(lintLCount * lintTotalFields + UserScreenFields.USFFIELD3) = CInt(10)
+                    strParameterValues(lintLCount * lintTotalFields + UserScreenFields.USFFIELD3) = 10
                 End If
                 ''Ended the code to set the order of the columns
             End If
@@ -599,8 +599,8 @@ Public Class frmScreenFields
                 strParameterNames(lintLCount * lintTotalFields + lintColCol) = mstrSaveParameterNames(lintColCol) & lintLCount
                 strParameterValues(lintLCount * lintTotalFields + lintColCol) = ""
             Next lintColCol
-            strParameterValues(lintLCount * lintTotalFields) = CStr(mobjRecordHelper.getField(lintLCount + 1, 0))
-            strParameterValues(lintLCount * lintTotalFields + (lintTotalFields - 1)) = CStr(mobjRecordHelper.getField(lintLCount + 1, (lintTotalFields - 1)))
+            strParameterValues(lintLCount * lintTotalFields) = mobjRecordHelper.getField(lintLCount + 1, 0)
+            strParameterValues(lintLCount * lintTotalFields + (lintTotalFields - 1)) = mobjRecordHelper.getField(lintLCount + 1, (lintTotalFields - 1))
         Next lintLCount
 
         ' The upper bound n*fields+2 leaves three slots after the rows, so Length - 3 is n*fields,
@@ -608,9 +608,9 @@ Public Class frmScreenFields
         ' slots, and the count sits at index 60.
         strParameterNames(strParameterNames.Length - 3) = ScreenConstants.PARAMROWCOUNT
         If lintTotalItemsSelected > mintNumberOfShowRecords Then
-            strParameterValues(strParameterNames.Length - 3) = CInt(lintTotalItemsSelected)
+            strParameterValues(strParameterNames.Length - 3) = lintTotalItemsSelected
         Else
-            strParameterValues(strParameterNames.Length - 3) = CInt(mintNumberOfShowRecords)
+            strParameterValues(strParameterNames.Length - 3) = mintNumberOfShowRecords
         End If
 
         If mblnFetchNSaveToLDB Then
