@@ -17,8 +17,8 @@ Partial Public Class ContractMargin
 
     Private Sub btnSelectContract_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnSelectContract.Click
         Try
-            Dim mintExchangeId As Integer = CInt(mobjUtilityEMS.GetExchangeId(CStr(cboCMEXID.Text)))
-            Dim mintMarketId As Integer = CInt(mobjUtilityEMS.GetMarketId(CStr(cboCMMarketId.Text)))
+            Dim mintExchangeId As Integer = CInt(mobjUtilityEMS.GetExchangeId(cboCMEXID.Text))
+            Dim mintMarketId As Integer = CInt(mobjUtilityEMS.GetMarketId(cboCMMarketId.Text))
             ' Equity is rejected here because securities are picked through the security button;
             ' an id of 0 means no exchange or market is chosen.
             If mintExchangeId = 0 Or mintMarketId = 0 Or mintMarketId = General.MKT_EQUITY_VALUE Then
@@ -268,12 +268,12 @@ Partial Public Class ContractMargin
 
 
     Private Sub cboCMEXID_SelectedIndexChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cboCMEXID.SelectedIndexChanged
-        Me.ctlContractSelector.SetExchangeMarket(mobjUtilityEMS.GetExchangeId(CStr(Me.cboCMEXID.Text).Trim), mobjUtilityEMS.GetMarketId(CStr(Me.cboCMMarketId.Text).Trim))
+        Me.ctlContractSelector.SetExchangeMarket(mobjUtilityEMS.GetExchangeId(Me.cboCMEXID.Text.Trim), mobjUtilityEMS.GetMarketId(Me.cboCMMarketId.Text.Trim))
 
         ' With no exchange chosen the expiry dates are not fetched.
         If Me.cboCMEXID.Text <> "" Then
             Me.ctlContractSelector.ExpiryDates = mobjUtilityScript.FetchScriptExpiryDates( _
-                                             mobjUtilityEMS.GetExchangeId(CStr(Me.cboCMEXID.Text).Trim), "")
+                                             mobjUtilityEMS.GetExchangeId(Me.cboCMEXID.Text.Trim), "")
         End If
 
         ' This runs after the selector update and may reset the market and segment combos.

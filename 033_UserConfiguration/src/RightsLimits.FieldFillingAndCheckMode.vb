@@ -111,7 +111,7 @@ Partial Public Class RightsLimits
         Else
             ' Market ids are compared as strings, so this follows text order, not numeric order.
             ' With a segment id above 0 the contract details come from the selector.
-            If CStr(mobjUtilityEMS.GetMarketId(cboRLMarket.Text)) > CStr(MKT_EQUITY_VALUE) AndAlso CDbl(mobjUtilityEMS.GetSegmentId(CStr(cboRLSegment.Text))) > 0 Then
+            If CStr(mobjUtilityEMS.GetMarketId(cboRLMarket.Text)) > CStr(MKT_EQUITY_VALUE) AndAlso CDbl(mobjUtilityEMS.GetSegmentId(cboRLSegment.Text)) > 0 Then
                 txtRLInstrumentName.Text = ctlContractSelector.InstrumentName
                 ' "-1" from the selector means no strike price, and it is shown as blank.
                 If (Me.ctlContractSelector.DisplayStrikePrice = "-1") Then
@@ -129,7 +129,7 @@ Partial Public Class RightsLimits
                 Else
                     txtRLExpiryDate.Text = ""
                 End If
-            ElseIf CStr(mobjUtilityEMS.GetMarketId(cboRLMarket.Text)) > CStr(MKT_EQUITY_VALUE) AndAlso CDbl(mobjUtilityEMS.GetSegmentId(CStr(cboRLSegment.Text))) = 0 Then
+            ElseIf CStr(mobjUtilityEMS.GetMarketId(cboRLMarket.Text)) > CStr(MKT_EQUITY_VALUE) AndAlso CDbl(mobjUtilityEMS.GetSegmentId(cboRLSegment.Text)) = 0 Then
                 txtRLInstrumentName.Text = ""
                 txtRLExpiryDate.Text = ""
                 txtRLStrikePrice.Text = ""

@@ -457,7 +457,7 @@ Public Class UserConfigurationDetails
                 End If
                 If lobjControl.GetType.ToString = Constants.General.TYPE_DATE_TIME_PICKER Then
                     lobjDatapicker = CType(lobjControl, DateTimePicker)
-                    SetDateControlValue(lobjDatapicker, CType(mobjRecordHelper.getFieldByName(Constants.General.ROW_DATA_START, lobjControl.Name.Substring(3)), String))
+                    SetDateControlValue(lobjDatapicker, mobjRecordHelper.getFieldByName(Constants.General.ROW_DATA_START, lobjControl.Name.Substring(3)))
                     lobjControl = lobjDatapicker
                 End If
                 If lobjControl.GetType.ToString = Constants.General.TYPE_CHECK_BOX Then
@@ -738,7 +738,7 @@ Public Class UserConfigurationDetails
                 If mblnUseAcceptButton Then
                     ParentForm.AcceptButton = btnSave
                 End If
-            ElseIf CType(CType(ParentForm.AcceptButton, Button).Handle, IntPtr).ToInt32 = CType(btnSave.Handle, IntPtr).ToInt32 Then
+            ElseIf CType(ParentForm.AcceptButton, Button).Handle.ToInt32 = btnSave.Handle.ToInt32 Then
                 If Not mblnUseAcceptButton Then
                     ParentForm.AcceptButton = Nothing
                 End If

@@ -272,7 +272,7 @@ Module modGeneralUtility
 
         ' A new manager is created on every call, so calling twice on one container builds a
         ' second manager.
-        dockmanger = New DockingManager(CType(pobjContainerControl, ContainerControl), Crownwood.Magic.Common.VisualStyle.Office2007)
+        dockmanger = New DockingManager(pobjContainerControl, Crownwood.Magic.Common.VisualStyle.Office2007)
         If Not pobjInnerControl Is Nothing Then
             dockmanger.InnerControl = pobjInnerControl
         End If
