@@ -830,7 +830,7 @@ Public Class ScreenSQL
     End Function
 
     Private Function GetDataString(ByRef pobjDatabaseConn As SqlConnection) As String
-        Dim lValueMarClose As String
+        Dim lstrSumRow As String
         Dim lobjCmd As SqlCommand
         Dim lobjDataReader As SqlDataReader
         Dim lobjNewRow As DataRow
@@ -1050,22 +1050,22 @@ Public Class ScreenSQL
                     lobjStringBuilder.Append("~")
 
                     For llngCounter = 0 To mobjUserScreenFieldsColl.Count - 1
-                        If lValueMarClose IsNot Nothing Then
-                            lValueMarClose = lValueMarClose & "|"
+                        If lstrSumRow IsNot Nothing Then
+                            lstrSumRow = lstrSumRow & "|"
                         Else
-                            lValueMarClose = lValueMarClose & ""
+                            lstrSumRow = lstrSumRow & ""
                         End If
 
                         If larrSumRowDataAgg(llngCounter) Is Nothing Then
-                            lValueMarClose = lValueMarClose & ""
+                            lstrSumRow = lstrSumRow & ""
                         ElseIf larrSumRowAvgPos(llngCounter) Then 'Whether it is average
-                            lValueMarClose = lValueMarClose & Convert.ToDouble(FormatNumber(CDbl(larrSumRowDataAgg(llngCounter)) / larrSumRowAvgCnt(llngCounter), 4))
+                            lstrSumRow = lstrSumRow & Convert.ToDouble(FormatNumber(CDbl(larrSumRowDataAgg(llngCounter)) / larrSumRowAvgCnt(llngCounter), 4))
                         Else
 
                             If larrSumRowDataAgg(llngCounter).ToString = "" OrElse larrSumRowDataAgg(llngCounter).ToString = "0" Then
-                                lValueMarClose = lValueMarClose & "0"
+                                lstrSumRow = lstrSumRow & "0"
                             Else
-                                lValueMarClose = lValueMarClose & larrSumRowDataAgg(llngCounter)
+                                lstrSumRow = lstrSumRow & larrSumRowDataAgg(llngCounter)
                             End If
 
                         End If
@@ -1073,7 +1073,7 @@ Public Class ScreenSQL
 
                     mintDataRows += 1
 
-                    lobjStringBuilder.Append(lValueMarClose)
+                    lobjStringBuilder.Append(lstrSumRow)
 
                 End If
 
