@@ -788,7 +788,7 @@ Public Class Screen
     Dim lobjUSFID As Object
     Dim lstrCommand As String
     Try
-      Dim lstrHardDeleteUSF As String
+      Dim lstrSelectUSFId As String
       lobjRecordHelper = New RecordHelper(pstrUSFRecords)
       If lobjRecordHelper.getField(0, 2).Trim.Length = 0 Then
         lintRecordCount = 0
@@ -800,9 +800,9 @@ Public Class Screen
       lobjUpdateUserScreenFields.CommandText = " DELETE FROM " & Constants.General.TABLE_USER_SCREEN_FIELDS & " WHERE " & Constants.UserScreenFieldBean.f_ScrId & " = " & Me.mintScreenId
       lobjUpdateUserScreenFields.ExecuteNonQuery()
       Try
-        lstrHardDeleteUSF = " SELECT Max(" & Constants.UserScreenFieldBean.f_Id & ")" & " FROM " & Constants.General.TABLE_USER_SCREEN_FIELDS
+        lstrSelectUSFId = " SELECT Max(" & Constants.UserScreenFieldBean.f_Id & ")" & " FROM " & Constants.General.TABLE_USER_SCREEN_FIELDS
         lobjUpdateUserScreenFields = mobjUserScreenFieldsConn.CreateCommand
-        lobjUpdateUserScreenFields.CommandText = lstrHardDeleteUSF
+        lobjUpdateUserScreenFields.CommandText = lstrSelectUSFId
         lobjUSFID = lobjUpdateUserScreenFields.ExecuteScalar
         If lobjUSFID Is System.DBNull.Value Then
           lobjUSFID = 0
