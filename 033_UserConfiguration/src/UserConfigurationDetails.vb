@@ -485,7 +485,7 @@ Public Class UserConfigurationDetails
     Private Sub btnSave_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles btnSave.Click
         Dim larrColumn() As String
         Dim larrData() As String
-        Dim lobjECGenerate As RecordHelper
+        Dim lobjResultHelper As RecordHelper
         Dim lstrResult As String
 
         ' A fresh blank record is built only when there is no loaded row. Otherwise the record
@@ -513,11 +513,11 @@ Public Class UserConfigurationDetails
             MessageBox.Show(ex.Message, mobjGetControlParent.Text, MessageBoxButtons.OK, MessageBoxIcon.Error)
             Return
         End Try
-        lobjECGenerate = New RecordHelper(lstrResult)
+        lobjResultHelper = New RecordHelper(lstrResult)
         ' Field (0, 0) is the status, and 0 means success. Field (0, 1) holds the server's
         ' message, which is shown either way.
-        If lobjECGenerate.getField(0, 0) = 0 Then
-            MessageBox.Show(lobjECGenerate.getField(0, 1).ToString, GUI.Constants.MY_TITLE, MessageBoxButtons.OK, MessageBoxIcon.Information)
+        If lobjResultHelper.getField(0, 0) = 0 Then
+            MessageBox.Show(lobjResultHelper.getField(0, 1).ToString, GUI.Constants.MY_TITLE, MessageBoxButtons.OK, MessageBoxIcon.Information)
             ResetControls(Me.Controls)
             ' When opened from another form, the host form is closed, the caller is shown again
             ' and its list is refreshed. Otherwise the panel reloads the same configuration.
@@ -534,7 +534,7 @@ Public Class UserConfigurationDetails
                 SetUserConfigurationDetails()
             End If
         Else
-            MessageBox.Show(lobjECGenerate.getField(0, 1).ToString, GUI.Constants.MY_TITLE, MessageBoxButtons.OK, MessageBoxIcon.Information)
+            MessageBox.Show(lobjResultHelper.getField(0, 1).ToString, GUI.Constants.MY_TITLE, MessageBoxButtons.OK, MessageBoxIcon.Information)
         End If
 
     End Sub
