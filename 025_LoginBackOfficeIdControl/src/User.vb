@@ -460,7 +460,7 @@ Public Class User
     Public Shared Function GetMAXUserIdUnderThisOwner(ByRef pobjConnection As Finisar.SQLite.SQLiteConnection) As Long
         Dim pobjCommand As Finisar.SQLite.SQLiteCommand
         Dim pobjResult As Object
-        Dim strResultantSymbol As String
+        Dim strMaxUserId As String
         Dim plstrQuery As New StringBuilder
 
         Try
@@ -471,17 +471,17 @@ Public Class User
             ' An empty table gives NULL from MAX, which becomes 0. Any error also gives 0, so 0
             ' means either no users or a failed read. For example, ids 5 and 9 give 9.
             If pobjResult Is DBNull.Value Then
-                strResultantSymbol = CStr(0)
+                strMaxUserId = CStr(0)
             Else
-                strResultantSymbol = CStr(pobjResult)
+                strMaxUserId = CStr(pobjResult)
             End If
         Catch ex As Exception
-            strResultantSymbol = CStr(0)
+            strMaxUserId = CStr(0)
         Finally
             If Not (pobjCommand Is Nothing) Then pobjCommand.Dispose()
             pobjCommand = Nothing
         End Try
-        Return Long.Parse(strResultantSymbol)
+        Return Long.Parse(strMaxUserId)
     End Function
 
     ''' <summary>
