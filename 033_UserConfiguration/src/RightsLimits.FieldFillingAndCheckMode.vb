@@ -254,7 +254,7 @@ Partial Public Class RightsLimits
 
     Public Sub CheckMode()
         Dim pstrKey(3), pstrValue(3) As String
-        Dim pstrDesk As String
+        Dim pstrSegment As String
         Dim strResult As String
         Me.ResetControls(Controls, True)
         ctlContractSelector.BackColor = Me.BackColor
@@ -330,9 +330,9 @@ Partial Public Class RightsLimits
             ' Must run before FillintoUserControl, which reads the text boxes filled here.
             FillControlsWithValues()
             FillintoUserControl()
-            pstrDesk = mobjRecordHelper.getFieldByName(ROW_DATA_START, RightLimitBean.f_Segment)
+            pstrSegment = mobjRecordHelper.getFieldByName(ROW_DATA_START, RightLimitBean.f_Segment)
             ' A segment of "1", or no segment, leaves contract selection disabled.
-            If (pstrDesk = "1") Or (pstrDesk = "") Then
+            If (pstrSegment = "1") Or (pstrSegment = "") Then
                 Me.ctlContractSelector.Enabled = False
                 Me.btnClearContract.Enabled = False
                 Me.btnSelectContract.Enabled = False
