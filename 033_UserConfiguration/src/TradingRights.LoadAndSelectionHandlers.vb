@@ -329,7 +329,7 @@ Partial Public Class TradingRights
                 ' Window handles are compared to tell whether the form's AcceptButton is this
                 ' control's btnSave. Only then is it removed, so an accept button set by another
                 ' control stays. The cast throws if the AcceptButton is not a Button.
-                If (CType(CType(Me.ParentForm.AcceptButton, Button).Handle, IntPtr).ToInt32 = Me.btnSave.Handle.ToInt32) Then
+                If (CType(Me.ParentForm.AcceptButton, Button).Handle.ToInt32 = Me.btnSave.Handle.ToInt32) Then
                     If mblnUseAcceptButton = False Then
                         Me.ParentForm.AcceptButton = Nothing
                     End If
@@ -341,7 +341,7 @@ Partial Public Class TradingRights
             Else
                 ' Same handle check as for AcceptButton, applied to btnCancel and the form's
                 ' CancelButton.
-                If (CType(CType(Me.ParentForm.CancelButton, Button).Handle, IntPtr).ToInt32 = Me.btnCancel.Handle.ToInt32) Then
+                If (CType(Me.ParentForm.CancelButton, Button).Handle.ToInt32 = Me.btnCancel.Handle.ToInt32) Then
                     If mblnUseCancelButton = False Then
                         Me.ParentForm.CancelButton = Nothing
                     End If
