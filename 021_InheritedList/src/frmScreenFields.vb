@@ -186,7 +186,7 @@ Public Class frmScreenFields
     Private Sub frmScreenFields_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Load
         ' Screen 86 reads its columns from the live grid and saves to a per-user file instead of
         ' the server or local database.
-        If Me.mlngScreenId = 86 Then
+        If Me.mlngScreenId = ScreenConstants.SCREEN_LIST_NETPOSITION Then
             mobjMandatoryCols4NetPos = New ArrayList()
             mobjMandatoryCols4NetPos.Add("Select")
             mobjMandatoryCols4NetPos.Add("Symbol")
@@ -662,7 +662,7 @@ Public Class frmScreenFields
     Private Sub btnSave_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnSave.Click
         Dim mstrResponse As String
         Dim lintCnt As Integer
-        If mlngScreenId = 86 Then
+        If mlngScreenId = ScreenConstants.SCREEN_LIST_NETPOSITION Then
             For lintCnt = 0 To Me.lvwScreenFields.Items.Count - 1
                 ' The hidden order column is rewritten with the list index, so the file order
                 ' follows the list order after Up and Down moves.
@@ -686,7 +686,7 @@ Public Class frmScreenFields
     Private Sub lvwScreenFields_ItemCheck(ByVal sender As Object, ByVal e As System.Windows.Forms.ItemCheckEventArgs) Handles lvwScreenFields.ItemCheck
         Dim mstrSFId As String
 
-        If mlngScreenId <> 86 Then
+        If mlngScreenId <> ScreenConstants.SCREEN_LIST_NETPOSITION Then
             mstrSFId = lvwScreenFields.Items(e.Index).SubItems(2).Text
             ' Setting e.NewValue is what keeps a non-removable field checked.
             If IsRemovable(mstrSFId) = False Then
@@ -695,7 +695,7 @@ Public Class frmScreenFields
                     e.NewValue = CheckState.Checked
                 End If
             End If
-        ElseIf mlngScreenId = 86 Then
+        ElseIf mlngScreenId = ScreenConstants.SCREEN_LIST_NETPOSITION Then
             ' Following IF condition checks if the FieldsPresent in MandatoyFieldArray should be made uncheck or not.
             mstrSFId = Me.lvwScreenFields.Items(e.Index).SubItems(1).Text
             ' Mandatory columns are matched by exact header text and cannot be unchecked once
@@ -744,7 +744,7 @@ Public Class frmScreenFields
     ''' </summary>
     Public Function PersistInformation(ByRef pobjColumnHeader As ListView.ColumnHeaderCollection) As String
         Dim mstrMsg As String
-        If Me.mlngScreenId <> 86 Then
+        If Me.mlngScreenId <> ScreenConstants.SCREEN_LIST_NETPOSITION Then
             Try
                 LoadScreenFields()
             Catch objExc As Exception

@@ -1980,7 +1980,7 @@ Public Class ScreenSQL
 
                     For lintCounter = 0 To lintCount - 1
                         lobjScreenField = CType(mobjScreenFieldsColl(lintCounter), ScreenField)
-                        If lobjScreenField.IsDefault() OrElse (mintScreenId = "86") Then
+                        If lobjScreenField.IsDefault() OrElse (mintScreenId = Constants.ScreenConstants.SCREEN_LIST_NETPOSITION) Then
                             lstrUserScreenFieldsInsertCommand = GetUserScreenFieldsInsertCommand(lobjScreenField)
                             Try
                                 lobjCommand.CommandText = lstrUserScreenFieldsInsertCommand
