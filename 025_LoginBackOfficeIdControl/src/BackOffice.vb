@@ -520,9 +520,9 @@ Public Class BackOffice
         ' Codes below 32 or above 127 are ignored, except 8 (Backspace). Up (38) and Down (40)
         ' fall inside that range, so they reach the next branch and open the list instead of
         ' searching.
-        If (e.KeyValue < 32 OrElse e.KeyValue > 127) AndAlso e.KeyValue <> 8 Then  'default enter key do works in windows form
+        If (e.KeyValue < 32 OrElse e.KeyValue > 127) AndAlso e.KeyValue <> Keys.Back Then  'default enter key do works in windows form
             Return
-        ElseIf e.KeyValue = 38 OrElse e.KeyValue = 40 Then
+        ElseIf e.KeyValue = Keys.Up OrElse e.KeyValue = Keys.Down Then
             ' The list shows 10 rows and is 300 pixels wide, even when the control is narrower.
             cboBackOfficeId.MaxDropDownItems = 10
             cboBackOfficeId.DropDownWidth = 300
