@@ -188,10 +188,7 @@ Public Class ScreenSQL
         End Function
 
         Private Shared Function ReplaceSQLConvertFunctionForSqlite(ByVal pstrString As String) As String
-            Dim lstrTemp As String
-
-            lstrTemp = ReplaceConvertForSqlite(pstrString)
-            Return lstrTemp
+            Return ReplaceConvertForSqlite(pstrString)
         End Function
 
         Private Shared Function ReplaceConvertForSqlite(ByVal pstrString As String) As String
