@@ -396,7 +396,6 @@ Partial Public Class TradingRights
         Dim strRecords() As String
         Dim strcolValues() As String
         Dim strResponseArray() As String
-        Dim objNewException As System.Exception
 
         'Validation checks for the Trading Rights
 
@@ -508,8 +507,7 @@ Partial Public Class TradingRights
                 End If
 
             Catch ex As System.Exception
-                objNewException = ex
-                MessageBox.Show(objNewException.Message, mobjGetControlParent.Text, MessageBoxButtons.OK, MessageBoxIcon.Error)
+                MessageBox.Show(ex.Message, mobjGetControlParent.Text, MessageBoxButtons.OK, MessageBoxIcon.Error)
                 Exit Sub
             End Try
 
@@ -599,15 +597,13 @@ Partial Public Class TradingRights
         Dim strRecords(3) As String
         Dim strValues(3) As String
         Dim strResponse As String
-        Dim objNewException As System.Exception
         strRecords(0) = Constants.TradingRights.f_Id
         strValues(0) = pintTRGId
 
         Try
             strResponse = mobjGetDataFromServer.GetDataFromServer(Constants.TradingRights.SERVLET_NAME_PRE_EDIT_TRADING_RIGHT, strRecords, strValues, False, Nothing)
         Catch ex As System.Exception
-            objNewException = ex
-            MessageBox.Show(objNewException.Message, mobjGetControlParent.Text, MessageBoxButtons.OK, MessageBoxIcon.Error)
+            MessageBox.Show(ex.Message, mobjGetControlParent.Text, MessageBoxButtons.OK, MessageBoxIcon.Error)
             mobjRecordHelper = Nothing
             Exit Sub
         End Try
