@@ -438,7 +438,7 @@ Public Class MarkToMarket
             ' Setting Text selects the matching 1-5 item and raises
             ' cboWarningPercentage_SelectedIndexChanged, which builds and fills the warning boxes.
             ' mstrWarningPercentage must already be set above, because the boxes read it.
-            cboWarningPercentage.Text = CInt(mintWarningLevels)
+            cboWarningPercentage.Text = mintWarningLevels
         Else
             MessageBox.Show(mobjRecordHelper.getField(0, 1), "MarkToMarket", MessageBoxButtons.OK, MessageBoxIcon.Error)
         End If

@@ -337,8 +337,8 @@ Partial Public Class RightsLimits
             If colProfile.Count > 0 Then
                 objProfile = colProfile.Item(1)
                 mblnFillingFromSearch = True
-                txtUSProfileId.Text = CType(objProfile, SearchedProfile).ProfileName
-                txtRLPFID.Text = CType(objProfile, SearchedProfile).ProfileId
+                txtUSProfileId.Text = objProfile.ProfileName
+                txtRLPFID.Text = objProfile.ProfileId
                 mblnFillingFromSearch = False
             End If
         End If
