@@ -25,7 +25,7 @@ Public Class LocalDbUtilitySQL
             ElseIf pobjValue.GetType Is GetType(System.Int16) Or pobjValue.GetType Is GetType(System.Int32) Or pobjValue.GetType Is GetType(System.Int64) Then
                 Return CStr(pobjValue)
             ElseIf pobjValue.GetType Is GetType(System.DateTime) Then
-                Return CStr(" '" & CDate(pobjValue).ToString(DATE_FORMAT, System.Globalization.CultureInfo.InvariantCulture) & "' ")
+                Return " '" & CDate(pobjValue).ToString(DATE_FORMAT, System.Globalization.CultureInfo.InvariantCulture) & "' "
             ElseIf pobjValue.GetType Is GetType(System.Boolean) Then
                 Return If(CBool(pobjValue), "1", "0")
             Else

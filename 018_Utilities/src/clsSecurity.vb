@@ -96,7 +96,7 @@
             Return mintExchangeId
         End Get
         Set(ByVal Value As Int32)
-            mintExchangeId = CType(Value, Int32)
+            mintExchangeId = Value
 
         End Set
     End Property
@@ -106,7 +106,7 @@
             Return mintMarketId
         End Get
         Set(ByVal Value As Int32)
-            mintMarketId = CType(Value, Int32)
+            mintMarketId = Value
 
         End Set
     End Property

@@ -1152,7 +1152,7 @@ Public Class MarketWatchHelper
         Dim lobjFormulaMWColumn As MWColumn
 
         Try
-            larrData = CType(mobjMarketWatchControl.MWData_2D_Array, MWData()())
+            larrData = mobjMarketWatchControl.MWData_2D_Array
             Dim lobjMWRef As MWRef
 
             If Not pobjMWRef Is Nothing Then
@@ -1275,7 +1275,7 @@ Public Class MarketWatchHelper
             ' puts all formula cells back to "0.00"; FillCellData() therefore evaluates formulas
             ' only after all keys have been mapped.
             If pobjMWRef Is Nothing Then
-                larrRowsLen = CType(mobjMarketWatchControl.MW_Rows_Array, MWRow())
+                larrRowsLen = mobjMarketWatchControl.MW_Rows_Array
             Else
                 Dim larrH As ArrayList = pobjMWRef.Rows
                 larrRowsLen = CType(larrH.ToArray(GetType(MWRow)), MWRow())
@@ -1330,7 +1330,7 @@ Public Class MarketWatchHelper
         For lintLegLoop = lintStart To lintEnd
             lobjMWRow = CType(larrPaintRowStorer.Item(lintLegLoop), MWRow)
             lintLeg = CType(larrPaintLegIDStorer.Item(lintLegLoop), Int16)
-            lintRow = CInt(lobjMWRow.PositionOnScreen)
+            lintRow = lobjMWRow.PositionOnScreen
 
             larrLeg = CType(marrLegWiseCols(lintLeg).ToArray(GetType(MWColumn)), MWColumn())
 
@@ -1338,7 +1338,7 @@ Public Class MarketWatchHelper
             For lintColLoop = 0 To CType(larrLeg.Length - 1, Int16)
                 ' Depending on the Attribute of the Token get the attribute of the Column
                 lintFRR = CType(larrLeg(lintColLoop).Position, Int16)
-                PaintTick = mobjMarketWatchControl.RePaintCell(CType(lintRow, Int16), lintFRR)
+                PaintTick = mobjMarketWatchControl.RePaintCell(lintRow, lintFRR)
                 paintExcel(lintRow, lintFRR)
 
             Next lintColLoop
@@ -1347,7 +1347,7 @@ Public Class MarketWatchHelper
                 ' Depending on the Attribute of the Token get the attribute of the Column
                 lobjFormulaMWColumn = CType(mFormulaCols.Item(lintFormulaColLoop), MWColumn)
                 lintFRR = CType(lobjFormulaMWColumn.Position, Int16)
-                PaintTick = mobjMarketWatchControl.RePaintCell(CType(lintRow, Int16), lintFRR)
+                PaintTick = mobjMarketWatchControl.RePaintCell(lintRow, lintFRR)
             Next lintFormulaColLoop
         Next lintLegLoop
     End Function

@@ -1689,7 +1689,7 @@ DrawGridLines:
                 mblnResize = False
                 Return
             End If
-            lintNewWidth = CType(mobjMWColumns(lintTarget).StartingPosition - mobjMWColumns(lintSource).StartingPosition + CType(e.X, Integer), Integer)
+            lintNewWidth = CType(mobjMWColumns(lintTarget).StartingPosition - mobjMWColumns(lintSource).StartingPosition + e.X, Integer)
             If lintNewWidth <= MINIMUM_HEADER_WIDTH Then
                 lintNewWidth = MINIMUM_HEADER_WIDTH
             End If
@@ -1859,7 +1859,7 @@ DrawGridLines:
                     End If
                     mobjVScroll.Value = lintTmp
                 Else
-                    mobjVScroll.Value = CType(mintRowHeight * pintRow, Integer)
+                    mobjVScroll.Value = mintRowHeight * pintRow
                 End If
                 HandleVScroll(Me, New ScrollEventArgs(ScrollEventType.LargeDecrement, mobjVScroll.Value))
                 Return True
@@ -2835,12 +2835,12 @@ DrawGridLines:
                     mobjHScroll.Left = 0
                     mobjHScroll.Top = Me.Height - HEIGHT_OF_HSCROLL
                     mobjHScroll.Height = HEIGHT_OF_HSCROLL
-                    mobjHScroll.Width = CType(lintCellLeft, Integer)
+                    mobjHScroll.Width = lintCellLeft
                     ' Maximum is raised by LargeChange because the highest value a user can reach
                     ' is Maximum - LargeChange + 1. Example: 100 pixels of overflow gives
                     ' LargeChange 50, SmallChange 33 and Maximum 150, so the reachable range is 0
                     ' to 101.
-                    mobjHScroll.Maximum = CType(lintCellWidth - lintCellLeft, Integer)
+                    mobjHScroll.Maximum = lintCellWidth - lintCellLeft
 
                     mobjHScroll.LargeChange = CType(mobjHScroll.Maximum / 2, Integer)
                     mobjHScroll.SmallChange = CType(mobjHScroll.Maximum / 3, Integer)
@@ -2866,7 +2866,7 @@ DrawGridLines:
                 End If
                 lintLeft = 0
                 For colIndex = 0 To mobjButtons.Length - 1
-                    mobjButtons(colIndex).Left = CType(CType(lintLeft - mlngXOffset, Integer), Integer)
+                    mobjButtons(colIndex).Left = CType(lintLeft - mlngXOffset, Integer)
                     lintLeft = lintLeft + mobjMWColumns(colIndex).Width
                 Next
 

@@ -267,7 +267,7 @@ Public Class frmFormulaBuilder
                             ' Duplicate names are checked only for new formulas, trimmed and
                             ' case-insensitively. FormulaCollection must be set before saving a
                             ' new local formula.
-                            For i = 0 To (CType(mobjFormulaColl, ArrayList).Count - 1)
+                            For i = 0 To (mobjFormulaColl.Count - 1)
                                 If CType(mobjFormulaColl(i), FormulaData).FormulaName.Trim.ToUpper = Me.txtFormulaName.Text.Trim.ToUpper Then
                                     MessageBox.Show("Formula Name Already Exists.", "FormulaBuilder", MessageBoxButtons.OK, MessageBoxIcon.Information)
                                     Exit Sub

@@ -1928,7 +1928,7 @@ OtherExchanges:
                     objDataReader = objSqlleCmd.ExecuteReader
 
                     If objDataReader.Read = True Then
-                        Return CStr(objDataReader(0).ToString)
+                        Return objDataReader(0).ToString
                     Else
                         Throw New Exception("NO " & Constants.ScreenFieldBean.f_Name & " Found in Securities Table where " & Constants.ScreenFieldBean.f_Id & " = " & pintSFSCRID.ToString)
                     End If
@@ -1964,7 +1964,7 @@ OtherExchanges:
                     objDataReader = objSqlleCmd.ExecuteReader
 
                     If objDataReader.Read = True Then
-                        Return CStr(objDataReader(0).ToString)
+                        Return objDataReader(0).ToString
                     Else
                         Throw New Exception("NO " & Constants.ScreenFieldBean.f_Name & " Found in Securities Table where " & Constants.ScreenFieldBean.f_Id & " = " & pintSFSCRID.ToString)
                     End If

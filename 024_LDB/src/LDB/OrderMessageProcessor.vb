@@ -163,7 +163,7 @@ Public Class OrderMessageProcessor
             strOrderMsg.Append(GetTransactionMsg(mlngTransactionCode))
             strOrderMsg.Append(": ")
             ' mintBuySell indexes BuySell directly, so it must be 0 to 4. Any other value throws.
-            strOrderMsg.Append(BuySell(CInt(mintBuySell)))
+            strOrderMsg.Append(BuySell(mintBuySell))
             strOrderMsg.Append(": ")
             strOrderMsg.Append(gobjLDBUtilityEMS.GetExchangeString(mintExchangeId))
             strOrderMsg.Append(" Ord No: ")
