@@ -1026,12 +1026,10 @@ Public Class LocalDbUtilitySQL
     ''' <remarks></remarks>
     Public Shared Function GetTableStructure(ByVal pstrCreateQuery As String) As String()
         Dim strCreateQuery As String
-        Dim pstrDefinition As String()
         strCreateQuery = pstrCreateQuery
         strCreateQuery = strCreateQuery.Remove(0, strCreateQuery.IndexOf("(") + 1)
         strCreateQuery = strCreateQuery.Remove(strCreateQuery.Length - 1, 1)
-        pstrDefinition = strCreateQuery.Split(","c)
-        Return pstrDefinition
+        Return strCreateQuery.Split(","c)
     End Function
     ''' <summary>
     ''' Function to Get Modified Table Query.

@@ -1277,8 +1277,7 @@ Public Class MarketWatchHelper
             If pobjMWRef Is Nothing Then
                 larrRowsLen = mobjMarketWatchControl.MW_Rows_Array
             Else
-                Dim larrH As ArrayList = pobjMWRef.Rows
-                larrRowsLen = CType(larrH.ToArray(GetType(MWRow)), MWRow())
+                larrRowsLen = CType(pobjMWRef.Rows.ToArray(GetType(MWRow)), MWRow())
             End If
             For lintRow = 0 To CType(larrRowsLen.Length - 1, Int16)
                 Dim lintFormulaColLoop As Int16
@@ -1477,11 +1476,9 @@ Public Class MarketWatchHelper
 
     Public Function getPrice(ByVal PintExchange As Integer, ByVal PintMarket As Integer, ByVal PintToken As Integer, ByVal pblnIsBuy As Boolean) As Double
         Dim lstrKeyEMT As String
-        Dim lstrret As Double = 0
         ' Key built as token^exchange^market.
         lstrKeyEMT = PintToken & "^" & PintExchange & "^" & PintMarket
-        lstrret = getPrice(lstrKeyEMT, pblnIsBuy)
-        Return lstrret
+        Return getPrice(lstrKeyEMT, pblnIsBuy)
     End Function
 
     Public Function getPrice(ByVal pstrKeyEMT As String, ByVal pblnIsBuy As Boolean) As Double
@@ -1510,11 +1507,8 @@ Public Class MarketWatchHelper
 
     Public Function getQuantity(ByVal PintExchange As Integer, ByVal PintMarket As Integer, ByVal PintToken As Integer, ByVal pblnIsBuy As Boolean) As Integer
         Dim lstrKeyEMT As String
-        Dim lintret As Integer
         lstrKeyEMT = PintToken & "^" & PintExchange & "^" & PintMarket
-        lintret = 0
-        lintret = getQuantity(lstrKeyEMT, pblnIsBuy)
-        Return lintret
+        Return getQuantity(lstrKeyEMT, pblnIsBuy)
     End Function
     ''' <summary>
     ''' An empty hash or unknown key yields 0.

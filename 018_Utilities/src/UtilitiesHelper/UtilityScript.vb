@@ -411,9 +411,7 @@ OtherExchanges:
                     GoTo OtherExchanges
                 End If
 
-                Dim mobjSecurity As Security
-                mobjSecurity = GetSecurity(plngScriptId)
-                Return mobjSecurity
+                Return GetSecurity(plngScriptId)
             End If
 
 OtherExchanges:

@@ -221,8 +221,7 @@ Public Class CurrentMarketByPrice
                 Return LocalDbUtilitySQL.GetInsertQuery(CURRENT_MARKET_BY_PRICE, strColNames, strColValues, NUMBER_OF_COLUMNS, True)
             Else
                 ' Token, exchange, market and segment identify the row to update.
-                Dim strReturn As String = LocalDbUtilitySQL.GetUpdateQuery(CURRENT_MARKET_BY_PRICE, strColNames, strColValues, New Integer() {CurrentMarketByPriceFields.CMBPToken, CurrentMarketByPriceFields.CMBPExchange, CurrentMarketByPriceFields.CMBPMarket, CurrentMarketByPriceFields.CMBPSegment}, NUMBER_OF_COLUMNS, True)
-                Return strReturn
+                Return LocalDbUtilitySQL.GetUpdateQuery(CURRENT_MARKET_BY_PRICE, strColNames, strColValues, New Integer() {CurrentMarketByPriceFields.CMBPToken, CurrentMarketByPriceFields.CMBPExchange, CurrentMarketByPriceFields.CMBPMarket, CurrentMarketByPriceFields.CMBPSegment}, NUMBER_OF_COLUMNS, True)
             End If
         Catch ex As Exception
             Throw
