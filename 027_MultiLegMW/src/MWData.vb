@@ -36,11 +36,11 @@ Public Class MWData
                 End If
                 Dim ldblNewValue As Double = Convert.ToDouble(Value)
                 If ldblNewValue > Convert.ToDouble(mstrValue) Then
-                    mintState = 1 'UP
+                    mintState = Constant.GridConstants.CellState.CELL_UP
                 ElseIf ldblNewValue < Convert.ToDouble(mstrValue) Then
-                    mintState = 2 'DOWN
+                    mintState = Constant.GridConstants.CellState.CELL_DOWN
                 ElseIf ldblNewValue = Convert.ToDouble(mstrValue) Then
-                    mintState = 3 'NOCHANGE
+                    mintState = Constant.GridConstants.CellState.CELL_NOCHANGE
                 Else
                     ' Reached only when a value is NaN, because every comparison is then false.
                     mintState = 0

@@ -146,20 +146,20 @@ Public Class MWRef
                             ldblValue1 = CDbl(lstrNewBroadCast(lintIndex))
                             ldblValue2 = CDbl(mobjMWData(lintIndex).Value)
                             If (ldblValue1 > ldblValue2) Then
-                                mobjMWData(lintIndex).State = 1 'Constant.GridConstants.CellState.CELL_COLOR_UP
+                                mobjMWData(lintIndex).State = Constant.GridConstants.CellState.CELL_UP
                                 mobjMWData(lintIndex).Value = ldblValue1
                             ElseIf ldblValue1 < ldblValue2 Then
-                                mobjMWData(lintIndex).State = 2 'Constant.GridConstants.CellState.CELL_COLOR_DOWN
+                                mobjMWData(lintIndex).State = Constant.GridConstants.CellState.CELL_DOWN
                                 mobjMWData(lintIndex).Value = ldblValue1
                             Else
-                                mobjMWData(lintIndex).State = 3 'Constant.GridConstants.CellState.CELL_COLOR_NOCHANGE
+                                mobjMWData(lintIndex).State = Constant.GridConstants.CellState.CELL_NOCHANGE
                             End If
                         Else
                             ' Cell 37 is left out because its state is driven by fields 10 and 8
                             ' below. Other cells get the no-change state, and a blank field keeps
                             ' the old value.
                             If lintIndex <> 37 Then
-                                mobjMWData(lintIndex).State = 3 'Constant.GridConstants.CellState.CELL_COLOR_NOCHANGE
+                                mobjMWData(lintIndex).State = Constant.GridConstants.CellState.CELL_NOCHANGE
                                 If lstrNewBroadCast(lintIndex).Trim.Length <> 0 Then
                                     mobjMWData(lintIndex).Value = lstrNewBroadCast(lintIndex)
                                 End If
@@ -173,11 +173,11 @@ Public Class MWRef
                                 If lstrNewBroadCast(lintIndex).Trim.Length Then
                                     'For PT and Z
                                     If CDbl(lstrNewBroadCast(lintIndex)) > 0 Then
-                                        mobjMWData(37).State = 1 'Constant.GridConstants.CellState.CELL_COLOR_UP
+                                        mobjMWData(37).State = Constant.GridConstants.CellState.CELL_UP
                                     ElseIf CDbl(lstrNewBroadCast(lintIndex)) < 0 Then
-                                        mobjMWData(37).State = 2 'Constant.GridConstants.CellState.CELL_COLOR_DOWN
+                                        mobjMWData(37).State = Constant.GridConstants.CellState.CELL_DOWN
                                     ElseIf CDbl(lstrNewBroadCast(lintIndex)) = 0 Then
-                                        mobjMWData(37).State = 3 'Constant.GridConstants.CellState.CELL_COLOR_NOCHANGE
+                                        mobjMWData(37).State = Constant.GridConstants.CellState.CELL_NOCHANGE
                                     End If
                                 End If
                             ElseIf lintIndex = 8 Then
@@ -187,11 +187,11 @@ Public Class MWRef
                                         If Not mobjMWData(21) Is Nothing AndAlso mobjMWData(21).Value.Trim.Length > 0 AndAlso IsNumeric(mobjMWData(21).Value) AndAlso IsNumeric(lstrNewBroadCast(lintIndex)) Then
                                             'For pc and X
                                             If CDbl(lstrNewBroadCast(lintIndex)) > CDbl(mobjMWData(21).Value) Then
-                                                mobjMWData(37).State = 1 'Constant.GridConstants.CellState.CELL_COLOR_UP
+                                                mobjMWData(37).State = Constant.GridConstants.CellState.CELL_UP
                                             ElseIf CDbl(lstrNewBroadCast(lintIndex)) < CDbl(mobjMWData(21).Value) Then
-                                                mobjMWData(37).State = 2 'Constant.GridConstants.CellState.CELL_COLOR_DOWN
+                                                mobjMWData(37).State = Constant.GridConstants.CellState.CELL_DOWN
                                             ElseIf CDbl(lstrNewBroadCast(lintIndex)) = CDbl(mobjMWData(21).Value) Then
-                                                mobjMWData(37).State = 3 'Constant.GridConstants.CellState.CELL_COLOR_NOCHANGE
+                                                mobjMWData(37).State = Constant.GridConstants.CellState.CELL_NOCHANGE
                                             End If
                                         End If
                                     End If
@@ -220,13 +220,13 @@ Public Class MWRef
                         ldblValue1 = CDbl(lstrNewBroadCast(lintIndex))
                         ldblValue2 = CDbl(mobjMWData(lintLoop).Value)
                         If (ldblValue1 > ldblValue2) Then
-                            mobjMWData(lintLoop).State = 1 'Constant.GridConstants.CellState.CELL_COLOR_UP
+                            mobjMWData(lintLoop).State = Constant.GridConstants.CellState.CELL_UP
                             mobjMWData(lintLoop).Value = ldblValue1
                         ElseIf ldblValue1 < ldblValue2 Then
-                            mobjMWData(lintLoop).State = 2 'Constant.GridConstants.CellState.CELL_COLOR_DOWN
+                            mobjMWData(lintLoop).State = Constant.GridConstants.CellState.CELL_DOWN
                             mobjMWData(lintLoop).Value = ldblValue1
                         Else
-                            mobjMWData(lintLoop).State = 3 'Constant.GridConstants.CellState.CELL_COLOR_NOCHANGE
+                            mobjMWData(lintLoop).State = Constant.GridConstants.CellState.CELL_NOCHANGE
                         End If
                     End If
                 Next
