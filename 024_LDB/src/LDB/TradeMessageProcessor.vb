@@ -270,7 +270,7 @@ Public Class TradeMessageProcessor
     Private Function GetScriptDescription() As String
         ' Segment 1 shows only symbol and series, for example "SYM - SER", or just "SYM" when the
         ' series is empty.
-        If mintSegmentId = 1 Then
+        If mintSegmentId = SEGMENT_ID.EQUITY Then
             If mstrSeries <> "" Then
                 Return mstrSymbol & " - " & mstrSeries
             Else
