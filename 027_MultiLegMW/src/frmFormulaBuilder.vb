@@ -216,7 +216,7 @@ Public Class frmFormulaBuilder
                         Dim lstrPassedData(8) As String
                         Dim lstrResponse As String
                         Dim lstrURL As String
-                        Dim lrecSelectedTradesread As RecordSplitter.RecordHelper
+                        Dim lrecResponse As RecordSplitter.RecordHelper
                         Me.Cursor = Cursors.WaitCursor
 
                         lstrParamName(0) = Constants.UserConstants.PARAMUSERBACKOFFICEID
@@ -246,16 +246,16 @@ Public Class frmFormulaBuilder
                             lstrPassedData(5) = mIntFormulaID
                         End If
                         lstrResponse = mobjGetDataForStocks.GetDataFromServer(lstrURL, lstrParamName, lstrPassedData, False, Nothing)
-                        lrecSelectedTradesread = New RecordSplitter.RecordHelper(lstrResponse)
+                        lrecResponse = New RecordSplitter.RecordHelper(lstrResponse)
 
 
                         ' Field (0,0) above zero marks a server error, and field (0,1) carries the
                         ' message in both cases.
-                        If Convert.ToInt16(lrecSelectedTradesread.getField(0, 0)) > 0 Then
+                        If Convert.ToInt16(lrecResponse.getField(0, 0)) > 0 Then
                             Me.Cursor = Cursors.Default
-                            MessageBox.Show(lrecSelectedTradesread.getField(0, 1), "Error" & Me.Text, MessageBoxButtons.OK, MessageBoxIcon.Error)
+                            MessageBox.Show(lrecResponse.getField(0, 1), "Error" & Me.Text, MessageBoxButtons.OK, MessageBoxIcon.Error)
                         Else
-                            MessageBox.Show(lrecSelectedTradesread.getField(0, 1), "FormulaBuilder", MessageBoxButtons.OK, MessageBoxIcon.Information)
+                            MessageBox.Show(lrecResponse.getField(0, 1), "FormulaBuilder", MessageBoxButtons.OK, MessageBoxIcon.Information)
                             ' Goes through the Close button, so Cancel is raised before the form
                             ' closes and again from Closing.
                             Me.btnClose.PerformClick()
@@ -304,22 +304,22 @@ Public Class frmFormulaBuilder
             Dim lstrResponse As String
             Dim lstrParamName(4) As String
             Dim lstrPassedData(4) As String
-            Dim lrecSelectedTradesread As RecordSplitter.RecordHelper
+            Dim lrecResponse As RecordSplitter.RecordHelper
             Dim lintIndex As Integer
             Dim lstrRowData() As String
             Me.Cursor = Cursors.WaitCursor
             lstrParamName(0) = f_Id
             lstrPassedData(0) = mIntFormulaID
             lstrResponse = mobjGetDataForStocks.GetDataFromServer(URL_PRE_EDIT_Formula, lstrParamName, lstrPassedData, False, Nothing)
-            lrecSelectedTradesread = New RecordSplitter.RecordHelper(lstrResponse)
-            If Convert.ToInt16(lrecSelectedTradesread.getField(0, 0)) > 0 Then
+            lrecResponse = New RecordSplitter.RecordHelper(lstrResponse)
+            If Convert.ToInt16(lrecResponse.getField(0, 0)) > 0 Then
                 Me.Cursor = Cursors.Default
-                MessageBox.Show(lrecSelectedTradesread.getField(0, 1), "ERROR " & Me.Text, MessageBoxButtons.OK, MessageBoxIcon.Error)
+                MessageBox.Show(lrecResponse.getField(0, 1), "ERROR " & Me.Text, MessageBoxButtons.OK, MessageBoxIcon.Error)
                 Me.Hide()
             Else
                 ' Record 1 holds the formula: field 0 id, 2 name, 3 formula text, 4 highest leg,
                 ' 13 row state, 14 back-office id.
-                lstrRowData = lrecSelectedTradesread.getRecord(1)
+                lstrRowData = lrecResponse.getRecord(1)
                 mstrFormula = lstrRowData(3)
                 mstrFormulaName = lstrRowData(2)
                 mstrBackOfficeId = lstrRowData(14)
