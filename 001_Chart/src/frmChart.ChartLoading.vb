@@ -87,13 +87,13 @@ Partial Public Class frmChart
                 mintRowCount = tRowCount
                 Me.Text = mstrTitle
 
-                Dim tmp_high, tmp_low, vol_low, laxmi, mvolume, lvolume As Double
+                Dim tmp_high, tmp_low, vol_low, price_margin, mvolume, lvolume As Double
                 tmp_high = 0
                 ' The minimums start at 1E10 so that the first row always lowers them.
                 tmp_low = 10000000000
                 mvolume = 0
                 vol_low = 10000000000
-                laxmi = 0
+                price_margin = 0
                 lvolume = 0
                 Dim count As Integer
                 count = tRowCount
@@ -140,9 +140,9 @@ Partial Public Class frmChart
                         check4IpStates()
                     Next
 
-                    ' laxmi is subtracted from the lowest price to set the lower margin of the
+                    ' price_margin is subtracted from the lowest price to set the lower margin of the
                     ' price axis in combined mode.
-                    laxmi = CalCulateRatio(tmp_low, tmp_high, 20)
+                    price_margin = CalCulateRatio(tmp_low, tmp_high, 20)
                     lvolume = CalCulateRatio(vol_low, mvolume, 80)
 
                     With MSChart1
@@ -168,12 +168,12 @@ Partial Public Class frmChart
                         With .Plot.Axis(MSChart20Lib.VtChAxisId.VtChAxisIdY).ValueScale
                             .Auto = False
                             ' If the lowest price is 1 or less, the axis starts at 0. Otherwise it
-                            ' starts laxmi below the lowest price. The top is the highest price
+                            ' starts price_margin below the lowest price. The top is the highest price
                             ' plus 1, so a high of 120 gives an axis top of 121.
                             If tmp_low - 1 <= 0 Then
                                 .Minimum = CStr(0)
                             Else
-                                .Minimum = tmp_low - laxmi
+                                .Minimum = tmp_low - price_margin
                             End If
                             .Maximum = CStr(tmp_high + 1)
                             .MajorDivision = 10
