@@ -486,7 +486,7 @@ Public Class frmChartsExe
 
             Dim lintCtr As Short
             Dim lblndidExists As Boolean = False
-            Dim lstrInOneHr As String
+            Dim lstrKey As String
             If Not pstrResult Is Nothing Then
                 ' A response starting with "1" means the server returned nothing usable. An empty
                 ' string throws here, and the Catch shows its message before the local reload.
@@ -505,8 +505,8 @@ Public Class frmChartsExe
                             ' the row count, and the last record is never inserted.
                             For lintCtr = 2 To mobjRecordHelper.numberOfRecords() - 2
                                 larrFldVal(0) = lintId
-                                lstrInOneHr = mobjRecordHelper.getField(lintCtr, 1)
-                                larrFldVal(1) = QuoteSqlText(lstrInOneHr)
+                                lstrKey = mobjRecordHelper.getField(lintCtr, 1)
+                                larrFldVal(1) = QuoteSqlText(lstrKey)
 
                                 larrFldVal(2) = LDB.GetSQLITEDateValue(mobjRecordHelper.getField(lintCtr, 2), True)
                                 ' Fields 3 to 6 and 8 are formatted for the market id, field 7
@@ -519,7 +519,7 @@ Public Class frmChartsExe
                                 larrFldVal(8) = getFormattedValue(mobjRecordHelper.getField(lintCtr, 8), mintMarketId)
 
                                 lstrQry = LDB.getInsertQuery("tblhistoricalData", GetHistColNames, larrFldVal, 8, True)
-                                LDB.ExecuteInsertQuery(lstrInOneHr, lstrQry)
+                                LDB.ExecuteInsertQuery(lstrKey, lstrQry)
                                 lintId = lintId + 1
                                 ' check4IpStates lets queued input be processed between inserts,
                                 ' so toolbar and combo handlers can run in the middle of this
