@@ -896,8 +896,8 @@ Public Class frmChartsExe
         ' pobjData is never empty when it comes from dividedata, which always adds a row before
         ' closing a group.
         Dim lintBarCounts As Short = pobjData.Count
-        Dim lstrOpenPrice As Double
-        Dim lstrClosePrice As Double
+        Dim ldblHighPrice As Double
+        Dim ldblLowPrice As Double
         Dim lobjBarData As BarData, lobjFilledtBarData As BarData
 
         Dim lintTickId As Double
@@ -907,26 +907,26 @@ Public Class frmChartsExe
         lobjFilledtBarData.jDateVal = CType(pobjData(lintBarCounts - 1), BarData).jDateVal
         lobjFilledtBarData.Ltp = CType(pobjData(lintBarCounts - 1), BarData).Ltp
 
-        lstrOpenPrice = 0
-        lstrClosePrice = 100000000000.0
+        ldblHighPrice = 0
+        ldblLowPrice = 100000000000.0
         lintTickId = 0
         Dim lintcount As Short
         Dim lintVolume As Double
         For lintcount = 0 To lintBarCounts - 1
             lobjBarData = CType(pobjData(lintcount), BarData)
-            ' lstrOpenPrice collects the highest HighPrice and lstrClosePrice the lowest LowPrice.
+            ' ldblHighPrice collects the highest HighPrice and ldblLowPrice the lowest LowPrice.
             ' Bars with high/low 10/8, 12/9 and 11/7 give a high of 12 and a low of 7. The
             ' starting values 0 and 100000000000 bound what can be recorded.
-            If lstrOpenPrice < lobjBarData.HighPrice Then
-                lstrOpenPrice = lobjBarData.HighPrice
+            If ldblHighPrice < lobjBarData.HighPrice Then
+                ldblHighPrice = lobjBarData.HighPrice
             End If
-            If lstrClosePrice > lobjBarData.LowPrice Then
-                lstrClosePrice = lobjBarData.LowPrice
+            If ldblLowPrice > lobjBarData.LowPrice Then
+                ldblLowPrice = lobjBarData.LowPrice
             End If
             lintVolume = lintVolume + lobjBarData.Volume
         Next
-        lobjFilledtBarData.HighPrice = lstrOpenPrice
-        lobjFilledtBarData.LowPrice = lstrClosePrice
+        lobjFilledtBarData.HighPrice = ldblHighPrice
+        lobjFilledtBarData.LowPrice = ldblLowPrice
         lobjFilledtBarData.Volume = lintVolume
 
         mobIntraDividedData.Add(lobjFilledtBarData)
