@@ -1897,7 +1897,7 @@ Public Class MarketWatchControl
         Dim intColCounter As Integer
         Dim intRowCounter As Integer
         Dim objMWRowTemp As MWRow
-        Dim objMWColTemp As MWRow
+        Dim objMWRowTempTemp As MWRow
         Dim objTempAry(MaxCol - 1) As MWData
         Dim objTempAryTemp(MaxCol - 1) As MWData
 
@@ -1920,7 +1920,7 @@ Public Class MarketWatchControl
             ' changing what it writes. Each pass stores the row it overwrites and writes the row
             ' saved on the previous pass.
             objTempAryTemp = CType(objTempAry.Clone, MWData())
-            objMWColTemp = objMWRowTemp
+            objMWRowTempTemp = objMWRowTemp
 
             For intRowCounter = pintNewPosition + 1 To pintOldPosition
                 For intColCounter = 0 To MaxCol - 1
@@ -1932,9 +1932,9 @@ Public Class MarketWatchControl
                 If intRowCounter < MaxRow Then
                     objMWRowTemp = mobjMWRows(intRowCounter)
                 End If
-                mobjMWRows(intRowCounter) = objMWColTemp
+                mobjMWRows(intRowCounter) = objMWRowTempTemp
                 objTempAryTemp = CType(objTempAry.Clone, MWData())
-                objMWColTemp = objMWRowTemp
+                objMWRowTempTemp = objMWRowTemp
             Next
         Else
             For intColCounter = 0 To MaxCol - 1
@@ -1946,7 +1946,7 @@ Public Class MarketWatchControl
             mobjMWRows(pintNewPosition) = mobjMWRows(pintOldPosition)
 
             objTempAryTemp = CType(objTempAry.Clone, MWData())
-            objMWColTemp = objMWRowTemp
+            objMWRowTempTemp = objMWRowTemp
 
             For intRowCounter = pintNewPosition - 1 To pintOldPosition Step -1
                 For intColCounter = 0 To MaxCol - 1
@@ -1958,9 +1958,9 @@ Public Class MarketWatchControl
                 If intRowCounter < MaxRow Then
                     objMWRowTemp = mobjMWRows(intRowCounter)
                 End If
-                mobjMWRows(intRowCounter) = objMWColTemp
+                mobjMWRows(intRowCounter) = objMWRowTempTemp
                 objTempAryTemp = CType(objTempAry.Clone, MWData())
-                objMWColTemp = objMWRowTemp
+                objMWRowTempTemp = objMWRowTemp
             Next
         End If
         FillData()
