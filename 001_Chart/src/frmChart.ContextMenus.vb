@@ -154,7 +154,7 @@ Partial Public Class frmChart
         Dim dblmax As Double, dblmin As Double
         Dim strYScale As String
         Dim strTempStr As String
-        strTempStr = UCase(CType(pobjMenu, System.Windows.Forms.MenuItem).Text.Trim())
+        strTempStr = UCase(pobjMenu.Text.Trim())
 
         ' Select Case takes the first matching branch, so two context items with the same caption
         ' would both run the earlier branch.
@@ -164,35 +164,35 @@ Partial Public Class frmChart
 
             ' Semi-log and Linear are kept exclusive: the clicked item is checked and the opposite
             ' context item is unchecked.
-            Case UCase(CType(mntCntxtSemiLog, System.Windows.Forms.MenuItem).Text.Trim())
+            Case UCase(mntCntxtSemiLog.Text.Trim())
 
-                CType(mntCntxtLinera, System.Windows.Forms.MenuItem).Checked = False
-                CType(pobjMenu, System.Windows.Forms.MenuItem).Checked = True
+                mntCntxtLinera.Checked = False
+                pobjMenu.Checked = True
 
-            Case UCase(CType(mntCntxtLinera, System.Windows.Forms.MenuItem).Text.Trim())
+            Case UCase(mntCntxtLinera.Text.Trim())
 
-                CType(pobjMenu, System.Windows.Forms.MenuItem).Checked = True
-                CType(mntCntxtSemiLog, System.Windows.Forms.MenuItem).Checked = False
+                pobjMenu.Checked = True
+                mntCntxtSemiLog.Checked = False
 
             ' Align right and align left follow the same exclusive-check rule as the scale pair
             ' above.
-            Case UCase(CType(mntCntxtAR, System.Windows.Forms.MenuItem).Text.Trim())
+            Case UCase(mntCntxtAR.Text.Trim())
 
-                CType(pobjMenu, System.Windows.Forms.MenuItem).Checked = True
-                CType(mntCntxtAL, System.Windows.Forms.MenuItem).Checked = False
+                pobjMenu.Checked = True
+                mntCntxtAL.Checked = False
 
-            Case UCase(CType(mntCntxtAL, System.Windows.Forms.MenuItem).Text.Trim())
+            Case UCase(mntCntxtAL.Text.Trim())
 
-                CType(mntCntxtAR, System.Windows.Forms.MenuItem).Checked = False
-                CType(pobjMenu, System.Windows.Forms.MenuItem).Checked = True
+                mntCntxtAR.Checked = False
+                pobjMenu.Checked = True
 
-            Case UCase(CType(mntCntxtXG, System.Windows.Forms.MenuItem).Text.Trim())
-
-
-            Case UCase(CType(mntCntxtYG, System.Windows.Forms.MenuItem).Text.Trim())
+            Case UCase(mntCntxtXG.Text.Trim())
 
 
-            Case UCase(CType(mntCntxtSD, System.Windows.Forms.MenuItem).Text.Trim())
+            Case UCase(mntCntxtYG.Text.Trim())
+
+
+            Case UCase(mntCntxtSD.Text.Trim())
 
                 intscaleDecimal = 0
                 ' An empty reply becomes "0". Text that is not a whole number falls back to 2.
@@ -209,7 +209,7 @@ Partial Public Class frmChart
                     intscaleDecimal = 2
                 End If
 
-            Case UCase(CType(mntCntxtRDS, System.Windows.Forms.MenuItem).Text.Trim())
+            Case UCase(mntCntxtRDS.Text.Trim())
 
 
                 intRightDrwdiv = 0
@@ -226,25 +226,25 @@ Partial Public Class frmChart
                 End If
 
 
-            Case UCase(CType(mntCntxtRM, System.Windows.Forms.MenuItem).Text.Trim())
+            Case UCase(mntCntxtRM.Text.Trim())
 
 
-            Case UCase(CType(mntCntxtXlbls, System.Windows.Forms.MenuItem).Text.Trim())
+            Case UCase(mntCntxtXlbls.Text.Trim())
 
 
-            Case UCase(CType(mntCntxtPnlSep, System.Windows.Forms.MenuItem).Text.Trim())
+            Case UCase(mntCntxtPnlSep.Text.Trim())
 
 
-            Case UCase(CType(mntCntxtPnlBorders, System.Windows.Forms.MenuItem).Text.Trim())
+            Case UCase(mntCntxtPnlBorders.Text.Trim())
 
 
-            Case UCase(CType(mntCntxtDispTiles, System.Windows.Forms.MenuItem).Text.Trim())
+            Case UCase(mntCntxtDispTiles.Text.Trim())
 
 
-            Case UCase(CType(mntCntxtLBox, System.Windows.Forms.MenuItem).Text.Trim())
+            Case UCase(mntCntxtLBox.Text.Trim())
 
 
-            Case UCase(CType(mntCntxtYScale, System.Windows.Forms.MenuItem).Text.Trim())
+            Case UCase(mntCntxtYScale.Text.Trim())
 
                 dblmax = 0
                 dblmin = 0
@@ -272,10 +272,10 @@ Partial Public Class frmChart
 
                 End If
 
-            Case UCase(CType(mntCntxtResetYs, System.Windows.Forms.MenuItem).Text.Trim())
+            Case UCase(mntCntxtResetYs.Text.Trim())
 
 
-            Case UCase(CType(mntCntxtCrossHrs, System.Windows.Forms.MenuItem).Text.Trim())
+            Case UCase(mntCntxtCrossHrs.Text.Trim())
 
 
 #End Region
@@ -303,55 +303,55 @@ Partial Public Class frmChart
         Dim intInput As Double
         Dim strTempStr As String
 
-        strTempStr = UCase(CType(pobjMenu, System.Windows.Forms.MenuItem).Text.Trim())
+        strTempStr = UCase(pobjMenu.Text.Trim())
 
         Select Case strTempStr
 
 #Region " Drawing Menu"
 
-            Case UCase(CType(mntCntxtTrndLn, System.Windows.Forms.MenuItem).Text)
+            Case UCase(mntCntxtTrndLn.Text)
 
 
-            Case UCase(CType(mntCntxtElipse, System.Windows.Forms.MenuItem).Text)
+            Case UCase(mntCntxtElipse.Text)
 
 
-            Case UCase(CType(mntCntxtRect, System.Windows.Forms.MenuItem).Text)
+            Case UCase(mntCntxtRect.Text)
 
 
-            Case UCase(CType(mntCntxtSpLns, System.Windows.Forms.MenuItem).Text)
+            Case UCase(mntCntxtSpLns.Text)
 
 
-            Case UCase(CType(mntCntxtGF, System.Windows.Forms.MenuItem).Text)
+            Case UCase(mntCntxtGF.Text)
 
 
-            Case UCase(CType(mntCntxtFibArcs, System.Windows.Forms.MenuItem).Text)
+            Case UCase(mntCntxtFibArcs.Text)
 
 
-            Case UCase(CType(mntCntxtFibFan, System.Windows.Forms.MenuItem).Text)
+            Case UCase(mntCntxtFibFan.Text)
 
 
-            Case UCase(CType(mntFibRetrc, System.Windows.Forms.MenuItem).Text)
+            Case UCase(mntFibRetrc.Text)
 
 
-            Case UCase(CType(mntFibTZ, System.Windows.Forms.MenuItem).Text)
+            Case UCase(mntFibTZ.Text)
 
 
-            Case UCase(CType(mntTrionelvls, System.Windows.Forms.MenuItem).Text)
+            Case UCase(mntTrionelvls.Text)
 
 
-            Case UCase(CType(mntCntxtQuadLns, System.Windows.Forms.MenuItem).Text)
+            Case UCase(mntCntxtQuadLns.Text)
 
 
-            Case UCase(CType(mntCntxtRFReg, System.Windows.Forms.MenuItem).Text)
+            Case UCase(mntCntxtRFReg.Text)
 
 
-            Case UCase(CType(mntCntxtErrChnls, System.Windows.Forms.MenuItem).Text)
+            Case UCase(mntCntxtErrChnls.Text)
 
 
-            Case UCase(CType(mntSloidRect, System.Windows.Forms.MenuItem).Text)
+            Case UCase(mntSloidRect.Text)
 
 
-            Case UCase(CType(mntCntxtHzLn, System.Windows.Forms.MenuItem).Text)
+            Case UCase(mntCntxtHzLn.Text)
 
 
                 intInput = 0
@@ -364,13 +364,13 @@ Partial Public Class frmChart
                 If Not Double.TryParse(strInput, intInput) Then intInput = 0
 
 
-            Case UCase(CType(mntCntxtSymObj, System.Windows.Forms.MenuItem).Text)
+            Case UCase(mntCntxtSymObj.Text)
 
 
-            Case UCase(CType(mntCntxtBmpSym, System.Windows.Forms.MenuItem).Text)
+            Case UCase(mntCntxtBmpSym.Text)
 
 
-            Case UCase(CType(mntCntxtTxtObj, System.Windows.Forms.MenuItem).Text)
+            Case UCase(mntCntxtTxtObj.Text)
 
 
 #End Region
@@ -395,37 +395,37 @@ Partial Public Class frmChart
         Dim lngColor As UInteger, lngColor2nd As UInteger
 
         Dim strTempStr As String
-        strTempStr = UCase(CType(pobjMenu, System.Windows.Forms.MenuItem).Text.Trim())
+        strTempStr = UCase(pobjMenu.Text.Trim())
 
         Select Case strTempStr
 
-            Case UCase(CType(mntCntxtForeclr, System.Windows.Forms.MenuItem).Text)
+            Case UCase(mntCntxtForeclr.Text)
 
                 CD1.ShowColor()
 
 #Region "Colors Menu"
-            Case UCase(CType(mntBackClr, System.Windows.Forms.MenuItem).Text)
+            Case UCase(mntBackClr.Text)
 
                 CD1.ShowColor()
 
-            Case UCase(CType(mntCntxtGrodClr, System.Windows.Forms.MenuItem).Text)
-
-
-                CD1.ShowColor()
-
-            Case UCase(CType(mntUptckColr, System.Windows.Forms.MenuItem).Text)
+            Case UCase(mntCntxtGrodClr.Text)
 
 
                 CD1.ShowColor()
 
-            Case UCase(CType(mntCntxtDwnTckClr, System.Windows.Forms.MenuItem).Text)
+            Case UCase(mntUptckColr.Text)
 
 
                 CD1.ShowColor()
 
-            Case UCase(CType(mntCntxtSeriesclr, System.Windows.Forms.MenuItem).Text)
+            Case UCase(mntCntxtDwnTckClr.Text)
 
-            Case UCase(CType(mntCntxtSnglBarClr, System.Windows.Forms.MenuItem).Text)
+
+                CD1.ShowColor()
+
+            Case UCase(mntCntxtSeriesclr.Text)
+
+            Case UCase(mntCntxtSnglBarClr.Text)
 
 
                 intInput = 0
@@ -437,22 +437,22 @@ Partial Public Class frmChart
 
                 If Not Integer.TryParse(strInput, intInput) Then intInput = 0
 
-            Case UCase(CType(mntCntxtGradientTop, System.Windows.Forms.MenuItem).Text)
+            Case UCase(mntCntxtGradientTop.Text)
 
 
                 CD1.ShowColor()
 
-            Case UCase(CType(mntCntxtGradientBtm, System.Windows.Forms.MenuItem).Text)
+            Case UCase(mntCntxtGradientBtm.Text)
 
 
                 CD1.ShowColor()
 
-            Case UCase(CType(mntCntxtGradientValVw, System.Windows.Forms.MenuItem).Text)
+            Case UCase(mntCntxtGradientValVw.Text)
 
 
                 CD1.ShowColor()
 
-            Case UCase(CType(mntCntxtSeriesUDClrs, System.Windows.Forms.MenuItem).Text)
+            Case UCase(mntCntxtSeriesUDClrs.Text)
 
                 ' ToOle gives a BGR value (0x00BBGGRR), so Red becomes 255 and White below becomes
                 ' 16777215. Both values are non-negative, so ToUInt32 accepts them.
@@ -481,13 +481,13 @@ Partial Public Class frmChart
         Dim strInput As String
         Dim strTempStr As String
 
-        strTempStr = UCase(CType(PobjMenu, System.Windows.Forms.MenuItem).Text.Trim())
+        strTempStr = UCase(PobjMenu.Text.Trim())
 
         Select Case strTempStr
 
 #Region " Styles "
 
-            Case UCase(CType(mntCntxtCndlWkWdth, System.Windows.Forms.MenuItem).Text)
+            Case UCase(mntCntxtCndlWkWdth.Text)
 
 
                 intInput = 0
@@ -503,30 +503,30 @@ Partial Public Class frmChart
                     intInput = 1
                 End If
 
-            Case UCase(CType(mntCntxt3D, System.Windows.Forms.MenuItem).Text)
+            Case UCase(mntCntxt3D.Text)
 
 
-            Case UCase(CType(mntCntxtStndBar, System.Windows.Forms.MenuItem).Text)
+            Case UCase(mntCntxtStndBar.Text)
 
 
                 ' Standard bar and candlestick are kept exclusive: the clicked item is checked and
                 ' the opposite context item is unchecked.
-                CType(mntCntxtCndlstick, System.Windows.Forms.MenuItem).Checked = False
-                CType(PobjMenu, System.Windows.Forms.MenuItem).Checked = True
+                mntCntxtCndlstick.Checked = False
+                PobjMenu.Checked = True
 
-            Case UCase(CType(mntCntxtCndlstick, System.Windows.Forms.MenuItem).Text)
+            Case UCase(mntCntxtCndlstick.Text)
 
 
-                CType(PobjMenu, System.Windows.Forms.MenuItem).Checked = True
-                CType(mntCntxtStndBar, System.Windows.Forms.MenuItem).Checked = False
+                PobjMenu.Checked = True
+                mntCntxtStndBar.Checked = False
 
-            Case UCase(CType(mntCntxtWideCndles, System.Windows.Forms.MenuItem).Text)
+            Case UCase(mntCntxtWideCndles.Text)
 
 
                 ' Wide candles is an on/off toggle, independent of the bar-type pair.
-                CType(PobjMenu, System.Windows.Forms.MenuItem).Checked = Not (CType(PobjMenu, System.Windows.Forms.MenuItem).Checked)
+                PobjMenu.Checked = Not (PobjMenu.Checked)
 
-            Case UCase(CType(mntCntxtDarvasBox, System.Windows.Forms.MenuItem).Text)
+            Case UCase(mntCntxtDarvasBox.Text)
 
 
 #End Region
