@@ -532,7 +532,7 @@ Partial Public Class frmChart
             MSChart1.Plot.SeriesCollection.Item(1).SeriesType = CType(cboPriceChartType.SelectedIndex, MSChart20Lib.VtChSeriesType)
         Else
             ''Else changes the chart type same as the volume chart and redraws the chart
-            toolBarFucntion(UCase(CStr(cboPriceChartType.Text.Trim())))
+            toolBarFucntion(UCase(cboPriceChartType.Text.Trim()))
         End If
     End Sub
 
@@ -553,7 +553,7 @@ Partial Public Class frmChart
             MSChart1.Plot.SeriesCollection.Item(2).SeriesType = CType(cboVolChartType.SelectedIndex, MSChart20Lib.VtChSeriesType)
         Else
             ''Changes the chart type same as the price series, and redraws the chart
-            toolBarFucntion(UCase(CStr(cboVolChartType.Text.Trim())))
+            toolBarFucntion(UCase(cboVolChartType.Text.Trim()))
         End If
     End Sub
 #End Region

@@ -852,7 +852,7 @@ Public Class cmpForm
     End Sub
 
     Private Sub SetDockDetails()
-        dockmanger = New Crownwood.Magic.Docking.DockingManager(CType(Me, System.Windows.Forms.ContainerControl), Crownwood.Magic.Common.VisualStyle.IDE)
+        dockmanger = New Crownwood.Magic.Docking.DockingManager(Me, Crownwood.Magic.Common.VisualStyle.IDE)
         AddHandler dockmanger.ContextMenu, AddressOf OnContextMenu
     End Sub
 

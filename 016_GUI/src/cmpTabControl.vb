@@ -307,9 +307,9 @@ Public Class cmpTabControl
                 'Setting Transform Point to Rectangles Middle 
                 mptMiddlePoint = New PointF(mrctBounds.Left + mrctBounds.Width \ 2, mrctBounds.Top + mrctBounds.Height \ 2)
                 'Translating to Middle Point
-                e.Graphics.TranslateTransform(CType(mptMiddlePoint.X, Single), CType(mptMiddlePoint.Y, Single))
+                e.Graphics.TranslateTransform(mptMiddlePoint.X, mptMiddlePoint.Y)
                 'Applying Rotation
-                e.Graphics.RotateTransform(CType(mfltAngle, Single))
+                e.Graphics.RotateTransform(mfltAngle)
                 ' Width and height swap around the origin. Example: a tab 20 wide and 80 tall
                 ' gives (-40,-10,80,20).
                 mrctBounds = New Rectangle(-mrctBounds.Height \ 2, -mrctBounds.Width \ 2, mrctBounds.Height, mrctBounds.Width)
