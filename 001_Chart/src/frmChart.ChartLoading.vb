@@ -7,8 +7,6 @@ Partial Public Class frmChart
     Inherits System.Windows.Forms.Form
 
     ' inbuilt Tool-tip
-    ' SCR 3765 - Added below API including its declaration and altered following routine to make
-    ' break up chart socommand button faster
     ' Stop repeated repainting of Chart while setting data
 
     ''' <summary>
@@ -296,7 +294,7 @@ Partial Public Class frmChart
 
                 Call SetChartColors()
                 Call ShowHideStatLine()
-                '' SCR 3765 - Added below line of code to enabled window updation
+                ' Unlocks window drawing (LockWindowUpdate with 0).
                 LockWindowUpdate(0&)
                 Call EnableDisableChartMenus()
 
