@@ -17,12 +17,12 @@ Partial Public Class frmChart
         If (Not CurrentWallColor Is Nothing) AndAlso Not mblnUseDefaultColors Then
             MSChart1.Plot.Wall.Brush.FillColor.Set(CurrentWallColor(0), CurrentWallColor(1), CurrentWallColor(2))
         Else
-            MSChart1.Plot.Wall.Brush.FillColor.Set(0, 0, 0)
+            MSChart1.Plot.Wall.Brush.FillColor.Set(DefaultWallColor.Red, DefaultWallColor.Green, DefaultWallColor.Blue)
         End If
         If (Not CurrentBackDropColor Is Nothing) AndAlso Not mblnUseDefaultColors Then
             MSChart1.Backdrop.Fill.Brush.FillColor.Set(CurrentBackDropColor(0), CurrentBackDropColor(1), CurrentBackDropColor(2))
         Else
-            MSChart1.Backdrop.Fill.Brush.FillColor.Set(0, 0, 0)
+            MSChart1.Backdrop.Fill.Brush.FillColor.Set(DefaultBackDropColor.Red, DefaultBackDropColor.Green, DefaultBackDropColor.Blue)
         End If
         ' The backdrop fill colour only shows when the fill style is brush.
         MSChart1.Backdrop.Fill.Style = VtFillStyle.VtFillStyleBrush
@@ -32,9 +32,9 @@ Partial Public Class frmChart
             MSChart1.Plot.Axis(VtChAxisId.VtChAxisIdY, Missing.Value).AxisGrid.MajorPen.VtColor.Set(CurrentGridsColor(0), CurrentGridsColor(1), CurrentGridsColor(2))
             MSChart1.Plot.Axis(VtChAxisId.VtChAxisIdY2, Missing.Value).AxisGrid.MajorPen.VtColor.Set(CurrentGridsColor(0), CurrentGridsColor(1), CurrentGridsColor(2))
         Else
-            MSChart1.Plot.Axis(VtChAxisId.VtChAxisIdX, Missing.Value).AxisGrid.MajorPen.VtColor.Set(0, 0, 0)
-            MSChart1.Plot.Axis(VtChAxisId.VtChAxisIdY, Missing.Value).AxisGrid.MajorPen.VtColor.Set(0, 0, 0)
-            MSChart1.Plot.Axis(VtChAxisId.VtChAxisIdY2, Missing.Value).AxisGrid.MajorPen.VtColor.Set(0, 0, 0)
+            MSChart1.Plot.Axis(VtChAxisId.VtChAxisIdX, Missing.Value).AxisGrid.MajorPen.VtColor.Set(DefaultGridsColor.Red, DefaultGridsColor.Green, DefaultGridsColor.Blue)
+            MSChart1.Plot.Axis(VtChAxisId.VtChAxisIdY, Missing.Value).AxisGrid.MajorPen.VtColor.Set(DefaultGridsColor.Red, DefaultGridsColor.Green, DefaultGridsColor.Blue)
+            MSChart1.Plot.Axis(VtChAxisId.VtChAxisIdY2, Missing.Value).AxisGrid.MajorPen.VtColor.Set(DefaultGridsColor.Red, DefaultGridsColor.Green, DefaultGridsColor.Blue)
         End If
         If (Not currentAxisColor Is Nothing) AndAlso Not mblnUseDefaultColors Then
             MSChart1.Plot.Axis(VtChAxisId.VtChAxisIdX, Missing.Value).AxisTitle.VtFont.VtColor.Set(currentAxisColor(0), currentAxisColor(1), currentAxisColor(2))
@@ -59,30 +59,30 @@ Partial Public Class frmChart
                 check4IpStates()
             Next
         Else
-            MSChart1.Plot.Axis(VtChAxisId.VtChAxisIdX, Missing.Value).AxisTitle.VtFont.VtColor.Set(255, 255, 255)
-            MSChart1.Plot.Axis(VtChAxisId.VtChAxisIdY, Missing.Value).AxisTitle.VtFont.VtColor.Set(255, 255, 255)
-            MSChart1.Plot.Axis(VtChAxisId.VtChAxisIdY2, Missing.Value).AxisTitle.VtFont.VtColor.Set(255, 255, 255)
-            MSChart1.Plot.Axis(VtChAxisId.VtChAxisIdX, Missing.Value).Pen.VtColor.Set(255, 255, 255)
-            MSChart1.Plot.Axis(VtChAxisId.VtChAxisIdY, Missing.Value).Pen.VtColor.Set(255, 255, 255)
-            MSChart1.Plot.Axis(VtChAxisId.VtChAxisIdY2, Missing.Value).Pen.VtColor.Set(255, 255, 255)
+            MSChart1.Plot.Axis(VtChAxisId.VtChAxisIdX, Missing.Value).AxisTitle.VtFont.VtColor.Set(DefaultAxisColor.Red, DefaultAxisColor.Green, DefaultAxisColor.Blue)
+            MSChart1.Plot.Axis(VtChAxisId.VtChAxisIdY, Missing.Value).AxisTitle.VtFont.VtColor.Set(DefaultAxisColor.Red, DefaultAxisColor.Green, DefaultAxisColor.Blue)
+            MSChart1.Plot.Axis(VtChAxisId.VtChAxisIdY2, Missing.Value).AxisTitle.VtFont.VtColor.Set(DefaultAxisColor.Red, DefaultAxisColor.Green, DefaultAxisColor.Blue)
+            MSChart1.Plot.Axis(VtChAxisId.VtChAxisIdX, Missing.Value).Pen.VtColor.Set(DefaultAxisColor.Red, DefaultAxisColor.Green, DefaultAxisColor.Blue)
+            MSChart1.Plot.Axis(VtChAxisId.VtChAxisIdY, Missing.Value).Pen.VtColor.Set(DefaultAxisColor.Red, DefaultAxisColor.Green, DefaultAxisColor.Blue)
+            MSChart1.Plot.Axis(VtChAxisId.VtChAxisIdY2, Missing.Value).Pen.VtColor.Set(DefaultAxisColor.Red, DefaultAxisColor.Green, DefaultAxisColor.Blue)
             Dim MyLabel As MSChart20Lib.Label
             For Each MyLabel In MSChart1.Plot.Axis(VtChAxisId.VtChAxisIdX, Missing.Value).Labels
-                MyLabel.VtFont.VtColor.Set(255, 255, 255)
+                MyLabel.VtFont.VtColor.Set(DefaultAxisColor.Red, DefaultAxisColor.Green, DefaultAxisColor.Blue)
                 check4IpStates()
             Next
             For Each MyLabel In MSChart1.Plot.Axis(VtChAxisId.VtChAxisIdY, Missing.Value).Labels
-                MyLabel.VtFont.VtColor.Set(255, 255, 255)
+                MyLabel.VtFont.VtColor.Set(DefaultAxisColor.Red, DefaultAxisColor.Green, DefaultAxisColor.Blue)
                 check4IpStates()
             Next
             For Each MyLabel In MSChart1.Plot.Axis(VtChAxisId.VtChAxisIdY2, Missing.Value).Labels
-                MyLabel.VtFont.VtColor.Set(255, 255, 255)
+                MyLabel.VtFont.VtColor.Set(DefaultAxisColor.Red, DefaultAxisColor.Green, DefaultAxisColor.Blue)
                 check4IpStates()
             Next
         End If
         If (Not CurrentFootNoteColor Is Nothing) AndAlso Not mblnUseDefaultColors Then
             MSChart1.Footnote.VtFont.VtColor.Set(CurrentFootNoteColor(0), CurrentFootNoteColor(1), CurrentFootNoteColor(2))
         Else
-            MSChart1.Footnote.VtFont.VtColor.Set(255, 0, 0)
+            MSChart1.Footnote.VtFont.VtColor.Set(DefaultFootNoteColor.Red, DefaultFootNoteColor.Green, DefaultFootNoteColor.Blue)
         End If
 
         SetGetSeriesColors(False)
@@ -90,7 +90,7 @@ Partial Public Class frmChart
         If (Not CurrentLegendsColor Is Nothing) AndAlso Not mblnUseDefaultColors Then
             MSChart1.Legend.VtFont.VtColor.Set(CurrentLegendsColor(0), CurrentLegendsColor(1), CurrentLegendsColor(2))
         Else
-            MSChart1.Legend.VtFont.VtColor.Set(255, 255, 255)
+            MSChart1.Legend.VtFont.VtColor.Set(DefaultLegendsColor.Red, DefaultLegendsColor.Green, DefaultLegendsColor.Blue)
         End If
     End Sub
 

@@ -28,7 +28,7 @@ Partial Public Class frmChart
                                 .Plot.SeriesCollection(1).DataPoints(-1).Brush.FillColor.Set(CurrentPriceColor(0), CurrentPriceColor(1), CurrentPriceColor(2))
                             Else
                                 'Default Color.
-                                .Plot.SeriesCollection(1).DataPoints(-1).Brush.FillColor.Set(0, 255, 0)
+                                .Plot.SeriesCollection(1).DataPoints(-1).Brush.FillColor.Set(DefaultPriceColor.Red, DefaultPriceColor.Green, DefaultPriceColor.Blue)
                             End If
                         Else
                             strPriceColor = .Plot.SeriesCollection(1).DataPoints(-1).Brush.FillColor.Red & "," & .Plot.SeriesCollection(1).DataPoints(-1).Brush.FillColor.Green & "," & .Plot.SeriesCollection(1).DataPoints(-1).Brush.FillColor.Blue & "|"
@@ -40,7 +40,7 @@ Partial Public Class frmChart
                                 .Plot.SeriesCollection(1).Pen.VtColor.Set(CurrentPriceColor(0), CurrentPriceColor(1), CurrentPriceColor(2))
                             Else
                                 'Default Color.
-                                .Plot.SeriesCollection(1).Pen.VtColor.Set(0, 255, 0)
+                                .Plot.SeriesCollection(1).Pen.VtColor.Set(DefaultPriceColor.Red, DefaultPriceColor.Green, DefaultPriceColor.Blue)
                             End If
                         Else
                             strPriceColor = .Plot.SeriesCollection(1).Pen.VtColor.Red & "," & .Plot.SeriesCollection(1).Pen.VtColor.Green & "," & .Plot.SeriesCollection(1).Pen.VtColor.Blue & "|"
@@ -55,7 +55,7 @@ Partial Public Class frmChart
                                     .Plot.SeriesCollection(2).DataPoints(-1).Brush.FillColor.Set(CurrentVolumeColor(0), CurrentVolumeColor(1), CurrentVolumeColor(2))
                                 Else
                                     'Default Color.
-                                    .Plot.SeriesCollection(2).DataPoints(-1).Brush.FillColor.Set(0, 0, 255)
+                                    .Plot.SeriesCollection(2).DataPoints(-1).Brush.FillColor.Set(DefaultVolumeColor.Red, DefaultVolumeColor.Green, DefaultVolumeColor.Blue)
                                 End If
                             Else
                                 strStrVolumeColor = .Plot.SeriesCollection(2).DataPoints(-1).Brush.FillColor.Red & "," & .Plot.SeriesCollection(2).DataPoints(-1).Brush.FillColor.Green & "," & .Plot.SeriesCollection(2).DataPoints(-1).Brush.FillColor.Blue & "|"
@@ -67,7 +67,7 @@ Partial Public Class frmChart
                                     .Plot.SeriesCollection(2).Pen.VtColor.Set(CurrentVolumeColor(0), CurrentVolumeColor(1), CurrentVolumeColor(2))
                                 Else
                                     'Default Color.
-                                    .Plot.SeriesCollection(2).Pen.VtColor.Set(0, 0, 255)
+                                    .Plot.SeriesCollection(2).Pen.VtColor.Set(DefaultVolumeColor.Red, DefaultVolumeColor.Green, DefaultVolumeColor.Blue)
                                 End If
                             Else
                                 strStrVolumeColor = .Plot.SeriesCollection(2).Pen.VtColor.Red & "," & .Plot.SeriesCollection(2).Pen.VtColor.Green & "," & .Plot.SeriesCollection(2).Pen.VtColor.Blue & "|"
@@ -84,7 +84,7 @@ Partial Public Class frmChart
                                 .Plot.SeriesCollection(1).DataPoints(-1).Brush.FillColor.Set(CurrentVolumeColor(0), CurrentVolumeColor(1), CurrentVolumeColor(2))
                             Else
                                 'Default Color.
-                                .Plot.SeriesCollection(1).DataPoints(-1).Brush.FillColor.Set(0, 0, 255)
+                                .Plot.SeriesCollection(1).DataPoints(-1).Brush.FillColor.Set(DefaultVolumeColor.Red, DefaultVolumeColor.Green, DefaultVolumeColor.Blue)
                             End If
                         Else
                             strStrVolumeColor = .Plot.SeriesCollection(1).DataPoints(-1).Brush.FillColor.Red & "," & .Plot.SeriesCollection(1).DataPoints(-1).Brush.FillColor.Green & "," & .Plot.SeriesCollection(1).DataPoints(-1).Brush.FillColor.Blue & "|"
@@ -96,7 +96,7 @@ Partial Public Class frmChart
                                 .Plot.SeriesCollection(1).Pen.VtColor.Set(CurrentVolumeColor(0), CurrentVolumeColor(1), CurrentVolumeColor(2))
                             Else
                                 'Default Color.
-                                .Plot.SeriesCollection(1).Pen.VtColor.Set(0, 0, 255)
+                                .Plot.SeriesCollection(1).Pen.VtColor.Set(DefaultVolumeColor.Red, DefaultVolumeColor.Green, DefaultVolumeColor.Blue)
                             End If
                         Else
                             strStrVolumeColor = .Plot.SeriesCollection(1).Pen.VtColor.Red & "," & .Plot.SeriesCollection(1).Pen.VtColor.Green & "," & .Plot.SeriesCollection(1).Pen.VtColor.Blue & "|"
