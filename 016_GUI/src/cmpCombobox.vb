@@ -37,7 +37,6 @@ Public Class cmpCombobox
         Dim grPath As GraphicsPath
         Dim Rect As Rectangle
         Dim Point, Point2, Point3 As PointF
-        Dim r As Rectangle
         Dim ArrowPen As Pen
 
         Select Case m.Msg
@@ -52,8 +51,7 @@ Public Class cmpCombobox
 
                 ' An 18 px wide button, 3 px in from the right edge and inset 2 px top and bottom.
                 ' For example, a 120 x 24 box gives a rectangle at x = 99, y = 2, 18 x 20.
-                r = New Rectangle(Width - 21, 2, 18, Height - 4)
-                Rect = r
+                Rect = New Rectangle(Width - 21, 2, 18, Height - 4)
                 g.FillRectangle(DropButtonBrush, Rect)
 
                 grPath = New GraphicsPath()
