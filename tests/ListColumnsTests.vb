@@ -7,7 +7,7 @@ Public Class ListColumnsTests
         LogIn("TRADER1", "pass123")
     End Sub
 
-    ' Job 1: the formula saved in the builder is offered by New Market Watch; the watch saved with
+    ' The formula saved in the builder is offered by New Market Watch; the watch saved with
     ' it comes back from the server with the column, which 027 computes from the two legs' prices.
     <Fact>
     Public Sub AFormulaChosenForANewWatchIsComputedFromItsTwoLegs()
@@ -53,7 +53,7 @@ Public Class ListColumnsTests
         End Using
     End Sub
 
-    ' Job 2: two columns left out in Select Columns of the order book and of List Login Info are
+    ' Two columns left out in Select Columns of the order book and of List Login Info are
     ' hidden in those lists as the server gives them, also at the user's next login.
     <Fact>
     Public Sub ColumnsLeftOutInSelectColumnsAreHiddenInTheList()

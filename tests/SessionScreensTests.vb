@@ -8,8 +8,7 @@ Imports Utilities.UtilitiesHelper
 Public Class SessionScreensTests
     Inherits LoggedInScreenTests
 
-    ' Job 1: ports.txt with both addresses but no connection type; the check used to start False
-    ' and so never reached the type.
+    ' ports.txt with both addresses but no connection type: the check asks for the type.
     <Fact>
     Public Sub ConnectionCheckAsksForTheTypeWhenOnlyTheAddressesAreSet()
         gstrInteractiveIP = "127.0.0.1:8086"
@@ -21,7 +20,7 @@ Public Class SessionScreensTests
         Assert.Equal("TCP", gstrBroadcastMode)
     End Sub
 
-    ' Job 3: frmChangePwd's call (six slots, the last two GetDataFromServer's); then the new password logs in and the old one no longer does.
+    ' frmChangePwd's call (six slots, the last two GetDataFromServer's); then the new password logs in and the old one no longer does.
     <Fact>
     Public Sub ChangedPasswordLogsInAndTheOldOneIsRefused()
         LogIn("TRADER1", "pass123")
@@ -46,7 +45,7 @@ Public Class SessionScreensTests
         Assert.StartsWith("Invalid Transaction Password", mobjMessages.Single)
     End Sub
 
-    ' Job 27: Tools > My History; the address is built on load and sent to the browser when the
+    ' Tools > My History; the address is built on load and sent to the browser when the
     ' window is shown as the menu (frmMDI.OpenMyHistory) shows it.
     <Fact>
     Public Sub HistoryReportOpensTheAddressBuiltFromTheSettingsAndTheLogin()
@@ -64,7 +63,7 @@ Public Class SessionScreensTests
         End Using
     End Sub
 
-    ' Job 29: a setting saved (the insert upper-cases the key) is read back after a restart by
+    ' A setting saved (the insert upper-cases the key) is read back after a restart by
     ' the key as the code names it.
     <Fact>
     Public Sub UserSettingSavedIsReadBackByItsName()
@@ -83,7 +82,7 @@ Public Class SessionScreensTests
         End Try
     End Sub
 
-    ' Job 29: the market watch reads back the font frmUserSettings writes ("Arial,14.25,0,0").
+    ' The market watch reads back the font frmUserSettings writes ("Arial,14.25,0,0").
     <Fact>
     Public Sub MarketWatchReadsTheFontTheUserSettingsWrite()
         Dim lobjColors As New MultiLegMW.clsReadColors("0||~0|~||CellSelectBGColor|GridFont|MWTickStyle~False|True|-256|Arial,14.25,-1,0|2")
