@@ -586,7 +586,7 @@ Public Class DownloadUpdates
             lintCountEnd = CInt(lobjRecordHelper.getField(0, 3))
 
             For lcounter As Integer = lintOFFSET To lintCountEnd + lintOFFSET - 1
-                llngDownloadId = CLng(lobjRecordHelper.getField(lcounter, 0))
+                llngDownloadId = CLng(lobjRecordHelper.getField(lcounter, DOWNLOAD_DETAILS.DownloadId))
                 lstrDownloadType = lobjRecordHelper.getField(lcounter, DOWNLOAD_DETAILS.Protocol)
                 lstrFileSize = lobjRecordHelper.getField(lcounter, DOWNLOAD_DETAILS.FileSize)
 
@@ -617,7 +617,7 @@ Public Class DownloadUpdates
                         lobjConnectionSetting = Nothing
                     End If
                 End If
-                larrFile = lobjRecordHelper.getField(lcounter, 5).Split(",")
+                larrFile = lobjRecordHelper.getField(lcounter, DOWNLOAD_DETAILS.FileName).Split(",")
 
                 lobjDownloadFileDetail = New DownloadFileDetails(lobjDownloadDetails, larrFile, llngDownloadId)
                 lobjDownloadFileDetail.FileSize = lstrFileSize
