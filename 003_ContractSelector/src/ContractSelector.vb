@@ -573,11 +573,10 @@ Public Class ContractSelector
         Set(ByVal Value As Boolean)
             mblnBoldLabels = Value
             Dim intFontStyle As Integer
-            ' 1 and 0 are FontStyle.Bold and FontStyle.Regular.
             If mblnBoldLabels Then
-                intFontStyle = 1
+                intFontStyle = FontStyle.Bold
             Else
-                intFontStyle = 0
+                intFontStyle = FontStyle.Regular
             End If
             SetFontToLables(Me, New Font(lblExpiryDate.Font, CType(intFontStyle, FontStyle)))
         End Set
