@@ -234,9 +234,9 @@ Public Class MyToolTipController
         ' These lookups are exact. The comparison below ignores case and surrounding spaces.
         If mHashProjects.ContainsKey(ContainerProjNameClient) Then
             strContainerProjFormNameKey = ContainerProjNameClient & "|" & ContainerNameClient
-            objForms = CType(mHashProjects.Item(ContainerProjNameClient), MyForms)
+            objForms = mHashProjects.Item(ContainerProjNameClient)
             If objForms.ContainsKey(strContainerProjFormNameKey) Then
-                objFrmControls = CType(objForms.Item(strContainerProjFormNameKey), MyControls)
+                objFrmControls = objForms.Item(strContainerProjFormNameKey)
             End If
         End If
         If Not objFrmControls Is Nothing Then
@@ -248,7 +248,7 @@ Public Class MyToolTipController
                 ' Only keys belonging to this project and form proceed. The third key part is
                 ' taken as the control name.
                 If strAssemblyAndCtrlNameKey.Trim.ToUpper = strContainerProjFormNameKey.Trim.ToUpper Then
-                    strControlName = CStr(strAssemblyAndCtrlNameArr(ControlInfo.ControlName))
+                    strControlName = strAssemblyAndCtrlNameArr(ControlInfo.ControlName)
                     objControlClient = GetControlByNameReflection(strControlName, ContainerClient)
                     If Not objControlClient Is Nothing Then
                         ' A row naming a user control only triggers a search inside it. Its own
@@ -311,7 +311,7 @@ Public Class MyToolTipController
                     mobjPopupTimer.Enabled = True
                     ' A VisibleTime below 1 makes this assignment throw. The error is logged, and
                     ' the tip then stays open until Leave or MouseLeave.
-                    mobjPopupTimer.Interval = CInt(objTTdata.VisibleTime)
+                    mobjPopupTimer.Interval = objTTdata.VisibleTime
                     e.Handled = True
                 End If
 
