@@ -152,13 +152,10 @@ Public Class frmFormMaster
     End Sub
 
     Private Sub txtCurrentKey_GotFocus(ByVal sender As Object, ByVal e As System.EventArgs) Handles txtCurrentKey.GotFocus
-        'BUG_ID=246441 starts.
         btnRemove.Enabled = True
-        'BUG_ID=246441 Ends.
     End Sub
 
     Private Sub txtCurrentKey_LostFocus(ByVal sender As Object, ByVal e As System.EventArgs) Handles txtCurrentKey.LostFocus
-        'BUG_ID=246441 starts.
         'The Following Code will disable buton if the Text Box is Empty
         If txtCurrentKey.Text.Trim <> Nothing Then
             ' Comparing a String with Nothing treats Nothing as empty, so blank or whitespace-only
@@ -167,26 +164,21 @@ Public Class frmFormMaster
         Else
             btnRemove.Enabled = False
         End If
-        'BUG_ID=246441 Ends.
 
     End Sub
 
 
     Private Sub txtNewShortcutKey_GotFocus(ByVal sender As Object, ByVal e As System.EventArgs) Handles txtNewShortcutKey.GotFocus
-        'BUG_ID=246441 starts.
         btnAssign.Enabled = True
-        'BUG_ID=246441 Ends.
     End Sub
 
     Private Sub txtNewShortcutKey_LostFocus(ByVal sender As Object, ByVal e As System.EventArgs) Handles txtNewShortcutKey.LostFocus
-        'BUG_ID=246441 starts.
         'The Following Code will disable buton if the Text Box is Empty
         If txtNewShortcutKey.Text.Trim <> Nothing Then
             btnAssign.Enabled = True
         Else
             btnAssign.Enabled = False
         End If
-        'BUG_ID=246441 Ends.
     End Sub
 
     Private mstrKeyCode As String
@@ -294,8 +286,7 @@ Public Class frmFormMaster
         End If
     End Sub
 
-    ' Bug-Id=246441
-    'Comments: The following code will clear the Keypress event 
+    'The following code will clear the Keypress event 
     '           which might be entered directly  
     Private Sub txtNewShortcutKey_KeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs) Handles txtNewShortcutKey.KeyPress
         ' Every typed character clears the box; KeyUp runs after KeyPress and writes the key name,
