@@ -90,7 +90,7 @@ Public Class clsDownLoadVersion
             '' Now wait... and display the progress to the user.
             While mobjFtp.AsyncFinished = False
                 If lngFTPFileSize > 0 Then
-                    intDowloadRateInPer = CInt(CInt(CLng(CInt(mobjFtp.AsyncBytesReceived) * 100) / CDbl(lngFTPFileSize)))
+                    intDowloadRateInPer = CInt(CLng(CInt(mobjFtp.AsyncBytesReceived) * 100) / CDbl(lngFTPFileSize))
                 Else
                     intDowloadRateInPer = 0
                 End If

@@ -33,7 +33,7 @@ Public Class frmUpgardeVersion
     Private Sub ShowDownLoadRate(ByVal pstrDownloadRate As Integer, ByVal pstrBtyesRecvd As String)
         If InvokeRequired Then Invoke(New Action(Of Integer, String)(AddressOf ShowDownLoadRate), pstrDownloadRate, pstrBtyesRecvd) : Return
         lblDownLoadRate.Text = FILE_VERSION & " : " & CStr(pstrDownloadRate) & "% completed" & pstrBtyesRecvd
-        Me.prgDownloadRate.Value = CInt(pstrDownloadRate)
+        Me.prgDownloadRate.Value = pstrDownloadRate
     End Sub
 
     Private Sub ShowDownLoadStatus(ByVal pblnStatus As Boolean, ByVal pstrMsg As String)
