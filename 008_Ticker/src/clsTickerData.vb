@@ -53,16 +53,12 @@ Public Class clsTickerData
     End Property
     Public ReadOnly Property DisplayLTQ() As String
         Get
-            Dim strData As String
-            strData = " " & LTQ
-            Return (strData)
+            Return (" " & LTQ)
         End Get
     End Property
     Public ReadOnly Property DisplayLTP() As String
         Get
-            Dim strData As String
-            strData = " " & LTP
-            Return (strData)
+            Return (" " & LTP)
         End Get
     End Property
     Public WriteOnly Property AssignData() As String()
