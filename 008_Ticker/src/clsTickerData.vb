@@ -68,25 +68,25 @@ Public Class clsTickerData
                 For i = 0 To Value.Length - 1
                     Select Case i
                         Case DataPosition.LogTime
-                            LogTime = Value(0)
+                            LogTime = Value(DataPosition.LogTime)
                         Case DataPosition.Symbol
-                            Symbol = Value(1)
+                            Symbol = Value(DataPosition.Symbol)
                         Case DataPosition.Series
-                            Series = Value(2)
+                            Series = Value(DataPosition.Series)
                         Case DataPosition.InstName
-                            InstName = Value(3)
+                            InstName = Value(DataPosition.InstName)
                         Case DataPosition.StrickPrice
-                            StrickPrice = Value(4)
+                            StrickPrice = Value(DataPosition.StrickPrice)
                         Case DataPosition.ExpDate
-                            ExpDate = Value(5)
+                            ExpDate = Value(DataPosition.ExpDate)
                         Case DataPosition.OptionType
-                            OptionType = Value(6)
+                            OptionType = Value(DataPosition.OptionType)
                         Case DataPosition.LTQ
-                            LTQ = Value(7)
+                            LTQ = Value(DataPosition.LTQ)
                         Case DataPosition.LTP
-                            LTP = Value(8)
+                            LTP = Value(DataPosition.LTP)
                         Case DataPosition.PlusMinus
-                            PlusMinus = Value(9)
+                            PlusMinus = Value(DataPosition.PlusMinus)
                     End Select
                 Next
             End If
