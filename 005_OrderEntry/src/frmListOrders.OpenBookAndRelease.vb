@@ -215,7 +215,7 @@ Partial Public Class frmListOrders
                                 Optional ByVal pstrBookType As String = "", _
                                 Optional ByVal pstrAggregate As String = "", _
                                 Optional ByVal pstrStatus As String = "")
-        'Issue No. 47973 - Security, Expiry are populated with "-" in OrderBook,TradeBook,Margin 
+        'Security, Expiry are populated with "-" in OrderBook,TradeBook,Margin 
         'and Outstandings popup screens for fixed income securities
         SetSymbol = pstrSymbol
         SetSeries = pstrSeries

@@ -361,7 +361,7 @@ ByRef objLVCOLUMN As LV_COLUMN) As Int32
             ' array size chosen above.
             strSaveParameterValues(UBound(strSaveParameterNames) - 2) = intNumChecked
         Else
-            strSaveParameterValues(UBound(strSaveParameterNames) - 2) = mintNumberOfShowRecords 'BUG 1399
+            strSaveParameterValues(UBound(strSaveParameterNames) - 2) = mintNumberOfShowRecords
         End If
 
         If FetchNSaveToLDB Then

@@ -20,10 +20,10 @@ Partial Public Class frmWareHouseNCDEX
         Dim strSymbol As String
         Dim strLocationName As String
         Dim strSymbolName As String
-        Dim strDeleteFlag As String  '/* Bug No.2630 -Dated 09/May/2007 */
+        Dim strDeleteFlag As String
 
-        Dim strFields(4) As String  '/* Bug No.2630 -Dated 09/May/2007 */
-        Dim strValues(4) As String  '/* Bug No.2630 -Dated 09/May/2007 */
+        Dim strFields(4) As String
+        Dim strValues(4) As String
         Dim strRequestString As String
 
         Dim objWarehouseDetail As WarehouseDetails
@@ -38,7 +38,6 @@ Partial Public Class frmWareHouseNCDEX
 
             strLocationName = Trim(Me.txtSearchByLocation.Text)
             strSymbolName = Trim(Me.txtSearchBySymbol.Text)
-            '/* Bug No.2630 -Dated 09/May/2007 */
             If Me.chkDeletedFlag.Checked Then
                 ' When unchecked the value stays Nothing, and that is what gets sent for the
                 ' delete flag field.
@@ -50,7 +49,6 @@ Partial Public Class frmWareHouseNCDEX
 
             strFields(1) = Constants.WarehouseBean.f_Symbol
             strValues(1) = strSymbolName
-            '/* Bug No.2630 -Dated 09/May/2007 */
             strFields(2) = Constants.WarehouseBean.f_DeleteFlag
             strValues(2) = strDeleteFlag
 
@@ -59,7 +57,6 @@ Partial Public Class frmWareHouseNCDEX
             ' The count is read before the status check, so even an error header needs a numeric
             ' field 2, or the catch shows the exception instead of the server message.
             lngMaxRecords = Convert.ToInt16(mobjRecordHelper.getField(0, 2))
-            '/* bug no.2630 Φ end Φ */
             If CDbl(mobjRecordHelper.getField(0, 0)) <> 0 Then
                 MessageBox.Show(mobjRecordHelper.getField(0, 1), "Warehouse Details", MessageBoxButtons.OK, MessageBoxIcon.Error)
             Else

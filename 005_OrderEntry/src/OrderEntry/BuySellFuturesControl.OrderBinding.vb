@@ -599,7 +599,7 @@ Namespace OrderEntry
                 End If
             End If
             SetBuySellIndicatorColor()
-            ' defect no 3002 Color formating for included board lot order ,proprietry order,Pro order,Sebi check,Minimum fill eligible, (imposing default color for disable page)
+            ' Color formating for included board lot order ,proprietry order,Pro order,Sebi check,Minimum fill eligible, (imposing default color for disable page)
             Me.ForeColor = Color.White
             Me.txtVolume.Focus()
 

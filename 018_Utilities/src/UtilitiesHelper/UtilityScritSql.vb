@@ -681,7 +681,6 @@ OtherExchanges:
 
                             objSqlleCmd = mobjSQLMastersCon.CreateCommand
 
-                            'Added on 13MAY2011 for bug 14457
                             objSqlleCmd.CommandTimeout = 90
 
                             ' The timeout set above is 90 seconds, three times the SqlCommand
