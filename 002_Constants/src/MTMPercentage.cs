@@ -52,7 +52,7 @@ namespace Constants
         /* Y - String */
         public static string f_LastUpdatedAt = "MTMPLastUpdatedAt";
         /** Optional - String */
-        public static string f_LastUpdatedBy = "USTLastUpdatedBy";
+        public static string f_LastUpdatedBy = "MTMPLastUpdatedBy";
         /** Optional - String            
      */
         public static string f_Field1 = "MTMPField1";
