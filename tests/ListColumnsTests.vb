@@ -1,5 +1,6 @@
-' Against the back-end stand-in: a formula column chosen for a new market watch, and the
-' columns a user chooses for a list (021 frmScreenFields), each kept by the server for the user.
+' Against the back-end stand-in: a formula column chosen for a new market watch, the scrips
+' added to the user's market watch, and the columns a user chooses for a list (021
+' frmScreenFields), each kept by the server for the user.
 Public Class ListColumnsTests
     Inherits LoggedInScreenTests
 
@@ -51,6 +52,24 @@ Public Class ListColumnsTests
             Dim lobjCell = Function(pstrColumn As String) lobjGrid.MWData_2D_Array(0)(lobjGrid.MW_Columns_Array.Single(Function(c) c.Name = pstrColumn).Position).Value
             Assert.Equal(((CDbl(lobjCell("L0.LTP")) - CDbl(lobjCell("L1.LTP"))) / 2).ToString("0.00"), lobjCell("L0.LegDiff"))
         End Using
+    End Sub
+
+    ''' <summary>The search the market watch opened: the first scrip found for the symbol, added.</summary>
+    Private Shared Sub AddFirstFound(pstrSymbol As String, Optional pstrSeries As String = "")
+        Dim lobjSearch As Search.frmSearchContracts = Application.OpenForms.OfType(Of Search.frmSearchContracts).Single(Function(f) f.Visible)
+        lobjSearch.FindScrip(pstrSymbol, "", "", "", pstrSeries)
+        Find(Of ListView)(lobjSearch, "lvwSearchedContracts").Items(0).Selected = True
+        Find(Of Button)(lobjSearch, "btnAdd").PerformClick()
+    End Sub
+
+    ' The ACME future (token 35001) added to the default watch through Add Contract: the watch
+    ' gives its current row's derivative token whole.
+    <Fact>
+    Public Sub TheCurrentRowGivesItsFutureTokenWhole()
+        Dim lobjWatch As frmMultiLegMW = gfrmActiveMarketWatch
+        lobjWatch.OpenContractSearch(Constants.General.EX_NORVEVO_VALUE, Constants.General.MKT_DERIVATIVE_VALUE)
+        AddFirstFound("ACME")
+        Assert.Equal(35001, lobjWatch.getToken(False))
     End Sub
 
     ' Two columns left out in Select Columns of the order book and of List Login Info are

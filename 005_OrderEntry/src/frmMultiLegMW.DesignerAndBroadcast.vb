@@ -314,7 +314,7 @@ Partial Public Class frmMultiLegMW : Inherits GUI.cmpForm : Implements IBaseForm
     ''' there is no control, no rows or no match. It also sets gintCurrentSegment as a side effect,
     ''' even when it then returns 0.
     ''' </summary>
-    Public Function getToken(ByVal isCM As Boolean) As Short
+    Public Function getToken(ByVal isCM As Boolean) As Integer
         Dim iMarketType As Short
         Dim CurrRow As Integer
         Dim oRow As MWRow
