@@ -72,6 +72,23 @@ Public Class ListColumnsTests
         Assert.Equal(35001, lobjWatch.getToken(False))
     End Sub
 
+    ' Two scrips added to the default watch one by one (the second moved to the current row), the
+    ' watch then deleted by another session: closing with Yes to saving the symbol settings shows
+    ' the server's refusal.
+    <Fact>
+    Public Sub ClosingAWatchTheServerRefusesToSaveShowsWhy()
+        Dim lobjWatch As frmMultiLegMW = gfrmActiveMarketWatch
+        For Each lstrSymbol As String In {"ACME", "BLUEBANK"}
+            lobjWatch.OpenSecuritySearch()
+            AddFirstFound(lstrSymbol, "EQ")
+        Next
+        Dim lstrWatch As String = CStr(lobjWatch.MarketWatchId)
+        GetDataFromServer(Constants.MarketwatchConstants.URL_DELETE_MARKET_WATCH, {Constants.MarketWatchBean.f_Id, "", ""}, {lstrWatch, "", ""})
+        mobjMessages.Clear()
+        lobjWatch.Close()
+        Assert.Contains("EditArbitrageMarketWatchTokens  : Market watch " & lstrWatch & " does not exist", mobjMessages)
+    End Sub
+
     ' Two columns left out in Select Columns of the order book and of List Login Info are
     ' hidden in those lists as the server gives them, also at the user's next login.
     <Fact>

@@ -392,14 +392,18 @@ Partial Public Class frmMultiLegMW
 
                 If Not mblnIsTemporaryMarketWatch AndAlso MessageBox.Show(strMsg, gstrMyTitle, MessageBoxButtons.YesNo, MessageBoxIcon.Question) = System.Windows.Forms.DialogResult.Yes Then
 
-                    If mblnHasColumnReOrdered AndAlso mblnHasRowsAddedMoved Then
-                        SaveScreenSettings(False, True)
-                        SaveSymbolSettings(False)
-                    ElseIf mblnHasColumnReOrdered Then
-                        SaveScreenSettings(False, True)
-                    ElseIf mblnHasRowsAddedMoved OrElse mblnHasColumSorted Then
-                        SaveSymbolSettings(False)
-                    End If
+                    Try
+                        If mblnHasColumnReOrdered AndAlso mblnHasRowsAddedMoved Then
+                            SaveScreenSettings(False, True)
+                            SaveSymbolSettings(False)
+                        ElseIf mblnHasColumnReOrdered Then
+                            SaveScreenSettings(False, True)
+                        ElseIf mblnHasRowsAddedMoved OrElse mblnHasColumSorted Then
+                            SaveSymbolSettings(False)
+                        End If
+                    Catch exp As Exception
+                        MessageBox.Show(exp.Message, Text, MessageBoxButtons.OK, MessageBoxIcon.Error)
+                    End Try
                 End If
             End If
         End If
