@@ -6,7 +6,7 @@ Imports Finisar.SQLite
 ' The masters downloads (004): the partial download asks the back end's /DeltaDownload for what is
 ' newer than Masters.db and writes it in; the FTP download of a zip stops at the Chilkat unlock
 ' and, once a test unlocked the component, fetches and unpacks it; the HTTP download fetches the
-' zip with WebClient and unpacks it.
+' zip with WebClient and unpacks it, or, when it does not unpack, keeps the old masters.
 Public Class DownloadsTests
 
     ''' <summary>A web server on 127.0.0.1 that answers each path with its bytes and keeps the request bodies.</summary>
@@ -170,6 +170,33 @@ Public Class DownloadsTests
             Assert.Equal("old masters", File.ReadAllText(Path.Combine(lstrFolder, "MastersOld.db")))
         Finally
             File.Delete(lstrUnpacked)
+            Directory.Delete(lstrFolder, True)
+        End Try
+    End Sub
+
+    <Fact>
+    Public Sub HttpDownloadWhoseZipDoesNotUnpackKeepsTheOldMasters()
+        Dim lstrFolder As String = Path.Combine(Path.GetTempPath(), "Downloads_" & Guid.NewGuid().ToString("N"))
+        Directory.CreateDirectory(lstrFolder)
+        File.WriteAllText(Path.Combine(lstrFolder, "Masters.db"), "old masters")
+        Dim lstrOldFolder As String = Environment.CurrentDirectory
+        Using lobjServer As New LocalWebServer(New Dictionary(Of String, Byte()) From {{"/scripts/Masters.zip", Encoding.ASCII.GetBytes("not a zip")}}),
+              lobjAnswer As New MessageBoxAnswer()
+            Chilkat.Trial.Unlocked = True
+            Try
+                Environment.CurrentDirectory = lstrFolder
+                Dim lobjDownloader As New Downloads.Downloader()
+                lobjDownloader.SetDownloadParameters("Masters.zip", "Screens.zip", "", "", "", "", "http://" & lobjServer.Address & "/scripts", "", "")
+                lobjDownloader.DownloadScripts(Nothing, True, False, Downloads.Downloader.DOWNLOAD_TYPE.Http)
+            Finally
+                Chilkat.Trial.Unlocked = False
+                Environment.CurrentDirectory = lstrOldFolder
+            End Try
+            Assert.Equal(1, lobjAnswer.Count)
+        End Using
+        Try
+            Assert.Equal("old masters", File.ReadAllText(Path.Combine(lstrFolder, "Masters.db")))
+        Finally
             Directory.Delete(lstrFolder, True)
         End Try
     End Sub

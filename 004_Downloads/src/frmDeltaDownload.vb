@@ -242,6 +242,7 @@ Partial Public Class frmDeltaDownload
                         If File.Exists(mstrFtpMastersFileName) Then
                             If Not UnZipDownloadedFile(mstrFtpMastersFileName) Then
                                 blnDownLoadStatus = False
+                                Throw New IOException("Unable to UnZip " & mstrFtpMastersFileName)
                             End If
                         End If
                         Me.Cursor = Cursors.Default
@@ -297,6 +298,7 @@ Partial Public Class frmDeltaDownload
                         If File.Exists(mstrFtpScreensFileName) Then
                             If Not UnZipDownloadedFile(mstrFtpScreensFileName) Then
                                 blnDownLoadStatus = False
+                                Throw New IOException("Unable to UnZip " & mstrFtpScreensFileName)
                             End If
                         End If
                         Me.Cursor = Cursors.Default
