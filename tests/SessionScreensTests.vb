@@ -31,6 +31,16 @@ Public Class SessionScreensTests
         Assert.Equal("Old Password is not correct", GetDataFromServer(Constants.ChangePassword.SERVLET_NAME_PASSWORD, {Constants.ChangePassword.OLD_PASSWORD, Constants.ChangePassword.NEW_PASSWORD, Constants.ChangePassword.CONFIRM_PASSWORD, "", "", ""}, {"pass123", "other12", "other12", "1", "", ""}, False, Nothing, False, "").Split("|"c)(1))
     End Sub
 
+    ' The login's parameter reply (/ParametersServlet) holds the NORVEVO and BSE dates in fields
+    ' 1 and 2 of its second record, before the version in field 3.
+    <Fact>
+    Public Sub LoginTakesTheExchangeDatesFromTheirOwnFields()
+        LogIn("TRADER1", "pass123")
+        Assert.Empty(mobjMessages)
+        Assert.Equal(Date.Today, gdteNORVEVODate)
+        Assert.Equal(Date.Today, gdteBSEDate)
+    End Sub
+
     ' The transaction password box an order asks through (OrderInfo.ValidateTransactionPwd): a
     ' wrong password leaves it open for another try.
     <Fact>

@@ -246,12 +246,12 @@ Public Class frmLogin
 
             gdteServerDate = CDate(objRecordHelper.getField(1, 0))
             If objRecordHelper.getField(1, 1).Trim.Length > 0 Then
-                gdteNORVEVODate = CDate(objRecordHelper.getField(1, 2))
+                gdteNORVEVODate = CDate(objRecordHelper.getField(1, 1))
             Else
                 gdteNORVEVODate = gdteServerDate
             End If
             If objRecordHelper.getField(1, 2).Trim.Length > 0 Then
-                gdteBSEDate = CDate(objRecordHelper.getField(1, 3))
+                gdteBSEDate = CDate(objRecordHelper.getField(1, 2))
             Else
                 gdteBSEDate = gdteServerDate
             End If

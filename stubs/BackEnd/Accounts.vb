@@ -11,13 +11,14 @@ Public Module Accounts
     Public PatchNotice As String = ""
 
     ''' <summary>
-    ''' "0~date|||version|0": frmLogin reads the server date from record 1 field 0, the exchange
-    ''' dates shifted by one field (so fields 1 and 2 stay empty), the version from field 3 and the
+    ''' "0~date time|date|date|version|0": frmLogin reads the server date from record 1 field 0,
+    ''' the NORVEVO and BSE dates from fields 1 and 2, the version from field 3 and the
     ''' force-upgrade flag from field 4. The version sent back is the client's own, so nothing newer
     ''' is offered, unless --version names one (Version): then the client offers UpgradeVersion.exe.
     ''' </summary>
     Public Function Parameters(ByVal pobjRequest As ServletRequest) As String
-        Return General.SUCCESS_FLAG & "~" & Now.ToString(General.CUSTOM_DATE_FORMAT & " HH:mm:ss", CultureInfo.InvariantCulture) & "|||" & If(Version = "", pobjRequest(General.VERSION), Version) & "|0"
+        Dim lstrDate As String = Now.ToString(General.CUSTOM_DATE_FORMAT, CultureInfo.InvariantCulture)
+        Return General.SUCCESS_FLAG & "~" & Now.ToString(General.CUSTOM_DATE_FORMAT & " HH:mm:ss", CultureInfo.InvariantCulture) & "|" & lstrDate & "|" & lstrDate & "|" & If(Version = "", pobjRequest(General.VERSION), Version) & "|0"
     End Function
 
     ''' <summary>
