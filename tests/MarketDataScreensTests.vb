@@ -95,6 +95,22 @@ Public Class MarketDataScreensTests
         End Try
     End Sub
 
+    ' The window's own list of the indices of its exchange and segment: the stand-in keeps one,
+    ' NVX50, in ten columns from its name to its year low.
+    <Fact>
+    Public Sub IndexWindowListsTheIndicesOfItsExchangeInTheirRowsAndColumns()
+        LogIn("TRADER1", "pass123")
+        Dim lobjWindow As New frmIndices With {.Indice = New Indices With {.Id = "1", .Source = Constants.General.EX_NORVEVO_VALUE, .Segment = Constants.General.SGT_EQUITY_VALUE, .Name = "NVX50", .Label = "NVX50"}}
+        lobjWindow.Show()
+        Try
+            Assert.Equal(1, lobjWindow.ctlIndices.MaxRow)
+            Assert.Equal(10, lobjWindow.ctlIndices.MaxCol)
+            Assert.Equal("NVX50", lobjWindow.ctlIndices.GetCellData(0, 0))
+        Finally
+            lobjWindow.Close()
+        End Try
+    End Sub
+
     <Fact>
     Public Sub GrabAnalysisRecalculationIgnoresAQuantityBeyondIntegerRange()
         Using lobjForm As New frmGrabAnalysis

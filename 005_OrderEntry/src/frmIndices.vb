@@ -124,13 +124,13 @@ Public Class frmIndices
         Dim iCol As Int32
         Try
             rhHeader = New RecordSplitter.RecordHelper(pstrMsg)
-            iNumColumns = rhHeader.numberOfFields(Constants.General.ROW_COLUMN_NAME)
+            iNumColumns = rhHeader.numberOfFields(Constants.General.ROW_COLUMN_NAME) - 1
             ' Record 1 holds the row count, records 2-4 hold the column names, types and widths,
             ' and data starts at record 5.
-            iNumRows = CInt(rhHeader.getField(1, 1))
+            iNumRows = CInt(rhHeader.getField(1, 1)) - 1
 
-            ' The bounds are inclusive, so a count of 3 gives four rows, read from records 5 to 8.
-            ' The column arrays follow the same rule.
+            ' Both counts are kept as last indices and the bounds are inclusive, so a count of 3
+            ' gives three rows, read from records 5 to 7. The column arrays follow the same rule.
             ReDim lMwData(0 To iNumRows)
             ReDim lMWColumns(0 To iNumColumns)
             ReDim lMWRows(0 To iNumRows)

@@ -216,7 +216,7 @@ Public Module MarketData
 
     ''' <summary>
     ''' The indices of one source exchange (indexsource; indexsegment), in the form frmIndices
-    ''' reads after prefixing "~": "0|last row index~names~types~widths~row...", the columns in the
+    ''' reads after prefixing "~": "0|row count~names~types~widths~row...", the columns in the
     ''' order of the 72 line from its name on.
     ''' </summary>
     Private Function ListIndices(ByVal pobjRequest As ServletRequest) As String
@@ -224,7 +224,7 @@ Public Module MarketData
         SyncLock Store.Lock
             Dim lobjIndices = mstrLocalIndices.Where(Function(i) Matches(Market.ExchangeNames, pobjRequest(MarketConstants.PARAMINDEXSOURCE), i(2)) AndAlso _
                 Matches(Market.SegmentNames, pobjRequest(MarketConstants.PARAMINDEXSEGMENT), i(3))).ToList
-            lobjRecords.Add(General.SUCCESS_FLAG & "|" & (lobjIndices.Count - 1))
+            lobjRecords.Add(General.SUCCESS_FLAG & "|" & lobjIndices.Count)
             lobjRecords.Add("Name|Value|High|Low|Open|Close|Change|% Change|Year High|Year Low")
             lobjRecords.Add(ListReply.TEXT & String.Concat(Enumerable.Repeat("|" & ListReply.NUMBER, 9)))
             lobjRecords.Add("90" & String.Concat(Enumerable.Repeat("|70", 9)))
