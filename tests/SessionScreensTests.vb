@@ -20,6 +20,36 @@ Public Class SessionScreensTests
         Assert.Equal("TCP", gstrBroadcastMode)
     End Sub
 
+    ' The connection settings as the login's Settings tab and frmUserSettings save them: a proxy
+    ' port above 32767, which the check takes as within 1 to 65535, is saved with the rest.
+    <Fact>
+    Public Sub ProxyPortAbove32767IsSavedWithTheSettings()
+        LogIn("TRADER1", "pass123")
+        Dim lobjHost As New Form
+        Dim lobjSettings As New ConnectionSettings
+        lobjHost.Controls.Add(lobjSettings)
+        lobjHost.Show()
+        Try
+            Find(Of Button)(lobjSettings, "btnEdit").PerformClick()
+            For Each lstrBox As String In {"txtProxyServerIP1", "txtProxyServerIP2", "txtProxyServerIP3", "txtProxyServerIP4"}
+                Find(Of TextBox)(lobjSettings, lstrBox).Text = "127"
+            Next
+            Find(Of TextBox)(lobjSettings, "txtProxyServerPort").Text = "40000"
+            Find(Of TextBox)(lobjSettings, "txtFTPServerIp").Text = "127.0.0.1:2121"
+            Find(Of TextBox)(lobjSettings, "txtHTTPTimeOut").Text = "30"
+            lobjSettings.SaveConnectionSettings()
+            Dim lobjSaved As New ConnSettings
+            lobjSaved.ReadSettings(Me.GetType().Name)
+            Assert.Equal("127.127.127.127", lobjSaved.ProxyServer)
+            Assert.Equal(40000, lobjSaved.ProxyPort)
+        Finally
+            ' The requests that follow go to the stand-in directly again.
+            gobjUtilityConnParameters.PROXYSERVER = ""
+            lobjHost.Close()
+        End Try
+        Assert.Empty(mobjMessages)
+    End Sub
+
     ' frmChangePwd's call (six slots, the last two GetDataFromServer's); then the new password logs in and the old one no longer does.
     <Fact>
     Public Sub ChangedPasswordLogsInAndTheOldOneIsRefused()
