@@ -176,6 +176,36 @@ Public Class MoneyScreensTests
         Assert.Equal({"Please enter a volume which is multiple of 1000", "Are you Sure you want to Cancel selected Order?"}, mobjMessages)
     End Sub
 
+    ' The list's search sends the option type chosen in its search control: the exercise of the
+    ' BLUEBANK 500 call (CA) is listed under CA and not under PA.
+    <Fact>
+    Public Sub ExerciseListSearchKeepsToTheOptionTypeChosen()
+        LogIn("TRADER1", "pass123")
+        gobjUtilityScript.Initialize(Constants.General.EX_NORVEVO_VALUE, Constants.General.MKT_DERIVATIVE_VALUE)
+        Assert.StartsWith(Constants.General.SUCCESS_FLAG & "|", GetDataFromServer(Constants.OrderConstants.URL_ADD_ORDER,
+            {Constants.OrderBean.f_Token, Constants.OrderBean.f_Destination, Constants.OrderBean.f_Market, Constants.OrderBean.f_Volume, Constants.OrderBean.f_BuySellIndicator, Constants.OrderBean.f_BookType, Constants.UserBean.f_BackOfficeId},
+            {"35004", Constants.General.EX_NORVEVO_VALUE, Constants.General.MKT_DERIVATIVE_VALUE, "1000", Constants.General.BUY_VALUE, Constants.General.ORDER_TYPE_RL_VALUE, "TRD101"}))
+        Dim lobjExercise As New frmExercise With {.Modify = False}
+        lobjExercise.Token = 35004
+        lobjExercise.Show()
+        lobjExercise.Controls.Find("txtEXQuantity", True)(0).Text = "1000"
+        Click(lobjExercise, "btnSubmit")
+        Using lobjList As New frmListExercise
+            lobjList.Show()
+            Dim lobjRows As ListView = CType(lobjList.Controls.Find("ctlListExercise", True)(0), ListView)
+            Dim lobjSearch As SearchControl.SearchControl = CType(lobjList.Controls.Find("ctlSearchControl", True)(0), SearchControl.SearchControl)
+            Dim lfncListed As Func(Of Integer) = Function() lobjRows.Items.Cast(Of ListViewItem).Count(Function(i) i.Text <> "")
+            WaitFor(Function() lfncListed() > 0)
+            lobjSearch.SelectedExchangeId = Constants.General.EX_NORVEVO_VALUE
+            lobjSearch.SelectedInstrumentName = "OPTSTK"
+            For Each lstrOptionType As String In {"CA", "PA"}
+                lobjSearch.SelectedOptionType = lstrOptionType
+                lobjList.GetExerciseList()
+                Assert.Equal(If(lstrOptionType = "CA", 1, 0), lfncListed())
+            Next
+        End Using
+    End Sub
+
     <Fact>
     Public Sub MyMarginsDepositClickedListsItsPositionsMargin()
         LogIn("TRADER1", "pass123")

@@ -897,8 +897,8 @@ Public Module Money
     Private Const STATUS_CANCELLED As String = "Cancelled"
 
     ''' <summary>
-    ''' frmListExercise (exchange, market, segment, symbol, instrumenttype, account, EXFlag 1
-    ''' exercise / 3 delivery); the first column is the id its Modify and Cancel send.
+    ''' frmListExercise (exchange, market, segment, symbol, instrumenttype, optiontype, account,
+    ''' EXFlag 1 exercise / 3 delivery); the first column is the id its Modify and Cancel send.
     ''' </summary>
     Public Function ListExercises(ByVal pobjRequest As ServletRequest) As String
         Dim lobjList As New ListReply("ID:" & ListReply.NUMBER, "Account", "Exchange", "Instrument", "Symbol", "Expiry", "Strike Price:" & ListReply.NUMBER, "Option Type", _
@@ -907,7 +907,7 @@ Public Module Money
             For Each lobjExercise As MoneyRecord In Exercises.Where(Function(e) Store.Sees(pobjRequest.User, e.User) AndAlso Matches(pobjRequest(SearchConstants.PARAMACCOUNT), e.User.BackOfficeId) _
                     AndAlso Matches(pobjRequest(SearchConstants.PARAMEXCHANGE), e(ExerciseBean.f_Destination)) AndAlso Matches(pobjRequest(SearchConstants.PARAMMARKET), e(ExerciseBean.f_Market)) _
                     AndAlso Matches(pobjRequest(SearchConstants.PARAMSYMBOL), e(ExerciseBean.f_Symbol)) AndAlso Matches(pobjRequest(SearchConstants.PARAMINSTRUMENTTYPE), e(ExerciseBean.f_InstrumentName)) _
-                    AndAlso Matches(pobjRequest(ExerciseBean.f_Flag), e(ExerciseBean.f_Flag)))
+                    AndAlso Matches(pobjRequest(SearchConstants.PARAMOPTIONTYPE), e(ExerciseBean.f_OptionType)) AndAlso Matches(pobjRequest(ExerciseBean.f_Flag), e(ExerciseBean.f_Flag)))
                 Dim lobjScrip As Scrip = Market.FindScrip(lobjExercise(ExerciseBean.f_Token), lobjExercise(ExerciseBean.f_Destination), lobjExercise(ExerciseBean.f_Market))
                 lobjList.AddRow(New Dictionary(Of String, String) From {{"ID", CStr(lobjExercise.Id)}, {"Account", lobjExercise.User.BackOfficeId}, _
                     {"Exchange", Market.ExchangeName(lobjExercise(ExerciseBean.f_Destination))}, {"Instrument", lobjExercise(ExerciseBean.f_InstrumentName)}, _
