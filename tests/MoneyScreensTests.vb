@@ -42,6 +42,40 @@ Public Class MoneyScreensTests
         Assert.Equal("Please select a Stock to Squareoff", mobjMessages(0))
     End Sub
 
+    ' The net position's partial square-off of the ticked position (opened as frmMDI.OpenNetPosition
+    ' does) sends the quantity entered, the transaction code and then the record count.
+    <Fact>
+    Public Sub NetPositionPartialSquareOffSendsTheTransactionCodeAndTheRecordCount()
+        LogIn("TRADER1", "pass123")
+        Trade(Constants.General.BUY_VALUE, "10", "1100.00")
+        Dim lobjQuantity As New Timer With {.Interval = 100}
+        AddHandler lobjQuantity.Tick, Sub()
+                                          For Each lfrmQuantity As frmPartialSquareOffQtyForm In Application.OpenForms.OfType(Of frmPartialSquareOffQtyForm)().Where(Function(f) f.Visible).ToArray()
+                                              lfrmQuantity.Controls.Find("txtQty", True)(0).Text = "4"
+                                              Click(lfrmQuantity, "btnOK")
+                                          Next
+                                      End Sub
+        Using lobjNetPosition As New frmListNetPosition
+            lobjNetPosition.Show()
+            lobjNetPosition.OpenNetPosition(Nothing)
+            Dim lobjList As ListView = CType(lobjNetPosition.Controls.Find("ctlInheritedList", True)(0), ListView)
+            ' A reply's rows are in once the first of them is selected (FetchStatusData).
+            WaitFor(Function() lobjList.Items.Count > 1 AndAlso lobjList.Items(0).Selected)
+            Dim lintCFQty As Integer = lobjList.Columns.Cast(Of ColumnHeader).First(Function(c) c.Text = "C/F Qty").Index
+            lobjList.Items(0).Checked = True
+            lobjQuantity.Start()
+            Click(lobjNetPosition, "btnPartialSquareOff")
+            lobjQuantity.Dispose()
+            WaitFor(Function() lobjList.Items(0).SubItems(lintCFQty).Text = "6" AndAlso lobjList.Items(0).Selected)
+            Assert.Equal("6", lobjList.Items(0).SubItems(lintCFQty).Text)
+        End Using
+        Dim lobjRequest As HTTPRequestHelper.MyRequest = HTTPRequestHelper.HTTPHelper.Request.RequestOnServletName("PartialSquareOff").Cast(Of HTTPRequestHelper.MyRequest).Last
+        Dim lobjFields As String() = lobjRequest.ParameterNames.Cast(Of String).Zip(lobjRequest.ParameterValues.Cast(Of String), Function(n, v) n & "=" & v).ToArray
+        Assert.Contains("OEQTY0=4", lobjFields)
+        Assert.Contains("OETransactionCode0=2000", lobjFields)
+        Assert.Contains("NUMBEROFRECORDS=1", lobjFields)
+    End Sub
+
     <Fact>
     Public Sub AuctionListShowsTheShortDeliveryAndItsSellOrderIsPlaced()
         LogIn("TRADER1", "pass123")

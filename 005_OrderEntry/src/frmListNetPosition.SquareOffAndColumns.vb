@@ -155,6 +155,7 @@ Partial Public Class frmListNetPosition
 
                                     strArrPartialSqOff(intListIndex + intCounter) = "OETransactionCode" & 0
                                     strArrDispSqOff(intListIndex + intCounter) = "2000"
+                                    intCounter = intCounter + 1
 
                                     'Store Id,Token,Buy Sell/Sq Off 
                                     strDoubleClick = strOrderID & "|" & strToken & "|" & strBuySellType
