@@ -76,6 +76,31 @@ Public Class MoneyScreensTests
         Assert.Contains("NUMBEROFRECORDS=1", lobjFields)
     End Sub
 
+    ' Activated with the user setting that shows the square-off buttons, the net position of a
+    ' clearing member barred from square-off (as the login reply marks him) keeps them hidden.
+    <Fact>
+    Public Sub NetPositionActivatedKeepsSquareOffHiddenFromABarredClearingMember()
+        LogIn("TRADER1", "pass123")
+        Trade(Constants.General.BUY_VALUE, "10", "1100.00")
+        gblnShowSquareOffInNetPosition = True
+        gblnDisallowSquareOFFForClearingMember = True
+        Try
+            Using lobjNetPosition As New frmListNetPosition
+                lobjNetPosition.Show()
+                lobjNetPosition.OpenNetPosition(Nothing)
+                Dim lobjList As ListView = CType(lobjNetPosition.Controls.Find("ctlInheritedList", True)(0), ListView)
+                WaitFor(Function() lobjList.Items.Count > 1 AndAlso lobjList.Items(0).Selected)
+                ' Xvfb has no window manager to activate the window, so its Activated is raised here.
+                GetType(Form).GetMethod("OnActivated", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(lobjNetPosition, {EventArgs.Empty})
+                Assert.False(lobjNetPosition.Controls.Find("btnSquareOff", True)(0).Visible)
+                Assert.False(lobjNetPosition.Controls.Find("btnSquareoffAll", True)(0).Visible)
+            End Using
+        Finally
+            gblnShowSquareOffInNetPosition = False
+            gblnDisallowSquareOFFForClearingMember = False
+        End Try
+    End Sub
+
     <Fact>
     Public Sub AuctionListShowsTheShortDeliveryAndItsSellOrderIsPlaced()
         LogIn("TRADER1", "pass123")

@@ -192,8 +192,9 @@ Partial Public Class frmListNetPosition
         If gblnSetBlankBankOfficeId = True Then
             Me.scNetPosition.SelectedAccount = ""
         End If
-        ' This runs on every activation and sets all three square-off buttons from this flag
-        ' alone, whatever SetSquareOffButtonVisibility decided earlier.
+        ' This runs on every activation and sets all three square-off buttons from this flag.
+        ' Shown, they are hidden again where SetSquareOffButtonVisibility hides them at load (the
+        ' SquareOff setting, a clearing member barred from square-off).
         If gblnShowSquareOffInNetPosition = False Then
             Me.btnPartialSquareOff.Visible = False
             Me.btnSquareOff.Visible = False
@@ -202,6 +203,7 @@ Partial Public Class frmListNetPosition
             Me.btnPartialSquareOff.Visible = True
             Me.btnSquareOff.Visible = True
             Me.btnSquareoffAll.Visible = True
+            SetSquareOffButtonVisibility()
         End If
         ' Focus goes back to the list so keyboard actions apply to the selected row.
         Me.ctlInheritedList.Focus()
