@@ -37,6 +37,28 @@ Public Class OrderScreensTests
         End Using
     End Sub
 
+    ' Opened for the sell side (OpenOrderTradeSummary's buy/sell filter), the summary lists the
+    ' sell order alone.
+    <Fact>
+    Public Sub OrderTradeSummaryOpenedForSellsListsTheSellOrderAlone()
+        LogIn("TRADER1", "pass123")
+        Buy("1", "1100.00", "TRD101")
+        Dim lobjSell As New OrderEntry.CashOrderEntry(New OrderEntry.CashOrderInfo With {.Mode = OrderEntry.CashOrderEntry.MODES.Add,
+            .Exchange = "NORVEVO", .Market = Constants.General.MKT_EQUITY, .Symbol = "ACME", .Series = "EQ", .Volume = "3", .Price = "1200.00",
+            .BuySellIndicator = Constants.General.SELL_VALUE, .BookType = Constants.General.ORDER_TYPE_RL_VALUE, .BackOfficeId = "TRD101"})
+        lobjSell.BusinessLogic = gobjBusinessLogic
+        Dim lstrError As String = ""
+        Assert.True(lobjSell.SaveOrder(lstrError), lstrError)
+        Using lobjSummary As New frmOrdTrdSummary
+            lobjSummary.Show()
+            lobjSummary.OpenOrderTradeSummary("", "0", "0", "0", "", "", "", "", "", "", "", Constants.General.SELL_VALUE, "")
+            Dim lobjList As ListView = CType(lobjSummary.Controls.Find("ctlInheritedList", True)(0), ListView)
+            WaitFor(Function() lobjList.Items.Count > 0)
+            Dim lintBuySell As Integer = lobjList.Columns.Cast(Of ColumnHeader).First(Function(c) c.Text = "Buy/Sell").Index
+            Assert.Equal({"Sell", ""}, lobjList.Items.Cast(Of ListViewItem).Select(Function(i) i.SubItems(lintBuySell).Text))
+        End Using
+    End Sub
+
     <Fact>
     Public Sub ModifyTradeMovesTheTradeToTheBackOfficeIdGiven()
         LogIn("ADMIN", "admin123")

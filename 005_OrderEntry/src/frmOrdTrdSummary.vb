@@ -153,7 +153,7 @@ Partial Class frmOrdTrdSummary
         Application.DoEvents()
         ' False for the first argument keeps the values just stored by SetOrderBookValues instead
         ' of re-reading them from the search control.
-        ListOrdTrdSummary(, False) ' the prefix has to be set only once
+        ListOrdTrdSummary(False, False) ' the prefix has to be set only once
 
     End Sub
 #End Region
