@@ -142,8 +142,8 @@ Public Class frmLogin
     Private Sub LoginStatus()
         If Not Me.Owner Is Nothing Then
             With CType(Me.Owner, frmMDI).prgbarLoginStatus
-                .Step = 1
-                .Maximum = 100
+                OnProgressBar(Sub() .Step = 1)
+                OnProgressBar(Sub() .Maximum = 100)
                 While (True)
                     Try
                     OnProgressBar(AddressOf .PerformStep)

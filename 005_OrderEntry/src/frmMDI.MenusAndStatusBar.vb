@@ -426,7 +426,8 @@ Partial Public Class frmMDI
     ''' </summary>
     Private Sub SetTextToStatusPanel(ByRef sender As StatusBarPanel, ByVal pstrValue As String)
         If Not sender Is Nothing Then
-            sender.Text = pstrValue
+            Dim lobjPanel As StatusBarPanel = sender
+            OnStatusBar(Sub() lobjPanel.Text = pstrValue)
         End If
     End Sub
 
@@ -436,7 +437,25 @@ Partial Public Class frmMDI
 
     Private Sub SetBorderStyleToStatusPanel(ByRef sender As StatusBarPanel, ByVal pstrValue As BorderStyle)
         If Not sender Is Nothing Then
-            sender.BorderStyle = pstrValue
+            Dim lobjPanel As StatusBarPanel = sender
+            OnStatusBar(Sub() lobjPanel.BorderStyle = pstrValue)
+        End If
+    End Sub
+
+    ''' <summary>
+    ''' A change of a status bar panel from a connection thread. Windows makes the change on the
+    ''' window's own thread; Mono makes it on the calling one, where its redraw can meet the window's
+    ''' own and corrupt the bar's region, so there it is handed to the window's thread. A window
+    ''' already gone takes no change.
+    ''' </summary>
+    Private Sub OnStatusBar(ByVal pobjChange As MethodInvoker)
+        If Type.GetType("Mono.Runtime") Is Nothing OrElse Not InvokeRequired Then
+            pobjChange()
+        Else
+            Try
+                BeginInvoke(pobjChange)
+            Catch ex As InvalidOperationException
+            End Try
         End If
     End Sub
 
@@ -470,7 +489,7 @@ Partial Public Class frmMDI
             ' BeginInvoke queues the add on the control's UI thread and returns without waiting;
             ' the IAsyncResult is not used.
             objAsyncResult = lctrlControlToUpdate.BeginInvoke(objdelAddLineToRichTextBox, New Object() {pstrValue})
-            Application.DoEvents()
+            If IsDoEventsThread() Then Application.DoEvents()
         End If
 
         objdelAddLineToRichTextBox = Nothing

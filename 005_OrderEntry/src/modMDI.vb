@@ -715,15 +715,26 @@ Partial Module modMDI
     End Sub
 
     ''' <summary>
-    ''' Calls Application.DoEvents only when GetInputState reports pending mouse or keyboard input,
+    ''' Calls Application.DoEvents only when GetInputState reports pending mouse or keyboard input
+    ''' on a thread where DoEvents may run (IsDoEventsThread),
     ''' so long loops stay responsive without pumping messages on every pass. DoEvents can run other
     ''' event handlers, including ones that change these globals, before it returns.
     ''' </summary>
     Public Sub ForceDoEvent()
-        If Not (GetInputState = 0) Then
+        If Not (GetInputState = 0) AndAlso IsDoEventsThread() Then
             Application.DoEvents()
         End If
     End Sub
+
+    ''' <summary>
+    ''' Whether DoEvents may run on the calling thread. On Windows a thread without windows has no
+    ''' input (GetInputState is 0) and its DoEvents nothing to run. Mono's DoEvents reads the display's
+    ''' events on whatever thread calls it, taking those the windows' thread waits for, so there it
+    ''' runs on the main window's thread alone.
+    ''' </summary>
+    Public Function IsDoEventsThread() As Boolean
+        Return Type.GetType("Mono.Runtime") Is Nothing OrElse gfrmMDIMain Is Nothing OrElse Not gfrmMDIMain.InvokeRequired
+    End Function
 
 #End Region
 

@@ -98,6 +98,7 @@ Public Class Ticker
 
                         intRightBoundary = 0
                         Dim i As Integer
+                        DrawFrame(Sub()
                         SyncLock mobjGraphicsLock
                         For i = 0 To mclsData.Length - 1
 
@@ -121,6 +122,7 @@ Public Class Ticker
 
                         Next
                         End SyncLock
+                        End Sub)
                         mlngCurrentX = mlngCurrentX - mlngXDelta
                         System.Threading.Thread.Sleep(mlngDelay)
                     End While
@@ -132,6 +134,14 @@ Public Class Ticker
             End Try
             System.Threading.Thread.Sleep(3000)
         End While
+    End Sub
+    ''' <summary>
+    ''' Draws a frame of the moving text. Windows draws it on the ticker's own thread; under Mono the
+    ''' text drawing shares a font cache with the window's thread that is not safe across threads,
+    ''' so there the frame is drawn on the window's thread.
+    ''' </summary>
+    Private Sub DrawFrame(ByVal pobjFrame As MethodInvoker)
+        If Type.GetType("Mono.Runtime") Is Nothing Then pobjFrame() Else Me.Invoke(pobjFrame)
     End Sub
     Public Function LoadNewData() As String
         If mblnDataArrived And Not mclsDataBuffer Is Nothing Then
