@@ -245,9 +245,11 @@ Public Class OrderScreensTests
             CType(lobjCancel.Controls.Find("btnDelete", True)(0), Button).PerformClick()
             CType(lobjCancel.Controls.Find("cmdFind", True)(0), Button).PerformClick()
             Dim lobjList As ListView = CType(lobjCancel.Controls.Find("ctlInheritedList", True)(0), ListView)
-            WaitFor(Function() lobjList.Items.Count > 1)
+            Dim lobjDelete As Button = CType(lobjCancel.Controls.Find("btnDelete", True)(0), Button)
+            ' The reply fills the list, then enables the buttons.
+            WaitFor(Function() lobjList.Items.Count > 1 AndAlso lobjDelete.Enabled)
             lobjList.Items(0).Checked = True
-            CType(lobjCancel.Controls.Find("btnDelete", True)(0), Button).PerformClick()
+            lobjDelete.PerformClick()
         End Using
         Assert.Equal({"Select Order to Cancel", "Are you Sure you want to Cancel selected Order?"}, mobjMessages)
         Assert.Equal(5, New RecordHelper(GetDataFromServer(Constants.OrderConstants.URL_LIST_UNSENT_ORDERS, {Constants.OrderBean.f_Status, "", ""}, {"-1", "", ""})).numberOfRecords)
