@@ -50,7 +50,7 @@ Partial Module modMDI
     Public Function GetDataFromServer(ByVal pstrServlet As String, ByVal pstrParameters() As String, ByVal pstrValues() As String, Optional ByVal pblnSecure As Boolean = False, Optional ByVal pobjDelegate As System.Delegate = Nothing, Optional ByVal pblnIsOrderBook As Boolean = False, Optional ByVal pstrOrderNumber As String = "") As String
         Dim strResponse As String
         'Lets cede the control back to the form in between two requests to it.
-        If GetInputState() <> 0 AndAlso IsDoEventsThread() Then
+        If GetInputState() <> 0 Then
             ' DoEvents can run other UI handlers at this point, so globals read below may change
             ' between the input check and the request.
             Application.DoEvents()
@@ -133,7 +133,7 @@ Partial Module modMDI
     Public Function GetDataFromInteractiveServer(ByVal pstrServlet As String, ByVal pstrParameters() As String, ByVal pstrValues() As String, Optional ByVal pblnSecure As Boolean = False, Optional ByVal pobjDelegate As System.Delegate = Nothing, Optional ByVal pblnIsOrderBook As Boolean = False, Optional ByVal pstrOrderNumber As String = "") As String
         Dim strResponse As String
         'Lets cede the control back to the form in between two requests to it.
-        If GetInputState() <> 0 AndAlso IsDoEventsThread() Then
+        If GetInputState() <> 0 Then
             Application.DoEvents()
         End If
         If pstrParameters.Length <> pstrValues.Length Then
@@ -207,7 +207,7 @@ Partial Module modMDI
         Dim strTempParameter(1) As String
         Dim strResponse As String
         Dim strTemp(1) As String
-        If GetInputState() <> 0 AndAlso IsDoEventsThread() Then
+        If GetInputState() <> 0 Then
             Application.DoEvents()
         End If
         gobjHTTPHelper = New HTTPRequestHelper.HTTPHelper
@@ -303,7 +303,7 @@ Partial Module modMDI
         lalParams = New ArrayList
         lalValues = New ArrayList
         Dim intMessageCount As Integer = 0
-        If GetInputState() <> 0 AndAlso IsDoEventsThread() Then
+        If GetInputState() <> 0 Then
             Application.DoEvents()
         End If
         objHTTPHelper = New HTTPRequestHelper.HTTPHelper
@@ -373,7 +373,7 @@ Partial Module modMDI
 
         Dim intMessageCount As Integer = 0
 
-        If GetInputState() <> 0 AndAlso IsDoEventsThread() Then
+        If GetInputState() <> 0 Then
             Application.DoEvents()
         End If
         pblnSecure = IsServletInSecureList(Constants.BroadcastMessageBean.URL_BROADCAST_SERVLET)

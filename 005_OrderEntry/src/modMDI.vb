@@ -96,7 +96,7 @@ Partial Module modMDI
     Public gblnUseForceFullReconnect As Boolean = True
     Public gblnShowOrderSent As Boolean = True
 
-    Public Declare Function GetInputState Lib "user32" () As Integer
+    Private Declare Function GetInputStateOfThread Lib "user32" Alias "GetInputState" () As Integer
     Private wc As WindowContent
 
     Public gfrmMDIMain As frmMDI
@@ -715,22 +715,31 @@ Partial Module modMDI
     End Sub
 
     ''' <summary>
-    ''' Calls Application.DoEvents only when GetInputState reports pending mouse or keyboard input
-    ''' on a thread where DoEvents may run (IsDoEventsThread),
+    ''' Calls Application.DoEvents only when GetInputState reports pending mouse or keyboard input,
     ''' so long loops stay responsive without pumping messages on every pass. DoEvents can run other
     ''' event handlers, including ones that change these globals, before it returns.
     ''' </summary>
     Public Sub ForceDoEvent()
-        If Not (GetInputState = 0) AndAlso IsDoEventsThread() Then
+        If Not (GetInputState = 0) Then
             Application.DoEvents()
         End If
     End Sub
 
     ''' <summary>
+    ''' user32's GetInputState: not 0 when mouse or keyboard input waits for the calling thread, whose
+    ''' callers then run DoEvents. A thread without windows has none on Windows; under Mono, whose
+    ''' stand-in is never 0, it is 0 off the main window's thread (IsDoEventsThread).
+    ''' </summary>
+    Public Function GetInputState() As Integer
+        If IsDoEventsThread() Then Return GetInputStateOfThread()
+        Return 0
+    End Function
+
+    ''' <summary>
     ''' Whether DoEvents may run on the calling thread. On Windows a thread without windows has no
-    ''' input (GetInputState is 0) and its DoEvents nothing to run. Mono's DoEvents reads the display's
-    ''' events on whatever thread calls it, taking those the windows' thread waits for, so there it
-    ''' runs on the main window's thread alone.
+    ''' input and its DoEvents nothing to run. Mono's DoEvents reads the display's events on whatever
+    ''' thread calls it, taking those the windows' thread waits for, so there it runs on the main
+    ''' window's thread alone.
     ''' </summary>
     Public Function IsDoEventsThread() As Boolean
         Return Type.GetType("Mono.Runtime") Is Nothing OrElse gfrmMDIMain Is Nothing OrElse Not gfrmMDIMain.InvokeRequired
