@@ -182,4 +182,16 @@ Public Class PortfolioTests
         Assert.Empty(mobjMessages)
     End Sub
 
+    <Fact>
+    Public Sub AnOrderThatCannotReachTheServerIsShown()
+        Using lobjForm As frmPortfolioMapping = CalculatedMapping()
+            Dim lstrServer As String = gobjUtilityConnParameters.SERVER
+            ' Nothing listens at this address.
+            gobjUtilityConnParameters.SERVER = "127.0.0.1:1"
+            lobjForm.getListviewValues(Find(Of ListView)(lobjForm, "lstPortfolio1"), Constants.General.BUY_VALUE, 0, "")
+            gobjUtilityConnParameters.SERVER = lstrServer
+        End Using
+        Assert.Single(mobjMessages)
+    End Sub
+
 End Class

@@ -129,7 +129,7 @@ Partial Public Class frmPortfolioMapping
 
 
     ''' <summary>
-    ''' Sends one order. Every exception is swallowed, so one failed order does not stop the loop in
+    ''' Sends one order. Every exception is shown, and one failed order does not stop the loop in
     ''' getListviewValues.
     ''' </summary>
     Private Sub PlaceOrder(ByVal pstrBuySell As String, ByVal pstrInstrumentName As String, ByVal pstrSymbol As String, ByVal pstrExpiryDate As String, ByVal pstrPrice As String, ByVal pstrBoardlot As String, ByVal pintProclient As Int32, ByVal pstrClientCode As String, ByVal pstrstkprc As String, ByVal pstrOptType As String, ByVal pstrAllValues As String)
@@ -146,7 +146,7 @@ Partial Public Class frmPortfolioMapping
                     Dim strAppPath As String = AppDomain.CurrentDomain.SetupInformation.ApplicationBase
                     ' The file-name stamp is cut from culture-formatted date and time text split
                     ' on spaces. A format with fewer than four parts throws here, and the error is
-                    ' swallowed.
+                    ' shown.
                     Dim lstrTime As String() = (Date.Now.ToLongDateString + "," + Date.Now.ToShortTimeString()).Split(" ")
                     Dim lstrdatetime As String = (lstrTime(2) & lstrTime(1) & lstrTime(3) & String.Join("", lstrTime, 4, lstrTime.Length - 4)).Replace(",", "").Replace(":", "")
                     Dim lstrbuysell As String = "SellOrders"
@@ -164,6 +164,7 @@ Partial Public Class frmPortfolioMapping
             End If
             lobjRecordHelper = Nothing
         Catch ex As Exception
+            MessageBox.Show(ex.Message, Me.Text, MessageBoxButtons.OK, MessageBoxIcon.Error)
         End Try
     End Sub
 
