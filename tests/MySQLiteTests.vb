@@ -83,4 +83,11 @@ Public Class MySQLiteTests
         Assert.Equal(0, mobjDb.UpdateTable(New ScreenKey With {.ScreenId = 3, .KeyData = 113, .KeyCode = "F9"}))
     End Sub
 
+    <Fact>
+    Public Sub ADatabaseOfAnotherNameKeepsTablesOfItsOwn()
+        ' Notes.db in the user's folder, made afresh: its ScreenMaster has none of the KeyMap's screens.
+        Dim lobjNotes As Database = Database.LoadTabelsWithClassHash(New Hashtable From {{"ScreenMaster", GetType(ScreenMaster)}}, "Notes")
+        Assert.Empty(lobjNotes.SelectDataTable("SELECT * FROM ScreenMaster").Rows)
+    End Sub
+
 End Class

@@ -652,12 +652,16 @@ Public Class Database
         Dim sqliteConn As SQLiteConnection
         Try
             REM /* first try SQLite 2.x driver*/
-            strDatabase = System.AppDomain.CurrentDomain.BaseDirectory & CStr(mintUserId) & "\KeyMap.db"
+            ' The file of the name passed (a full path, or the bare name GetDB reopens with) in the
+            ' user's folder: "KeyMap" or "C:\App\7\KeyMap.db" both give KeyMap.db there.
+            Dim lstrFile As String = Path.GetFileNameWithoutExtension(strDatabase.Replace("\", "/")) & ".db"
+            strDatabase = System.AppDomain.CurrentDomain.BaseDirectory & CStr(mintUserId) & "\" & lstrFile
 
-            ' A missing user file is seeded by copying the KeyMap.db beside the program, so it is
-            ' then opened as an existing file (New=False) rather than created empty.
-            If Not File.Exists(strDatabase) Then
-                File.Copy(System.AppDomain.CurrentDomain.BaseDirectory & "\KeyMap.db", strDatabase)
+            ' A missing user file is seeded by copying the file of that name beside the program, so
+            ' it is then opened as an existing file (New=False) rather than created empty. A name
+            ' with no such file is created as NewDB asked.
+            If Not File.Exists(strDatabase) AndAlso File.Exists(System.AppDomain.CurrentDomain.BaseDirectory & "\" & lstrFile) Then
+                File.Copy(System.AppDomain.CurrentDomain.BaseDirectory & "\" & lstrFile, strDatabase)
                 bNew = False
             End If
 
