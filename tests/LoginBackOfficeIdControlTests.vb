@@ -104,4 +104,13 @@ Public Class LoginBackOfficeIdControlTests
         End Using
     End Sub
 
+    <Fact>
+    Public Sub AStoreThatFailsTellsWhy()
+        ' Before the login's details are given, the store fails and keeps the reason.
+        User.LoginDetails = Nothing
+        Dim lobjUser As New User
+        Assert.False(lobjUser.SetUser(mobjConnection, mlngUserId, "0||1~11|Asha|Rao|ASHA|CL11", Nothing))
+        Assert.False(String.IsNullOrEmpty(lobjUser.ErrorMessage))
+    End Sub
+
 End Class

@@ -79,9 +79,9 @@ Public Class User
 
         End Set
     End Property
-    Public ReadOnly Property ErrorMessage() As Integer
+    Public ReadOnly Property ErrorMessage() As String
         Get
-            Return CInt(mstrErrorMessage)
+            Return mstrErrorMessage
         End Get
     End Property
     ''' <summary>
