@@ -140,7 +140,8 @@ Partial Public Class frmPortfolioMapping
             strData = mobjGetDataForStocks.GetDataFromServer(OrderConstants.URL_ADD_ORDER, GetNames, GetValues(pstrBuySell, pstrInstrumentName, pstrSymbol, pstrExpiryDate, pstrPrice, pstrBoardlot, pintProclient, pstrClientCode, pstrstkprc, pstrOptType), False, Nothing)
             Dim lobjRecordHelper As RecordHelper
             lobjRecordHelper = New RecordHelper(strData)
-            ' A first field above zero is treated as a rejection from the server.
+            ' A first field above zero is treated as a rejection from the server, with its reason in
+            ' the second field.
             If CInt(lobjRecordHelper.getField(0, 0)) > 0 Then
                 If mstrFileName.Trim = "" Then
                     Dim strAppPath As String = AppDomain.CurrentDomain.SetupInformation.ApplicationBase
@@ -158,7 +159,7 @@ Partial Public Class frmPortfolioMapping
                 End If
                 ' The StreamWriter(path, True) constructor appends to any file of the same name.
                 Dim lobjErrorWriter As New IO.StreamWriter(mstrFileName, True)
-                lobjErrorWriter.WriteLine(pstrAllValues & "Error -" & lobjRecordHelper.getField(1, 0))
+                lobjErrorWriter.WriteLine(pstrAllValues & "Error -" & lobjRecordHelper.getField(0, 1))
                 lobjErrorWriter.Close()
                 lobjErrorWriter = Nothing
             End If
