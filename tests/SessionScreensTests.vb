@@ -122,6 +122,24 @@ Public Class SessionScreensTests
         End Try
     End Sub
 
+    ' User Settings: a default quantity that is not a number, then a blank FTP server on the
+    ' connection tab, each stop the save with the reason shown and the window open.
+    <Fact>
+    Public Sub UserSettingsTellWhyTheyAreNotSavedAndStayOpen()
+        LogIn("TRADER1", "pass123")
+        Using lfrmSettings As New frmUserSettings
+            lfrmSettings.Show()
+            Find(Of CheckBox)(lfrmSettings, "chkUseOrderDefaultQuantity").Checked = True
+            Find(Of TextBox)(lfrmSettings, "txtDefaultQty").Text = "12a"
+            Find(Of Button)(lfrmSettings, "btnSave").PerformClick()
+            Find(Of CheckBox)(lfrmSettings, "chkUseOrderDefaultQuantity").Checked = False
+            Find(Of TextBox)(lfrmSettings, "txtFTPServerIp").Text = ""
+            Find(Of Button)(lfrmSettings, "btnSave").PerformClick()
+            Assert.Equal({"Input string was not in a correct format.", "Please enter a valid FTP Server"}, mobjMessages)
+            Assert.True(lfrmSettings.Visible)
+        End Using
+    End Sub
+
     ' The market watch reads back the font frmUserSettings writes ("Arial,14.25,0,0").
     <Fact>
     Public Sub MarketWatchReadsTheFontTheUserSettingsWrite()

@@ -116,9 +116,10 @@ Public Class ConnectionSettings
         End If
     End Sub
 
-    Public Sub SaveConnectionSettings()
-        ' Nothing is saved unless every check passes; each failed check shows its own message.
-        If Not ValidateData() Then Exit Sub
+    Public Function SaveConnectionSettings() As Boolean
+        ' Nothing is saved unless every check passes; each failed check shows its own message and
+        ' False is returned, so a caller can stop before it reports success.
+        If Not ValidateData() Then Return False
         Try
             SaveSettings()
             If modMDI.AllConnectionValuesAvaiable.Trim.Length = 0 Then SaveToGlobalVars()
@@ -126,14 +127,16 @@ Public Class ConnectionSettings
 
             gstrCurrSettingsFile = Me.cboConnType.Text
             setCurrSettingsFile()
+            Return True
         Catch ex As Exception
             ' Errors reach debug output and the user is shown a message. A failure before
             ' EnableDisableControl leaves the controls editable.
             Debug.WriteLine(" Error while saving Connection Settings " & ex.StackTrace)
             Debug.WriteLine(" Error while saving Connection Settings " & ex.Message)
             MessageBox.Show("Error while saving Connection Settings: " & ex.Message, modMDI.gstrMyTitle, MessageBoxButtons.OK, MessageBoxIcon.Error)
+            Return False
         End Try
-    End Sub
+    End Function
 
     Private Sub EnableDisableControl(ByVal pblnEnableControls As Boolean)
         Me.cboConnType.Enabled = pblnEnableControls

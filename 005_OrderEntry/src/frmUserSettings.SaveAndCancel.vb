@@ -321,7 +321,9 @@ Partial Public Class frmUserSettings
             gfrmMDIMain.sbarTradeTicker.Visible = TradeTickerSettings.ShowTradeTicker
             MultiLegMW.MultiLegMW.ShowSymbolColor = Me.chkShowSymbolColor.Checked
 
-            ctlConnectionSettings.SaveConnectionSettings()
+            ' A connection setting that fails its check or its save has shown why; the window
+            ' stays open as for the checks above.
+            If Not ctlConnectionSettings.SaveConnectionSettings() Then Exit Sub
             SaveMWColorSettings()
             SaveListViewSettings()
             ' The third constructor argument follows the same LDB test as the save choice below.
@@ -348,8 +350,8 @@ Partial Public Class frmUserSettings
             Else
                 SaveUserSettings()
             End If
-            ' Close is reached only when every check passed and every save step returned without
-            ' throwing.
+            ' Close is reached only when every check passed, the connection settings were saved
+            ' and every save step returned without throwing.
             MessageBox.Show("Successfully saved the record", gstrMyTitle)
             Me.Close()
         Catch ex As Exception
