@@ -110,4 +110,23 @@ Public Class ListColumnsTests
         Next
     End Sub
 
+    ' Every column of the order book left out in Select Columns: Save shows the server's refusal.
+    ' Save Settings on the formula list, whose form gives the columns, shows the server's reply.
+    <Fact>
+    Public Sub SavingColumnsShowsTheServersReply()
+        Using lobjColumns As New InheritedList.frmScreenFields With {.ScreenId = CLng(Constants.ScreenConstants.SCREEN_LIST_ORDER), .DataForStocks = gobjGetDataForStocks}
+            lobjColumns.Show()
+            For Each lobjField As ListViewItem In Find(Of ListView)(lobjColumns, "lvwScreenFields").Items
+                lobjField.Checked = False
+            Next
+            Find(Of Button)(lobjColumns, "btnSave").PerformClick()
+        End Using
+        Using lobjList As New frmListFormula
+            lobjList.Show()
+            CType(GetType(InheritedList.InheritedList).GetField("_mntSaveSettings", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).GetValue(lobjList.ctlInheritedList), MenuItem).PerformClick()
+        End Using
+        Assert.Contains("Please select at least one column", mobjMessages)
+        Assert.Contains("Column Settings Successfully Saved", mobjMessages)
+    End Sub
+
 End Class

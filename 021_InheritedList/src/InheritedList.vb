@@ -810,9 +810,9 @@ Public Class InheritedList
             lstrReturnVal = lobjFrmSescreenFields.PersistInformation(lobjColumnHeaderColl)
             Dim lobjRec As New RecordSplitter.RecordHelper(lstrReturnVal)
 
-            ' When the host supplies the columns, the reply is parsed as a record and field 1
-            ' of record 0 is shown.
-            MessageBox.Show(lobjRec.getField(0, 1), GUI.Constants.MY_TITLE, MessageBoxButtons.OK, MessageBoxIcon.Information)
+            ' When the host supplies the columns, the result is parsed as a record; it is the
+            ' reply's message text already, which holds no "|", so field 0 of record 0 is shown.
+            MessageBox.Show(lobjRec.getField(0, 0), GUI.Constants.MY_TITLE, MessageBoxButtons.OK, MessageBoxIcon.Information)
         Else
             lstrReturnVal = lobjFrmSescreenFields.PersistInformation(Columns)
             MessageBox.Show(lstrReturnVal, "Columns Settings", MessageBoxButtons.OK, MessageBoxIcon.Information)

@@ -673,7 +673,8 @@ Public Class frmScreenFields
             mstrResponse = SaveData(Nothing)
             Dim mobjRecHelper As RecordHelper
             mobjRecHelper = New RecordHelper(mstrResponse)
-            mstrResponse = mobjRecHelper.getField(0, 1)
+            ' SaveData gives the reply's message text, which holds no "|", so it is field 0 whole.
+            mstrResponse = mobjRecHelper.getField(0, 0)
         End If
         ' An empty reply text is still reported as a save.
         If mstrResponse Is Nothing OrElse mstrResponse.Trim().Length = 0 Then
