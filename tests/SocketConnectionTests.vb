@@ -61,4 +61,26 @@ Public Class SocketConnectionTests
         Assert.DoesNotContain(lobjHash.Values.Cast(Of ArrayList).SelectMany(Function(l) l.Cast(Of String)), Function(m) m.Contains("no code"))
     End Sub
 
+    ' The socket messages screen (005 frmSocketMessages) after Get Messages: a code's page lists
+    ' its messages, the first one too.
+    <Fact>
+    Public Sub GetMessagesListsTheFirstMessageOfACode()
+        Dim lstrCodes As String = Path.Combine(Application.StartupPath, "MessageCodes.txt")
+        Dim lstrHeaders As String = Path.Combine(Application.StartupPath, "ColumnHeaders.txt")
+        File.WriteAllText(lstrCodes, "9201,Test" & vbCrLf)
+        File.WriteAllText(lstrHeaders, "9201,1,Code" & vbCrLf & "9201,2,Text" & vbCrLf)
+        Try
+            SocketMessagesCollection.AddMessagesToArrayList("9201|only")
+            Using lobjForm As New frmSocketMessages, lobjAnswer As New MessageBoxAnswer()
+                lobjForm.Show()
+                CType(lobjForm.Controls.Find("btnGetKeys", True)(0), Button).PerformClick()
+                Dim lobjList As ListView = CType(lobjForm.Controls.Find("lvw9201", True)(0), ListView)
+                Assert.Equal({"9201|only"}, lobjList.Items.Cast(Of ListViewItem).Select(Function(i) i.Text & "|" & i.SubItems(1).Text))
+            End Using
+        Finally
+            File.Delete(lstrCodes)
+            File.Delete(lstrHeaders)
+        End Try
+    End Sub
+
 End Class

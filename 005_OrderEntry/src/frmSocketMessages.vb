@@ -542,14 +542,14 @@ Public Class frmSocketMessages
 
                             lstrMessageValue = CType(larrStrValues(lintCount1), String)
 
-                            ' The first entry is used only to choose and size the column headers
-                            ' and is never added as a row. Its first field, not the tab's code,
-                            ' selects the header set, and CInt throws if that field is not
-                            ' numeric.
+                            ' The first entry also chooses and sizes the column headers before it
+                            ' is added as a row. Its first field, not the tab's code, selects the
+                            ' header set, and CInt throws if that field is not numeric.
                             If lintCount1 = 0 Then
                                 larrFirstRow = lstrMessageValue.Split(CChar("|"))
                                 'Initialize the Listview 
                                 InitializeListviewHeaders(lobjctrllstView, CInt(larrFirstRow(0)), larrStrValues)
+                                SplitMessage(lobjctrllstView, lstrMessageValue)
 
                             Else
                                 SplitMessage(lobjctrllstView, lstrMessageValue)
