@@ -89,6 +89,21 @@ Public Class ListColumnsTests
         Assert.Contains("EditArbitrageMarketWatchTokens  : Market watch " & lstrWatch & " does not exist", mobjMessages)
     End Sub
 
+    ' F4 on the watch opens Add Scrip; its search, pressed again after a scrip was added from it,
+    ' brings back the same search form rather than one more.
+    <Fact>
+    Public Sub AddScripSearchPressedAgainBringsBackTheSameForm()
+        Dim lobjShown As New List(Of Search.frmSearchContracts)
+        GetType(Control).GetMethod("OnKeyDown", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(gfrmActiveMarketWatch, {New KeyEventArgs(Keys.F4)})
+        Find(Of ComboBox)(gfrmScripAdd, "cboMarket").Text = "Equity"
+        For lintTimes As Integer = 1 To 2
+            Find(Of Button)(gfrmScripAdd, "btnSecuritySearch").PerformClick()
+            lobjShown.Add(Application.OpenForms.OfType(Of Search.frmSearchContracts).Single(Function(f) f.Visible))
+            AddFirstFound("ACME", "EQ")
+        Next
+        Assert.Same(lobjShown(0), lobjShown(1))
+    End Sub
+
     ' Two columns left out in Select Columns of the order book and of List Login Info are
     ' hidden in those lists as the server gives them, also at the user's next login.
     <Fact>

@@ -339,7 +339,7 @@ Public Class ScriptAddControl
         SetValuesFromControl()
         ' The current entries are read back first so the search form opens with them. The string
         ' matches the name of ReceiveSelectedInterfaceScript below.
-        ShowScripSearchForm(intSelectedExchangeID, intSelectedMarketID, (Me.mobjScriptSearchForm), Me, MyBase.ParentForm.MdiParent, "ReceiveSelectedInterfaceScript", mstrSymbol, mstrInstrumentName, mstrOptionType, mstrExpiryDate, mstrSeries, False)
+        ShowScripSearchForm(intSelectedExchangeID, intSelectedMarketID, Me.mobjScriptSearchForm, Me, MyBase.ParentForm.MdiParent, "ReceiveSelectedInterfaceScript", mstrSymbol, mstrInstrumentName, mstrOptionType, mstrExpiryDate, mstrSeries, False)
     End Sub
     Private Sub ReceiveSelectedInterfaceScript(ByVal sender As Object, ByVal e As Search.ISearchEventArgs)
         Try
