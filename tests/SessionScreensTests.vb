@@ -176,4 +176,42 @@ Public Class SessionScreensTests
         End Try
     End Sub
 
+    ' A message sent to the broadcast servlet with a handler for the reply is posted once, on
+    ' the helper's own thread, and the reply reaches the handler.
+    <Fact>
+    Public Sub CallBackMessageIsPostedOnceAndItsReplyHandled()
+        Dim lobjPort As New Net.Sockets.TcpListener(Net.IPAddress.Loopback, 0)
+        lobjPort.Start()
+        Dim lstrServer As String = "127.0.0.1:" & CType(lobjPort.LocalEndpoint, Net.IPEndPoint).Port
+        lobjPort.Stop()
+        Dim lintPosts As Integer = 0
+        Dim lobjListener As New Net.HttpListener()
+        lobjListener.Prefixes.Add("http://" & lstrServer & "/")
+        lobjListener.Start()
+        Dim lobjServe As New Threading.Thread(
+            Sub()
+                Try
+                    While True
+                        Dim lobjContext As Net.HttpListenerContext = lobjListener.GetContext()
+                        Threading.Interlocked.Increment(lintPosts)
+                        lobjContext.Response.Close(Text.Encoding.ASCII.GetBytes("0|"), False)
+                    End While
+                Catch ex As Net.HttpListenerException
+                Catch ex As ObjectDisposedException
+                End Try
+            End Sub) With {.IsBackground = True}
+        lobjServe.Start()
+        Dim lobjReplied As New Threading.ManualResetEvent(False)
+        Dim lstrShipped As String = gobjUtilityConnParameters.SERVER
+        Try
+            gobjUtilityConnParameters.SERVER = lstrServer
+            SendCallBackMessageOverHTTP(New HTTPRequestHelper.HTTPHelper.ResponseReturned(Sub(r) lobjReplied.Set()), "DISCONNECT|101|key13")
+            Assert.True(lobjReplied.WaitOne(10000))
+        Finally
+            gobjUtilityConnParameters.SERVER = lstrShipped
+            lobjListener.Close()
+        End Try
+        Assert.Equal(1, lintPosts)
+    End Sub
+
 End Class

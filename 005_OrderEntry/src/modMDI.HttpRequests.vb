@@ -351,8 +351,9 @@ Partial Module modMDI
             If Not lobjHTTPResponseDelegate Is Nothing Then
                 AddHandler objHTTPHelper.OnHTTPResponseCompleted, lobjHTTPResponseDelegate
                 objHTTPHelper.sendThread()
+            Else
+                objHTTPHelper.send()
             End If
-            objHTTPHelper.send()
         Catch objException As Exception
             System.Diagnostics.Debug.WriteLine("Error while sending Message Over Http." & objException.Message)
         End Try
