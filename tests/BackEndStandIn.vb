@@ -10,7 +10,7 @@ Public Module BackEndStandIn
 
     Private mobjShipped As New Dictionary(Of String, String)
 
-    Private Function FreePort() As Integer
+    Friend Function FreePort() As Integer
         Dim lobjListener As New TcpListener(IPAddress.Loopback, 0)
         lobjListener.Start()
         FreePort = CType(lobjListener.LocalEndpoint, IPEndPoint).Port

@@ -180,10 +180,7 @@ Public Class SessionScreensTests
     ' the helper's own thread, and the reply reaches the handler.
     <Fact>
     Public Sub CallBackMessageIsPostedOnceAndItsReplyHandled()
-        Dim lobjPort As New Net.Sockets.TcpListener(Net.IPAddress.Loopback, 0)
-        lobjPort.Start()
-        Dim lstrServer As String = "127.0.0.1:" & CType(lobjPort.LocalEndpoint, Net.IPEndPoint).Port
-        lobjPort.Stop()
+        Dim lstrServer As String = "127.0.0.1:" & FreePort()
         Dim lintPosts As Integer = 0
         Dim lobjListener As New Net.HttpListener()
         lobjListener.Prefixes.Add("http://" & lstrServer & "/")
