@@ -50,6 +50,32 @@ Public Class SessionScreensTests
         Assert.Empty(mobjMessages)
     End Sub
 
+    ' The same port in Set Connection Parameters (frmSetConnection), which the start opens when a
+    ' setting is missing.
+    <Fact>
+    Public Sub SetConnectionSavesAProxyPortAbove32767()
+        LogIn("TRADER1", "pass123")
+        Using lfrmConnection As New frmSetConnection
+            lfrmConnection.Show()
+            Try
+                For Each lstrBox As String In {"txtProxyServerIP1", "txtProxyServerIP2", "txtProxyServerIP3", "txtProxyServerIP4"}
+                    Find(Of TextBox)(lfrmConnection, lstrBox).Text = "127"
+                Next
+                Find(Of TextBox)(lfrmConnection, "txtProxyServerPort").Text = "40000"
+                Find(Of TextBox)(lfrmConnection, "txtFTPServerIp").Text = "127.0.0.1:2121"
+                Find(Of TextBox)(lfrmConnection, "txtLockDownTime").Text = "15"
+                Find(Of TextBox)(lfrmConnection, "txtHTTPTimeOut").Text = "30"
+                Find(Of Button)(lfrmConnection, "btnSave").PerformClick()
+                Dim lobjSaved As New ConnSettings
+                lobjSaved.ReadSettings(Me.GetType().Name)
+                Assert.Equal(40000, lobjSaved.ProxyPort)
+            Finally
+                gobjUtilityConnParameters.PROXYSERVER = ""
+            End Try
+        End Using
+        Assert.Empty(mobjMessages)
+    End Sub
+
     ' frmChangePwd's call (six slots, the last two GetDataFromServer's); then the new password logs in and the old one no longer does.
     <Fact>
     Public Sub ChangedPasswordLogsInAndTheOldOneIsRefused()

@@ -164,7 +164,7 @@ Partial Public Class frmSetConnection
 
         ' A blank port is saved as 80.
         If txtProxyServerPort.Text.Trim.Length > 0 Then
-            mobjConnSettings.ProxyPort = Convert.ToInt16(txtProxyServerPort.Text.Trim)
+            mobjConnSettings.ProxyPort = Convert.ToInt32(txtProxyServerPort.Text.Trim)
         Else
             mobjConnSettings.ProxyPort = 80
         End If
