@@ -122,6 +122,19 @@ Public Class MarketDataScreensTests
         End Using
     End Sub
 
+    ' The market-by-price field settings (MBPFieldConfiguration.vb): an exchange's market list and
+    ' a market's fields come back from the Values of the list that holds them.
+    <Fact>
+    Public Sub MarketByPriceListsGiveTheirValues()
+        Dim lobjFields As New MBPFieldDataCollection(1, 2)
+        Dim lobjMarkets As New MBPMarketList(1)
+        lobjMarkets.Add(2, lobjFields)
+        Dim lobjExchanges As New MBPExchangeList
+        lobjExchanges.Add(1, lobjMarkets)
+        Assert.Same(lobjMarkets, lobjExchanges.Values.Cast(Of MBPMarketList)().Single)
+        Assert.Same(lobjFields, lobjMarkets.Values.Cast(Of MBPFieldDataCollection)().Single)
+    End Sub
+
     <Fact>
     Public Sub SecurityGroupAddedWithTwoScripsIsFoundWithThem()
         LogIn("TRADER1", "pass123")

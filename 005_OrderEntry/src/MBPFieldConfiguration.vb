@@ -169,9 +169,9 @@ Public Class MBPExchangeList
     Public Shadows Function Contains(ByVal pintExchangeId As Integer) As Boolean
         Return MyBase.Contains(pintExchangeId)
     End Function
-    Public Shadows ReadOnly Property Values() As MBPMarketList
+    Public Shadows ReadOnly Property Values() As ICollection
         Get
-            Return CType(MyBase.Values, MBPMarketList)
+            Return MyBase.Values
         End Get
     End Property
     Public Shadows Sub Remove(ByVal pintExchangeId As Integer)
@@ -211,9 +211,9 @@ Public Class MBPMarketList
     Public Shadows Function Contains(ByVal pintMarketId As Integer) As Boolean
         Return MyBase.Contains(pintMarketId)
     End Function
-    Public Shadows ReadOnly Property Values() As MBPFieldDataCollection
+    Public Shadows ReadOnly Property Values() As ICollection
         Get
-            Return CType(MyBase.Values, MBPFieldDataCollection)
+            Return MyBase.Values
         End Get
     End Property
     Public Shadows Sub Remove(ByVal pintMarketId As Integer)
