@@ -101,6 +101,35 @@ Public Class MoneyScreensTests
         End Try
     End Sub
 
+    ' The net position's open message for its positions (SendOpenMessage, as the MTM refresh sends
+    ' it) still goes out for the rows before a row whose B/F quantity is blank.
+    <Fact>
+    Public Sub NetPositionOpenMessageSendsTheRowsBeforeOneWithABlankQuantity()
+        LogIn("TRADER1", "pass123")
+        Trade(Constants.General.BUY_VALUE, "10", "1100.00")
+        Dim lstrKey As String
+        Using lobjNetPosition As New frmListNetPosition
+            lobjNetPosition.Show()
+            lobjNetPosition.OpenNetPosition(Nothing)
+            Dim lobjList As ListView = CType(lobjNetPosition.Controls.Find("ctlInheritedList", True)(0), ListView)
+            WaitFor(Function() lobjList.Items.Count > 1 AndAlso lobjList.Items(0).Selected)
+            Dim lobjColumns As List(Of String) = lobjList.Columns.Cast(Of ColumnHeader).Select(Function(c) c.Text).ToList
+            lstrKey = lobjList.Items(0).SubItems(lobjColumns.IndexOf("Select")).Text & "^" & lobjList.Items(0).SubItems(lobjColumns.IndexOf("Exch")).Text & "^" & lobjList.Items(0).SubItems(lobjColumns.IndexOf("Mkt")).Text
+            Dim lobjBlank As ListViewItem = CType(lobjList.Items(0).Clone, ListViewItem)
+            lobjBlank.SubItems(lobjColumns.IndexOf("BF Qty")).Text = ""
+            lobjList.Items.Insert(1, lobjBlank)
+            Dim lblnHTTP As Boolean = gblnConnectOnHTTP
+            gblnConnectOnHTTP = True
+            Try
+                GetType(frmListNetPosition).GetMethod("SendOpenMessage", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(lobjNetPosition, Nothing)
+            Finally
+                gblnConnectOnHTTP = lblnHTTP
+            End Try
+        End Using
+        Assert.Contains(HTTPRequestHelper.HTTPHelper.Request.RequestOnServletName(Constants.BroadcastMessageBean.URL_BROADCAST_SERVLET).Cast(Of HTTPRequestHelper.MyRequest), _
+            Function(r) r.ParameterValues.Cast(Of String).Any(Function(v) v IsNot Nothing AndAlso v.StartsWith("OPENMBP|") AndAlso v.EndsWith("|" & lstrKey & "~")))
+    End Sub
+
     <Fact>
     Public Sub AuctionListShowsTheShortDeliveryAndItsSellOrderIsPlaced()
         LogIn("TRADER1", "pass123")

@@ -290,10 +290,10 @@ Partial Public Class frmListNetPosition
             'Loop through and send OpenMBP message to the server. Add the token to TokenCollection. 
             For intCount = 0 To aryExchange.Length - 1
                 ' Only rows with a non-zero carried-forward quantity and a zero brought-forward
-                ' quantity qualify. A non-numeric quantity throws in CDbl and ends the pass.
+                ' quantity qualify. A blank or non-numeric quantity leaves the row out.
                 If aryExchange(intCount).Trim().Length > 0 AndAlso aryMarket(intCount).Trim.Length > 0 AndAlso _
-                        aryToken(intCount).Trim.Length > 0 AndAlso CDbl(aryCFQty(intCount)) <> 0.0R AndAlso _
-                        CDbl(aryBFQty(intCount)) = 0.0R AndAlso arySegment(intCount).Trim().Length > 0 Then
+                        aryToken(intCount).Trim.Length > 0 AndAlso IsNumeric(aryCFQty(intCount)) AndAlso CDbl(aryCFQty(intCount)) <> 0.0R AndAlso _
+                        IsNumeric(aryBFQty(intCount)) AndAlso CDbl(aryBFQty(intCount)) = 0.0R AndAlso arySegment(intCount).Trim().Length > 0 Then
 
                     strTokenKey = aryToken(intCount) & "^" & aryExchange(intCount) & "^" & aryMarket(intCount)
                     ' Every qualifying key goes into the refresh list, including keys whose
