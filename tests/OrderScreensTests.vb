@@ -102,6 +102,19 @@ Public Class OrderScreensTests
         Assert.Equal("ADM001", Trades().getFieldByName(5, "Account", 1))
     End Sub
 
+    ' The institutional trade book's DownloadTrades sends the account chosen as its user filter.
+    <Fact>
+    Public Sub InstitutionalTradesDownloadSendsTheAccountChosen()
+        LogIn("ADMIN", "admin123")
+        Using lobjBook As New frmInstitutionalClients
+            lobjBook.Show()
+            Find(Of TextBox)(lobjBook, "txtAccount").Text = "TRD101"
+            Find(Of Button)(lobjBook, "btnDownloadTrades").PerformClick()
+        End Using
+        Dim lobjRequest As HTTPRequestHelper.MyRequest = HTTPRequestHelper.HTTPHelper.Request.RequestOnServletName("DownloadInstitutionalTradeFile").Cast(Of HTTPRequestHelper.MyRequest).Last
+        Assert.Equal("TRD101", lobjRequest.ParameterValues(lobjRequest.ParameterNames.IndexOf(Constants.SearchConstants.PARAMUSERID)))
+    End Sub
+
     <Fact>
     Public Sub OrderBookButtonsComeBackAfterTheServerRefusesACancel()
         LogIn("TRADER1", "pass123")

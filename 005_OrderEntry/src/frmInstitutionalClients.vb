@@ -2069,7 +2069,7 @@ Partial Public Class frmInstitutionalClients
         larrnameParam(4) = "PERMISSION"
         larrValueParam(0) = gobjUtilityEMS.GetExchangeId(ctlSearchControl.selectedExchange)
         larrValueParam(1) = gobjUtilityEMS.GetMarketId(ctlSearchControl.selectedMarket)
-        larrValueParam(2) = gobjUtilityEMS.GetExchangeId(ctlSearchControl.SelectedAccount)
+        larrValueParam(2) = ctlSearchControl.SelectedAccount
         larrValueParam(3) = gstrExchLimitMemType
 
 
