@@ -36,6 +36,23 @@ Public Class AdminScreensTests
         Assert.Equal({"User  not found", "Record Successfully Saved."}, mobjMessages)
     End Sub
 
+    ' The roles screen opened when the session had already ended, so its action list did not load,
+    ' still answers Get Details of its User Actions tab with the server's message and an empty list.
+    <Fact>
+    Public Sub UserRolesWhoseActionsDidNotLoadStillGetsUserActionDetails()
+        Dim lstrLoginKey As String = gobjUtilityConnParameters.LoginKeyValue
+        gobjUtilityConnParameters.LoginKeyValue = ""
+        Using lfrmRoles As New frmUserRoles
+            lfrmRoles.Show()
+            gobjUtilityConnParameters.LoginKeyValue = lstrLoginKey
+            Find(Of TabControl)(lfrmRoles, "tabUserRolesActions").SelectedTab = Find(Of TabPage)(lfrmRoles, "tapUserActions")
+            Find(Of TextBox)(lfrmRoles, "txtUserBackOfficeId").Text = "NOSUCH"
+            Click(lfrmRoles, "btnGetUserActionDetails")
+            Assert.Equal(0, Find(Of ListView)(lfrmRoles, "lstUserActions").Items.Count)
+            Assert.Equal({"Session expired. Please login again", "User NOSUCH not found"}, mobjMessages)
+        End Using
+    End Sub
+
     ''' <summary>
     ''' A list screen's Add shows its details window (an MDI child) again after that window was
     ''' closed, which only hides it.

@@ -368,12 +368,14 @@ Partial Public Class frmUserRoles
         lstUserActions.Columns.Add("ACTIONS", 200, HorizontalAlignment.Center)
 
         Dim objSourceAct As Action
-        For Each objSourceAct In mobjActionCollection
-            ' A fresh Action is built for the same reason as in FillActionList: an item already
-            ' shown in another ListView cannot be added to this one.
-            Dim objAction As New Action(objSourceAct.ActionId, objSourceAct.Text)
-            lstUserActions.Items.Add(objAction)
-        Next
+        If Not mobjActionCollection Is Nothing Then
+            For Each objSourceAct In mobjActionCollection
+                ' A fresh Action is built for the same reason as in FillActionList: an item already
+                ' shown in another ListView cannot be added to this one.
+                Dim objAction As New Action(objSourceAct.ActionId, objSourceAct.Text)
+                lstUserActions.Items.Add(objAction)
+            Next
+        End If
     End Sub
 
     '****************************************************************/
