@@ -612,6 +612,10 @@ Public Class frmCMExchangeLimit
                     Dim objRecordHelper As RecordSplitter.RecordHelper
                     objRecordHelper = New RecordSplitter.RecordHelper(strResp)
                     Cursor = Cursors.Default
+                    If CInt(objRecordHelper.getField(0, 0)) > 0 Then
+                        MessageBox.Show(objRecordHelper.getField(0, 1), gstrMyTitle, MessageBoxButtons.OK, MessageBoxIcon.Error)
+                        strMsg = "Some limits were not released"
+                    End If
                 End If
             Next
             MessageBox.Show(strMsg, gstrMyTitle, MessageBoxButtons.OK, MessageBoxIcon.Information)
