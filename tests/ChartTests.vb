@@ -236,6 +236,28 @@ Public Class ChartTests
         End Try
     End Sub
 
+    ' The main program's chart listener (port 6060, ChartsListner) is played by the test: once
+    ' the intraday bars are drawn, Chart.exe asks it to open the scrip's broadcast.
+    <Fact>
+    Public Sub AnIntradayChartAsksTheMainProgramForItsScripsBroadcast()
+        Dim lobjListener As New TcpListener(IPAddress.Loopback, 6060)
+        lobjListener.Start()
+        Dim lobjMain As Chart.frmChartsExe = OpenIntradayChart("1001^2^1")
+        Try
+            WaitForChart(lobjMain, 2)
+            Assert.True(WaitFor(Function() lobjListener.Pending()), "Chart.exe did not connect")
+            Using lobjClient As TcpClient = lobjListener.AcceptTcpClient()
+                Assert.True(WaitFor(Function() lobjClient.Available > 0), "nothing sent")
+                Dim lbytMessage(lobjClient.Available - 1) As Byte
+                lobjClient.GetStream().Read(lbytMessage, 0, lbytMessage.Length)
+                Assert.Equal("OPENMBP|101|KEY1|1001^2^1", Encoding.ASCII.GetString(lbytMessage))
+            End Using
+        Finally
+            CloseChartsExe(lobjMain)
+            lobjListener.Stop()
+        End Try
+    End Sub
+
     <Fact>
     Public Sub ANewBarSizeRedrawsTheActiveChartFromItsOwnBars()
         mobjServer.Replies("I") = Reply("1001^2^1", Enumerable.Range(0, 7).Select(Function(m) New Object() {Date.Today.AddHours(9.25).AddMinutes(m), 1000 + m, 100}).ToArray())

@@ -444,6 +444,8 @@ Public Class frmChartsExe
     Private Sub fetchIntraData()
         Dim larrIntraData As ArrayList
         Dim lstrMsgSend As String
+        ' ShowCharts clears mstrKey, so the broadcast request below takes the key kept here.
+        Dim lstrKey As String = mstrKey
         Try
             larrIntraData = LDB.getIntraDayData(mstrKey)
             If Not larrIntraData Is Nothing Then
@@ -460,7 +462,7 @@ Public Class frmChartsExe
                     End If
 
                     If Not mobjSocketHelper Is Nothing Then
-                        lstrMsgSend = "OPENMBP|" & mobjBusinessLogic.LoginDetails.UserId & "|" & mobjBusinessLogic.LoginDetails.LoginKeyValue & "|" & mstrKey
+                        lstrMsgSend = "OPENMBP|" & mobjBusinessLogic.LoginDetails.UserId & "|" & mobjBusinessLogic.LoginDetails.LoginKeyValue & "|" & lstrKey
                         mobjSocketHelper.SendData(lstrMsgSend)
                     End If
                 Else
