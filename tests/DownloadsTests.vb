@@ -201,6 +201,21 @@ Public Class DownloadsTests
         End Try
     End Sub
 
+    <Fact>
+    Public Sub HttpDownloadWithNoHttpLocationGivesTheFormBackAndReportsTheFailure()
+        ' Straight from the form and after a failed FTP masters download, which tries HTTP next.
+        Using lobjForm As New Downloads.frmDeltaDownload(Nothing),
+              lobjAnswer As New MessageBoxAnswer()
+            lobjForm.SetDownloadParameters("Masters.zip", "Screens.zip", "", "", "", "", "", "", "")
+            lobjForm.DownloadScripts(True, False, Downloads.frmDeltaDownload.DOWNLOAD_TYPE.Http)
+            Assert.Equal(Cursors.Default, lobjForm.Cursor)
+            Assert.True(lobjForm.Controls.Find("btnDownload", True).Single().Enabled)
+            GetType(Downloads.frmDeltaDownload).GetMethod("ShowDownloadStatus", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(lobjForm, {False, "Error While Downloading ", "Masters.zip"})
+            Assert.Equal("Error Occured While Downloading Masters File ", lobjForm.Controls.Find("lblMstrsDownloadStatus", True).Single().Text)
+            Assert.Equal(2, lobjAnswer.Count)
+        End Using
+    End Sub
+
 End Class
 
 ' The partial masters download against the back-end stand-in, whose masters (read from Masters.db at

@@ -193,7 +193,9 @@ Partial Public Class frmDeltaDownload
             If mstrHttpScriptFileLocation Is Nothing OrElse mstrHttpScriptFileLocation.Trim = "" Then
                 blnDownLoadStatus = False
                 MessageBox.Show("Http Location not set.", MY_TITLE, MessageBoxButtons.OK, MessageBoxIcon.Information)
-                Exit Function
+                Me.Cursor = Cursors.Default
+                btnDownload.Enabled = True
+                Return "Masters, Screens"
             End If
             objWebClient = New WebClient()
 
