@@ -122,12 +122,13 @@ Public Class DownloaderAppTests
             lobjReplies("/GetPatchesToDownload") = Encoding.UTF8.GetBytes(String.Format(lstrReply, lobjServer.Address, lstrName))
             Try
                 Dim lobjUpdates As DownloadUpdates = NewDownloadUpdates(lobjServer.Address)
+                Dim lobjVersions As Specialized.NameValueCollection = VersionLister.VersionList.GetFileVerionList(AppFolder)
                 Dim lobjDownloads As ArrayList = lobjUpdates.UpdateFiles(lobjUpdates.CheckForUpdates())
                 Assert.Equal(FILE_DOWNLOAD_STATUS.SUCCESSFULLY_DOWNLOADED, CType(lobjDownloads(0), DownloadFileDetails).FileDownloadStatus)
                 Assert.Equal(FILE_DOWNLOAD_STATUS.FAILED_DOWNLOAD, CType(lobjDownloads(1), DownloadFileDetails).FileDownloadStatus)
                 Assert.Equal(lstrName & ".dll", File.ReadAllText(Path.Combine(AppFolder, lstrName & ".dll")))
                 Assert.Equal("new settings", File.ReadAllText(Path.Combine(AppFolder, lstrName & ".cfg")))
-                Assert.Contains("/GetPatchesToDownload USLOGINID=TRADER1&DownloadType=O&NumberOfFiles=0&LoginKey=KEY1&Thick Client=Y", lobjServer.Requests)
+                Assert.Contains("/GetPatchesToDownload USLOGINID=TRADER1&DownloadType=O&NumberOfFiles=" & lobjVersions.Count & String.Concat(lobjVersions.AllKeys.Select(Function(k, i) "&FileName" & (i + 1) & "=" & k & "&FileVersion" & (i + 1) & "=" & lobjVersions(k))) & "&LoginKey=KEY1&Thick Client=Y", lobjServer.Requests)
                 Assert.Contains("/UpdatePatchUploadStatus USLOGINID=TRADER1&DownloadId=7&Status=S&LoginKey=KEY1&Thick Client=Y", lobjServer.Requests)
                 Assert.Contains("/UpdatePatchUploadStatus USLOGINID=TRADER1&DownloadId=9&Status=F&LoginKey=KEY1&Thick Client=Y", lobjServer.Requests)
             Finally
@@ -135,6 +136,18 @@ Public Class DownloaderAppTests
                 File.Delete(Path.Combine(AppFolder, lstrName & ".cfg"))
                 Directory.Delete(lstrFolder, True)
             End Try
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub CheckForUpdatesSendsTheFilesAndVersionsBesideTheProgram()
+        Using lobjServer As New LocalServer(New Dictionary(Of String, Byte()) From {{"/GetPatchesToDownload", Encoding.UTF8.GetBytes("0|No updates|0|0")}})
+            Dim lobjUpdates As DownloadUpdates = NewDownloadUpdates(lobjServer.Address)
+            Dim lintFiles As Integer = Directory.GetFiles(AppFolder).Length
+            Assert.Empty(lobjUpdates.CheckForUpdates())
+            Dim lstrRequest As String = lobjServer.Requests.Single()
+            Assert.Contains("&NumberOfFiles=" & lintFiles & "&", lstrRequest)
+            Assert.Contains("=DownloaderApp.exe&FileVersion", lstrRequest)
         End Using
     End Sub
 

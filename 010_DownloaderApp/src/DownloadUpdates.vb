@@ -636,7 +636,7 @@ Public Class DownloadUpdates
         'Remove all files from Updatefiles directory
         CleanUpBeforeDownload(mstrFullUploadPath)
 
-        mobjFileVersionColl = VersionLister.VersionList.GetFileVerionList(mstrFullUploadPath)
+        mobjFileVersionColl = VersionLister.VersionList.GetFileVerionList(mstrFullApplicationPath)
 
         Dim lstrResult As String = SendVersions()
         Dim larrResult() As String = lstrResult.Split(CChar("|"))
