@@ -234,6 +234,25 @@ Public Class InheritedListTests
         End Using
     End Sub
 
+    ' A colour controller made after another user's (a log out, then a log in as someone else)
+    ' saves into its own user's UserScreenFields.db.
+    <Fact>
+    Public Sub AColourControllerForASecondUserSavesIntoThatUsersRules()
+        Using lobjScreen As New OrderScreen
+            Dim lstrFirstUser As String = Path.Combine(Application.StartupPath, CStr(lobjScreen.UserId + 1))
+            Try
+                Dim lobjFirst As New MyColorConfiguration.ColorController(lobjScreen.UserId + 1, "", False)
+                Dim lobjController As New MyColorConfiguration.ColorController(lobjScreen.UserId, "", False)
+                Dim lobjRule As MyColorConfiguration.ColorInfo = lobjController.ColorInfoCollection.Cast(Of MyColorConfiguration.ColorInfo)().First()
+                lobjRule.BackColor = Color.Yellow
+                Assert.True(lobjController.EditInfo(lobjRule))
+                Assert.Equal(Color.Yellow.ToArgb(), MyColorConfiguration.ColorInfo.GetColorInfo(lobjScreen.UserScreenFields).Cast(Of MyColorConfiguration.ColorInfo)().First().BackColor.ToArgb())
+            Finally
+                Directory.Delete(lstrFirstUser, True)
+            End Try
+        End Using
+    End Sub
+
     ' Answers the two column-settings servlets and keeps what the save sends.
     Private Class ScreenFieldsServer
         Implements IDisposable

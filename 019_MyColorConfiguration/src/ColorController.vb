@@ -5,11 +5,13 @@
 Public Class ColorController
     Private mlngUserId As Long
     ''' <summary>
-    ''' Both connections are Shared, so only the first instance with a positive user id opens one,
-    ''' and later instances use it whatever their user id.
+    ''' Both connections are Shared: an instance with a positive user id opens its user's database
+    ''' when the connection is not yet open for that user, and later instances use it.
     ''' </summary>
     Private Shared mobjConnection As Finisar.SQLite.SQLiteConnection
     Private Shared mobjSQLConnection As SqlClient.SqlConnection
+    Private Shared mlngConnectionUserId As Long
+    Private Shared mlngSQLConnectionUserId As Long
     Private mobjColorInfoCollection As ColorInfoCollection
     Private mobjFormMasterCollection As FormMasterCollection
     Private mblnIS_LDB As Boolean
@@ -21,17 +23,22 @@ Public Class ColorController
         If pstrAppPath.Length > 0 Then mstrAppPath = pstrAppPath
         mblnIS_LDB = IsLDB
         If Not mblnIS_LDB Then
-            If mobjConnection Is Nothing Then
+            If mobjConnection Is Nothing OrElse mlngConnectionUserId <> mlngUserId Then
 
                 If mlngUserId > 0 Then
+                    If Not mobjConnection Is Nothing Then mobjConnection.Close()
                     Call LocalDbUtility.OpenUserSpecificDatabase(mobjConnection, mlngUserId, Constants.General.DATABASE_USER_SCREEN_FIELDS, False)
+                    mlngConnectionUserId = mlngUserId
                 End If
             End If
         Else
-            If mobjSQLConnection Is Nothing Then
+            If mobjSQLConnection Is Nothing OrElse (mlngUserId > 0 AndAlso mlngSQLConnectionUserId <> mlngUserId) Then
 
                 If mlngUserId > 0 Then
+                    ' Another user's connection is let go unclosed, as closing it would reopen it.
+                    mobjSQLConnection = Nothing
                     Call Utilities.LocalDbUtilitySQL.OpenUserSpecificDatabase(mobjSQLConnection, mlngUserId, "UserScreenFields_Express", False, "")
+                    mlngSQLConnectionUserId = mlngUserId
                 End If
             ElseIf Not mobjSQLConnection Is Nothing Then
                 If mobjSQLConnection.State <> ConnectionState.Open Then
