@@ -171,6 +171,38 @@ Public Class UserConfigurationTests
             End Sub)
     End Sub
 
+    ' A profile picked through the profile search of a new configuration is saved with its id.
+    <Fact>
+    Public Sub UserConfigurationOfAProfilePickedInTheSearchIsSavedForThatProfile()
+        WithServer(New Dictionary(Of String, String) From {
+                       {Constants.UserConfigurationBean.SERVLET_NAME_PREEDIT_USERCONFIGURATION, "1|No configuration saved"},
+                       {Constants.ProfileBean.SERVLET_SEARCH_PROFILE, "0||1~3|Gold|Gold traders"},
+                       {Constants.UserConfigurationBean.SERVLET_NAME_EDIT_USERCONFIGURATION, "0|User Configuration Successfully Added"}},
+            Sub(pobjServer)
+                Using lobjForm As New Form
+                    Dim lobjDetails As New UserConfiguration.UserConfigurationDetails With {.Id = "0", .GetDataFromServer = DataForStocks.GetDataForStocks.GetInstance()}
+                    lobjForm.Controls.Add(lobjDetails)
+                    lobjForm.Show()
+                    lobjDetails.GetParentForm = lobjForm
+                    lobjDetails.SetUserConfigurationDetails()
+                    Find(Of ComboBox)(lobjDetails, "cboUserProfileLevel").Text = Constants.General.LEVEL_PROFILE
+                    Find(Of Button)(lobjDetails, "btnProfileSearch").PerformClick()
+                    Dim lobjProfileSearch As Search.frmProfileSearch = Application.OpenForms.OfType(Of Search.frmProfileSearch)().Single()
+                    Find(Of Button)(lobjProfileSearch, "cmdFind").PerformClick()
+                    Find(Of ListView)(lobjProfileSearch, "ctlFoundList").Items(0).Selected = True
+                    Find(Of Button)(lobjProfileSearch, "cmdDone").PerformClick()
+                    Assert.Equal("Gold", Find(Of TextBox)(lobjDetails, "txtprofile").Text)
+                    Using lobjAnswer As New MessageBoxAnswer(DialogResult.OK)
+                        Find(Of Button)(lobjDetails, "btnSave").PerformClick()
+                    End Using
+
+                    Dim lobjSaved As NameValueCollection = pobjServer.Requests.First(Function(r) r.Key = Constants.UserConfigurationBean.SERVLET_NAME_EDIT_USERCONFIGURATION).Value
+                    Assert.Equal("3", lobjSaved(Constants.UserConfigurationBean.f_PFId))
+                    lobjProfileSearch.Dispose()
+                End Using
+            End Sub)
+    End Sub
+
     ' A trading right refused as a duplicate whose existing record is not fetched (No): the next
     ' save adds again and does not edit the existing record.
     <Fact>

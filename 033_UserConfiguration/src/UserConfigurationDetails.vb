@@ -325,8 +325,9 @@ Public Class UserConfigurationDetails
                             Dim objSearchedProfile As SearchedProfile
 
                             objSearchedProfile = .Item(1)
-                            ' Only the profile name is copied from the selection.
+                            ' The name is shown; the hidden id is what Save sends.
                             txtprofile.Text = objSearchedProfile.ProfileName
+                            txtUCPFId.Text = objSearchedProfile.ProfileId
                         End If
                     End With
                 End If
