@@ -216,6 +216,34 @@ Public Class DownloadsTests
         End Using
     End Sub
 
+    <Fact>
+    Public Sub HttpDownloadWhoseOldMastersCannotBeMovedAsideGivesTheFormBackAndReportsTheFailure()
+        ' A folder where MastersOld.db goes stops the move, as a locked file does. Straight from the
+        ' form and after a failed FTP masters download, which tries HTTP next.
+        Dim lstrFolder As String = Path.Combine(Path.GetTempPath(), "Downloads_" & Guid.NewGuid().ToString("N"))
+        Directory.CreateDirectory(Path.Combine(lstrFolder, "MastersOld.db"))
+        File.WriteAllText(Path.Combine(lstrFolder, "Masters.db"), "old masters")
+        Dim lstrOldFolder As String = Environment.CurrentDirectory
+        Using lobjServer As New LocalWebServer(New Dictionary(Of String, Byte()) From {{"/scripts/Masters.zip", Encoding.ASCII.GetBytes("masters zip")}}),
+              lobjForm As New Downloads.frmDeltaDownload(Nothing),
+              lobjAnswer As New MessageBoxAnswer()
+            Try
+                Environment.CurrentDirectory = lstrFolder
+                lobjForm.SetDownloadParameters("Masters.zip", "Screens.zip", "", "", "", "", "http://" & lobjServer.Address & "/scripts", "", "")
+                lobjForm.DownloadScripts(True, False, Downloads.frmDeltaDownload.DOWNLOAD_TYPE.Http)
+                Assert.Equal(Cursors.Default, lobjForm.Cursor)
+                Assert.True(lobjForm.Controls.Find("btnDownload", True).Single().Enabled)
+                GetType(Downloads.frmDeltaDownload).GetMethod("ShowDownloadStatus", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(lobjForm, {False, "Error While Downloading ", "Masters.zip"})
+                Assert.Equal("Error Occured While Downloading Masters File ", lobjForm.Controls.Find("lblMstrsDownloadStatus", True).Single().Text)
+            Finally
+                Environment.CurrentDirectory = lstrOldFolder
+            End Try
+            Assert.Equal(2, lobjAnswer.Count)
+        End Using
+        Assert.Equal("old masters", File.ReadAllText(Path.Combine(lstrFolder, "Masters.db")))
+        Directory.Delete(lstrFolder, True)
+    End Sub
+
 End Class
 
 ' The partial masters download against the back-end stand-in, whose masters (read from Masters.db at

@@ -238,7 +238,9 @@ Partial Public Class frmDeltaDownload
                                 File.Move(DATABASE_FILE_MASTERS, MASTERS_OLD_FILE)
                             Catch ex As Exception
                                 MessageBox.Show("The Masters.zip have properlly been downloaded, but for some reason was not unable to UnZip kindly logout and manually Unzip the file and then relogin. ", Me.Text, MessageBoxButtons.OK, MessageBoxIcon.Information)
-                                Exit Function
+                                Me.Cursor = Cursors.Default
+                                btnDownload.Enabled = True
+                                Return "Masters"
                             End Try
                         End If
                         If File.Exists(mstrFtpMastersFileName) Then
