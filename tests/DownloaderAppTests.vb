@@ -170,4 +170,15 @@ Public Class DownloaderAppTests
         End Using
     End Sub
 
+    <Fact>
+    Public Sub UpdateOverFtpWithNoPortReportsF()
+        Using lobjServer As New LocalServer(New Dictionary(Of String, Byte()) From {{"/UpdatePatchUploadStatus", Encoding.UTF8.GetBytes("0|Status saved")}})
+            Dim lobjUpdates As DownloadUpdates = NewDownloadUpdates(lobjServer.Address)
+            Dim lobjDownloads As ArrayList = lobjUpdates.UpdateFiles(lobjUpdates.GetDownloadFileDetails(
+                "0|1 download|1|1~8|FTP|127.0.0.1|||Patch.zip|user|pwd|200"))
+            Assert.Equal(FILE_DOWNLOAD_STATUS.FAILED_DOWNLOAD, CType(lobjDownloads(0), DownloadFileDetails).FileDownloadStatus)
+            Assert.Equal("/UpdatePatchUploadStatus USLOGINID=TRADER1&DownloadId=8&Status=F&LoginKey=KEY1&Thick Client=Y", lobjServer.Requests.Single())
+        End Using
+    End Sub
+
 End Class

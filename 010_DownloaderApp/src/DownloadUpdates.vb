@@ -442,6 +442,7 @@ Public Class DownloadUpdates
             lobjFTP = Nothing
         Catch ex As Exception
             lstrMessage = ex.Message
+            lblnDone = False
         End Try
 
         pstrMessage = lstrMessage
