@@ -105,4 +105,16 @@ Public Class SearchTests
         Assert.Single(mobjMessages)
     End Sub
 
+    <Fact>
+    Public Sub NorvevoCurrencyShowContractsLoadsTheContractItsSearchFinds()
+        ' A market watch's contract details: ShowContracts, with the search panel hidden, still
+        ' searches for the contract and loads the one found.
+        Using lobjForm As New Search.frmContractNorvevoCurrency
+            lobjForm.Show()
+            lobjForm.ShowContracts("USDINR", "FUTCUR", "27-Dec-2030", "XX", 5001)
+            Assert.Equal({"USDINR"}, Find(Of ListView)(lobjForm, "lstContract").Items.Cast(Of ListViewItem).Select(Function(i) i.SubItems(1).Text))
+            Assert.Equal("1000", Find(Of Control)(lobjForm, "txtNCCBoardLotQty").Text)
+        End Using
+    End Sub
+
 End Class

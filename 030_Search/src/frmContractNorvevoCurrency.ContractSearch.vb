@@ -342,9 +342,9 @@ Partial Public Class frmContractNorvevoCurrency
             '-- Hode all docking pannel
             dockmanger.HideAllContents()
 
-            ' PerformClick runs the search before the next line, so the list is already filled
-            ' when its count is checked.
-            btnFind.PerformClick()
+            ' Called directly, as PerformClick does nothing on the button hidden above, so the
+            ' list is filled before its count is checked.
+            btnFind_Click(Me, System.EventArgs.Empty)
 
             If lstContract.Items.Count > 0 Then
                 lstContract.Items(0).Selected = True
