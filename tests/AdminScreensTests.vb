@@ -282,6 +282,26 @@ Public Class AdminScreensTests
         End Using
     End Sub
 
+    ' Admin > Add Limits > Checked for > User Level, as the menu opens it: a limit for the user
+    ' picked with "+" is saved.
+    <Fact>
+    Public Sub UserLevelLimitFromTheMenuIsSavedForTheUserPicked()
+        Using lfrmLimit As New frmRightsLimits With {.GetCallerName = "User Level"}
+            lfrmLimit.Show()
+            Click(lfrmLimit, "btnFindUser")
+            Dim lobjUserSearch As Search.frmUserSearch = Application.OpenForms.OfType(Of Search.frmUserSearch)().Single(Function(f) f.Visible)
+            Find(Of TextBox)(lobjUserSearch, "txtLoginId").Text = "TRADER1"
+            Click(lobjUserSearch, "cmdFind")
+            Find(Of ListView)(lobjUserSearch, "ctlFoundList").Items(0).Selected = True
+            Click(lobjUserSearch, "cmdDone")
+            Find(Of ComboBox)(lfrmLimit, "cboRLCategory").Text = Constants.General.CTGRY_SECURITIES
+            Find(Of ComboBox)(lfrmLimit, "cboRLExchange").Text = Constants.General.EX_NORVEVO
+            Click(lfrmLimit, "btnSubmit")
+            lobjUserSearch.Dispose()
+        End Using
+        Assert.Equal({"Successfully Added"}, mobjMessages)
+    End Sub
+
     ' Admin > NCDEX Warehouse: the row picked in the list fills the details with its own fields.
     <Fact>
     Public Sub WarehousePickedShowsItsOwnDetails()

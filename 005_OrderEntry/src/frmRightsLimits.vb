@@ -50,6 +50,13 @@ Public Class frmRightsLimits
         ' Profile fields stay hidden, as the designer sets them, unless gblnProfiles is on when
         ' the form loads.
         ctlRightsLimits.ProfileVisible = gblnProfiles
+        ' A limit menu names the level here (the list's add and edit set the control themselves);
+        ' as the list does, a calling form opens the user fields and CheckMode builds the record.
+        If Not mstrCallerName Is Nothing Then
+            ctlRightsLimits.GetCallerName = mstrCallerName
+            ctlRightsLimits.CallingForm = Me
+            ctlRightsLimits.CheckMode()
+        End If
 
     End Sub
 #End Region
