@@ -203,6 +203,33 @@ Public Class UserConfigurationTests
             End Sub)
     End Sub
 
+    ' A mark to market rule listed, then opened for edit when the server has gone: the error is shown.
+    <Fact>
+    Public Sub MarkToMarketEditWithTheServerGoneShowsTheError()
+        WithServer(New Dictionary(Of String, String) From {
+                       {Constants.MTMPercentage.SERVLET_VIEW_MTMPERCENTAGE, "0||1|10|-1~ID|Account|Login Id|Exchange|Market|Segment|Level|Cut Off %|Warning %|Category~SLN0|SLA0|SLA0|SLA0|SLA0|SLA0|SLA0|SLN0|SLA0|SLA0~40|80|80|80|80|80|80|80|80|80~1|2|3|4|5|6|7|8|9|10~7|A100|RAVI|NORVEVO|Equity|EQUITY|Individual|10|50000|1"}},
+            Sub(pobjServer)
+                InitializeEMS()
+                Try
+                    Using lobjForm As New Form
+                        Dim lobjList As New UserConfiguration.ListMarkToMarket With {.Dock = DockStyle.Fill}
+                        lobjForm.Controls.Add(lobjList)
+                        lobjForm.Show()
+                        lobjList.GetParentForm = lobjForm
+                        Find(Of Button)(lobjList, "btnRefresh").PerformClick()
+                        Find(Of ListView)(lobjList, "ctlInheritedList").Items(0).Selected = True
+                        pobjServer.Dispose()
+                        Using lobjAnswer As New MessageBoxAnswer(DialogResult.OK)
+                            Find(Of Button)(lobjList, "btnEdit").PerformClick()
+                            Assert.Equal(1, lobjAnswer.Count)
+                        End Using
+                    End Using
+                Finally
+                    Utilities.UtilitiesHelper.UtilityEMS.GetInstance.InitializeEMS(Nothing, Nothing, Nothing, 0, 0)
+                End Try
+            End Sub)
+    End Sub
+
     ' A trading right refused as a duplicate whose existing record is not fetched (No): the next
     ' save adds again and does not edit the existing record.
     <Fact>

@@ -352,7 +352,12 @@ Public Class MarkToMarket
         Dim pstrUserProfileId As String
 
         Dim strResult As String
-        strResult = mobjGetDataFromServer.GetDataFromServer(SERVLET_PRE_EDIT_MTMPERCENTAGE, pstrSendStringForFill, pstrSendValuesForFill, False, Nothing)
+        Try
+            strResult = mobjGetDataFromServer.GetDataFromServer(SERVLET_PRE_EDIT_MTMPERCENTAGE, pstrSendStringForFill, pstrSendValuesForFill, False, Nothing)
+        Catch lobjException As Exception
+            MessageBox.Show(lobjException.Message, "MarkToMarket", MessageBoxButtons.OK, MessageBoxIcon.Error)
+            Exit Function
+        End Try
 
         mobjRecordHelper = New RecordSplitter.RecordHelper(strResult)
 
